@@ -1,0 +1,8 @@
+namespace Norneto.Windows.Forms
+{
+	public enum TabSelectedFlagStyle
+	{
+		Top,
+		Bottom
+	}
+}

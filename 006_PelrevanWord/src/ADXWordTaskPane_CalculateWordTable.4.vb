@@ -1,0 +1,3 @@
+Partial Public Class ADXWordTaskPane_CalculateWordTable
+    Inherits AddinExpress.WD.ADXWordTaskPane
+End Class

@@ -1,0 +1,5 @@
+Imports Reporting
+Partial Class ADXWordTaskPane_JiaoyanResult
+    Inherits AddinExpress.WD.ADXWordTaskPane
+
+End Class

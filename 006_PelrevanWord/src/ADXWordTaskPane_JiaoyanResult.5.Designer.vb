@@ -1,0 +1,4 @@
+Partial Class ADXWordTaskPane_JiaoyanResult
+    Inherits AddinExpress.WD.ADXWordTaskPane
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class ADXWordTaskPane_PelrevanPublicData
+    Inherits AddinExpress.WD.ADXWordTaskPane
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class ADXWordTaskPane_TableDetailEqualsTotal
+    Inherits AddinExpress.WD.ADXWordTaskPane
+
+End Class

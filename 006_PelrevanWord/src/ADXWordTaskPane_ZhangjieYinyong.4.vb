@@ -1,0 +1,21 @@
+Imports AddinExpress.WD
+Imports Pelrevan.Common
+Imports Pelrevan.Tools
+
+Partial Public Class ADXWordTaskPane_ZhangjieYinyong
+    Inherits ADXWordTaskPane
+
+    Private Async Sub OnRefreshClicked(sender As Object, e As EventArgs)
+        ' RefreshPanel runs on a thread-pool thread, not the UI thread.
+        Await Task.Run(AddressOf RefreshPanel)
+    End Sub
+
+    Private Async Sub currTask_ZhangjieYinyong_ToDocument(sender As Object, e As EventArgs)
+        TipLabel2.Text = "引用检查完毕"
+        ' The message stays shown while the task runs; code after Await resumes on the UI thread.
+        Await StartPaneTaskAsync()
+        TipLabel2.Text = ""
+        AfterUpdateText.Visible = False
+    End Sub
+
+End Class

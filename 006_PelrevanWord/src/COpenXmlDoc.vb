@@ -1,0 +1,5 @@
+''' <summary>
+''' Declares no members, so it carries no state or behaviour of its own.
+''' </summary>
+Public Class COpenXmlDoc
+End Class

@@ -1,0 +1,4 @@
+Partial Class FFormat_ParFormatCustomSet
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+End Class

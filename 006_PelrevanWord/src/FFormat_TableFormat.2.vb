@@ -1,0 +1,21 @@
+Imports Pelrevan.Common
+Imports Pelrevan.Tools
+Imports DevComponents.DotNetBar.Metro.ColorTables
+Imports Microsoft.Office.Interop
+
+Partial Public Class FFormat_TableFormat
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Private Async Sub LoadFontsAsync(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Both font pickers fill before the first await, so they are ready first.
+        CToolUtils.LoadFont(Me.ChineseFontTextBox, "")
+        CToolUtils.LoadFont(Me.EnglishFontTextBox, "")
+
+        ' Awaited one at a time, so each panel starts loading only after the previous panel's task
+        ' completes.
+        Await CToolUtils.InitionalFrm("Alignment", Me.TableLayoutPanel1)
+        Await CToolUtils.InitionalFrm("IsHeading", Me.TableLayoutPanel3)
+        Await CToolUtils.InitionalFrm("InnerNumber", Me.TableLayoutPanel4)
+        Await CToolUtils.InitionalFrm("ParagraphStyle", Me.TableLayoutPanel5)
+    End Sub
+End Class

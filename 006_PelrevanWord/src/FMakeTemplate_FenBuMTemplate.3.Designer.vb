@@ -1,0 +1,4 @@
+Partial Class FMakeTemplate_FenBuMTemplate
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class FTableAndSinglevalue_Set
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+End Class

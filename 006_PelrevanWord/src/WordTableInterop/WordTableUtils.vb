@@ -1,0 +1,5 @@
+Imports Pelrevan.Word
+Namespace Global.WordTableInterop
+    Module WordTableUtils
+    End Module
+End Namespace
