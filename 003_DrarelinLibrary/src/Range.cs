@@ -1,4 +1,5 @@
 using System;
+using Reporting.Library;
 
 namespace Drarelin.Library
 {

@@ -198,7 +198,7 @@ namespace Drarelin.Library.Formula
             isAllowedAggregate = true;
 
             this.Expression = varName;
-            this.DataType = isVariable ? ElementDataType.Field : ElementDataType.String;
+            this.DataType = isVariable ? ElementDataType.Variable : ElementDataType.String;
             if (isVariable == false)
             {
                 this.Value = varName;
