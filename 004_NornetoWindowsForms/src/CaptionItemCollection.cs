@@ -116,7 +116,7 @@ namespace Norneto.Windows.Forms
             base.ClearItems();
             if (Owner != null)
             {
-                Owner.RefreshCaption(ResourceStrings.Get(118), false);
+                Owner.Refrush(ResourceStrings.Get(118), false);
             }
         }
         /// <summary>
@@ -132,7 +132,7 @@ namespace Norneto.Windows.Forms
             base.InsertItem(index, item);
             if (Owner != null)
             {
-                Owner.RefreshCaption(ResourceStrings.Get(194), false);
+                Owner.Refrush(ResourceStrings.Get(194), false);
             }
         }
         /// <summary>
@@ -144,7 +144,7 @@ namespace Norneto.Windows.Forms
             base.RemoveItem(index);
             if (Owner != null)
             {
-                Owner.RefreshCaption(ResourceStrings.Get(270), false);
+                Owner.Refrush(ResourceStrings.Get(270), false);
             }
         }
         /// <summary>
@@ -157,7 +157,7 @@ namespace Norneto.Windows.Forms
             base.SetItem(index, item);
             if (Owner != null)
             {
-                Owner.RefreshCaption(ResourceStrings.Get(346), false);
+                Owner.Refrush(ResourceStrings.Get(346), false);
             }
         }
         /// <summary>

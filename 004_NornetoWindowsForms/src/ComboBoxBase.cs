@@ -1162,8 +1162,8 @@ namespace Norneto.Windows.Forms {
                 // be hidden by the editor's state.
                 if (this.Focused)
                     return ShowStates.Selected;
-                else if (this.Editer._ShowState == ShowStates.Selected || this.Editer._ShowState == ShowStates.Hover)
-                    return this.Editer._ShowState;
+                else if (this.Editer.ShowState == ShowStates.Selected || this.Editer.ShowState == ShowStates.Hover)
+                    return this.Editer.ShowState;
                 return _showState;
             }
             set {
@@ -1863,7 +1863,7 @@ namespace Norneto.Windows.Forms {
                 // Only Normal-style items become values, so other item styles in the list are
                 // skipped even when selected.
                 foreach (ListBoxItem item in this._listBox.SelectedItems) {
-                    if (item.Style == ListBoxItem.ItemStyle.Normal)
+                    if (item.Style == ListBoxItemStyle.SubItem)
                         temp.Add(item.Value);
                 }
                 SetValues(temp, true, false);

@@ -5,6 +5,7 @@ using System.ComponentModel.Design;
 using System.Drawing;
 using System.Security.Permissions;
 using System.Windows.Forms;
+using Win32Api;
 
 namespace Norneto.Windows.Forms
 {
@@ -868,6 +869,13 @@ namespace Norneto.Windows.Forms
         {
             this.Refrush(invalidateName, Rectangle.Empty, refreshCaptionRect);
         }
+        /// <summary>
+        /// 界面某部分的样式改变后重绘窗体(CaptionItem 可画在 Caption 栏外，故整体重绘)。
+        /// </summary>
+        internal void SetFormStyle(FormStyle style, bool refreshCaptionRect)
+        {
+            this.Refrush(style.ToString(), refreshCaptionRect);
+        }
         private bool IsInvalidating = false;
         /// <summary>
         /// 重绘部分界面	
@@ -1125,7 +1133,7 @@ namespace Norneto.Windows.Forms
                 hadSetClip = false;
                 // Only items marked CaptionDragRect are clipped, and they are clipped to
                 // captionRect. Other items may draw anywhere on the form.
-                if (item.ClipArea == CaptionItemClipArea.CaptionDragRect)
+                if (item.ClipArea == CaptionClipArea.Caption)
                 {
                     hadSetClip = true;
                     g.SetClip(captionRect);
@@ -1459,7 +1467,7 @@ namespace Norneto.Windows.Forms
         {
             OperatingSystem os = Environment.OSVersion;
             // 对于Vista或者XP！.Major = 5 
-            if (os.Version.Major >= 6)
+            if (os.Platform == PlatformID.Win32NT && os.Version.Major >= 6)
             {
                 int enabled = 0;
                 NativeMethods.DwmIsCompositionEnabled(ref enabled);
@@ -1648,16 +1656,9 @@ namespace Norneto.Windows.Forms
                         if (!closeBoxRect.Contains(_mouseDownPoint) && !maxBoxRect.Contains(_mouseDownPoint)
     && !minBoxRect.Contains(_mouseDownPoint) && this.WindowState != FormWindowState.Maximized)
                         {
-                            // 此项必须设置，避免鼠标移动结束鼠标残留下拖动痕迹
-                            _isMouseDown = false;
-                            _mouseDownPoint = Point.Empty;
-
-                            NativeMethods.ReleaseCapture();
-                            // Releasing the mouse capture and then sending WM_NCLBUTTONDOWN with
-                            // HTCAPTION makes Windows run its own move loop, as if the user had
-                            // pressed on a native title bar. The window then follows the mouse
-                            // until the button is released.
-                            NativeMethods.SendMessage(this.Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0);
+                            // The user32 move loop (ReleaseCapture, WM_NCLBUTTONDOWN) is not there under Mono:
+                            // the form follows the mouse, keeping the press point under it.
+                            this.Location = new Point(this.Left + e.X - _mouseDownPoint.X, this.Top + e.Y - _mouseDownPoint.Y);
                             return;
                         }
                     }

@@ -51,7 +51,7 @@ namespace Norneto.Windows.Forms
                     _backColor = value;
                     // Owner is dereferenced without a null check here, unlike Location and Size,
                     // so setting this before an owner is assigned throws.
-                    this.Owner.RetrieveMpPaint("Text", true);
+                    this.Owner.Refresh("Text", true);
                 }
             }
         }
@@ -94,7 +94,7 @@ namespace Norneto.Windows.Forms
                 if (_layoutStyle != value)
                 {
                     _layoutStyle = value;
-                    this.Owner.RetrieveMpPaint("Text", true);
+                    this.Owner.Refresh("Text", true);
                 }
             }
         }
@@ -121,7 +121,7 @@ namespace Norneto.Windows.Forms
                 if (_borderRadius != value)
                 {
                     _borderRadius = value;
-                    this.Owner.RetrieveMpPaint("Text", true);
+                    this.Owner.Refresh("Text", true);
                 }
             }
         }
@@ -139,7 +139,7 @@ namespace Norneto.Windows.Forms
                 if (_BorderCornerMode != value)
                 {
                     _BorderCornerMode = value;
-                    this.Owner.RetrieveMpPaint("Text", true);
+                    this.Owner.Refresh("Text", true);
                 }
             }
         }
@@ -163,7 +163,7 @@ namespace Norneto.Windows.Forms
                     // style is attached to a panel.
                     if (this.Owner != null)
                     {
-                        this.Owner.RetrieveMpPaint("Text", true);
+                        this.Owner.Refresh("Text", true);
                     }
                 }
             }
@@ -186,7 +186,7 @@ namespace Norneto.Windows.Forms
                     _size = value;
                     if (this.Owner != null)
                     {
-                        this.Owner.RetrieveMpPaint("Text", true);
+                        this.Owner.Refresh("Text", true);
                     }
                 }
             }

@@ -427,7 +427,7 @@ namespace Norneto.Windows.Forms
 
                     if (oldItem != null)
                     {
-                        this.Invalidate("CurrentItem", oldItem.ItemRectangle, false);
+                        this.Invalidate("CurrentItem", oldItem.ItemBounds, false);
                     }
                 }
             }
@@ -944,10 +944,10 @@ namespace Norneto.Windows.Forms
                     {
                         lbi = this.Items[i];
 
-                        itemRect = lbi.ItemRectangle;
+                        itemRect = lbi.ItemBounds;
                         if (clipRect.IntersectsWith(itemRect))
                         {
-                            if (lbi.Style == ListBoxItemStyle.CommonItem)
+                            if (lbi.Style == ListBoxItemStyle.SubItem)
                             {
                                 this.DrawCommonItem(g, lbi, i);
                             }
@@ -1226,7 +1226,7 @@ namespace Norneto.Windows.Forms
                 // item only.
                 if (lbi.Height == 0)
                 {
-                    height = lbi.Style == ListBoxItemStyle.CommonItem ? this.ItemHeight : this.TitleHeight;
+                    height = lbi.Style == ListBoxItemStyle.SubItem ? this.ItemHeight : this.TitleHeight;
                 }
                 else
                 {
@@ -1234,13 +1234,13 @@ namespace Norneto.Windows.Forms
                 }
 
 
-                lbi.ItemRectangle = new Rectangle
+                lbi.SetRectangle(new Rectangle
                     (
                         this.viewPort.Left,
                         buttom,
                         this.viewPort.Width,
                         height
-                    );
+                    ));
 
                 buttom += height;
             }
@@ -1273,19 +1273,19 @@ namespace Norneto.Windows.Forms
                 ///绘制标识图标       
                 flagRect = new Rectangle
                 (
-                    lbi.ItemRectangle.Left,
-                    lbi.ItemRectangle.Top,
+                    lbi.ItemBounds.Left,
+                    lbi.ItemBounds.Top,
                     this.flagWidth,
-                    lbi.ItemRectangle.Height
+                    lbi.ItemBounds.Height
                 );
 
                 ///绘制文本
                 textRect = new Rectangle
                 (
                     flagRect.Right + this.TextOffsetX,
-                    lbi.ItemRectangle.Top,
-                    lbi.ItemRectangle.Right - flagRect.Right - this.TextOffsetX,
-                    lbi.ItemRectangle.Height
+                    lbi.ItemBounds.Top,
+                    lbi.ItemBounds.Right - flagRect.Right - this.TextOffsetX,
+                    lbi.ItemBounds.Height
                 );
             }
             else
@@ -1294,9 +1294,9 @@ namespace Norneto.Windows.Forms
                 int tickRectSize = 20;
                 // The checkbox is 20 px square, but for items shorter than 20 px it becomes height
                 // - 2. A 16 px item gets a 14 px box, centered with (16 - 14) / 2 = 1 px above it.
-                if (tickRectSize > lbi.ItemRectangle.Height)
+                if (tickRectSize > lbi.ItemBounds.Height)
                 {
-                    tickRectSize = lbi.ItemRectangle.Height - 2;
+                    tickRectSize = lbi.ItemBounds.Height - 2;
                 }
 
                 if (this.checkBoxRightToLeft)
@@ -1305,8 +1305,8 @@ namespace Norneto.Windows.Forms
                     // VScrollBar.Width, and the text ends at the box's left edge.
                     tickRect = new Rectangle
                     (
-                        lbi.ItemRectangle.Right - this.VScrollBar.Width - this.checkBoxOffsetX - tickRectSize,
-                        lbi.ItemRectangle.Top + (lbi.ItemRectangle.Height - tickRectSize) / 2,
+                        lbi.ItemBounds.Right - this.VScrollBar.Width - this.checkBoxOffsetX - tickRectSize,
+                        lbi.ItemBounds.Top + (lbi.ItemBounds.Height - tickRectSize) / 2,
                         tickRectSize,
                         tickRectSize
                     );
@@ -1314,18 +1314,18 @@ namespace Norneto.Windows.Forms
                     ///绘制文本
                     textRect = new Rectangle
                     (
-                        lbi.ItemRectangle.Left + this.TextOffsetX,
-                        lbi.ItemRectangle.Top,
-                        tickRect.Left - lbi.ItemRectangle.Left - this.TextOffsetX,
-                        lbi.ItemRectangle.Height
+                        lbi.ItemBounds.Left + this.TextOffsetX,
+                        lbi.ItemBounds.Top,
+                        tickRect.Left - lbi.ItemBounds.Left - this.TextOffsetX,
+                        lbi.ItemBounds.Height
                     );
                 }
                 else
                 {
                     tickRect = new Rectangle
                     (
-                        lbi.ItemRectangle.Left + this.CheckBoxOffsetX,
-                        lbi.ItemRectangle.Top + (lbi.ItemRectangle.Height - tickRectSize) / 2,
+                        lbi.ItemBounds.Left + this.CheckBoxOffsetX,
+                        lbi.ItemBounds.Top + (lbi.ItemBounds.Height - tickRectSize) / 2,
                         tickRectSize,
                         tickRectSize
                     );
@@ -1334,9 +1334,9 @@ namespace Norneto.Windows.Forms
                     textRect = new Rectangle
                     (
                         tickRect.Right + this.TextOffsetX,
-                        lbi.ItemRectangle.Top,
-                        lbi.ItemRectangle.Right - tickRect.Right - this.TextOffsetX,
-                        lbi.ItemRectangle.Height
+                        lbi.ItemBounds.Top,
+                        lbi.ItemBounds.Right - tickRect.Right - this.TextOffsetX,
+                        lbi.ItemBounds.Height
                     );
                 }
             }
@@ -1345,17 +1345,17 @@ namespace Norneto.Windows.Forms
             ///绘制焦点项
             if ((object)lbi == (object)this.CurrentItem)
             {
-                g.FillRectangle(Norneto.Windows.Forms.Renderer.GetBrush(this.SkinNormal.BackColorCurrentItem), lbi.ItemRectangle);
+                g.FillRectangle(Norneto.Windows.Forms.Renderer.GetBrush(this.SkinNormal.BackColorCurrentItem), lbi.ItemBounds);
             }
             else
             {
                 if (lbi.ShowState == ShowStates.Pressed)
                 {
-                    g.FillRectangle(Norneto.Windows.Forms.Renderer.GetBrush(this.SkinPressed.BackColorItem), lbi.ItemRectangle);
+                    g.FillRectangle(Norneto.Windows.Forms.Renderer.GetBrush(this.SkinPressed.BackColorItem), lbi.ItemBounds);
                 }
                 else if (lbi.ShowState == ShowStates.Hover)
                 {
-                    g.FillRectangle(Norneto.Windows.Forms.Renderer.GetBrush(this.SkinHover.BackColorItem), lbi.ItemRectangle);
+                    g.FillRectangle(Norneto.Windows.Forms.Renderer.GetBrush(this.SkinHover.BackColorItem), lbi.ItemBounds);
                 }
             }
 
@@ -1404,7 +1404,7 @@ namespace Norneto.Windows.Forms
             }
 
             ///绘制标识
-            if (lbi.Style == ListBoxItemStyle.CommonItem)
+            if (lbi.Style == ListBoxItemStyle.SubItem)
             {
                 if (lbi.Selected)
                 {
@@ -1446,9 +1446,9 @@ namespace Norneto.Windows.Forms
                 {
                     Rectangle lineRect = new Rectangle
                     (
-                        lbi.ItemRectangle.Left,
-                        lbi.ItemRectangle.Bottom - 1, 
-                        lbi.ItemRectangle.Width,
+                        lbi.ItemBounds.Left,
+                        lbi.ItemBounds.Bottom - 1, 
+                        lbi.ItemBounds.Width,
                         1
                     );
 
@@ -1482,7 +1482,7 @@ namespace Norneto.Windows.Forms
                 ///水平居中
                 textFlags |= TextFormatFlags.HorizontalCenter;
 
-                Norneto.Windows.Forms.Renderer.DrawText(g, lbi.Text, this.TitleFont == null ? this.Font : this.TitleFont, lbi.ItemRectangle, this.SkinNormal.ForeColorTitle, textFlags);
+                Norneto.Windows.Forms.Renderer.DrawText(g, lbi.Text, this.TitleFont == null ? this.Font : this.TitleFont, lbi.ItemBounds, this.SkinNormal.ForeColorTitle, textFlags);
             }
 
             ///绘制复选框，复选框的动态状态由主体控件Item相关事件激活完成
@@ -1511,9 +1511,9 @@ namespace Norneto.Windows.Forms
             ///绘制分割线
             Rectangle lineRect = new Rectangle
             (
-                lbi.ItemRectangle.Left,
-                lbi.ItemRectangle.Bottom - 2,
-                lbi.ItemRectangle.Width,
+                lbi.ItemBounds.Left,
+                lbi.ItemBounds.Bottom - 2,
+                lbi.ItemBounds.Width,
                 2
             );
 
@@ -1614,17 +1614,17 @@ namespace Norneto.Windows.Forms
             ///绘制标识图标
             int tickRectSize = 20;
             // The same 20 px size rule as DrawCommonItem, so title and item checkboxes line up.
-            if (tickRectSize > lbi.ItemRectangle.Height)
+            if (tickRectSize > lbi.ItemBounds.Height)
             {
-                tickRectSize = lbi.ItemRectangle.Height - 2;
+                tickRectSize = lbi.ItemBounds.Height - 2;
             }
 
             if (this.checkBoxRightToLeft)
             {
                 returnRect = new Rectangle
                 (
-                    lbi.ItemRectangle.Right - this.VScrollBar.Width - this.checkBoxOffsetX - tickRectSize,
-                    lbi.ItemRectangle.Top + (lbi.ItemRectangle.Height - tickRectSize) / 2,
+                    lbi.ItemBounds.Right - this.VScrollBar.Width - this.checkBoxOffsetX - tickRectSize,
+                    lbi.ItemBounds.Top + (lbi.ItemBounds.Height - tickRectSize) / 2,
                     tickRectSize,
                     tickRectSize
                 );
@@ -1633,8 +1633,8 @@ namespace Norneto.Windows.Forms
             {
                 returnRect = new Rectangle
                 (
-                    lbi.ItemRectangle.Left + this.CheckBoxOffsetX,
-                    lbi.ItemRectangle.Top + (lbi.ItemRectangle.Height - tickRectSize) / 2,
+                    lbi.ItemBounds.Left + this.CheckBoxOffsetX,
+                    lbi.ItemBounds.Top + (lbi.ItemBounds.Height - tickRectSize) / 2,
                     tickRectSize,
                     tickRectSize
                 );
@@ -1723,7 +1723,7 @@ namespace Norneto.Windows.Forms
             if (e.Button == MouseButtons.Left)
             {
                 ///当滚动条的RepeatButton被按下时，暂不处理List控件的MouseDown事件
-                if (this.VScrollBar.MouseDown(p))
+                if (this.VScrollBar.MouseMoved(p))
                 {
                     return;
                 }
@@ -1738,7 +1738,7 @@ namespace Norneto.Windows.Forms
 
                 if (this.downListBoxItem != null)
                 {
-                    if (this.downListBoxItem.Style == ListBoxItemStyle.CommonItem)
+                    if (this.downListBoxItem.Style == ListBoxItemStyle.SubItem)
                     {
                         this.downListBoxItem.ShowState = ShowStates.Pressed;
                     }
@@ -1781,7 +1781,7 @@ namespace Norneto.Windows.Forms
             ///未按下时先交由滚动条处理
             if (!this.spacePressed)
             {
-                if (this.VScrollBar.MouseMove(this.oldMouseLocation))
+                if (this.VScrollBar.MouseOver(this.oldMouseLocation))
                 {
                     return;
                 }
@@ -1805,7 +1805,7 @@ namespace Norneto.Windows.Forms
 
                 if (lbi != null)
                 {
-                    if (lbi.Style == ListBoxItemStyle.CommonItem)
+                    if (lbi.Style == ListBoxItemStyle.SubItem)
                     {
                         lbi.ShowState = ShowStates.Hover;
                     }
@@ -1867,7 +1867,7 @@ namespace Norneto.Windows.Forms
                 {
                     if (this.downListBoxItem != null)
                     {
-                        if (this.downListBoxItem.Style == ListBoxItemStyle.CommonItem)
+                        if (this.downListBoxItem.Style == ListBoxItemStyle.SubItem)
                         {
                             if (this.SelectionMode == ListBoxSelectionMode.One)
                             {
@@ -2108,7 +2108,7 @@ namespace Norneto.Windows.Forms
             {
                 foreach (ListBoxItem item in this.Items)
                 {
-                    if (item.Style == ListBoxItemStyle.CommonItem)
+                    if (item.Style == ListBoxItemStyle.SubItem)
                     {
                         if (this.SelectionMode == ListBoxSelectionMode.One)
                         {
@@ -2136,7 +2136,7 @@ namespace Norneto.Windows.Forms
                     for (int i = index; i >= 0; i--)
                     {
                         lbi = this.Items[i];
-                        if (lbi.Style == ListBoxItemStyle.CommonItem)
+                        if (lbi.Style == ListBoxItemStyle.SubItem)
                         {
                             if (this.SelectionMode == ListBoxSelectionMode.One)
                             {
@@ -2181,7 +2181,7 @@ namespace Norneto.Windows.Forms
             {
                 foreach (ListBoxItem item in this.Items)
                 {
-                    if (item.Style == ListBoxItemStyle.CommonItem)
+                    if (item.Style == ListBoxItemStyle.SubItem)
                     {
                         if (this.SelectionMode == ListBoxSelectionMode.One)
                         {
@@ -2209,7 +2209,7 @@ namespace Norneto.Windows.Forms
                     for (int i = index; i < this.Items.Count; i++)
                     {
                         lbi = this.Items[i];
-                        if (lbi.Style == ListBoxItemStyle.CommonItem)
+                        if (lbi.Style == ListBoxItemStyle.SubItem)
                         {
                             if (this.SelectionMode == ListBoxSelectionMode.One)
                             {
@@ -2285,7 +2285,7 @@ namespace Norneto.Windows.Forms
                 this.spacePressed = false;
 
                 ///鼠标在条目的范围内释放按键则显示Hover效果，否则显示Normal效果
-                this.CurrentItem.ShowState = this.CurrentItem.ItemRectangle.Contains(this.oldMouseLocation) ? ShowStates.Hover : ShowStates.Normal;
+                this.CurrentItem.ShowState = this.CurrentItem.ItemBounds.Contains(this.oldMouseLocation) ? ShowStates.Hover : ShowStates.Normal;
 
                 this.SetSelected(this.CurrentItem, !this.CurrentItem.Selected);
             }
@@ -2480,7 +2480,7 @@ namespace Norneto.Windows.Forms
             if (this.SelectionMode == ListBoxSelectionMode.One)
             {
                 ///只有该项是常规项时，才能设置当前项
-                if (newItem.Style == ListBoxItemStyle.CommonItem)
+                if (newItem.Style == ListBoxItemStyle.SubItem)
                 {
                     this.currentItem = newItem;
                     ///将当前项滚动到可视区域
@@ -2745,7 +2745,7 @@ namespace Norneto.Windows.Forms
 
             // The item is scrolled only when it sticks out of the viewport. An item already fully
             // visible is just repainted in place.
-            Rectangle itemRect = newItem.ItemRectangle;
+            Rectangle itemRect = newItem.ItemBounds;
 
             ///roll up
             if (itemRect.Top < this.viewPort.Top)
@@ -2753,13 +2753,13 @@ namespace Norneto.Windows.Forms
                 this.ScrollItemToTop(index);
                 return;
             }
-            else if (newItem.ItemRectangle.Bottom > this.viewPort.Bottom)
+            else if (newItem.ItemBounds.Bottom > this.viewPort.Bottom)
             {
                 this.ScrollItemToBottom(index);
                 return;
             }
 
-            this.Invalidate("AdjustSelectedItem", newItem.ItemRectangle, false);
+            this.Invalidate("AdjustSelectedItem", newItem.ItemBounds, false);
         }
 
         #endregion // 调整当前项
@@ -2907,7 +2907,7 @@ namespace Norneto.Windows.Forms
             ///1  每个隶属于分组项的常规ListBoxItem都被选择
             ///2  部分隶属于分组项的常规ListBoxItem被选择
 
-            if ((int)item.Style == (int)ListBoxItemStyle.CommonItem)
+            if ((int)item.Style == (int)ListBoxItemStyle.SubItem)
             {
                 return -1;
             }
@@ -3058,7 +3058,7 @@ namespace Norneto.Windows.Forms
                     int lastIndex = this.Items.Count - 1;
                     if (lastIndex >= 0)
                     {
-                        if (this.viewPort.Bottom > this.Items[lastIndex].ItemRectangle.Bottom)
+                        if (this.viewPort.Bottom > this.Items[lastIndex].ItemBounds.Bottom)
                         {
                             maxIndex = lastIndex;
                         }
@@ -3088,7 +3088,7 @@ namespace Norneto.Windows.Forms
         {
             if (index >= 0 && index < this.Items.Count)
             {
-                return this.Items[index].ItemRectangle;
+                return this.Items[index].ItemBounds;
             }
 
             return Rectangle.Empty;
@@ -3196,10 +3196,10 @@ namespace Norneto.Windows.Forms
                 lbiL = this.Items[upper];
 
                 ///条件1：搜索到的值比中间项的上边界大
-                if (y > lbiC.ItemRectangle.Top)
+                if (y > lbiC.ItemBounds.Top)
                 {
                     ///且小于或等于中间项的下边界
-                    if (y <= lbiC.ItemRectangle.Top + lbiC.ItemRectangle.Height)
+                    if (y <= lbiC.ItemBounds.Top + lbiC.ItemBounds.Height)
                     {
                         return middle;
                     }
@@ -3214,22 +3214,22 @@ namespace Norneto.Windows.Forms
                 if (upper - lower == 1)
                 {
                     ///条件2：搜索到的值位于上界项内
-                    if (y > lbiL.ItemRectangle.Top)
+                    if (y > lbiL.ItemBounds.Top)
                     {
-                        if (y <= lbiL.ItemRectangle.Top + lbiL.ItemRectangle.Height)
+                        if (y <= lbiL.ItemBounds.Top + lbiL.ItemBounds.Height)
                         {
                             return upper;
                         }
                     }
 
                     ///首部项之上
-                    if (y <= lbi.ItemRectangle.Top)
+                    if (y <= lbi.ItemBounds.Top)
                     {
                         break;
                     }
 
                     ///条件3：搜索到的值比下界项的下边界要大
-                    if (y > lbi.ItemRectangle.Top + lbi.ItemRectangle.Height)
+                    if (y > lbi.ItemBounds.Top + lbi.ItemBounds.Height)
                     {
                         break;
                     }
@@ -3238,12 +3238,12 @@ namespace Norneto.Windows.Forms
                 }
 
                 ///依据查询到的点y的坐标进行边界设置
-                if (y <= lbiC.ItemRectangle.Top)
+                if (y <= lbiC.ItemBounds.Top)
                 {
                     upper = middle;
                 }
                 ///中间项的下边界
-                if (y > lbiC.ItemRectangle.Top + lbiC.ItemRectangle.Height)
+                if (y > lbiC.ItemBounds.Top + lbiC.ItemBounds.Height)
                 {
                     lower = middle;
                 }
@@ -3299,7 +3299,7 @@ namespace Norneto.Windows.Forms
             }
 
             ///其余情况
-            this.VScrollBar.Value = this.Items[index].ItemRectangle.Top;
+            this.VScrollBar.Value = this.Items[index].ItemBounds.Top;
         }
 
         /// <summary>
@@ -3341,7 +3341,7 @@ namespace Norneto.Windows.Forms
                 return;
             }
 
-            Rectangle itemRectangle = this.Items[index].ItemRectangle;
+            Rectangle itemRectangle = this.Items[index].ItemBounds;
 
             ///viewPort.Height - itemRectangle.Height为除去当前项外可视区域剩余的高度
             int value = itemRectangle.Top - (this.viewPort.Height - itemRectangle.Height);

@@ -48,7 +48,7 @@ namespace Norneto.Windows.Forms
                     {
                         // Only a repaint is needed here; the item's height and position are left
                         // untouched by a style change.
-                        Owner.InvalidateItemPaint(StringConvert.Data17, ItemBounds, false);
+                        Owner.Invalidate(StringConvert.Data17, ItemBounds, false);
                     }
                 }
             }
@@ -119,7 +119,7 @@ namespace Norneto.Windows.Forms
                     _Text = value;
                     if (Owner != null)
                     {
-                        Owner.InvalidateItemPaint(StringConvert.Data17, ItemBounds, false);
+                        Owner.Invalidate(StringConvert.Data17, ItemBounds, false);
                     }
                 }
             }
@@ -140,7 +140,7 @@ namespace Norneto.Windows.Forms
                     {
                         // Selection changes go through the owner's scroll bar state update rather
                         // than a direct item repaint.
-                        Owner.SetvScrollBarShowState(StringConvert.Data18, false);
+                        Owner.Invalidate(StringConvert.Data18, false);
                     }
                 }
             }
@@ -186,7 +186,7 @@ namespace Norneto.Windows.Forms
                     {
                         // Unlike the other setters, a height change affects layout, so the owner
                         // is asked to recompute the scroll bar.
-                        Owner.SetvScrollBarShowState(StringConvert.Data19, true);
+                        Owner.Invalidate(StringConvert.Data19, true);
                     }
                 }
             }
@@ -212,8 +212,8 @@ namespace Norneto.Windows.Forms
                                 return;
                             }
                         }
-                        Owner.ListBoxItemSelectable(value == ShowStates.Hover || value == ShowStates.Pressed);
-                        Owner.InvalidateItemPaint(StringConvert.Data20, ItemBounds, false);
+                        Owner.AdjustCursor(value == ShowStates.Hover || value == ShowStates.Pressed);
+                        Owner.Invalidate(StringConvert.Data20, ItemBounds, false);
                     }
                 }
             }
@@ -293,7 +293,7 @@ namespace Norneto.Windows.Forms
         #endregion
         public override string ToString()
         {
-            String str = Style == ListBoxItemStyle.Title ? Str.str7 : Str.str8;
+            String str = Style == ListBoxItemStyle.TitleItem ? Str.str7 : Str.str8;
             return str + Str.str9 + this.Text + "}";
         }
         /// <summary>

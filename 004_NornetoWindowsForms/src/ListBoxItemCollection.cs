@@ -97,7 +97,7 @@ public class ListBoxItemCollection : Collection<ListBoxItem>, IDisposable
 		base.ClearItems();
 		if (Owner != null)
 		{
-			Owner.RefreshItems(nqm0MxnY43(9446), refreshScroll: true);
+			Owner.Invalidate(nqm0MxnY43(9446), true);
 		}
 	}
 
@@ -112,11 +112,11 @@ public class ListBoxItemCollection : Collection<ListBoxItem>, IDisposable
 		{
 			item.Value = GetNewItemValue();
 		}
-		item.Initialize();
+		item.SetDisplayValue();
 		base.InsertItem(index, item);
 		if (Owner != null)
 		{
-			Owner.RefreshItems(nqm0MxnY43(9518), refreshScroll: true);
+			Owner.Invalidate(nqm0MxnY43(9518), true);
 		}
 	}
 
@@ -126,7 +126,7 @@ public class ListBoxItemCollection : Collection<ListBoxItem>, IDisposable
 		base.RemoveItem(index);
 		if (Owner != null)
 		{
-			Owner.RefreshItems(nqm0MxnY43(9590), refreshScroll: true);
+			Owner.Invalidate(nqm0MxnY43(9590), true);
 		}
 	}
 
@@ -136,7 +136,7 @@ public class ListBoxItemCollection : Collection<ListBoxItem>, IDisposable
 		base.SetItem(index, item);
 		if (Owner != null)
 		{
-			Owner.RefreshItems(nqm0MxnY43(9658), refreshScroll: true);
+			Owner.Invalidate(nqm0MxnY43(9658), true);
 		}
 	}
 

@@ -334,7 +334,7 @@ namespace Norneto.Windows.Forms
         protected override void OnLostFocus(System.EventArgs e)
         {
             base.OnLostFocus(e);
-            CurrentState = ShowStates.Normal;
+            ShowState = ShowStates.Normal;
 
             if (Owner != null)
             {
@@ -435,9 +435,9 @@ namespace Norneto.Windows.Forms
             else if (DecimalPlaces >= 0 && DecimalPlaces < 99)
             {
                 string2 = "0".PadRight(DecimalPlaces + 2, '0');
-                // The format here is "#." followed by the count as a literal. For example,
-                // DecimalPlaces 2 and Value 5 give "5.2".
-                text = Value.ToString("#." + DecimalPlaces.ToString());
+                // Exactly DecimalPlaces digits after the point: DecimalPlaces 2 and Value 5 give
+                // "5.00", DecimalPlaces 0 gives "5".
+                text = Value.ToString("F" + DecimalPlaces.ToString());
             }
             else
             {

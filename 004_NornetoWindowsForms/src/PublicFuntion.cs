@@ -173,7 +173,7 @@ namespace Norneto.Windows.Forms
             Rectangle result = Rectangle.Empty;
             // Asks the native edit control for its formatting rectangle; if the handle does not
             // answer, the empty rectangle is returned.
-            NativeMethods.SendMessage(hWnd, PublicFuntion.EM_GETRECT, IntPtr.Zero, ref result);
+            Win32Api.NativeMethods.SendMessage(hWnd, PublicFuntion.EM_GETRECT, IntPtr.Zero, ref result);
             return result;
         }
         #endregion
@@ -189,7 +189,7 @@ namespace Norneto.Windows.Forms
         {
             // A null path means no custom outline, both for the plain rectangle and for any style
             // not handled below; callers must check for null.
-            if (shapeStyle == ControlShapeStyle.Rectangle)
+            if (shapeStyle == ControlShapeStyle.None)
             {
                 return null;
             }

@@ -609,7 +609,7 @@ namespace Norneto.Windows.Forms
             // These overloads only supply the default colors and scale. All the drawing happens in
             // DrawRibbonNormal1.
             DrawRibbonNormal1(g, r, Game3D.GetNormalTopBegin(), Game3D.GetNormalTopEnd(),
-                Game3D.GetNormalBottomBegin(), Game3D.GetNormalBottomEnd(), RibbonStyle.GetScale());
+                Game3D.GetNormalBottomBegin(), Game3D.GetNormalBottomEnd(), Internal.FactorSetting.GetFactor());
         }
 
         /// <summary>
@@ -855,7 +855,7 @@ namespace Norneto.Windows.Forms
         public static void DrawRibbonHot(Graphics g, Rectangle r, float radius, BorderCornerMode cornerMode)
         {
             DrawRibbonLight(g, r, radius, cornerMode, Game3D.GetHoverTopBegin(), Game3D.GetHoverTopEnd(),
-                Game3D.GetHoverBottomBegin(), Game3D.GetHoverBottomEnd(), RibbonStyle.GetScale());
+                Game3D.GetHoverBottomBegin(), Game3D.GetHoverBottomEnd(), Internal.FactorSetting.GetFactor());
         }
 
         #endregion
@@ -895,7 +895,7 @@ namespace Norneto.Windows.Forms
         public static void DrawRibbonPressed(Graphics g, Rectangle r, float radius, BorderCornerMode cornerMode)
         {
             DrawRibbonLight(g, r, radius, cornerMode, Game3D.GetPressedTopBegin(), Game3D.GetPressedTopEnd(),
-                Game3D.GetPressedBottomBegin(), Game3D.GetPressedBottomEnd(), RibbonStyle.GetScale());
+                Game3D.GetPressedBottomBegin(), Game3D.GetPressedBottomEnd(), Internal.FactorSetting.GetFactor());
         }
 
         #endregion
@@ -922,7 +922,7 @@ namespace Norneto.Windows.Forms
         public static void DrawRibbonDisabled(Graphics g, Rectangle r, float radius, BorderCornerMode cornerMode)
         {
             DrawRibbonLight(g, r, radius, cornerMode, Game3D.GetDisabledTopBegin(), Game3D.GetDisabledTopEnd(),
-                Game3D.GetDisabledBottomBegin(), Game3D.GetDisabledBottomEnd(), RibbonStyle.GetScale());
+                Game3D.GetDisabledBottomBegin(), Game3D.GetDisabledBottomEnd(), Internal.FactorSetting.GetFactor());
         }
 
         #endregion
@@ -939,7 +939,7 @@ namespace Norneto.Windows.Forms
         public static void DrawRibbonNormal(Graphics g, Rectangle r, GraphicsPath path)
         {
             DrawRibbonNormal(g, r, path, Game3D.GetNormalTopBegin(), Game3D.GetNormalTopEnd(),
-                Game3D.GetNormalBottomBegin(), Game3D.GetNormalBottomEnd(), RibbonStyle.GetScale());
+                Game3D.GetNormalBottomBegin(), Game3D.GetNormalBottomEnd(), Internal.FactorSetting.GetFactor());
         }
 
         /// <summary>
@@ -1157,7 +1157,7 @@ namespace Norneto.Windows.Forms
         public static void DrawRibbonHot(Graphics g, Rectangle r, GraphicsPath path, float radius, BorderCornerMode cornerMode)
         {
             DrawRibbonLight(g, r, path, radius, cornerMode, Game3D.GetHoverTopBegin(), Game3D.GetHoverTopEnd(),
-                Game3D.GetHoverBottomBegin(), Game3D.GetHoverBottomEnd(), RibbonStyle.GetScale());
+                Game3D.GetHoverBottomBegin(), Game3D.GetHoverBottomEnd(), Internal.FactorSetting.GetFactor());
         }
 
         /// <summary>
@@ -1195,7 +1195,7 @@ namespace Norneto.Windows.Forms
         public static void DrawRibbonPressed(Graphics g, Rectangle r, GraphicsPath path, float radius, BorderCornerMode cornerMode)
         {
             DrawRibbonLight(g, r, path, radius, cornerMode, Game3D.GetPressedTopBegin(), Game3D.GetPressedTopEnd(),
-                Game3D.GetPressedBottomBegin(), Game3D.GetPressedBottomEnd(), RibbonStyle.GetScale());
+                Game3D.GetPressedBottomBegin(), Game3D.GetPressedBottomEnd(), Internal.FactorSetting.GetFactor());
         }
 
         #endregion

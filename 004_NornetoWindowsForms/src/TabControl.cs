@@ -463,6 +463,15 @@ namespace Norneto.Windows.Forms
 
 		internal bool isInitializing;
 
+		/// <summary>
+		/// Between BeginInit and EndInit a page's Selected only records the flag; EndInit then
+		/// selects the recorded page.
+		/// </summary>
+		internal bool IsSelectingTab
+		{
+			get { return isInitializing; }
+		}
+
 		int paintCount;
 
 		Rectangle dropDownButtonBounds;
@@ -601,7 +610,7 @@ namespace Norneto.Windows.Forms
 				{
 					findSelected = true;
 					selectedTab = item;
-					item.iEGelqWIV = ShowStates.Selected;
+					item.ShowState = ShowStates.Selected;
 					ShowSelectedTab(item);
 					break;
 				}
@@ -651,11 +660,11 @@ namespace Norneto.Windows.Forms
 				{
 					// Tabs are laid out left to right, and a tab that would overrun the items area
 					// gets an empty rectangle, so the first empty one ends the drawing loop.
-					if (item.EqggrGMeN().IsEmpty)
+					if (item.TabBounds.IsEmpty)
 					{
 						break;
 					}
-					itemBounds = item.EqggrGMeN();
+					itemBounds = item.TabBounds;
 					// Only tabs whose rectangle meets the clip area are redrawn, so partial
 					// invalidations such as hover changes repaint just the affected tab.
 					if (clipRectangle.IntersectsWith(itemBounds))
@@ -872,18 +881,18 @@ namespace Norneto.Windows.Forms
 							}
 							itemWidth = size.Width;
 						}
-						item.HRdmmg0mg(new Rectangle(left, itemsBounds.Top, itemWidth, ItemHeight));
+						item.TabBounds = new Rectangle(left, itemsBounds.Top, itemWidth, ItemHeight);
 						// The running left edge still advances past a tab that does not fit, so
 						// every later tab also falls outside the area and is cleared.
 						left += itemWidth + ItemDistance;
 						totalWidth += itemWidth;
-						Rectangle itemBounds = item.EqggrGMeN();
+						Rectangle itemBounds = item.TabBounds;
 						if (itemBounds.Right > itemsBounds.Right)
 						{
 							// A tab that would cross the right edge gets an empty rectangle, which
 							// hides it from drawing and hit-testing; ShowSelectedTab relies on
 							// this to move a selected hidden tab forward.
-							item.HRdmmg0mg(Rectangle.Empty);
+							item.TabBounds = Rectangle.Empty;
 						}
 					}
 				}
@@ -905,8 +914,8 @@ namespace Norneto.Windows.Forms
 					float x = (float)(itemsBounds.Left - PaddingEdgesSize) + spacing;
 					foreach (TabPage item2 in TabPages)
 					{
-						item2.HRdmmg0mg(new Rectangle((int)x, item2.EqggrGMeN().Top, item2.EqggrGMeN().Width, item2.EqggrGMeN().Height));
-						x += (float)item2.EqggrGMeN().Width + spacing;
+						item2.TabBounds = new Rectangle((int)x, item2.TabBounds.Top, item2.TabBounds.Width, item2.TabBounds.Height);
+						x += (float)item2.TabBounds.Width + spacing;
 					}
 				}
 			}
@@ -917,8 +926,8 @@ namespace Norneto.Windows.Forms
 		[MethodImpl(MethodImplOptions.NoInlining)]
 		private void DrawTabItem(Graphics graphics, TabPage tabPage)
 		{
-			Rectangle itemBounds = tabPage.EqggrGMeN();
-			Rectangle itemBackgroundBounds = tabPage.EqggrGMeN();
+			Rectangle itemBounds = tabPage.TabBounds;
+			Rectangle itemBackgroundBounds = tabPage.TabBounds;
 			if (ShowSplitLine)
 			{
 				// Except for the selected tab, the tab background is one pixel shorter when the
@@ -931,7 +940,7 @@ namespace Norneto.Windows.Forms
 				// it joins the page area below it.
 				graphics.FillRectangle(Renderer.GetBrush(BackColor), itemBounds);
 			}
-			else if (tabPage.iEGelqWIV == ShowStates.Hover)
+			else if (tabPage.ShowState == ShowStates.Hover)
 			{
 				graphics.FillRectangle(Renderer.GetBrush(SkinHover.BackColorItem), itemBackgroundBounds);
 			}
@@ -956,7 +965,7 @@ namespace Norneto.Windows.Forms
 			}
 			else
 			{
-				Renderer.DrawText(graphics, tabPage.Title, Font, itemBounds, tabPage.iEGelqWIV == ShowStates.Hover ? SkinHover.ForeColorItem : SkinNormal.ForeColorItem, format);
+				Renderer.DrawText(graphics, tabPage.Title, Font, itemBounds, tabPage.ShowState == ShowStates.Hover ? SkinHover.ForeColorItem : SkinNormal.ForeColorItem, format);
 			}
 			if (ShowItemBorder)
 			{
@@ -1061,7 +1070,7 @@ namespace Norneto.Windows.Forms
 					// state is left unchanged.
 					if (!this.pressedTab.Selected)
 					{
-						this.pressedTab.iEGelqWIV = ShowStates.Pressed;
+						this.pressedTab.ShowState = ShowStates.Pressed;
 						return;
 					}
 				}
@@ -1095,14 +1104,14 @@ namespace Norneto.Windows.Forms
 				// state is never overwritten by Normal.
 				if (this.hoverTab != null && !this.hoverTab.Selected && tabPage != this.hoverTab)
 				{
-					this.hoverTab.iEGelqWIV = ShowStates.Normal;
+					this.hoverTab.ShowState = ShowStates.Normal;
 				}
 				this.hoverTab = tabPage;
 				if (tabPage != null)
 				{
 					if (!tabPage.Selected)
 					{
-						tabPage.iEGelqWIV = ShowStates.Hover;
+						tabPage.ShowState = ShowStates.Hover;
 						// When the pointer is over a tab, the button hover flags and the cursor
 						// are left as they are.
 						return;
@@ -1194,7 +1203,7 @@ namespace Norneto.Windows.Forms
 			{
 				if (!this.pressedTab.Selected)
 				{
-					this.pressedTab.iEGelqWIV = ShowStates.Normal;
+					this.pressedTab.ShowState = ShowStates.Normal;
 				}
 				this.pressedTab = null;
 			}
@@ -1223,7 +1232,7 @@ namespace Norneto.Windows.Forms
 			}
 			if (hoverTab != null && !hoverTab.Selected)
 			{
-				hoverTab.iEGelqWIV = ShowStates.Normal;
+				hoverTab.ShowState = ShowStates.Normal;
 			}
 			hoverTab = null;
 			mouseMovePoint = Point.Empty;
@@ -1552,15 +1561,15 @@ namespace Norneto.Windows.Forms
 			// The new tab is shown before the others are hidden, so the page area is never left
 			// empty.
 			selectedTab = newTab;
-			newTab.GfRotLwyK = true;
-			newTab.iEGelqWIV = ShowStates.Selected;
+			newTab._Selected = true;
+			newTab.ShowState = ShowStates.Selected;
 			ShowSelectedTab(newTab);
 			foreach (TabPage item in TabPages)
 			{
 				if (item != newTab)
 				{
-					item.GfRotLwyK = false;
-					item.iEGelqWIV = ShowStates.Normal;
+					item._Selected = false;
+					item.ShowState = ShowStates.Normal;
 					item.Hide();
 				}
 			}
@@ -1620,7 +1629,7 @@ namespace Norneto.Windows.Forms
 			}
 			foreach (TabPage item in TabPages)
 			{
-				if (item.EqggrGMeN().Contains(point))
+				if (item.TabBounds.Contains(point))
 				{
 					return item;
 				}
@@ -1637,7 +1646,7 @@ namespace Norneto.Windows.Forms
 			}
 			for (int i = 0; i < TabPages.Count; i++)
 			{
-				if (TabPages[i].EqggrGMeN().Contains(point))
+				if (TabPages[i].TabBounds.Contains(point))
 				{
 					return i;
 				}
@@ -1756,7 +1765,7 @@ namespace Norneto.Windows.Forms
 			{
 				return;
 			}
-			if (tabPage.EqggrGMeN().IsEmpty == false)
+			if (tabPage.TabBounds.IsEmpty == false)
 			{
 				return;
 			}

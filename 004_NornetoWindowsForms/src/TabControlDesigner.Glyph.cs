@@ -50,6 +50,14 @@ namespace Norneto.Windows.Forms
             }
         }
 
+        public TabControlGlyph(TabControlDesigner designer, BehaviorService behaviorService, TabControl tabControl)
+            : base(new TabControlBehavior(designer, tabControl))
+        {
+            _designer = designer;
+            _behaviorService = behaviorService;
+            _tabControl = tabControl;
+        }
+
         #region Properties (public)
         /// <summary>
         /// Gets the bounds for the hit area.
@@ -64,14 +72,14 @@ namespace Norneto.Windows.Forms
                 // The tab rectangle can be empty before the tabs have been laid out, so the
                 // control is asked to lay them out first; otherwise the hit area would stay empty
                 // and never show the hand cursor.
-                bounds = _tabControl.GetTabsBounds();
+                bounds = _tabControl.GetHeaderBounds();
                 if (bounds.IsEmpty)
-                    _tabControl.UpdateTabs();
+                    _tabControl.CalculateLayout();
 
                 // Bounds must be in adorner window coordinates, while the tab rectangle is
                 // relative to the control, so the control's offset in the adorner window is added.
                 p = BehaviorSvc.ControlToAdornerWindow(_tabControl);
-                return new Rectangle(p.X + _tabControl.GetTabsBounds().X, p.Y + _tabControl.GetTabsBounds().Y, _tabControl.GetTabsBounds().Width, _tabControl.GetTabsBounds().Height);
+                return new Rectangle(p.X + _tabControl.GetHeaderBounds().X, p.Y + _tabControl.GetHeaderBounds().Y, _tabControl.GetHeaderBounds().Width, _tabControl.GetHeaderBounds().Height);
             }
         }
         #endregion

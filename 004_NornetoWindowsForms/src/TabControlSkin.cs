@@ -10,6 +10,14 @@ namespace Norneto.Windows.Forms
     /// <summary>
     /// 选项卡未选定时的皮肤
     /// </summary>
+    /// <summary>
+    /// Name the skin objects show in the property grid.
+    /// </summary>
+    internal static class TabControlSkin
+    {
+        internal const string SkinName = "TabControl.Skin";
+    }
+
     public class TabControlSkinNormal
     {
         #region 字段定义

@@ -92,7 +92,7 @@ namespace Norneto.Windows.Forms
                     _Title = value;
                     if (Owner != null)
                     {
-                        Owner.RefreshTabs(ResourceStrings.Get(0), false);
+                        Owner.RefreshControl(ResourceStrings.Get(0), false);
                     }
                 }
             }
@@ -223,14 +223,14 @@ namespace Norneto.Windows.Forms
                     {
                         // Animation is turned on only for Hover and Pressed and off for every
                         // other state. This runs before the new state is stored.
-                        Owner.SetAnimating(value == ShowStates.Hover || value == ShowStates.Pressed);        //开启Tab页动画
+                        Owner.SetHoverCursor(value == ShowStates.Hover || value == ShowStates.Pressed);        //开启Tab页动画
                     }
                     _ShowState = value;
                     if (Owner != null)
                     {
                         // Only the header rectangle in TabBounds is invalidated, so the owner must
                         // keep TabBounds current for the repaint to land in the right place.
-                        Owner.InvalidateTab(ResourceStrings.Get(30), TabBounds, false);
+                        Owner.RefreshControl(ResourceStrings.Get(30), TabBounds, false);
                     }
                 }
             }
@@ -257,6 +257,14 @@ namespace Norneto.Windows.Forms
         #endregion
 
         #region Constructors
+        /// <summary>
+        /// 初始化TabPage类的新实例(无标题，如设计器生成的代码)。
+        /// </summary>
+        public TabPage()
+            : this(string.Empty, null)
+        {
+        }
+
         /// <summary>
         /// 初始化TabPage类的新实例。
         /// </summary>

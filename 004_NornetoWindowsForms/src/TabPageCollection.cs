@@ -98,7 +98,7 @@ namespace Norneto.Windows.Forms
             base.ClearItems();
 
             // The control is notified only after the list is already empty.
-            if (this.Owner != null) this.Owner.UpdateState("ClearItems", true);
+            if (this.Owner != null) this.Owner.RefreshControl("ClearItems", true);
         }
 
         protected override void InsertItem(int index, TabPage item)
@@ -111,7 +111,7 @@ namespace Norneto.Windows.Forms
 
             if (this.Owner != null)
             {
-                this.Owner.UpdateTabPages();
+                this.Owner.UpdateDockPadding();
                 // Only in design mode, and only when the page has a name but no title, does the
                 // name become the title; titles already set are kept.
                 if ((this.Owner.IsDesignMode && string.IsNullOrEmpty(item.Title)) && !string.IsNullOrEmpty(item.Name))
@@ -121,20 +121,20 @@ namespace Norneto.Windows.Forms
 
                 // The control is told of the insert only after the list and its page layout are
                 // refreshed.
-                this.Owner.UpdateState("InsertItem", true);
+                this.Owner.RefreshControl("InsertItem", true);
             }
         }
 
         protected override void RemoveItem(int index)
         {
             base.RemoveItem(index);
-            if (this.Owner != null) this.Owner.UpdateState("RemoveItem", true);
+            if (this.Owner != null) this.Owner.RefreshControl("RemoveItem", true);
         }
 
         protected override void SetItem(int index, TabPage item)
         {
             base.SetItem(index, item);
-            if (this.Owner != null) this.Owner.UpdateState("SetItem", true);
+            if (this.Owner != null) this.Owner.RefreshControl("SetItem", true);
         }
 
         /// <summary>

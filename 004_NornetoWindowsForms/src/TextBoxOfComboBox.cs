@@ -39,7 +39,7 @@ namespace Norneto.Windows.Forms
                     // example "a,b" stays one item.
                     if (this.OwnerComboBox.SelectionMode == ListBoxSelectionMode.One)
                     {
-                        this.OwnerComboBox.SetValue(value, true, true);
+                        this.OwnerComboBox.SetNewValue(value, true, true);
                         return;
                     }
                     List<object> list = new List<object>();
@@ -115,9 +115,9 @@ namespace Norneto.Windows.Forms
                     return true;
                 case Keys.Up:
                 case Keys.Down:
-                    if (this.OwnerComboBox.ListBox != null)
+                    if (this.OwnerComboBox._listBox != null)
                     {
-                        int newIndex = this.OwnerComboBox.ListBox.SelectedIndex;
+                        int newIndex = this.OwnerComboBox._listBox.SelectedIndex;
                         if (keyData == Keys.Up)
                         {
                             --newIndex;
@@ -128,13 +128,13 @@ namespace Norneto.Windows.Forms
                         }
                         // Stepping past either end, or starting from no selection with Up, falls
                         // back to the first item. With an empty list nothing changes.
-                        if (newIndex >= 0 && newIndex < this.OwnerComboBox.ListBox.Items.Count)
+                        if (newIndex >= 0 && newIndex < this.OwnerComboBox._listBox.Items.Count)
                         {
-                            this.OwnerComboBox.ListBox.SelectedIndex = newIndex;
+                            this.OwnerComboBox._listBox.SelectedIndex = newIndex;
                         }
-                        else if (this.OwnerComboBox.ListBox.Items.Count > 0)
+                        else if (this.OwnerComboBox._listBox.Items.Count > 0)
                         {
-                            this.OwnerComboBox.ListBox.SelectedIndex = 0;
+                            this.OwnerComboBox._listBox.SelectedIndex = 0;
                         }
                     }
                     // Up and Down are always reported as handled, even without a list, so the base
@@ -167,9 +167,9 @@ namespace Norneto.Windows.Forms
             base.OnClick(e);
             // A click while the popup is visible only closes it. The click-to-open style is tested
             // only when the popup is hidden, so one click never both closes and reopens it.
-            if (this.OwnerComboBox.IsPopupVisible())
+            if (this.OwnerComboBox.DroppedDown)
             {
-                this.OwnerComboBox.SetPopupVisible(false);
+                this.OwnerComboBox.HideDropDown();
             }
             else if (this.OwnerComboBox.DropDownOepnStyle == DropDownOepnStyle.Click && !this.OwnerComboBox.DroppedDown)
             {
@@ -212,13 +212,13 @@ namespace Norneto.Windows.Forms
             base.OnLostFocus(e);
             // The button look is reset on leaving, but the owner keeps its state when focus has
             // moved onto the owner itself.
-            this.ButtonState = ShowStates.Normal;
+            this.ShowState = ShowStates.Normal;
             if (this.Owner != null)
             {
                 ComboBoxBase box = this.Owner as ComboBoxBase;
                 if ((box != null) && !box.Focused)
                 {
-                    box.ButtonState = ShowStates.Normal;
+                    box._ShowState = ShowStates.Normal;
                 }
             }
         }

@@ -105,6 +105,14 @@ namespace Norneto.Windows.Forms {
         #endregion
 
         #region Invalidate
+        /// <summary>
+        /// The item collection changed: relayout the items and editor and repaint.
+        /// </summary>
+        internal void RefreshText(TextEditer_RefreshTextModes mode, bool isResetVisibleVariable) {
+
+            Invalidate(mode.ToString(), isResetVisibleVariable);
+        }
+
         internal void Invalidate(string logIDPrev, bool isResetVisibleVariable) {
 
             Invalidate(logIDPrev, Rectangle.Empty, isResetVisibleVariable);
@@ -436,12 +444,12 @@ namespace Norneto.Windows.Forms {
         #region Editer
 
         //文本框
-        private TextBox tbText = null;
+        private TextBoxBase tbText = null;
 
         [Category("Norneto")]
         [Browsable(false)]
         [Description("内置编辑器。")]
-        public TextBox Editer {
+        public TextBoxBase Editer {
 
             get {
 
@@ -450,7 +458,7 @@ namespace Norneto.Windows.Forms {
                     // The editor is created lazily on first access and added as a child.
                     // Properties that forward to Editer therefore create it, including during
                     // construction.
-                    tbText = new TextBox(this);
+                    tbText = new TextBoxBase(this);
                     tbText.TextChanged += new EventHandler(tbText_TextChanged);
                     tbText.SizeChanged += new EventHandler(tbText_SizeChanged);
 
@@ -1128,7 +1136,7 @@ namespace Norneto.Windows.Forms {
                     Rectangle r = ClientRectangle;
                     y = (r.Height - item.ImageSize.Height) / 2;
 
-                    item.SetBoundsPrvt(new Rectangle(intEditorX, ClientRectangle.Top + y, item.ImageSize.Width, item.ImageSize.Height));
+                    item.SetBounds(new Rectangle(intEditorX, ClientRectangle.Top + y, item.ImageSize.Width, item.ImageSize.Height));
 
                     intEditorX += item.ImageSize.Width + ItemDistance;
 
@@ -1138,7 +1146,7 @@ namespace Norneto.Windows.Forms {
                     if (intEditorX > ClientRectangle.Right) {
 
                         //多出来的放不下
-                        item.SetBoundsPrvt(Rectangle.Empty);
+                        item.SetBounds(Rectangle.Empty);
                     }
                 }
             }
@@ -1162,7 +1170,7 @@ namespace Norneto.Windows.Forms {
 
                     y = (r.Height - item.ImageSize.Height) / 2;
 
-                    item.SetBoundsPrvt(new Rectangle(intItemRight - item.ImageSize.Width, ClientRectangle.Top + y, item.ImageSize.Width, item.ImageSize.Height));
+                    item.SetBounds(new Rectangle(intItemRight - item.ImageSize.Width, ClientRectangle.Top + y, item.ImageSize.Width, item.ImageSize.Height));
 
                     intItemRight -= item.ImageSize.Width + ItemDistance;
 
@@ -1171,7 +1179,7 @@ namespace Norneto.Windows.Forms {
                     // hidden. Left items take priority.
                     if (intEditorX > intItemRight) {
                         //多出来的放不下
-                        item.SetBoundsPrvt(Rectangle.Empty);
+                        item.SetBounds(Rectangle.Empty);
                     }
                 }
             }
@@ -1282,7 +1290,7 @@ namespace Norneto.Windows.Forms {
                 graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias;
             }
 
-            SolidBrush brushBgk = Renderer.GetBrush(Enabled ? SkinBackColor : System.Drawing.SystemColors.Control);
+            Brush brushBgk = Renderer.GetBrush(Enabled ? SkinBackColor : System.Drawing.SystemColors.Control);
             graphics.FillPath(brushBgk, _piecesGraphicsPath);
 
             if (BorderWidthPrvt == 0 && BorderRadius > 0) {
@@ -1312,9 +1320,9 @@ namespace Norneto.Windows.Forms {
 
                 // A clickable item under the pressed mouse is drawn shifted down 1px and 1px
                 // shorter, which gives a pressed look.
-                if (item.PiecesRect.Contains(DownPoint) && item.AllowClick) {
+                if (item.GetBounds().Contains(DownPoint) && item.AllowClick) {
 
-                    i = item.PiecesRect;
+                    i = item.GetBounds();
                     i.Y += 1;
                     i.Height -= 1;
 
@@ -1322,12 +1330,12 @@ namespace Norneto.Windows.Forms {
 
                 } else {
 
-                    graphics.DrawImage(item.Image, item.PiecesRect);
+                    graphics.DrawImage(item.Image, item.GetBounds());
                 }
 
             } else {
 
-                graphics.DrawImage(item.Image, item.PiecesRect);
+                graphics.DrawImage(item.Image, item.GetBounds());
             }
             //////////////////////////////////////////////////////////////////
             //GDI+ 平滑模式
@@ -1522,12 +1530,12 @@ namespace Norneto.Windows.Forms {
                 //绘制前后缀
                 foreach (TextEditerItem item in Items) {
 
-                    if (item.PiecesRect.IsEmpty) {
+                    if (item.GetBounds().IsEmpty) {
 
                         continue;
                     }
 
-                    Rectangle r = item.PiecesRect;
+                    Rectangle r = item.GetBounds();
                     // The hit rectangle is grown by 1px to match the pressed offset that
                     // DrawPrefixSuffix can draw.
                     r.Height += 1;
@@ -1855,7 +1863,7 @@ namespace Norneto.Windows.Forms {
 
                     //刷新“按下”时的界面
                     Invalidate("Norneto.WinForms.TextEditer.OnMouseDown",
-                        sDown.PiecesRect, false);
+                        sDown.GetBounds(), false);
                 }
 
 
@@ -2005,14 +2013,14 @@ namespace Norneto.Windows.Forms {
 
                 // Items with empty bounds (no image, or pushed out of view) and non-clickable
                 // items never match.
-                Rectangle r = item.PiecesRect;
+                Rectangle r = item.GetBounds();
 
                 if (r.IsEmpty || item.AllowClick == false) {
 
                     continue;
                 }
 
-                if (item.PiecesRect.Contains(point) == true) {
+                if (item.GetBounds().Contains(point) == true) {
 
                     return item;
                 }

@@ -54,7 +54,7 @@ namespace Norneto.Windows.Forms
                     // Items without an owner just store the value; nothing is notified.
                     if (this.Owner != null)
                     {
-                        this.Owner.Ar6p673S76("Image", true);
+                        this.Owner.Invalidate("Image", true);
                     }
                 }
             }
@@ -80,7 +80,7 @@ namespace Norneto.Windows.Forms
                     this.imageSize = value;
                     if (this.Owner != null)
                     {
-                        this.Owner.Ar6p673S76("ImageSize", true);
+                        this.Owner.Invalidate("ImageSize", true);
                     }
                 }
             }
@@ -100,7 +100,7 @@ namespace Norneto.Windows.Forms
                     this.rightToLeftLayout = value;
                     if (this.Owner != null)
                     {
-                        this.Owner.Ar6p673S76("RightToLeftLayout", true);
+                        this.Owner.Invalidate("RightToLeftLayout", true);
                     }
                 }
             }

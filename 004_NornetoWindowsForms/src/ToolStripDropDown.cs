@@ -56,13 +56,13 @@ namespace Norneto.Windows.Forms {
                 if (gripPosition.HasFlag(GripPosition.LeftTop) || gripPosition.HasFlag(GripPosition.RightTop)) {
                     // The grip is inset one pixel at each end, inside the border drawn last.
                     griprt = new Rectangle(ClientRectangle.Left, ClientRectangle.Top + 1, ClientRectangle.Width, grip - 2);
-                    Renderer.DrawStripSizingGripTop(e.Graphics, griprt, gripBrush);
+                    Norneto.Windows.Forms.Renderer.DrawStripSizingGripTop(e.Graphics, griprt, gripBrush);
                 } else {
                     griprt = new Rectangle(ClientRectangle.Left, ClientRectangle.Bottom - grip + 1, ClientRectangle.Width, grip - 2);
-                    Renderer.DrawStripSizingGripBottom(e.Graphics, griprt, gripBrush);
+                    Norneto.Windows.Forms.Renderer.DrawStripSizingGripBottom(e.Graphics, griprt, gripBrush);
                 }
             }
-            Renderer.DrawControlBorder(e.Graphics, ClientRectangle, borderColor, 1);
+            Norneto.Windows.Forms.Renderer.DrawControlBorder(e.Graphics, ClientRectangle, borderColor, 1);
         }
 
         protected override void OnOpened(EventArgs e) {
@@ -70,7 +70,7 @@ namespace Norneto.Windows.Forms {
             var combox = editer as ComboBoxBase;
             if (combox != null) {
                 combox.DroppedDown = true;
-                combox.Invalidate(combox.GetBtnRectangle(), false);
+                combox.Invalidate(combox.ArrowRect, false);
             }
             // Focus goes to the hosted control so that keyboard input reaches it as soon as the
             // popup opens.
@@ -85,18 +85,18 @@ namespace Norneto.Windows.Forms {
             var combox = editer as ComboBoxBase;
             if (combox != null) {
                 combox.DroppedDown = false;
-                combox.Invalidate(combox.GetBtnRectangle(), false);
+                combox.Invalidate(combox.ArrowRect, false);
                 // A click on the drop-down button also closes the popup. Marking the next
                 // drop-down as skipped stops that same click from reopening it at once.
                 if (e.CloseReason == System.Windows.Forms.ToolStripDropDownCloseReason.AppClicked) {
                     Point point = combox.PointToClient(Control.MousePosition);
-                    Rectangle rt = combox.GetBtnRectangle();
+                    Rectangle rt = combox.ArrowRect;
                     if (rt.Contains(point) || (combox.DropDownOepnStyle == DropDownOepnStyle.Click && combox.Editer.Bounds.Contains(point))) {
                         //用户如果点击了下拉按钮，就要避免本下拉菜单立即触发打开
-                        combox.SetSkipNextDropDown(true);
+                        combox._flag_ComboBox_MouseDown = true;
                     } else {
                         //其他的直接不屏蔽
-                        combox.SetSkipNextDropDown(false);
+                        combox._flag_ComboBox_MouseDown = false;
                     }
                 }
             }
