@@ -19,9 +19,9 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             Exit Sub
         End If
         ' Items are read from a copy of the file, leaving the open document itself untouched.
-        Dim tem = Await CToolUtils.CopyFile(方案结果word识别.msg1.ActiveDocument.FullName, "")
+        Dim tem = Await CToolUtils.CopyFile(Pq8E0XGGov49QmYO0j.AppGlobals.msg1.ActiveDocument.FullName, "")
         Dim tableNames = FormulaReportService.ReadWordItems(tem, GetNotesDates(itemTxt), GetRowItems(itemTxt), itemTxt)
-        Dim db = 方案结果word识别.SqlClient.GetConnection("")
+        Dim db = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("")
         ' Removing this scheme's rows first makes a repeated import replace its items instead of
         ' adding duplicates.
         db.Deleteable(Of CSystem_Table.CJiaoyanWordItem)().Where("FangAnName=@FangAnName", New With {.FangAnName = itemTxt}).ExecuteCommand()

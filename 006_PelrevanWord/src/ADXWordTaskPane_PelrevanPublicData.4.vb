@@ -33,11 +33,11 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         LoadCellDataSources()
         ConfigureGridBindings()
         ComboBoxSearchStyle.SelectedIndex = 1
-        ' With no network, no session is created and AppContext.Globaler.ActiveSession keeps
+        ' With no network, no session is created and Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession keeps
         ' whatever value it already had.
         Dim flag As Boolean = My.Computer.Network.IsAvailable
         If flag = False Then Exit Sub
-        AppContext.Globaler.ActiveSession = New CSqlconfig.NetWorkSugarDb().Data
+        Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession = New CSqlconfig.NetWorkSugarDb().Data
     End Sub
 
     Private Sub ShowSearchResults(stocks As List(Of CSearchStock))
@@ -125,17 +125,17 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
                 ' to column 4.
                 If reportType < 4 Then
                     If groupCount > 1 Then
-                        .Open(Path.Combine(AppContext.Globaler.TargetPath, ""))
+                        .Open(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ""))
                     Else
-                        .Open(Path.Combine(AppContext.Globaler.TargetPath, ""))
+                        .Open(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ""))
                     End If
                     startColumn = 1
                     .FixedColumns = 2
                 Else
                     If groupCount > 1 Then
-                        .Open(Path.Combine(AppContext.Globaler.TargetPath, ""))
+                        .Open(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ""))
                     Else
-                        .Open(Path.Combine(AppContext.Globaler.TargetPath, ""))
+                        .Open(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ""))
                     End If
                     startColumn = 3
                     .FixedColumns = 4

@@ -36,7 +36,7 @@ Partial Public Class BookmarkUpdate
     Public ReadOnly Property BookMarkExist As Boolean
         Get
             ' Checked live against whichever document is active.
-            Return Globals.WordApp.ActiveDocument.Bookmarks.Exists(BookmarkName)
+            Return Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Bookmarks.Exists(BookmarkName)
         End Get
     End Property
     ''' <summary>

@@ -22,7 +22,7 @@ Partial Public Class CBackOpenWordObjects
             Try
                 Dim tables As Microsoft.Office.Interop.Word.Tables
                 Dim titles As New List(Of CWordTableTitleInfo)
-                Dim result As (Boolean, Microsoft.Office.Interop.Word.Tables) = CBackOpenWordObjects.BackTables(Pq8E0XGGov49QmYO0j.AddinGlobals.WordApp.ActiveDocument, Pq8E0XGGov49QmYO0j.AddinGlobals.WordApp.Selection)
+                Dim result As (Boolean, Microsoft.Office.Interop.Word.Tables) = CBackOpenWordObjects.BackTables(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection)
                 Dim found As Boolean = result.Item1
                 tables = result.Item2
                 ' With no tables, the result is (Nothing, False) and the status bar is left
@@ -37,7 +37,7 @@ Partial Public Class CBackOpenWordObjects
                     ' tableIndex is 1-based and counts every table in the collection, so the
                     ' index stored with a title is the table's position among all tables.
                     tableIndex += 1
-                    Pq8E0XGGov49QmYO0j.AddinGlobals.WordApp.StatusBar = String.Format("", tableIndex, tableCount)
+                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = String.Format("", tableIndex, tableCount)
                     ' Single-cell tables are skipped even when KeepExistingTitles is set, but
                     ' they still advance tableIndex.
                     If tbl.Range.Cells.Count > 1 Then
@@ -52,7 +52,7 @@ Partial Public Class CBackOpenWordObjects
                         End If
                     End If
                 Next
-                Pq8E0XGGov49QmYO0j.AddinGlobals.WordApp.StatusBar = ""
+                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
                 TitleResult = (titles, found)
             Catch ex As Exception
                 MessageBox.Show(ex.ToString(), "", MessageBoxButtons.OK, MessageBoxIcon.Hand)

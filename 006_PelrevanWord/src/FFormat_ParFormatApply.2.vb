@@ -1,3 +1,4 @@
+Imports Pq8E0XGGov49QmYO0j
 Imports System.Text.RegularExpressions
 
 Imports DynamicExpresso

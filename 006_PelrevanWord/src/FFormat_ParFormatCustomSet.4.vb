@@ -31,16 +31,16 @@ Partial Public Class FFormat_ParFormatCustomSet
         Dim vPS As PageSetup
         Dim crPS As CReportFormat.CPageSetup
 
-        vSection = GetSectionAt(GetDocumentSections(GetActiveDocument(Pq8E0XGGov49QmYO0j.f4TwoKCagChnrmwK4M.msg1AiGPyK)), ConvertToInteger(GetSelectionInformation(GetApplicationSelection(Pq8E0XGGov49QmYO0j.f4TwoKCagChnrmwK4M.msg1AiGPyK), WdInformation.wdActiveEndSectionNumber)))
+        vSection = GetSectionAt(GetDocumentSections(GetActiveDocument(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK)), ConvertToInteger(GetSelectionInformation(GetApplicationSelection(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK), WdInformation.wdActiveEndSectionNumber)))
         crPS = New CReportFormat.CPageSetup
 
         vPS = GetSectionPageSetup(vSection)
-        SetReportPageSetupTopMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.f4TwoKCagChnrmwK4M.msg1AiGPyK, GetPageSetupTopMargin(vPS)))
-        SetReportPageSetupBottomMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.f4TwoKCagChnrmwK4M.msg1AiGPyK, GetPageSetupBottomMargin(vPS)))
-        SetReportPageSetupLeftMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.f4TwoKCagChnrmwK4M.msg1AiGPyK, GetPageSetupLeftMargin(vPS)))
-        SetReportPageSetupRightMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.f4TwoKCagChnrmwK4M.msg1AiGPyK, GetPageSetupRightMargin(vPS)))
-        SetReportFooterDistance(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.f4TwoKCagChnrmwK4M.msg1AiGPyK, GetWordFooterDistance(vPS)))
-        SetReportHeaderDistance(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.f4TwoKCagChnrmwK4M.msg1AiGPyK, GetWordHeaderDistance(vPS)))
+        SetReportPageSetupTopMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetPageSetupTopMargin(vPS)))
+        SetReportPageSetupBottomMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetPageSetupBottomMargin(vPS)))
+        SetReportPageSetupLeftMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetPageSetupLeftMargin(vPS)))
+        SetReportPageSetupRightMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetPageSetupRightMargin(vPS)))
+        SetReportFooterDistance(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetWordFooterDistance(vPS)))
+        SetReportHeaderDistance(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetWordHeaderDistance(vPS)))
         vPS = Nothing
 
         BuildPageSetup = crPS
@@ -94,7 +94,7 @@ Partial Public Class FFormat_ParFormatCustomSet
                 SetDoubleInputText(ReadHeaderDistance(Me), GetDataRowValue(drObject, GetResourceString(92656)).ToString())
                 SetDoubleInputText(ReadFooterDistance(Me), GetDataRowValue(drObject, GetResourceString(92688)).ToString())
                 SetToolStripItemTag(ReadPicPath(Me), GetDataRowValue(drObject, GetResourceString(102638)).ToString())
-                WriteToolStripItemToolTipText(ReadPicPath(Me), CombinePathParts(Pq8E0XGGov49QmYO0j.f4TwoKCagChnrmwK4M.ProcessedPath, GetResourceString(102638), GetDataRowValue(drObject, GetResourceString(102638)).ToString()))
+                WriteToolStripItemToolTipText(ReadPicPath(Me), CombinePathParts(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(102638), GetDataRowValue(drObject, GetResourceString(102638)).ToString()))
             End If
 
             drObject = Nothing

@@ -12,7 +12,7 @@ Partial Public Class FFormat_TableBorderSet
         Dim oBorder As CWordTableBorder
         Dim oShading As CTableShading
 
-        CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.f4TwoKCagChnrmwK4M.msg1AiGPyK)
+        CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK)
         Dim vba11 = oWordApplication.UndoRecord
         ' Start the custom undo record before any table changes, so that every change up to
         ' EndCustomRecord undoes as one step.

@@ -1,3 +1,4 @@
+Imports Pq8E0XGGov49QmYO0j
 Imports DevComponents.DotNetBar
 Imports Newtonsoft.Json
 Imports Microsoft.Office.Interop.Word

@@ -25,5 +25,37 @@ Namespace Global.Pq8E0XGGov49QmYO0j
         Public ActiveSession As Object = Nothing
         Public CurrentDocument As Object = Nothing
         Public NavFiles As Dictionary(Of Integer, Pelrevan.Tools.CNavFile) = Nothing
+
+        ''' <summary>The Word application under the other names callers use for it.</summary>
+        Public ReadOnly Property WordApplication As Microsoft.Office.Interop.Word.Application
+            Get
+                Return CType(WordApp, Microsoft.Office.Interop.Word.Application)
+            End Get
+        End Property
+        Public ReadOnly Property msg1AiGPyK As Microsoft.Office.Interop.Word.Application
+            Get
+                Return WordApplication
+            End Get
+        End Property
+        Public ReadOnly Property msg1 As Microsoft.Office.Interop.Word.Application
+            Get
+                Return WordApplication
+            End Get
+        End Property
+        Public ReadOnly Property RegainThisApp As Microsoft.Office.Interop.Word.Application
+            Get
+                Return WordApplication
+            End Get
+        End Property
+        Public ReadOnly Property gbl_MyWordApp As Microsoft.Office.Interop.Word.Application
+            Get
+                Return WordApplication
+            End Get
+        End Property
+        Public ReadOnly Property App As Microsoft.Office.Interop.Word.Application
+            Get
+                Return WordApplication
+            End Get
+        End Property
     End Module
 End Namespace
