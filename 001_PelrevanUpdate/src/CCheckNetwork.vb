@@ -11,7 +11,7 @@ Public Class CCheckNetwork
             Dim state As Integer = 0
             ' The reserved argument must be zero. The state flags are discarded and only the
             ' return value is used.
-            Return InternetGetConnectedState(state, 0)
+            Return System.Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable()
         End Get
     End Property
 End Class

@@ -9,7 +9,7 @@ Partial Public Class FRegMain
     ''' Picks the tab from LookupString(2002): sign-in tab 0 when it is Nothing or empty,
     ''' registration tab 1 otherwise, and fills that tab from the saved settings.
     ''' </summary>
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         Try
             _valuesByKey = MPublic.ReadSettings()
 

@@ -24,7 +24,7 @@ Partial Class FRegMain
             End If
         Next
 
-        If Not IsValidPhone(PhoneNo.Text) OrElse Not IsValidEmail(EmailAddress.Text) Then
+        If Not MPublic.CheckPhone(PhoneNo.Text) OrElse Not MPublic.CheckEmail(EmailAddress.Text) Then
             Return False
         End If
         Return True
@@ -57,7 +57,7 @@ Partial Class FRegMain
         Return info
     End Function
 
-    Private Sub PopulateComboItems(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PopulateComboItems(ByVal sender As Object, ByVal e As EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedTab.Text = MessageCatalog.ResourceStrings.GetString(1180) Then
             With CompanysName
                 .Items.Clear()
@@ -68,7 +68,7 @@ Partial Class FRegMain
         End If
     End Sub
 
-    Private Sub LaunchProgramMinimized(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LaunchProgramMinimized(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonX3.Click
         ' With Wait False the call returns at once and the timeout is ignored.
         Shell(MessageCatalog.ResourceStrings.GetString(2312), AppWinStyle.MinimizedFocus, False, -1)
     End Sub

@@ -10,7 +10,7 @@ Imports RemoteUpdate
 Partial Public Class FRegMain
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Async Sub RunRegistration(sender As Object, e As EventArgs)
+    Private Async Sub RunRegistration(sender As Object, e As EventArgs) Handles ButtonX1.Click
         Try
             ' CByte throws OverflowException when no tab is selected (index -1); the Catch below
             ' handles it like any other failure.

@@ -40,6 +40,8 @@ Partial Class FRegMain
     Me.EmployeeStyle = New System.Windows.Forms.ComboBox
     Me.ButtonX1 = New DevComponents.DotNetBar.ButtonX
     Me.ButtonX3 = New DevComponents.DotNetBar.ButtonX
+    Me.userName = New DevComponents.DotNetBar.Controls.TextBoxX
+    Me.userpwd = New DevComponents.DotNetBar.Controls.TextBoxX
     Me.TableLayoutPanel1.SuspendLayout()
     Me.TabControl1.SuspendLayout()
     Me.TabPage1.SuspendLayout()
@@ -570,6 +572,14 @@ Partial Class FRegMain
     Me.ButtonX3.TabIndex = 17
     Me.ButtonX3.Text = ""
     '
+    'userName
+    '
+    Me.userName.Name = "userName"
+    '
+    'userpwd
+    '
+    Me.userpwd.Name = "userpwd"
+    '
     'FRegMain
     '
     Me.AutoScaleDimensions = New System.Drawing.SizeF(120.0!, 120.0!)
@@ -633,5 +643,7 @@ Partial Class FRegMain
   Friend WithEvents EmployeeStyle As System.Windows.Forms.ComboBox
   Friend WithEvents ButtonX1 As DevComponents.DotNetBar.ButtonX
   Friend WithEvents ButtonX3 As DevComponents.DotNetBar.ButtonX
+  Friend WithEvents userName As DevComponents.DotNetBar.Controls.TextBoxX
+  Friend WithEvents userpwd As DevComponents.DotNetBar.Controls.TextBoxX
 
 End Class

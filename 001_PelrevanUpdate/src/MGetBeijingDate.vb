@@ -15,7 +15,7 @@ Public Module MGetBeijingDate
         Try
             Dim pear As New HttpHelper()
             Dim itme As New HttpItem()
-            itme.URL = "https://a.jd.com//ajax/queryServerData.html"
+            itme.URL = My.Settings.TimeApiUrl
             itme.Method = "GET"
             itme.Accept = "*/*"
             itme.UserAgent = "Mozilla/5.0 (Windows NT 6.2; WOW64) AppleWebKit/537.36 (KHTML, like Gecko) Chrome/39.0.2171.95 Safari/537.36"

@@ -428,7 +428,7 @@ Public Class CChinaCustoms
             ' The reply is written before it is parsed, so a reply that fails to parse is still
             ' kept. An earlier file with the same base name is overwritten, and a missing json
             ' folder makes the whole call return Nothing.
-            IO.File.WriteAllText(Path.Combine(CommonVar.TempPath, "json", Path.GetFileNameWithoutExtension(OldPath) + ".json"), Results, Encoding.UTF8)
+            IO.File.WriteAllText(Path.Combine(CommonPath.TempPath, "json", Path.GetFileNameWithoutExtension(OldPath) + ".json"), Results, Encoding.UTF8)
             ' The return type is Object because the class depends on the host chosen.
             Select Case hoststyle
                 Case 0

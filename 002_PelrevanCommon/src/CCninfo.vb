@@ -73,6 +73,14 @@ Public Class CCninfo
         End Class
     End Class
     Public Class Cannouncements
+        ' A record of another public-data source, listed with the announcements (006 PelrevanPublicData.14).
+        Property 数据 As String
+        Property 说明 As String
+        Property 内容 As String
+        Property URL As String
+        Property 数据来源 As String
+        Property 特征 As String
+        Property 时间 As Date
         '公告时间
         Public Property announcementTime As String
             Get

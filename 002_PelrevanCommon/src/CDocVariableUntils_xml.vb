@@ -285,15 +285,15 @@ finish:
                 Case "除"
                     ' Math.Round rounds half to even, so 0.125 at 2 decimals gives 0.12, not 0.13.
                     ' An empty operand or decimal count counts as 0 through Val.
-                    K = Math.Round(CDbl(CellValue) / Val(Operatvalue), CInt(Val(Decimals)))
+                    K = System.Math.Round(CDbl(CellValue) / Val(Operatvalue), CInt(Val(Decimals)))
                 Case "乘"
-                    K = Math.Round(CDbl(CellValue) * Val(Operatvalue), CInt(Val(Decimals)))
+                    K = System.Math.Round(CDbl(CellValue) * Val(Operatvalue), CInt(Val(Decimals)))
                 Case "加"
-                    K = Math.Round(CDbl(CellValue) + Val(Operatvalue), CInt(Val(Decimals)))
+                    K = System.Math.Round(CDbl(CellValue) + Val(Operatvalue), CInt(Val(Decimals)))
                 Case "减"
-                    K = Math.Round(CDbl(CellValue) - Val(Operatvalue), CInt(Val(Decimals)))
+                    K = System.Math.Round(CDbl(CellValue) - Val(Operatvalue), CInt(Val(Decimals)))
                 Case "[power]"
-                    K = Math.Round(CDbl(CellValue) ^ Val(Operatvalue), CInt(Val(Decimals)))
+                    K = System.Math.Round(CDbl(CellValue) ^ Val(Operatvalue), CInt(Val(Decimals)))
                 Case "[concatenate]"
                     K = CellValue & Operatvalue
             End Select

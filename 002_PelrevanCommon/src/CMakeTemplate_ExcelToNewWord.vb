@@ -93,7 +93,7 @@ Public Class CMakeTemplate_ExcelToNewWord
                            NewWordFile = Path.Combine(FileDir, Path.GetFileNameWithoutExtension(FilePath) & String.Format("", DateTime.Now.ToString("")))
                            ' The template is copied with overwrite on, so an existing file of the
                            ' same name is replaced.
-                           File.Copy(Path.Combine(CGlobalPath.BinDir, ""), NewWordFile, True)
+                           File.Copy(Path.Combine(CommonPath.AppPath, ""), NewWordFile, True)
                            Dim WordXml As New CWriteExcelToWord_xml(NewWordFile, XmlTableSet.Font, XmlTableSet.TableBorder)
                            Dim BodyWord As DocumentFormat.OpenXml.Wordprocessing.Body = WordXml.MymainDocumentPart.Document.Body
                            Dim MergeCells As List(Of CExcelMergeCell) = Nothing

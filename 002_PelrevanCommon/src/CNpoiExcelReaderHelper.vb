@@ -33,7 +33,7 @@ Public Class CNpoiExcelReaderHelper
     End Function
     ''' <summary>
     ''' Returns the workbook as well as the sheet. Both are Nothing if the file is missing or
-    ''' unsupported, or the sheet is absent.
+    ''' unsupported; the sheet alone is Nothing if it is absent.
     ''' </summary>
     Public Shared Function GetISheet(ExcelPath As String, SheetName As String) As (IWorkbook, ISheet)
         Dim IWorkbook = CNpoiExcelReaderHelper.GetIWorkBook(ExcelPath)
@@ -44,7 +44,7 @@ Public Class CNpoiExcelReaderHelper
                 Return (IWorkbook, ISheet)
             Else
 
-                Return (Nothing, Nothing)
+                Return (IWorkbook, Nothing)
             End If
 
         End If

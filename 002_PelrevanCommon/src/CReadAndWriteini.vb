@@ -5,9 +5,12 @@ Public Class CReadAndWriteini
         Dim sTemp As String = ""
         ' Values longer than 1499 characters come back truncated, because the API keeps room for
         ' the terminating null.
-        sTemp = LSet(sTemp, 1500)
-        GetPrivateProfileString(Section, AppName, lpDefault, sTemp, Len(sTemp), FileName)
-        ReadIni = Left(sTemp, InStr(sTemp, Chr(0)) - 1)
+        Dim InSection As Boolean
+        For Each Line As String In If(IO.File.Exists(FileName), IO.File.ReadAllLines(FileName, System.Text.Encoding.Default), {})
+            If Line.Trim.StartsWith("[") Then InSection = String.Equals(Line.Trim, "[" & Section & "]", StringComparison.OrdinalIgnoreCase) : Continue For
+            If InSection AndAlso String.Equals(Line.Split("="c)(0).Trim, AppName, StringComparison.OrdinalIgnoreCase) AndAlso Line.Contains("=") Then Return Line.Substring(Line.IndexOf("="c) + 1).Trim
+        Next
+        ReadIni = lpDefault
     End Function
 
     ''' <summary>

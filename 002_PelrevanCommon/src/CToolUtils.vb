@@ -43,13 +43,12 @@ Public Class CToolUtils
         If File.Exists(filePath) Then
             ' Any failure to open counts as opened, so a locked file and an unreadable one both
             ' return True.
-            vHandle = _lopen(filePath, 66)
-            If vHandle = InvalidHandleValue Then
-                vOpen = True
-            Else
-                CloseHandle(vHandle)
+            Try
+                File.Open(filePath, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
                 vOpen = False
-            End If
+            Catch
+                vOpen = True
+            End Try
         Else
             vOpen = False
         End If
@@ -358,7 +357,7 @@ Public Class CToolUtils
 
         Await Task.Run(Sub()
                            Dim exten As String = IO.Path.GetExtension(Path).ToLower()
-                           NewPath = IO.Path.Combine(CompData.TempPath, "debug文件", IO.Path.GetFileName(Path))
+                           NewPath = IO.Path.Combine(CommonPath.TempPath, "debug文件", IO.Path.GetFileName(Path))
 
                            If isOpened(Path) Then
                                If exten.Contains(".doc") Then
@@ -394,7 +393,7 @@ Public Class CToolUtils
                 Dim conState As Integer = 0
                 ' Only the return value is used. The connection flags written to conState are
                 ' discarded.
-                Return InternetGetConnectedState(conState, 0)
+                Return System.Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable()
             End Get
         End Property
     End Class

@@ -137,7 +137,7 @@ Partial Public Class CWordTableBorder_Xml
                 If RowCount > TitleCount Then
                     ' Math.Min keeps the upper index within the table. For example, TitleCount
                     ' = 2 with 5 rows gives (1, 2).
-                    Call SetTableBorderRows(MyTable, TitleCount - 1, Math.Min(TitleCount, TableRowCount - 1))
+                    Call SetTableBorderRows(MyTable, TitleCount - 1, System.Math.Min(TitleCount, TableRowCount - 1))
                     ' The line under the header is drawn as the bottom border of row
                     ' TitleCount - 1. These cell borders are set after the table-level inside
                     ' line, so they take precedence over it on that row.
@@ -148,7 +148,7 @@ Partial Public Class CWordTableBorder_Xml
             '表尾上边框
             If .FooterTop IsNot Nothing Then
                 If RowCount > TitleCount Then
-                    Call SetTableBorderRows(MyTable, FooterRow - 1, Math.Min(FooterRow, TableRowCount - 1))
+                    Call SetTableBorderRows(MyTable, FooterRow - 1, System.Math.Min(FooterRow, TableRowCount - 1))
                     ' The line above the footer is the bottom border of row FooterRow - 1.
                     ' MidHor is passed as the fallback style for when the footer's first cell
                     ' text does not match.

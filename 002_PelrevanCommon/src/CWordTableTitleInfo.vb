@@ -9,7 +9,7 @@ Public Class CWordTableTitleInfo
     Shared Sub New()
         ' Lazy groups split at the first "!" and the first ":", so a directory containing "!" or a
         ' book name containing ":" lands in the wrong group.
-        TableTitleReg = New Regex("Table:""(.*?)\!(.*?)\:(.*?)"":Col:""(.*?)"",(.*?),(.*?),(.*?),""(.*?)"",(.*?)""", RegexOptions.IgnoreCase)
+        TableTitleReg = New Regex("Table:""(.*?)\!(.*?)\:(.*?)"":Col:""(.*?)"",(.*?),(.*?),(.*?),""(.*?)"",(.*?),(.*?)$", RegexOptions.IgnoreCase)
     End Sub
     Sub New()
 

@@ -159,7 +159,7 @@ Partial Public Class CWriteExcelToWord_xml
     ''' The stream is closed only after the new document is written.
     ''' </summary>
     Public Shared Sub SaveWordDocument()
-        ImagePath = Language.GetLanguage(7478) & Path.GetFileName(SetWordbookmark1.FilePath)
+        ImagePath = Language.GetLanguage(7478) & Path.GetFileName(SetWordbookmark1.fs.Name)
         headerpath = Language.GetLanguage(7478) & Path.GetFileName(SetWordbookmark1.MainDocumentPart.Uri.ToString)
 
         Call ModifyHeaderXml()

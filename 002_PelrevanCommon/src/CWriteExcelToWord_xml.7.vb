@@ -1,6 +1,7 @@
 Imports System.Windows.Forms
 Imports DocumentFormat.OpenXml.Wordprocessing
 Imports NPOI.SS.UserModel
+Imports Table = DocumentFormat.OpenXml.Wordprocessing.Table
 
 Partial Public Class CWriteExcelToWord_xml
 
@@ -10,8 +11,8 @@ Partial Public Class CWriteExcelToWord_xml
     ''' <param name="CellAli">Excel单元格设置开关</param>
     ''' <param name="RowHeight">设置单元格高度：自动调整为0，固定高度为1</param>
     Public Shared Async Function UpdateWordTables_WordXML(ByVal CellAli As Dictionary(Of String, Byte), ByVal RowHeight As Integer) As Task(Of List(Of CUpdateErrorResult))
-        Dim Updater = New TablesUpdater With {.CellAli = CellAli, .RowHeight = RowHeight}
-        Updater.Result = New List(Of CUpdateErrorResult)
+        Dim Updater = New bh(Nothing) With {.ly = CellAli, .lz = RowHeight}
+        Updater.ma = New List(Of CUpdateErrorResult)
         ' Clearing the workbook cache makes each refresh read the workbooks from disk again. The
         ' merge-cell cache htw_ExcelMergeCells is not cleared here.
         htw_OneWordTableInfo_NPOI.Clear()
@@ -22,7 +23,7 @@ Partial Public Class CWriteExcelToWord_xml
             '但表格中引用插入了图片的单元格，刷新单元格后，如果目标单元格插入的有图片，那么就会变形：只会出现一部分图片，可能原因这跟Cell有关的图片有关），
             '这样刷新word中的表格，效果会更好一点
 
-            Await Task.Run(New Action(AddressOf Updater.UpdateTables))
+            Await Task.Run(New Action(AddressOf Updater.mb))
 
             ' Workbooks opened during the run are closed only here, after every table is done. If
             ' UpdateTables throws, this loop is skipped and the function ends without a return
@@ -31,7 +32,7 @@ Partial Public Class CWriteExcelToWord_xml
                 t.Close()
             Next
 
-            Return Updater.Result
+            Return Updater.ma
         Catch ex As Exception
             MessageBox.Show(ex.ToString, CLanguageRes.Instance.Msg3558, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -8,6 +8,8 @@ Partial Public Class CWriteExcelToWord_xml
         Dim Result As CUpdateErrorResult = Nothing
         Await Task.Run(Sub()
                            Try
+                               Dim Updater As New OneTableUpdater With {.WordTable = Table, .CellAli = CellAli, .RowHeight = RowHeight}
+                               Updater.UpdateOneTable() : Result = Updater.ErrorResult
                                '刷新数据表2 行高
                                For Each xRow In Table.Descendants(Of TableRow)()
                                    If xRow.TableRowProperties IsNot Nothing Then
@@ -27,7 +29,7 @@ Partial Public Class CWriteExcelToWord_xml
                                ' on.
                                MessageBox.Show(ex.ToString(), "更新自定义异常", MessageBoxButtons.OK, MessageBoxIcon.Error)
                            End Try
-                       End Sub)
+                       End Sub).ConfigureAwait(False)
 
         If Result IsNot Nothing Then
             CToolUtils.AddUpdateXMLError(True, Table, WskxFGRS5N, False)

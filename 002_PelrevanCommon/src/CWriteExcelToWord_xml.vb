@@ -32,7 +32,7 @@ Partial Public Class CWriteExcelToWord_xml
     Private Shared myBody As DocumentFormat.OpenXml.Wordprocessing.Body
     Private Shared myexCuk As CWordReadHelper
 
-    Private Shared mymergeDic As Dictionary(Of String, List(Of CExcelMergeCell)) = New Dictionary(Of String, List(Of CExcelMergeCell))()
+    Private Shared htw_ExcelMergeCells As Dictionary(Of String, List(Of CExcelMergeCell)) = New Dictionary(Of String, List(Of CExcelMergeCell))()
 
 
     Private Shared myFs1 As FileStream
@@ -55,7 +55,7 @@ Partial Public Class CWriteExcelToWord_xml
 
     Private Shared myCount As Integer
 
-    Private Shared _dict_BookBuff As Dictionary(Of String, IWorkbook) = New Dictionary(Of String, IWorkbook)()
+    Private Shared htw_OneWordTableInfo_NPOI As Dictionary(Of String, IWorkbook) = New Dictionary(Of String, IWorkbook)()
 
     Private myIndex As Integer
 
@@ -76,9 +76,11 @@ Partial Public Class CWriteExcelToWord_xml
         myWborder = MyBorderSet
         myexCuk = New CWordReadHelper(myFilePath)
         mian = myexCuk
-        myFs1 = mian.MyFileStream
-        myBody = mian.MyBody
-        MymainDocumentPart = mian.MymainDocumentPart
+        myFs1 = mian.fs
+        myBody = mian.Body
+        MymainDocumentPart = mian.mainDocumentPart
+        CWriteExcelToWord_xml.wordpath = WordPath : SetWordbookmark1 = myexCuk : g_WordRead = myexCuk : WordFileStream = myFs1
+        g_Font = CCFont : rFont = CCFont : HeaderList = ltmlList
         mian = Nothing
     End Sub
 
@@ -200,7 +202,7 @@ Partial Public Class CWriteExcelToWord_xml
                 Else ''判断word新增
                     ''列数不相等
                     ''找到表格不是独有的列  如果是excel的表格列相对于word少了，那么word里是存在excel表格的表头数据单元格的
-                    If dif <> 0 AndAlso fromE2W.FirstOrDefault(Function(n As CCell) n.IsMerge = False AndAlso n.WordCoIndex > 0) Is Nothing AndAlso fromW2E.FirstOrDefault(Function(n As CCell) n.IsMerge = False AndAlso n.WordCoIndex > 0) Is Nothing Then
+                    If dif <> 0 AndAlso fromE2W.FirstOrDefault(Function(n As CCell) n.VMergeCell = False AndAlso n.WordCoIndex > 0) Is Nothing AndAlso fromW2E.FirstOrDefault(Function(n As CCell) n.VMergeCell = False AndAlso n.WordCoIndex > 0) Is Nothing Then
 
                         ReturnType = 2
                         ''''删除列
@@ -226,7 +228,7 @@ Partial Public Class CWriteExcelToWord_xml
             ReturnType = 5
             ' Fallback for every case not handled above: the table is rewritten from Excel, then
             ' cell alignment is applied again.
-            UpdateTitle = CWriteExcelToWord_xml.CheckUpdateTitle(Table, ExcelTable.ColsCount, TitleCount, UpdateTitle)
+            UpdateTitle = CWriteExcelToWord_xml.UpdateTableStructure(Table, ExcelTable.ColsCount, TitleCount, UpdateTitle)
             CWriteExcelToWord_xml.WriteExcelToWord_MsFormatXml(ExcelTable, Table, TitleCount, UpdateTitle, RowHeight, LieRelationshipDic)
             CSetTableCellFormat_Xml.SetOneTableCellAli_xml(Table, CellAli)
             Return (ReturnType, False)

@@ -5,7 +5,7 @@ Public Class CCheckNetwork
     Get
       Dim state As Integer = 0
       ' Any nonzero result counts as connected; the flags written to state are ignored.
-      Return InternetGetConnectedState(state, 0)
+      Return System.Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable()
     End Get
   End Property
 

@@ -8,7 +8,7 @@ Public Class CDoSql
         AppPaths.PathConfig.ReservedPath = New CSqlconfig.localSqlitSugarDb().DB
         ' Only SetName and Value are read from rows matching the condition, and each Value is
         ' keyed by its SetName.
-        Dim dic As Dictionary(Of String, Object) = AppPaths.PathConfig.ReservedPath.GetConnection(CSqlconfig.localcon).Queryable(Of CSettings).Select("SetName,Value").Where(WhereSearchStyle).ToDictionary(Function(it) it.SetName, Function(it) it.Value)
+        Dim dic As Dictionary(Of String, Object) = AppPaths.PathConfig.ReservedPath.GetConnection(CSqlconfig.localcon).Queryable(Of CSettings).Select("SetName,Value").Where("Style=@Style", New With {.Style = WhereSearchStyle}).ToDictionary(Function(it) it.SetName, Function(it) it.Value)
         Return dic
     End Function
     Public Shared Sub UpdateValueToSettingDB(ByVal SetValues As List(Of CSettings))

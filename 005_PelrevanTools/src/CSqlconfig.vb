@@ -4,7 +4,7 @@ Imports SqlSugar
 Public Class CSqlconfig
     Public Shared ReadOnly Property Sqlite_SettingConnstr As String
         Get
-            Dim con As New SqliteClient(System.Windows.Forms.Application.StartupPath + "\Db\CVSetting.db")
+            Dim con As New SqliteClient(AppDomain.CurrentDomain.BaseDirectory + "\Db\CVSetting.db")
             Return con.Connstr
         End Get
     End Property
@@ -16,13 +16,13 @@ Public Class CSqlconfig
     End Property
     Public Shared ReadOnly Property Sqlite_JiaoyanSetConnstr As String
         Get
-            Dim con As New SqliteClient(System.Windows.Forms.Application.StartupPath + "\Db\CCheck.db")
+            Dim con As New SqliteClient(AppDomain.CurrentDomain.BaseDirectory + "\Db\CCheck.db")
             Return con.Connstr
         End Get
     End Property
     Public Shared ReadOnly Property Sqlite_SqlitUpdateSettingConnstr As String
         Get
-            Dim con As New SqliteClient(System.Windows.Forms.Application.StartupPath + "\Db\CUpdate.db")
+            Dim con As New SqliteClient(AppDomain.CurrentDomain.BaseDirectory + "\Db\CUpdate.db")
             Return con.Connstr
         End Get
     End Property
@@ -34,7 +34,7 @@ Public Class CSqlconfig
 
         Public Sub New()
             '通过访问指定网址，这个网址的指定对象关联着我们要推送的软件信息等，直接下载到内存。
-            Dim Url As String = "http://config.example/api/loginuser.json"
+            Dim Url As String = My.Settings.LoginJsonUrl
             Dim cLient As New System.Net.WebClient()
             Dim content As String = cLient.DownloadString(New Uri(Url))
             '导入JSON，使用JObject在内存中构造JSON
@@ -60,7 +60,7 @@ Public Class CSqlconfig
             password = userInfo.password
             _uid = userInfo._user
 
-            server = "203.0.113.10"
+            server = My.Settings.GrabSqlServer
             _port = 43306
             database = "sampledatadb"
             Connstr = String.Format("Server={0};Port={1};Uid={2};Pwd={3};Database={4};Allow User Variables=True;", server, _port, _uid, password, database)
@@ -111,7 +111,7 @@ Public Class CSqlconfig
                     .InitKeyType = InitKeyType.Attribute})
 
 
-                sugarDb = New SqlSugarClient(sugarconfigList)
+                sugarDb = New SqlSugarClient(WithIdAliases(sugarconfigList))
 
                 Return sugarDb
             End Get
@@ -128,7 +128,7 @@ Public Class CSqlconfig
                 sugarconfig.ConnectionString = CSqlconfig.MySql_grabClientConnstr
                 sugarconfig.IsAutoCloseConnection = True
                 sugarconfig.InitKeyType = InitKeyType.Attribute
-                sugarDb = New SqlSugarClient(sugarconfig)
+                sugarDb = New SqlSugarClient(WithIdAliases(New List(Of ConnectionConfig) From {sugarconfig}))
 
                 Return sugarDb
             End Get

@@ -20,8 +20,8 @@ Public Class CToolUtils
                 Dim a As Dictionary(Of String, Object) = CDoSql.SearchSetDbToDic(WhereSearch & CPARAM.DB_SETTING)
                 ' Each name's position in this array is the index i tested below, so reordering it
                 ' changes which property a setting is written to.
-                Dim b() As String = {"combobox", "datagridview", "datetimepicker",
-                                     "radiobutton", "checkbox"}
+                Dim b() As String = {"checkbox", "textbox", "datetimepicker",
+                                     "combobox", "radiobutton"}
                 '設定の読み込み
                 For Each p As KeyValuePair(Of String, Object) In a
                     Dim i As Byte = 0
@@ -30,7 +30,7 @@ Public Class CToolUtils
                     Dim oSender As Object = ControlParent.Controls(p.Key)
                     For Each s As String In b
                         '設定したコントロールの情報を見つけ出す
-                        If oSender.ToString.Contains(s) Then
+                        If oSender.ToString.ToLower.Contains(s) Then
                             Select Case i
                                 Case 0, 4
                                     oSender.Checked = CBool(p.Value)

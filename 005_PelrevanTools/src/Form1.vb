@@ -12,7 +12,7 @@ Public Class Form1
     ''' Reads the SqlConnString group and shows one of its values.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim dbconfig = Common.CDoSql.SearchSetDbToDic("SqlConnString")
+        Dim dbconfig = CDoSql.SearchSetDbToDic("SqlConnString")
         MsgBox(dbconfig("未定义的配置"))
     End Sub
 End Class

@@ -60,13 +60,13 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     Private Sub SaveSettingsToDatabase()
         Try
             Dim newDic As New Dictionary(Of String, String)
-            Dim rdWordGQTx21 As String = MergeItems.Text
+            Dim rdWordGQTx21 As String = HeBingItems.Text
             ' The typed text is added to the list first, so the joined string below also
             ' contains it.
-            If Not MergeItems.Items.Contains(rdWordGQTx21) Then MergeItems.Items.Add(rdWordGQTx21)
+            If Not HeBingItems.Items.Contains(rdWordGQTx21) Then HeBingItems.Items.Add(rdWordGQTx21)
             ' Items are stored as one comma-joined string. An item that itself holds a comma
             ' will come back split in two.
-            Dim rdWordGQTx22 As String = String.Join(",", MergeItems.Items.Cast(Of String).ToArray)
+            Dim rdWordGQTx22 As String = String.Join(",", HeBingItems.Items.Cast(Of String).ToArray)
             Dim rdWordGQTx1 As String = ParentCompanyItems.Text
             If Not ParentCompanyItems.Items.Contains(rdWordGQTx1) Then ParentCompanyItems.Items.Add(rdWordGQTx1)
             Dim rdWordGQTx12 As String = String.Join(",", ParentCompanyItems.Items.Cast(Of String).ToArray)
@@ -77,54 +77,54 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
 
             With updateItems
                 .Add(New CSettings With {
-                             .SettingName = "SpecialInfor",
-                             .SettingKey = "ChengBanRen",
-                             .SettingValue = rdWordGQTx22
+                             .Style = "SpecialInfor",
+                             .SetName = "ChengBanRen",
+                             .Value = rdWordGQTx22
                              })
                 .Add(New CSettings With {
-                             .SettingName = "SpecialInfor",
-                             .SettingKey = "BaoRen",
-                             .SettingValue = rdWordGQTx12
+                             .Style = "SpecialInfor",
+                             .SetName = "BaoRen",
+                             .Value = rdWordGQTx12
                              })
                 .Add(New CSettings With {
-                             .SettingName = "SpecialInfor",
-                             .SettingKey = "ZhuShenRen",
-                             .SettingValue = rdWordGQTx1
+                             .Style = "SpecialInfor",
+                             .SetName = "ZhuShenRen",
+                             .Value = rdWordGQTx1
                              })
                 .Add(New CSettings With {
-                             .SettingName = "SpecialInfor",
-                             .SettingKey = "ZhuShenRen2",
-                             .SettingValue = rdWordGQTx21
+                             .Style = "SpecialInfor",
+                             .SetName = "ZhuShenRen2",
+                             .Value = rdWordGQTx21
                              })
                 .Add(New CSettings With {
-                             .SettingName = "SpecialInfor",
-                             .SettingKey = "ShenHeRen1",
-                             .SettingValue = rdWordGQTx4
+                             .Style = "SpecialInfor",
+                             .SetName = "ShenHeRen1",
+                             .Value = rdWordGQTx4
                              })
                 .Add(New CSettings With {
-                             .SettingName = "SpecialInfor",
-                             .SettingKey = "BaoGaoShenhe",
-                             .SettingValue = rdWordGQTx5
+                             .Style = "SpecialInfor",
+                             .SetName = "BaoGaoShenhe",
+                             .Value = rdWordGQTx5
                              })
                 .Add(New CSettings With {
-                             .SettingName = "SpecialInfor",
-                             .SettingKey = "appointCbl",
-                             .SettingValue = CStr(ReplaceMLevel.Checked)
+                             .Style = "SpecialInfor",
+                             .SetName = "appointCbl",
+                             .Value = CStr(ReplaceMLevel.Checked)
                              })
                 .Add(New CSettings With {
-                             .SettingName = "SpecialInfor",
-                             .SettingKey = "ReportDate",
-                             .SettingValue = CStr(ReplaceAllLevel.Checked)
+                             .Style = "SpecialInfor",
+                             .SetName = "ReportDate",
+                             .Value = CStr(ReplaceAllLevel.Checked)
                              })
                 .Add(New CSettings With {
-                             .SettingName = "SpecialInfor",
-                             .SettingKey = "AllSepText",
-                             .SettingValue = AllSepText.Text
+                             .Style = "SpecialInfor",
+                             .SetName = "AllSepText",
+                             .Value = AllSepText.Text
                              })
                 .Add(New CSettings With {
-                             .SettingName = "SpecialInfor",
-                             .SettingKey = "BackParentLevel",
-                             .SettingValue = CStr(BackParentLevel.Checked)
+                             .Style = "SpecialInfor",
+                             .SetName = "BackParentLevel",
+                             .Value = CStr(BackParentLevel.Checked)
                              })
             End With
 
@@ -229,18 +229,18 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     ''' </summary>
     Private Sub LoadSpecialItemNames()
         Dim haveArr As Boolean
-        ' Distinct scheme names. Items are appended to Scheme without clearing it first.
+        ' Distinct scheme names. Items are appended to FangAn without clearing it first.
         Dim queryItem = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("SystemConfig").Queryable(Of CSystem_Table.CAddNoteSpecialItemRelation).Select("FangAn").Distinct
         Dim itemNames As String() = queryItem.Select(Function(n) n.FangAn).ToArray
         haveArr = itemNames.Length > 0
         If haveArr Then
-            Scheme.Items.AddRange(itemNames)
-            Scheme.SelectedIndex = 0
+            FangAn.Items.AddRange(itemNames)
+            FangAn.SelectedIndex = 0
         End If
     End Sub
 
     Private Sub OnDeleteRelationClick(sender As Object, e As EventArgs)
-        Dim fangAn As String = Scheme.Text
+        Dim fangAn As String = Me.FangAn.Text
         ' Nothing happens when no scheme name is entered.
         If fangAn.Length <= 0 Then Exit Sub
         Dim Result As Boolean
@@ -250,9 +250,9 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
         ' Removes every relation row that belongs to this scheme, not just one row.
         Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("SystemConfig").Deleteable(Of CSystem_Table.CAddNoteSpecialItemRelation) _
         .Where(Function(oo) oo.FangAn.Equals(fangAn)).ExecuteCommand()
-        Scheme.Items.Remove(fangAn)
+        Me.FangAn.Items.Remove(fangAn)
         ' Selects the first remaining scheme, if there is one.
-        If Scheme.Items.Count > 0 Then Scheme.SelectedIndex = 0
+        If Me.FangAn.Items.Count > 0 Then Me.FangAn.SelectedIndex = 0
         CToolUtils.NotisFyShow(Nothing, "数据删除成功", ToolTipIcon.Info, 200)
     End Sub
 
@@ -273,7 +273,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     End Sub
 
     Private Sub OnInsertNoteClick(sender As Object, e As EventArgs)
-        Dim _Spacefangan As String = Scheme.Text
+        Dim _Spacefangan As String = FangAn.Text
         ' Single quotes are doubled so the scheme name stays inside the SQL string literal.
         Report2.BindObjectToReport(GetSqliteConnectionString(), String.Format("SELECT * FROM AddNotesSpecialItemRelations WHERE FangAn = '{0}'", Replace(_Spacefangan, "'", "''")), "底表方案")
     End Sub

@@ -12,7 +12,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     Inherits ADXWordTaskPane
 
 #Region "交叉引用"
-    Private Class NoteEntry
+    Partial Private Class NoteEntry
         Public Property Title As String
         Public Property Body As String
     End Class

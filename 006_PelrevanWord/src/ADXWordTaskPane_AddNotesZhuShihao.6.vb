@@ -17,7 +17,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
         End If
 
         Me.WorkbookPath = ListBoxAdv1.SelectedItem.ToString
-        If CToolUtils.isOpened(ListBoxAdv1.SelectedItem.ToString) Then
+        If Pelrevan.Common.CToolUtils.isOpened(ListBoxAdv1.SelectedItem.ToString) Then
             ' This branch runs only when the path is reported open, so GetObject attaches to that
             ' open workbook.
             Me.CurrentWorkbook = CType(GetObject(Me.WorkbookPath), Excel.Workbook)

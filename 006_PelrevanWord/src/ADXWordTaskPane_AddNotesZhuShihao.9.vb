@@ -4,7 +4,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     Inherits AddinExpress.WD.ADXWordTaskPane
 
     Private Async Sub OnAddNotesClicked(sender As Object, e As EventArgs)
-        If Not CToolUtils.isOpened(WorkbookPath) Then
+        If Not Pelrevan.Common.CToolUtils.isOpened(WorkbookPath) Then
             CToolUtils.NotisFyShow(Nothing, String.Format("", WorkbookPath), ToolTipIcon.Info, 200)
         Else
             ' GetObject attaches to the workbook that was just confirmed open.

@@ -21,12 +21,12 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
         ' The address is stored so that a later mode switch can reapply the calculation with the
         ' same address.
         _lastAddress = CStr(CallByName(sender, "", CallType.Get))
-        CalculateSelectedRange(GetWorkbookRangeSelection(GetWorkbookView(Me)), _lastAddress, _isReady)
+        CalculateWordTable(GetWorkbookRangeSelection(GetWorkbookView(Me)), _lastAddress, _isReady)
     End Sub
     Private Sub OnTogglePercentClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeCalculate.Click
         ' Switching the mode recalculates straight away with the stored address. Before the first
         ' add/subtract click, _lastAddress is still Nothing.
         _isReady = Not _isReady
-        CalculateSelectedRange(GetWorkbookRangeSelection(GetWorkbookView(Me)), _lastAddress, _isReady)
+        CalculateWordTable(GetWorkbookRangeSelection(GetWorkbookView(Me)), _lastAddress, _isReady)
     End Sub
 End Class

@@ -34,12 +34,12 @@ Public Class ADXWordTaskPane_DanZhiList
     Private Async Sub RefreshList_Click(sender As Object, e As EventArgs) Handles RefreshList.Click
         Try
             Me.Text = "更新列表-正在搜索中"
-            Dim rng As ValueTuple(Of Microsoft.Office.Interop.Word.Range, Boolean) = Common.CBackOpenWordObjects.BackSelectionRng()
+            Dim rng As ValueTuple(Of Microsoft.Office.Interop.Word.Range, Boolean) = CBackOpenWordObjects.BackSelectionRng()
             docVariableList = New List(Of Common.CDocVariable)
-            Dim found As List(Of Common.CDocVariable) = (Await Pelrevan.Common.CDocVariableUtils_COM.GetDocVariablesWithValue(rng.Item2)).Item1
+            Dim found As List(Of Common.CDocVariable) = (Await CDocVariableUtils_COM.GetDocVariablesWithValue(rng.Item2)).Item1
             If rng.Item2 = False AndAlso IsNothing(found) = False Then
                 ''表示不是全文格式，需要根据位置判断，哪些是有效的，超出的话需要删除
-                Dim arr As List(Of Common.CDocVariable) = Common.CDocVariableUtils_COM.GetAllDocVariablesHaveValue(Nothing)
+                Dim arr As List(Of Common.CDocVariable) = CDocVariableUtils_COM.GetAllDocVariablesHaveValue(Nothing)
                 ' For a partial selection, every valued variable in the document that shares a
                 ' definition with one found in the selection is listed. Groups therefore show all
                 ' their members, not only those inside the selection.

@@ -85,7 +85,7 @@ Partial Public Class ADXWordTaskPane_EWdiff
     End Function
 
     Friend Shared Function IsWorkbookOpened(ByVal path As Object) As Boolean
-        Return CToolUtils.isOpened(DirectCast(path, String))
+        Return Pelrevan.Common.CToolUtils.isOpened(DirectCast(path, String))
     End Function
 
     Friend NotInheritable Class TableRefreshContext

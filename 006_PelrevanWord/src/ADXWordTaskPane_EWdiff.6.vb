@@ -30,22 +30,22 @@ Partial Public Class ADXWordTaskPane_EWdiff : Inherits ADXWordTaskPane
                     Sub()
 
                         ' Distinct titles are used so each title is looked up once.
-                        Dim tableTitleInfosTitleNames = tableTitleInfos.Select(Function(c) c.TableTitle).Distinct().ToList
+                        Dim tableTitleInfosTitleNames = tableTitleInfos.Select(Function(c) c.ExcelPath).Distinct().ToList
 
-                        excelRangeNames = Me.FindExcelRangeNames(tableTitleInfosTitleNames)
+                        excelRangeNames = Me.GetExcelRangeNames(tableTitleInfosTitleNames)
 
-                        tableJdsPaths = tableTitleInfos.Select(Function(c) New CWordTablejdsPath(c)).ToList
+                        tableJdsPaths = tableTitleInfos.Select(Function(c) ToJdsPath(c)).ToList
 
                         If tableJdsPaths IsNot Nothing Then
                             ' Variables are appended after the table entries, so tables come first
                             ' in the combined list.
-                            tableJdsPaths.AddRange(allVariablesHaveValue.Select(Function(v) New CWordTablejdsPath(v)))
+                            tableJdsPaths.AddRange(allVariablesHaveValue.Select(Function(v) ToJdsPath(v)))
                         End If
 
                     End Sub)
 
 
-            Return Me.CreateDiffDataTables(tableJdsPaths, excelRangeNames)
+            Return Me.CreateCompareData(tableJdsPaths, excelRangeNames)
 
         Catch ex As Exception
             ' After the message, the function returns a tuple whose three tables are all Nothing,

@@ -18,7 +18,7 @@ Partial Public Class ADXWordTaskPane_Favorites
       ' Visits are matched by display text, not by URI. The first visit inserts a row with Sort =
       ' 1; later visits only increase Count.
       If db.Queryable(Of CWebCollectionCommon)().Where(Function(x) x.WebText.Equals(nodeText)).First() Is Nothing Then
-        db.Insertable(New CWebCollectionCommon With {.WebText = nodeText, .WebUri = CStr(e.Node.Tag), .Sort = 1, .WebName = e.Node.Name}).ExecuteCommand()
+        db.Insertable(New CWebCollectionCommon With {.WebText = nodeText, .href = CStr(e.Node.Tag), .Count = 1, .WebId = e.Node.Name}).ExecuteCommand()
       Else
         ' The increment runs in SQL, so the current count is never read first.
         db.Updateable(Of CWebCollectionCommon)().Where(Function(x) x.WebText.Equals(nodeText)).SetColumns(Function(x) x.Count = x.Count + 1).ExecuteCommand()
@@ -36,7 +36,7 @@ Partial Public Class ADXWordTaskPane_Favorites
   End Sub
 
   Private Sub OnReportCellChanged(ByVal sender As Object, ByVal e As CellEventArgs) Handles Commonreport.CellDoubleClick
-    Process.Start(Commonreport.Cells(e.Cell.Row, 1).Value)
+    Process.Start(Commonreport.Cells(e.Cell.RowIndex, 1).Value)
     ' The URL comes from column 1, but the row is matched on the clicked cell's value. If no row
     ' matches, nothing is recorded.
     Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Collection").Updateable(Of CWebCollectionCommon)().Where(Function(x) x.WebText.Equals(e.Cell.Value)).SetColumns(Function(x) x.Count = x.Count + 1).ExecuteCommand()

@@ -19,7 +19,7 @@ Partial Public Class ADXWordTaskPane_Favorites
     Private Async Sub HandleLoadFavorites(ByVal sender As Object, ByVal e As EventArgs)
 
         Try
-            If CToolUtils.CheckNetwork.IsNetworkConnected Then
+            If Pelrevan.Common.CToolUtils.CheckNetwork.IsNetworkConnected Then
                 Dim list As List(Of CWebCollectionAll) = Await BackUrlSourceCodes("FAVORITES_URL", "FAVORITES_XPATH")
                 Dim connn As SqlSugarProvider = SqlClient.GetConnection("CONFIG_ID")
                 ' Every stored row is deleted before the fetched list is stored, so the table then

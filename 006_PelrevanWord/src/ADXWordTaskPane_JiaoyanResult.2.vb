@@ -1,7 +1,7 @@
 Imports Pelrevan.Common
 Imports System.Windows.Forms
 Imports SqlSugar
-Imports CSystem_Table
+Imports Pelrevan.Word.CSystem_Table
 
 Partial Public Class ADXWordTaskPane_JiaoyanResult
     Inherits AddinExpress.WD.ADXWordTaskPane

@@ -6,7 +6,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
     Inherits AddinExpress.WD.ADXWordTaskPane
 
     Private Sub UpdateMenuItemStates(ByVal selectedText As String)
-        Dim menuItems() As ToolStripMenuItem = New ToolStripMenuItem() {Me.AutoFormulaMenuItem, Me.SpecialFormulaMenuItem, Me.CustomFormulaMenuItem, Me.AllMenuItem}
+        Dim menuItems() As ToolStripMenuItem = New ToolStripMenuItem() {Me.自动公式ToolStripMenuItem, Me.特殊公式ToolStripMenuItem, Me.自定义公式ToolStripMenuItem, Me.全部ToolStripMenuItem}
 
         For Each menuItem As ToolStripMenuItem In menuItems
             ' The text must match exactly, including case. If nothing matches, every item ends up
@@ -64,7 +64,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             ' Word collections are 1-based, so Tables(1) is the first table in the selection. This
             ' only runs when the special-item grid is active.
             If _activeReport.Equals(Me.SpecialItemReport) AndAlso Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables.Count > 0 Then
-                Dim tablePath As String = GetTableFullPath(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1))
+                Dim tablePath As String = CToolUtils.GetTableFullPath(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1))
                 Me.SpecialItemReport.Cells(rowIndex, 3).Value = tablePath
 
                 ' A table path containing 校验 marks the row with 0 in column 1; any other path
@@ -210,7 +210,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             If tabText = "报告模板" Then
                 SaveSqlitToDatabase(Me.BasicSet)
                 ExpandReportGroup(Me.BasicSet, 0, True)
-                SaveSqlitToDatabase(Me.PilotCheck)
+                SaveSqlitToDatabase(Me.Shidianduiying)
                 SaveSqlitToDatabase(Me.RowItems)
                 FormatReportCells()
             ElseIf tabText = "校验批注" Then

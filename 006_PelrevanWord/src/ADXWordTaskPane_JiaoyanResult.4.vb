@@ -22,7 +22,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Dim ls = {CInnerClass.DataBand, CInnerClass.RowItemBand, CInnerClass.RepeatedHeaderBand, CInnerClass.MultiHeaderBand, CInnerClass.DetailsSplitBand, CInnerClass.SubtotalBand, CInnerClass.TitleTypeBand, CInnerClass.RowSplitBand}
         For Each lsItem In ls
             Dim dt = From p In dtclass Where p.ClassName = lsItem
-            Dim dic As Dictionary(Of String, String) = dt.ToDictionary(Function(ss) ss.ItemName, Function(ss) ss.ItemValue)
+            Dim dic As Dictionary(Of String, String) = dt.ToDictionary(Function(ss) ss.Item, Function(ss) ss.Value)
             If dic.Count > 0 Then
                 Dim itemcount As Byte = CByte(Split(dic(CInnerClass.DataArea), ",").Length)
                 Dim datacount As Byte = CByte(Split(dic(CInnerClass.ItemAreaSheetName), ",").Length)
@@ -132,7 +132,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
                 Case ResourceStrings.BoxInt(13264)
                     Dim saveName As String = SaveDataName.Text
                     If Not String.IsNullOrEmpty(saveName) Then
-                        BindObjectToReport(JiaoyanReport, GetSqliteConnectionString(), String.Format(ResourceStrings.BoxInt(72122), saveName, If(ErrorMenuItem.Checked, "", ResourceStrings.BoxInt(72234))), ResourceStrings.BoxInt(72262))
+                        BindObjectToReport(JiaoyanReport, GetSqliteConnectionString(), String.Format(ResourceStrings.BoxInt(72122), saveName, If(错误ToolStripMenuItem.Checked, "", ResourceStrings.BoxInt(72234))), ResourceStrings.BoxInt(72262))
                         ExpandReportGroup(book1, 0, True)
                     End If
             End Select

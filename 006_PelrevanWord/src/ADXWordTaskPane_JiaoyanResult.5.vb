@@ -94,7 +94,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
                 ItemIndex.Text = CStr(.Cells(rowIndex, 1).Value)
                 FormulaCustomAccount.Text = CStr(.Cells(rowIndex, 2).Value)
                 AddFormulaText.Text = CStr(.Cells(rowIndex, 4).Value)
-                AddFormulaFormulaString.Text = CStr(.Cells(rowIndex, 3).Value)
+                AddFormula_FormulaString.Text = CStr(.Cells(rowIndex, 3).Value)
             End If
         End With
     End Sub
@@ -190,7 +190,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         ElseIf TabControl1.SelectedTab.Equals(TabItem1) Then
             With report
                 .Add(BasicSet)
-                .Add(PilotCheck)
+                .Add(Shidianduiying)
                 .Add(RowItems)
             End With
             fileName = "基础设置.xlsx"

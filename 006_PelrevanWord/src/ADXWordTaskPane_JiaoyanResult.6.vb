@@ -18,9 +18,9 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
     Private Sub OnTaskPaneClosing(sender As Object, e As CancelEventArgs)
         ' Comment and Error entries show only for the check grid, and Filter only for the formula
         ' grid.
-        CommentMenuItem.Visible = ContextMenuStrip1.SourceControl.Equals(JiaoyanReport)
-        FilterMenuItem.Visible = ContextMenuStrip1.SourceControl.Equals(FormulaReport)
-        ErrorMenuItem.Visible = ContextMenuStrip1.SourceControl.Equals(JiaoyanReport)
+        批注ToolStripMenuItem.Visible = ContextMenuStrip1.SourceControl.Equals(JiaoyanReport)
+        筛选ToolStripMenuItem.Visible = ContextMenuStrip1.SourceControl.Equals(FormulaReport)
+        错误ToolStripMenuItem.Visible = ContextMenuStrip1.SourceControl.Equals(JiaoyanReport)
     End Sub
 
     Private Sub FormatReportCells()
@@ -91,7 +91,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             ' Only detail-band rows are edited. Any other row shows a message instead.
             If row IsNot Nothing AndAlso row.Band = Band.Detail Then
                 ' All four inputs must be filled in, otherwise only an error balloon is shown.
-                If Len(ItemIndex.Text) > 0 AndAlso Len(FormulaCustomAccount.Text) > 0 AndAlso Len(AddFormulaFormulaString.Text) > 0 AndAlso Len(AddFormulaText.Text) > 0 Then
+                If Len(ItemIndex.Text) > 0 AndAlso Len(FormulaCustomAccount.Text) > 0 AndAlso Len(AddFormula_FormulaString.Text) > 0 AndAlso Len(AddFormulaText.Text) > 0 Then
                     With row
                         ' Confirmation is asked only when column 4 already holds text. An empty
                         ' cell is filled without asking.
@@ -100,7 +100,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
                             .Cells(0).Value = 1
                             .Cells(1).Value = ItemIndex.Text
                             .Cells(2).Value = FormulaCustomAccount.Text
-                            .Cells(3).Value = AddFormulaFormulaString.Text
+                            .Cells(3).Value = AddFormula_FormulaString.Text
                             .Cells(4).Value = AddFormulaText.Text
                             .Cells(5).Value = DispatchCall(AddFormulaText.Text, FangAnName)
                             .Cells(7).Value = ""
@@ -213,7 +213,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         SqlSugarClient.Deleteable(Of CJiaoyanWordItem)().Where(String.Format("", SafeId)).ExecuteCommand()
         SqlSugarClient.Deleteable(Of CJiaoyanRowItem)().Where(String.Format("", SafeId)).ExecuteCommand()
         '计算方法
-        SqlSugarClient.Deleteable(Of CJiaoyanFormula)().Where(String.Format("", SafeId)).ExecuteCommand()
+        SqlSugarClient.Deleteable(Of CSystem_Table.CJiaoyanFormula)().Where(String.Format("", SafeId)).ExecuteCommand()
         SqlSugarClient.Deleteable(Of CSpecialItems)().Where(String.Format("", SafeId)).ExecuteCommand()
         SqlSugarClient = Nothing
 

@@ -7,8 +7,8 @@ Imports System.Windows.Forms
 Partial Public Class ADXWordTaskPane_PelrevanPublicData
     Inherits AddinExpress.WD.ADXWordTaskPane
 
-    Private Sub BtnSearchHangye_search111_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSearchHangye_search111.Click
-        Me.SearchhangyeSearch()
+    Private Sub BtnSearchHangye_search111_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.RefreshStockSearch()
     End Sub
 
     ''' <summary>

@@ -11,7 +11,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
             CToolUtils.NotisFyShow(Nothing, "当前没有可用的数据连接!", System.Windows.Forms.ToolTipIcon.Error, 200)
             Return
         End If
-        Dim name As String = SearckStocksText.Text
+        Dim name As String = SearchStocksText.Text
         ' Query type: 0 shows company details, 1 publishes announcement pages, 2 builds
         ' account reports.
         Dim _Querytype As Byte = If(SearchCompanyinfoRadio.Checked, 0, If(SearchReportRadio.Checked, 1, 2))
@@ -57,7 +57,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         reportFrm.CurrentSearchStyle = _Querytype
         reportFrm.Show()
         reportFrm.Text = "上市公司查询结果"
-        _accountReports = New Drarelin.Report() {reportFrm.CompanyInfoReport, reportFrm.liabilityReport, reportFrm.ProfitReport, reportFrm.CashReport, reportFrm.financialindexReport}
+        _accountReports = New Reporting.Report() {reportFrm.CompanyInfoReport, reportFrm.liabilityReport, reportFrm.ProfitReport, reportFrm.CashReport, reportFrm.financialindexReport}
 
         Select Case _Querytype
             Case 0

@@ -18,7 +18,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
     End Sub
 
     Private Sub RefreshTaskPaneVisibility(sender As Object, e As EventArgs)
-        Dim flag As Boolean = ComboBoxSearchStyle.SelectedIndex = 1
+        Dim flag As Boolean = SearchStyle.SelectedIndex = 1
         If flag = False Then Exit Sub
         RefreshStockSearch()
     End Sub
@@ -29,32 +29,22 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
     Private Sub OnTaskPaneOpened(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         PopulateCheckedDates()
         ' A nonzero stored TimeFirst value checks the box; only zero leaves it unchecked.
-        CheckBoxTimeFirst.Checked = My.Settings.TimeFirst <> 0
+        TimeFirst.Checked = My.Settings.TimeFirst <> 0
         LoadCellDataSources()
         ConfigureGridBindings()
-        ComboBoxSearchStyle.SelectedIndex = 1
+        SearchStyle.SelectedIndex = 1
         ' With no network, no session is created and Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession keeps
         ' whatever value it already had.
         Dim flag As Boolean = My.Computer.Network.IsAvailable
         If flag = False Then Exit Sub
-        Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession = New CSqlconfig.NetWorkSugarDb().Data
-    End Sub
-
-    Private Sub ShowSearchResults(stocks As List(Of CSearchStock))
-        ' Invoke runs the tree update on the thread that owns the pane, so this can be called
-        ' from a worker thread.
-        Invoke(New RefreshCallback(
-                   Sub()
-                       TreeViewElement.SetDataWithlocation(stocks)
-                       TreeViewElement.ExpendAllNodes()
-                   End Sub))
+        Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession = New CSqlconfig.NetWorkSugarDb().DB
     End Sub
 
     Private Sub OnNodeCellValueChanged(sender As Object, e As AdvTreeCellEventArgs)
         ' Outside account search, checking a parent gives every child the parent's state and
         ' updates the search text for each child. A leaf, or any node in account mode, updates
         ' only itself.
-        If e.Cell.Parent.HasChildNodes AndAlso Not RadioButtonSearchAccount.Checked Then
+        If e.Cell.Parent.HasChildNodes AndAlso Not SearchAccountRadio.Checked Then
             Dim parentNode As Node = e.Cell.Parent
             For Each child As Node In parentNode.Nodes
                 child.Checked = parentNode.Checked
@@ -67,28 +57,28 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
 
     Private Sub ApplyNodeText(treeNode As Node)
         Dim nodeText As String = treeNode.Text
-        Dim searchText As String = TextBoxSearchStocks.Text
+        Dim searchText As String = SearchStocksText.Text
         ' In account mode only level-1 nodes change the search box. The code is the text
         ' before the first "|", or the whole text if there is none.
-        If RadioButtonSearchAccount.Checked AndAlso treeNode.Level = 1 Then
+        If SearchAccountRadio.Checked AndAlso treeNode.Level = 1 Then
             Dim accountCode As String = nodeText.Split("|"c)(0)
             If treeNode.Checked Then
                 ' Checking appends only when the code is not already present, so checking the
                 ' same node again adds nothing twice.
                 If Not CompareValues(searchText, accountCode) Then
-                    TextBoxSearchStocks.Text = searchText & String.Format("", nodeText)
+                    SearchStocksText.Text = searchText & String.Format("", nodeText)
                 End If
             Else
-                TextBoxSearchStocks.Text = CombineValues(searchText, accountCode)
+                SearchStocksText.Text = CombineValues(searchText, accountCode)
             End If
         ElseIf _codeRegex.IsMatch(nodeText) Then
             Dim stockCode As String = nodeText.Split("|"c)(0)
             If treeNode.Checked Then
                 If Not MatchesLikePattern(searchText, stockCode) Then
-                    TextBoxSearchStocks.Text = searchText & String.Format("", nodeText)
+                    SearchStocksText.Text = searchText & String.Format("", nodeText)
                 End If
             Else
-                TextBoxSearchStocks.Text = GetIndexedItem(searchText, stockCode)
+                SearchStocksText.Text = GetIndexedItem(searchText, stockCode)
             End If
         End If
     End Sub
@@ -98,7 +88,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         If flag = False Then Exit Sub
         ' Enter runs the same path as the Search button, with Nothing for both sender and
         ' event args.
-        ButtonSearch_Click(Nothing, Nothing)
+        OnSearchClickAsync(Nothing, Nothing)
     End Sub
 
     Private Sub ShowReportTables(tables As Dictionary(Of Byte, DataTable))

@@ -106,7 +106,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         End If
     End Sub
     Private Sub BuildMonthItems(sender As Object, e As System.EventArgs)
-        Dim dt As Date = DateAgent.Value
+        Dim dt As Date = AddNewDate.Value
         ' A date in year 1, such as Date.MinValue, adds nothing.
         Dim flag As Boolean = dt.Year > 1
         If flag Then

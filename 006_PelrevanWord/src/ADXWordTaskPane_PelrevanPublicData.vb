@@ -71,7 +71,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
     Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents SearchCompanyinfoRadio As Norneto.Windows.Forms.RadioButton
     Friend WithEvents SearchReportRadio As Norneto.Windows.Forms.RadioButton
-    Friend WithEvents SearckStocksText As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents SearchStocksText As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents ButtonX1 As DevComponents.DotNetBar.ButtonX
 #End Region
 #Region "获取巨潮资讯内容"

@@ -14,7 +14,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
 
     Private Sub RefreshStyleState(sender As Object, e As EventArgs) Handles SelectStyle.SelectedIndexChanged
         _paneState = CByte(SelectStyle.SelectedIndex)
-        UpdateStyleMode(_paneState <> 0)
+        LoadReportData(_paneState <> 0)
         ' Saving to a local file is only possible outside state 0.
         SaveToLocal.Enabled = _paneState <> 0
     End Sub

@@ -9,7 +9,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
         Dim report As Reporting.Report = Report1
         If skipPrompt Then
             report.OpenGyrFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, ""))
-            If Not CToolUtils.CheckNetwork.IsNetworkConnected Then
+            If Not Pelrevan.Common.CToolUtils.CheckNetwork.IsNetworkConnected Then
                 CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Info, 200)
                 ' Offline, the template stays open but unbound, and the previous _dataTable and
                 ' RichTextBox1 text are kept.

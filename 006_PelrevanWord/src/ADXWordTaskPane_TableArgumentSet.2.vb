@@ -220,7 +220,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
     End Function
 
     Friend Shared Sub SetToolBar(a As Object, b As Object)
-        DirectCast(a, ADXWordTaskPane_TableArgumentSet).Bar1 = DirectCast(b, DevComponents.DotNetBar.Bar)
+        DirectCast(a, ADXWordTaskPane_TableArgumentSet).ToolBar = DirectCast(b, DevComponents.DotNetBar.Bar)
     End Sub
 
     Friend Shared Sub SetRefreshTableSet(a As Object, b As Object)
@@ -228,11 +228,11 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
     End Sub
 
     Friend Shared Sub SetExcelJdsButton(a As Object, b As Object)
-        DirectCast(a, ADXWordTaskPane_TableArgumentSet).SetExcelJds = DirectCast(b, DevComponents.DotNetBar.ButtonItem)
+        DirectCast(a, ADXWordTaskPane_TableArgumentSet).ExcelJdsButton = DirectCast(b, DevComponents.DotNetBar.ButtonItem)
     End Sub
 
     Friend Shared Sub SetWordTitleButton(a As Object, b As Object)
-        DirectCast(a, ADXWordTaskPane_TableArgumentSet).SetWordTitle = DirectCast(b, DevComponents.DotNetBar.ButtonItem)
+        DirectCast(a, ADXWordTaskPane_TableArgumentSet).WordTitleButton = DirectCast(b, DevComponents.DotNetBar.ButtonItem)
     End Sub
 
     Friend Shared Sub SetStyleManager(a As Object, b As Object)
@@ -318,7 +318,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
     End Sub
 
     Friend Shared Sub SetSortStyle2(a As Object, b As Object)
-        DirectCast(a, ADXWordTaskPane_TableArgumentSet).SortStyle = DirectCast(b, System.Windows.Forms.ComboBox)
+        DirectCast(a, ADXWordTaskPane_TableArgumentSet).SortStyle2 = DirectCast(b, System.Windows.Forms.ComboBox)
     End Sub
 
     Friend Shared Sub SetToolTip4(a As Object, b As Object)
@@ -348,7 +348,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
     End Sub
 
     Friend Shared Function GetToolBar(a As Object) As Object
-        Return DirectCast(a, ADXWordTaskPane_TableArgumentSet).Bar1
+        Return DirectCast(a, ADXWordTaskPane_TableArgumentSet).ToolBar
     End Function
 
     Friend Shared Sub BeginInitialize(a As Object)
@@ -416,11 +416,11 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
     End Function
 
     Friend Shared Function GetExcelJdsButton(a As Object) As Object
-        Return DirectCast(a, ADXWordTaskPane_TableArgumentSet).SetExcelJds
+        Return DirectCast(a, ADXWordTaskPane_TableArgumentSet).ExcelJdsButton
     End Function
 
     Friend Shared Function GetWordTitleButton(a As Object) As Object
-        Return DirectCast(a, ADXWordTaskPane_TableArgumentSet).SetWordTitle
+        Return DirectCast(a, ADXWordTaskPane_TableArgumentSet).WordTitleButton
     End Function
 
     ''' <summary>

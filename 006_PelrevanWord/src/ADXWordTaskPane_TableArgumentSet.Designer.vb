@@ -5,10 +5,10 @@ Partial Class ADXWordTaskPane_TableArgumentSet
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
-    Friend WithEvents Bar1 As DevComponents.DotNetBar.Bar
+    Friend WithEvents ToolBar As DevComponents.DotNetBar.Bar
     Friend WithEvents RefreshTableSet As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents SetExcelJds As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents SetWordTitle As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ExcelJdsButton As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents WordTitleButton As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
     Friend WithEvents ListBoxAdv1 As DevComponents.DotNetBar.ListBoxAdv
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
@@ -21,13 +21,13 @@ Partial Class ADXWordTaskPane_TableArgumentSet
     Friend WithEvents UpdateHeaderSet As Norneto.Windows.Forms.CheckBox
     Friend WithEvents SortColSet As Norneto.Windows.Forms.CheckBox
     Friend WithEvents SortColIndex As DevComponents.Editors.IntegerInput
-    Friend WithEvents SortStyle As System.Windows.Forms.ComboBox
+    Friend WithEvents SortStyle2 As System.Windows.Forms.ComboBox
     Friend WithEvents AfterDir As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents AfterBook As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents AfterSheet As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents AfterJds As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents BlankColIndex As DevComponents.DotNetBar.Controls.TextBoxX
-    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolTip4 As System.Windows.Forms.ToolTip
     Friend WithEvents ExcelExistPathtip As DevComponents.DotNetBar.LabelX
     Friend WithEvents Tip As DevComponents.DotNetBar.LabelX
     Friend WithEvents ExpandablePanel1 As DevComponents.DotNetBar.ExpandablePanel

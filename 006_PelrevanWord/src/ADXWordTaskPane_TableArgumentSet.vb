@@ -27,7 +27,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
         Me.AfterBook.Text = Path.GetFileName(filePath)
         Dim workbook As Microsoft.Office.Interop.Excel.Workbook = GetObject(filePath)
         Me.AfterSheet.Text = CStr(workbook.ActiveSheet.Name)
-        Me.ToolTip1.SetToolTip(Me.ListBoxAdv1, filePath)
+        Me.ToolTip4.SetToolTip(Me.ListBoxAdv1, filePath)
     End Sub
 
     Private Sub OnRefreshOpenFiles(sender As Object, e As EventArgs)
@@ -41,15 +41,15 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
         Dim fileSheetName As String = Nothing
         Dim argRngName As String = Nothing
         Try
-            titleText = tgtTable.GetTableTitleText()
+            titleText = tgtTable.Title
             titleListText = Nothing
             Dim dt As DataTable
-            If Len(titleText) > 0 AndAlso RegexStrs.RegexMaxMatch(CWordTableTitleInfo.TableTitleReg, titleText) Then '匹配到标题文本
-                Dim title As New CWordTableTitleInfo With {.TableTitleInfo = titleText}
+            If Len(titleText) > 0 AndAlso CWordTableTitleInfo.TableTitleReg.IsMatch(titleText) Then '匹配到标题文本
+                Dim title As New CWordTableTitleInfo With {.TitleInfo = titleText}
                 With title
-                    fileSheetName = .ArgumentsSheetName
-                    argRngName = .ArgumentsRangeName
-                    fileArgPath = .ArgumentsFilePath
+                    fileSheetName = .SheetName
+                    argRngName = .AreaName
+                    fileArgPath = .ExcelPath
 
                     _blankColIndexText = Path.GetDirectoryName(fileArgPath)
                     _afterJdsText = Path.GetFileName(fileArgPath)
@@ -59,13 +59,13 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
                     Me.AfterDir.Text = Path.GetDirectoryName(fileArgPath)
                     Me.AfterBook.Text = Path.GetFileName(fileArgPath)
                     Me.AfterSheet.Text = fileSheetName
-                    Me.AfterJdsSetting.Text = argRngName
+                    Me.AfterJds.Text = argRngName
                     ' The warning shows only when the workbook named in the title is not on disk.
-                    Me.ExcelExistPath.Visible = Not File.Exists(fileArgPath)
+                    Me.ExcelExistPathtip.Visible = Not File.Exists(fileArgPath)
                     Me.ReptTableTitle.Checked = .ReptTableTitle <> 0
                     Me.UpdateHeaderSet.Checked = .UpdateHeader <> 0
                     Me.SortColIndex.Value = .SortCol
-                    Me.SortStyle.Text = If(String.Equals(.SortStyle.ToLower(), "sortStyleKey"), "SortStyleOn", "SortStyleOff")
+                    Me.SortStyle2.Text = If(String.Equals(.SortStyle.ToLower(), "sortStyleKey"), "SortStyleOn", "SortStyleOff")
                     ' A sort column of 0 means no sorting.
                     Me.SortColSet.Checked = (Me.SortColIndex.Value > 0)
                     Me.BlankColIndex.Text = .BlankCols
@@ -74,13 +74,13 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
 
                     titleListText = .LieRelationship
                     If Len(titleListText) > 0 Then
-                        Me.TipLabel.Text = "TipRelationSet"
+                        Me.TipLabel2.Text = "TipRelationSet"
                         Me.ToZidingyiStyle.Checked = True
                     Else
                         ' An empty relationship becomes Nothing so the check further down treats
                         ' it the same as a missing one.
                         titleListText = Nothing
-                        Me.TipLabel.Text = "TipRelationNotSet"
+                        Me.TipLabel2.Text = "TipRelationNotSet"
                         Me.ToZidingyiStyle.Checked = False
                     End If
                 End With
@@ -88,25 +88,25 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
                 Me.AfterDir.Text = ""
                 Me.AfterBook.Text = ""
                 Me.AfterSheet.Text = ""
-                Me.AfterJdsSetting.Text = ""
-                Me.ExcelExistPath.Visible = False
+                Me.AfterJds.Text = ""
+                Me.ExcelExistPathtip.Visible = False
                 Me.SortColIndex.Value = 0
-                Me.SortStyle.Text = "SortStyleOff"
+                Me.SortStyle2.Text = "SortStyleOff"
                 ' Without a title, repeating the header row defaults to on.
                 Me.ReptTableTitle.Checked = True
                 Me.UpdateHeaderSet.Checked = False
                 Me.SortColSet.Checked = False
                 Me.BlankColIndex.Text = ""
-                Me.TipLabel.Text = "TipNoTitle"
+                Me.TipLabel2.Text = "TipNoTitle"
                 Me.ToZidingyiStyle.Checked = False
             End If
             ' CByte throws OverflowException for a table of more than 255 columns; the Catch below
             ' reports it.
-            dt = CWordTableTitleInfo.GetBackTitleRelationship(titleListText, CByte(tgtTable.Columns.Count))
+            dt = CWordTableTitleInfo.BackTableTitleLieRelationship(titleListText, CByte(tgtTable.Columns.Count))
 
             ' Excel is read only when a relationship was found, the workbook file exists and it is
             ' already open; otherwise the summary is built without workbook columns.
-            If Not (titleListText IsNot Nothing AndAlso File.Exists(fileArgPath)) OrElse Not CToolUtils.IsFileOpened(fileArgPath) Then
+            If Not (titleListText IsNot Nothing AndAlso File.Exists(fileArgPath)) OrElse Not Pelrevan.Common.CToolUtils.isOpened(fileArgPath) Then
                 LoadTablesAsync(dt, Nothing)
             Else
                 Dim excelDt As DataTable = ReadExcelTable(fileArgPath, fileSheetName, argRngName)

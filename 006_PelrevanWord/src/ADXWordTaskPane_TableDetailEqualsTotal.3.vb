@@ -189,7 +189,7 @@ Order by ProjectId1,ColIndex,RowIndex,dif Desc", New Object() {fangAn, project, 
 
     Private Sub OnDetailDiffRequested(ByVal sender As Object, ByVal e As EventArgs)
         ' Checking BtnOnlyError passes False, which selects the non-zero-difference query.
-        LoadDetailAndTotalDiff(Not BtnOnlyError.Checked, CmbFangAnName.Text, CmbProject.Text)
+        LoadDetailAndTotalDiff(Not 错误ToolStripMenuItem.Checked, FangAnName.Text, ProjectSelect.Text)
     End Sub
 
 End Class

@@ -2,7 +2,7 @@ Imports AddinExpress.MSO
 Imports AddinExpress.WD
 Imports Pelrevan.Common
 Imports Pelrevan.Tools
-Imports CSystem_Table
+Imports Pelrevan.Word.CSystem_Table
 Imports Microsoft.Office.Interop.Word
 Imports Reporting
 Imports SqlSugar
@@ -13,12 +13,12 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
     Private SelectionIsTotal As Boolean
 
     Private Sub RefreshSpecialItemList(sender As Object, e As EventArgs)
-        Me.ADXComboBox_Name.SelectedIndex = 0
+        Me.ProjectSelect.SelectedIndex = 0
         Dim list As List(Of String) = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("").Queryable(Of CTableCellsInfo_Specialitem)().Select("").Where(Function(x As CTableCellsInfo_Specialitem) Not SqlFunc.IsNullOrEmpty(x.FangAnName)).Distinct().ToList(Function(x As CTableCellsInfo_Specialitem) x.FangAnName)
         ' Same guard: with no stored schemes the list stays as it is.
         If list.Count > 0 Then
-            Me.ADXComboBox_Title.Items.AddRange(list.ToArray())
-            Me.ADXComboBox_Title.SelectedIndex = 0
+            Me.FangAnName.Items.AddRange(list.ToArray())
+            Me.FangAnName.SelectedIndex = 0
         End If
         LoadProjectNames()
     End Sub
@@ -29,7 +29,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
     End Sub
 
     Private Sub FillReportCells(sender As Object, e As EventArgs)
-        Dim fangAnName As String = Me.ADXComboBox_Title.Text
+        Dim fangAnName As String = Me.FangAnName.Text
         If String.IsNullOrEmpty(fangAnName) Then
             CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
             Return
@@ -38,9 +38,9 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         If CBool(wordSelection.Information(WdInformation.wdWithInTable)) Then
             ' A scheme name typed but not yet listed is added, and the grid is rebound for it
             ' before the table is recorded, so the new row lands under that scheme.
-            If Not Me.ADXComboBox_Title.Items.Contains(fangAnName) Then
-                Me.ADXComboBox_Title.Items.Add(fangAnName)
-                ValidateCellValues(fangAnName, Me.ADXComboBox_Name.Text)
+            If Not Me.FangAnName.Items.Contains(fangAnName) Then
+                Me.FangAnName.Items.Add(fangAnName)
+                ValidateCellValues(fangAnName, Me.ProjectSelect.Text)
             End If
             Dim tableTitle As String = wordSelection.Tables(1).Title
             Dim report As Report = Me.Report2
@@ -54,8 +54,8 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
                 rowIndex = report.AddRow(Band.Detail)
             End If
             report.Cells(rowIndex, 0).Value = String.Format("", rowIndex)
-            report.Cells(rowIndex, 1).Value = Me.ADXComboBox_Name.Text
-            report.Cells(rowIndex, 2).Value = Me.ADXComboBox_Title.Text
+            report.Cells(rowIndex, 1).Value = Me.ProjectSelect.Text
+            report.Cells(rowIndex, 2).Value = Me.FangAnName.Text
             report.Cells(rowIndex, 3).Value = 1
             report.Cells(rowIndex, 4).Value = tableTitle
             report.EndEdit()
@@ -72,7 +72,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
 
     Private Sub OnReportCellChanged(sender As Object, e As Reporting.CellEventArgs)
         Try
-            Dim report As Report = Me.ReportTotal
+            Dim report As Report = Me.Report3
             Dim rowIndex As Integer = e.Cell.RowIndex
             If report.CurrentCell IsNot Nothing AndAlso report.CurrentCell.OwningRow.Band = Band.Detail AndAlso Not String.IsNullOrEmpty(CStr(report.Cells(rowIndex, 0).Value)) Then
                 ' Column 0 is used as an index into the document's Tables collection, which in
@@ -88,7 +88,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
     End Sub
 
     Private Sub DeleteSelectedDetails(sender As Object, e As EventArgs)
-        Dim itemName As String = Me.ADXComboBox_Title.Text
+        Dim itemName As String = Me.FangAnName.Text
         ' An empty scheme name skips the prompt, so nothing is deleted.
         If Len(itemName) > 0 AndAlso MessageBox.Show(Me, String.Format("", itemName), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("")
@@ -99,16 +99,16 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
             db.Deleteable(Of CDetailAndTotalDif)().Where(Function(x As CDetailAndTotalDif) x.FangAnName.Equals(itemName)).ExecuteCommand()
             db.Close()
             db = Nothing
-            Me.ADXComboBox_Title.Items.Remove(itemName)
+            Me.FangAnName.Items.Remove(itemName)
             ' Selecting index 0 on an empty list would throw, hence the count check.
-            If Me.ADXComboBox_Title.Items.Count > 0 Then
-                Me.ADXComboBox_Title.SelectedIndex = 0
+            If Me.FangAnName.Items.Count > 0 Then
+                Me.FangAnName.SelectedIndex = 0
             End If
         End If
     End Sub
 
     Private Sub SaveAndClose(sender As Object, e As EventArgs)
-        ValidateCellValues(Me.ADXComboBox_Title.Text, Me.ADXComboBox_Name.Text)
+        ValidateCellValues(Me.FangAnName.Text, Me.ProjectSelect.Text)
         ApplyComboText(Nothing, Nothing)
     End Sub
 
@@ -127,12 +127,12 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
     Private Sub LoadProjectNames()
         Dim list As List(Of String) = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("").Queryable(Of CDetailAndTotalDif)().Select("").Distinct().ToList(Function(x As CDetailAndTotalDif) x.ProjectName)
         If list.Count > 0 Then
-            Me.ComboBox_ProjectSelect.Items.AddRange(list.ToArray())
+            Me.ProjectSelect.Items.AddRange(list.ToArray())
         End If
     End Sub
 
     Private Sub OnValidateRequested(sender As Object, e As EventArgs)
-        ValidateCellValues(Me.ADXComboBox_Title.Text, Me.ADXComboBox_Name.Text)
+        ValidateCellValues(Me.FangAnName.Text, Me.ProjectSelect.Text)
     End Sub
 
     Private Sub HandleNoOp(sender As Object, e As EventArgs)
@@ -140,13 +140,13 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
     End Sub
 
     Private Sub UpdateCellText(sender As Object, e As EventArgs)
-        Dim ADXComboBox_Title_Text As String = Me.ADXComboBox_Title.Text
+        Dim ADXComboBox_Title_Text As String = Me.FangAnName.Text
         If Not String.IsNullOrEmpty(ADXComboBox_Title_Text) Then
-            If Not Me.ADXComboBox_Title.Items.Contains(ADXComboBox_Title_Text) Then
-                Me.ADXComboBox_Title.Items.Add(ADXComboBox_Title_Text)
+            If Not Me.FangAnName.Items.Contains(ADXComboBox_Title_Text) Then
+                Me.FangAnName.Items.Add(ADXComboBox_Title_Text)
                 InitializeControls()
             Else
-                Me.ADXComboBox_Title.SelectedIndex = Me.ADXComboBox_Title.Items.IndexOf(ADXComboBox_Title_Text)
+                Me.FangAnName.SelectedIndex = Me.FangAnName.Items.IndexOf(ADXComboBox_Title_Text)
             End If
         End If
     End Sub

@@ -17,7 +17,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         Dim isContinue As Boolean = MessageBox.Show(Me, "是否继续处理？", vbNullString, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes
         If Not isContinue Then Exit Sub
         Try
-            whsData1.SaveToSqlite()
+            Report2.SaveToSqlite()
             ' The rest of the export reads a copy of the document rather than the open file; a
             ' Nothing result ends the export without any message.
             Dim res As String = CToolUtils.CopyFile(ADXWordApp.ActiveDocument.FullName, "").Result
@@ -65,9 +65,9 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
                     ' Titles and tables are appended in the same step so that position i in
                     ' indextext always labels position i in resulttab.
                     indextext.Add(eachindex.Value) '同时保留说明文字下标信息
-                    resulttab.Add(CWordTableReadHelper.GetTableCellandText(tab, False)) '获取word里说明表格（所有），格式化
+                    resulttab.Add(CWordTableInfo_ExplainTable.xml_OneWordTableInfo(tab, False)) '获取word里说明表格（所有），格式化
                 Next
-                wordread.DeleteTempXmlWordFile(res)
+                DeleteTempXmlWordFile(wordread, res)
                 CToolUtils.OutCellsValuesToExcel(resulttab, indextext, sheet, True)
                 app.Save()
                 app.Dispose()
@@ -88,18 +88,18 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
 
     Private Sub HandlePanelChanging(sender As Object, e As PanelChangingEventArgs)
         ' The toolbar buttons are shown only while the NewData panel is active.
-        Dim istoHand As Boolean = String.Equals(e.NewPanel.Name, NewData.Name)
-        bpOut.Visible = istoHand
-        bp2.Visible = istoHand
-        bp3.Visible = istoHand
-        bp7.Visible = istoHand
-        bp1.Visible = istoHand
+        Dim istoHand As Boolean = String.Equals(e.NewPanel.Name, NavigationPanePanel2.Name)
+        LabelItem1.Visible = istoHand
+        ImportComplexFormula.Visible = istoHand
+        SaveReport.Visible = istoHand
+        AddRow.Visible = istoHand
+        DelRow.Visible = istoHand
         Me.Refresh()
 
     End Sub
 
     Private Sub HandleReportCellEvent(sender As Object, e As Reporting.CellEventArgs)
-        Dim report As Reporting.Report = whsData1
+        Dim report As Reporting.Report = Report2
         Dim index As Integer = e.Cell.RowIndex
         ' Column 4 holds a Word table number, and Word's Tables collection counts from one. Only
         ' footer rows with a non-empty value there trigger the jump.
@@ -113,7 +113,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         Dim projectText As String = ProjectSelect.Text
         Dim fangAnText As String = Me.FangAnName.Text
         If Len(projectText) > 0 AndAlso Len(fangAnText) > 0 Then
-            LoadDetailAndTotalDiff(Not ErrorMenuItem.Checked, fangAnText, projectText)
+            LoadDetailAndTotalDiff(Not 错误ToolStripMenuItem.Checked, fangAnText, projectText)
         Else
             InitializeControls()
         End If

@@ -80,7 +80,7 @@ Partial Public Class ADXWordTaskPane_TableTitleInfo
                         If info.Dir IsNot Nothing Then
                             .Cells(1).Text = info.ExcelPath
                             .Cells(2).Text = String.Format(My.Resources.jds_midAllStr, info.SheetName, info.AreaName)
-                            If Len(info.LieRelationship) = 0 Then
+                            If Microsoft.VisualBasic.Strings.Len(info.LieRelationship) = 0 Then
                                 ziduanbiaonode.Nodes.Add(node)
                             Else
                                 zidingyinode.Nodes.Add(node)

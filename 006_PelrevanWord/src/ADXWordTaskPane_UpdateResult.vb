@@ -38,4 +38,9 @@ Public Class ADXWordTaskPane_UpdateResult
             End If
         End With
     End Sub
+
+    ''' <summary>A click of either button selects the node, so the context menu acts on it.</summary>
+    Private Sub TreeView1_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs)
+        TreeView1.SelectedNode = e.Node
+    End Sub
 End Class

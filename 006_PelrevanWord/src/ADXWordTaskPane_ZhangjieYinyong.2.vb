@@ -1,11 +1,10 @@
 Imports System.Windows.Forms
 Imports Microsoft.Office.Interop.Word
-Imports CSystem_Table
+Imports Pelrevan.Word.CSystem_Table
 
 Partial Public Class ADXWordTaskPane_ZhangjieYinyong
     Inherits AddinExpress.WD.ADXWordTaskPane
 
-    Private _bookmarkRange As (Range, Integer)
     ''' <summary>
     ''' -1 means no list item is checked yet, so there is nothing to uncheck.
     ''' </summary>
@@ -150,7 +149,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
     End Sub
 
     Private Sub OnPaneMessage(ByVal sender As Object, ByVal e As EventArgs)
-        ProcessRecord("")
+        WordFieldProcessing.WordFieldHelpers.GoToBookmark("")
     End Sub
 
 End Class

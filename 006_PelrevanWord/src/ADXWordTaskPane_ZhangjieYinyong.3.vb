@@ -15,7 +15,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
 
 
             Application.DoEvents()
-            TipLabel2.Text = "开始检查"
+            SecondTipLabel.Text = "开始检查"
 
             Dim User As My.MySettings = My.MySettings.Default
             Dim lsts As List(Of BookmarkUpdate) = WordFieldHelpers.GetList(
@@ -30,42 +30,42 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
               Key0 = a.RuleName, Key = a.Fname, Key2 = a.BandName, Key3 = a.Tiaojian, Key4 = a.Reftext,
               Key5 = a.Title, Key6 = a.IsSameName Into g = Group
                                  Select Key0, Key, Key2, Key3, Key5, Key4, Key6, GroupCount = g.Count()).ToList
-                Dim rptA As Report = Report1
+                Dim rptA As Report = YGReport1
                 rptA.OpenFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, ""))
                 rptA.DataSource = templists
                 rptA = Nothing
-                AfterUpdateText.Visible = True
+                AfterUpdateTextBox.Visible = True
                 If lsts.Count > 0 Then
                     CToolUtils.NotisFyShow(Nothing, "检查完成。", ToolTipIcon.Info, 200)
                 End If
             End If
-            TipLabel2.Text = ""
+            SecondTipLabel.Text = ""
         Catch ex As Exception
             MessageBox.Show(Me, ex.ToString(), "检查异常", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Clears the status text on both success and failure.
-            TipLabel2.Text = ""
+            SecondTipLabel.Text = ""
         End Try
 
 
     End Sub
 
     Private Sub ProcessSelectedRow(sender As Object, e As EventArgs)
-        Dim rpt As Report = Report1
+        Dim rpt As Report = YGReport1
         ' CurrentCell can be Nothing, and only detail-band rows carry data.
         Dim IsDetail As Boolean = rpt.CurrentCell IsNot Nothing AndAlso rpt.CurrentCell.Row.Band = Band.Detail
         If IsDetail Then
             Dim n As String = CStr(rpt.Rows(rpt.CurrentCell.RowIndex).Cells(2).Value)
             Application.DoEvents()
-            TipLabel2.Text = ""
-            mxb = WordFieldHelpers.GetDocxPath(n)
+            SecondTipLabel.Text = ""
+            mxb = WordFieldHelpers.GetDefinPos(n)
             Dim IsHaveRange As Boolean = mxb IsNot Nothing
             If IsHaveRange Then
                 SetNavigationEnabled(True)
                 ' Stepping restarts from the first match of the newly chosen entry.
                 CurrentIndex = 0
                 ItemCount = mxb.Count
-                TipLabel2.Text = String.Format("", ItemCount)
+                SecondTipLabel.Text = String.Format("", ItemCount)
                 Dim context As WordInterop.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
                 ' Each mxb entry holds a start and an end position. They are parsed as two
                 ' integers and passed to SetRange as (start, end).
@@ -77,7 +77,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
                 context = Nothing
             Else
                 SetNavigationEnabled(False)
-                TipLabel2.Text = ""
+                SecondTipLabel.Text = ""
             End If
         Else
             CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
@@ -85,7 +85,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
         rpt = Nothing
     End Sub
 
-    Private Sub OnCellValueChanged(sender As Object, e As CellEventArgs) Handles Report1.CellDoubleClick
+    Private Sub OnCellValueChanged(sender As Object, e As CellEventArgs) Handles YGReport1.CellDoubleClick
         Dim IsDetail As Boolean = e.Cell.Row.Band = Band.Detail
         If IsDetail Then
             ' Only a double-click in column 2 navigates. Other detail columns reset the pane and
@@ -95,7 +95,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
                 ProcessSelectedRow(Nothing, Nothing)
                 SetNavigationEnabled(True)
             Else
-                TipLabel2.Text = ""
+                SecondTipLabel.Text = ""
                 ResetPanel(Nothing, Nothing)
                 SetNavigationEnabled(False)
             End If
@@ -143,25 +143,25 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
         context.Selection.Select()
         context = Nothing
         ' Shows a 1-based position, e.g. index 0 of 5 displays "1/5".
-        TipLabel2.Text = String.Format("{0}/{1}", index + 1, ItemCount)
+        SecondTipLabel.Text = String.Format("{0}/{1}", index + 1, ItemCount)
     End Sub
 
     Private Sub SetNavigationEnabled(ByVal istru As Boolean)
-        BtnNextReference.Visible = istru
-        BtnPreviousReference.Visible = istru
-        LabelItem2.Visible = istru
+        NextButton.Visible = istru
+        PrevButton.Visible = istru
+        SecondLabelItem.Visible = istru
     End Sub
 
-    Private Sub OnCellSelected(sender As Object, e As CellEventArgs) Handles Report1.CellClick
+    Private Sub OnCellSelected(sender As Object, e As CellEventArgs) Handles YGReport1.CellClick
         ' Guards GetCell(..., 7) against layouts with fewer than eight columns.
-        Dim IsDetail As Boolean = Report1.ColumnCount > 7 AndAlso e.Cell.Row.Band = Band.Detail
+        Dim IsDetail As Boolean = YGReport1.ColumnCount > 7 AndAlso e.Cell.Row.Band = Band.Detail
         If IsDetail Then
-            AfterUpdateText.Text = CStr(Report1.GetCell(e.Cell.RowIndex, 7).Value)
+            AfterUpdateTextBox.Text = CStr(YGReport1.GetCell(e.Cell.RowIndex, 7).Value)
         End If
     End Sub
 
     Private Sub RefreshPanel()
-        ReloadReferences()
+        LoadCitations()
     End Sub
 
     Private Sub LoadCitations()
@@ -176,7 +176,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
             templists = (From a In lsts Group By
               Key0 = a.RuleName, Key = a.Fname, Key2 = a.Title, Key3 = a.Tiaojian Into g = Group
                                  Select Key0, Key, Key2, Key3, GroupCount = g.Count()).ToList
-            rptA = Report1
+            rptA = YGReport1
             rptA.OpenFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, ""))
             rptA.DataSource = templists
             rptA = Nothing

@@ -11,11 +11,11 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
     End Sub
 
     Private Async Sub currTask_ZhangjieYinyong_ToDocument(sender As Object, e As EventArgs)
-        TipLabel2.Text = "引用检查完毕"
+        SecondTipLabel.Text = "引用检查完毕"
         ' The message stays shown while the task runs; code after Await resumes on the UI thread.
         Await StartPaneTaskAsync()
-        TipLabel2.Text = ""
-        AfterUpdateText.Visible = False
+        SecondTipLabel.Text = ""
+        AfterUpdateTextBox.Visible = False
     End Sub
 
 End Class

@@ -18,7 +18,6 @@ Partial Public Class Addin
     Friend WithEvents _ribbonMenu14 As AddinExpress.MSO.ADXRibbonMenu
     Friend WithEvents _gotoBeforeBookMarkSelButton As AddinExpress.MSO.ADXRibbonButton
     Friend WithEvents _favoriteToTableGalleryButton As AddinExpress.MSO.ADXRibbonButton
-    Friend WithEvents _tableGallery As AddinExpress.MSO.ADXRibbonGallery
     ''' <summary>
     ''' A split button has its own click action plus a drop-down menu.
     ''' </summary>

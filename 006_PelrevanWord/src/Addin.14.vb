@@ -7,6 +7,7 @@ Imports Microsoft.Office.Interop
 Imports Pelrevan.Common
 Imports System.Drawing
 Imports AddinExpress.MSO
+Imports WordAutomation
 
 Partial Public Class Addin
     Inherits AddinExpress.MSO.ADXAddinModule

@@ -16,11 +16,11 @@ Partial Public Class Addin
     Private Sub RemoveStaleDocumentEntries()
         ' ToList materializes the closed paths first, so removing entries from NavFiles inside the
         ' loop cannot disturb this query.
-        Dim closeCNavFiles As List(Of String) = (From CNav As CNavFile In NavFiles.Values Select CNav.filepath).Except(From docum As Microsoft.Office.Interop.Word.Document In DirectCast(WordApp.Documents, System.Collections.IEnumerable) Select docum.FullName).ToList()
+        Dim closeCNavFiles As List(Of String) = (From CNav As CNavFile In NavFiles.Values Select CNav.Path).Except(From docum As Microsoft.Office.Interop.Word.Document In DirectCast(WordApp.Documents, System.Collections.IEnumerable) Select docum.FullName).ToList()
         For Each fKey As String In closeCNavFiles
             ' NavFiles is keyed by the window handle converted to an integer, so the entry is
             ' found by path first.
-            NavFiles.Remove(ConvertHandleToInt(NavFiles.Values.First(Function(navfile) navfile.filepath = fKey).hwnd))
+            NavFiles.Remove(ConvertHandleToInt(NavFiles.Values.First(Function(navfile) navfile.Path = fKey).hwnd))
             RemoveNodeFromTree(fKey, GetFileNavTree(CurrentDocument))
         Next
     End Sub

@@ -60,7 +60,7 @@ Partial Public Class Addin
                 ' Item throws KeyNotFoundException if SoftVersion returns no "Versionumber" entry.
                 Dim _versionnumber As String = _version.Item("Versionumber").ToString()
                 If Not _versionnumber.Equals(_ischecked) Then
-                    NotisFyShow(Nothing, String.Format("New_version_updated__0___click_the_upgrade_button_to_upgrade", _versionnumber), ToolTipIcon.Info, 200)
+                    CToolUtils.NotisFyShow(Nothing, String.Format("New_version_updated__0___click_the_upgrade_button_to_upgrade", _versionnumber), ToolTipIcon.Info, 200)
                 End If
             End If
         End Sub

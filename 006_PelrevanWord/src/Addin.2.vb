@@ -4,6 +4,7 @@ Imports AddinExpress.MSO
 Imports AddinExpress.WD
 Imports Pelrevan.Update
 Imports Drarelin
+Imports WordAutomation
 
 Partial Public Class Addin
     Inherits AddinExpress.MSO.ADXAddinModule

@@ -4,6 +4,7 @@ Imports Pelrevan.Common
 Imports Pelrevan.Tools
 Imports Pelrevan.Update
 Imports MSWord = Microsoft.Office.Interop.Word
+Imports WordAutomation
 
 Partial Public Class Addin
     Inherits ADXAddinModule

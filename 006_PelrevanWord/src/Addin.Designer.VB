@@ -4,7 +4,6 @@ Partial Public Class Addin
 
     Private _hostActiveObjectHandler As AddinExpress.MSO.ADXHostActiveObject_EventHandler
     Private _pendingRefreshCount As Integer
-    Private _autoUpdateState As (Boolean, System.Collections.Generic.List(Of String))
     Private _keyDownHandler As AddinExpress.MSO.ADXKeyDown_EventHandler
     Private _components As System.ComponentModel.IContainer
 

@@ -12,6 +12,7 @@ Imports System.Windows.Forms
 
 #End Region
 Imports Pelrevan.Common
+Imports WordAutomation
 
 Partial Public Class Addin
 

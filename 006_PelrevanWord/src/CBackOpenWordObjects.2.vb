@@ -51,7 +51,7 @@ Partial Public Class CBackOpenWordObjects
         ToggleEditableRangesAsync()
         aplMain.UndoRecord.EndCustomRecord()
         aplMain.StatusBar = String.Format(ResourceLookup.ResourceStrings.BoxInt(&H13246), ll错误数)
-        Pelrevan.Tools.CToolUtils.NotisFyShow(Nothing, String.Format(ResourceLookup.ResourceStrings.BoxInt(&H13246), ll错误数), System.Windows.Forms.ToolTipIcon.Info, 200)
+        CToolUtils.NotisFyShow(Nothing, String.Format(ResourceLookup.ResourceStrings.BoxInt(&H13246), ll错误数), System.Windows.Forms.ToolTipIcon.Info, 200)
         Return lstBreakPage
     End Function
     Private Shared Function FindPageBreakCells(ByVal tbl As Table) As List(Of CBreakPageCell)

@@ -4,6 +4,9 @@ Partial Public Class CBackOpenWordObjects
     Class BreakPageTable
         Property WordTable As Microsoft.Office.Interop.Word.Table
         Property BreakPages As Integer
+        Property Page As Integer?
+        Property StartRow As Integer
+        Property EndRow As Integer
     End Class
     Class CBreakPageCell
         Property PreCell As Microsoft.Office.Interop.Word.Cell

@@ -202,7 +202,7 @@ Partial Public Class CDocVariableUtils_COM
         ' Return.
         CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
         ' Nothing means cancelled or failed, while an empty list means every update succeeded.
-        UpdateDocVariableMain = ErrorMessageList
+        Return ErrorMessageList
     End Function
 
 

@@ -17,7 +17,7 @@ Public Class CExcelOpenUtils
         Dim app As Excel.Application
         Dim workbook As Excel.Workbook
         Dim OpenedBef As Boolean
-        If Not CToolUtils.isOpened(ExcelPath) Then
+        If Not Pelrevan.Common.CToolUtils.isOpened(ExcelPath) Then
 RESET:
             OpenedBef = False
             app = New Excel.ApplicationClass

@@ -107,7 +107,7 @@ Public Class CExcelToolUtils
                                End If
                                ' A workbook that is already open is read through the running Excel
                                ' instance instead of from disk.
-                               If CToolUtils.isOpened(ExcelPath) Then
+                               If Pelrevan.Common.CToolUtils.isOpened(ExcelPath) Then
                                    Dim _xls As Microsoft.Office.Interop.Excel.Workbook = GetObject(ExcelPath)
                                    ' -1 is the visible state. Hidden and very hidden sheets are
                                    ' left out.

@@ -42,7 +42,7 @@ Partial Public Class CMakeTemplate
 
                ' An open document is changed through Word itself. The file is edited directly only
                ' when it is not open.
-               Dim IsOpened As Boolean = CToolUtils.isOpened(WordPath)
+               Dim IsOpened As Boolean = Pelrevan.Common.CToolUtils.isOpened(WordPath)
                If IsOpened Then
                    Dim Doc As MsWord.Document = CType(GetObject(WordPath), MsWord.Document)
                    ' Only the first table is checked for an existing title. If it has none, no

@@ -34,7 +34,7 @@ Partial Public Class CMakeTemplate
             Await System.Threading.Tasks.Task.Run(
             Sub()
                 Dim template As CMakeTemplate = New CMakeTemplate()
-                template.Path = WordPath
+                template._sourcePath = WordPath
                 blResult = True
             End Sub)
             Return blResult

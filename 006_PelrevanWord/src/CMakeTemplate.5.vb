@@ -75,7 +75,7 @@ Partial Public Class CMakeTemplate
                         ' Incremented before the names are built, so sheet names are 1-based, e.g.
                         ' the first table gets 基本数据及计算_1.
                         TableIndex2 += 1
-                        Dim Cells = .CellsValue.Where(Function(x) x.ColPosition <> 0)
+                        Dim Cells = .CellsValue.Where(Function(x) x.ColIndex <> 0)
                         ' Lets the host process messages so the status bar text repaints during a
                         ' long export.
                         System.Windows.Forms.Application.DoEvents()

@@ -77,19 +77,19 @@ Partial Public Class CMakeTemplate
         Dim _FormulateRng As ExcelRange
         ' Counts the double-line total labels; CByte throws OverflowException if there are more
         ' than 255.
-        Dim _Count As Byte = CByte(pTable.Where(Function(c) CToolUtils.HejiRowLineDoubleReg.IsMatch(c.Value)).Count)
+        Dim _Count As Byte = CByte(pTable.Where(Function(c) Pelrevan.Common.CToolUtils.HejiRowLineDoubleReg.IsMatch(c.Value)).Count)
 
         For Each _Rng As ExcelRange In pTable
             With _Rng
                 _RowRng = DirectCast(pWsd, ExcelWorksheet).Cells(.Start.Row, .Start.Column + 1, .Start.Row, pEndCol)
-                If CToolUtils.HejiRowLineDoubleReg.IsMatch(CStr(.Value)) Then
+                If Pelrevan.Common.CToolUtils.HejiRowLineDoubleReg.IsMatch(CStr(.Value)) Then
                     ' With more than one total row, each total cell lists the same column of every
                     ' label row that is not a total, wherever it sits in the table, rather than
                     ' summing a block.
                     If _Count > 1 Then
                         For Each _Cell As ExcelRangeBase In _RowRng
                             Dim _Sbd As New List(Of String)
-                            For Each _Rng2 As ExcelRange In pTable.Where(Function(c) Not CToolUtils.HejiRowLineDoubleReg.IsMatch(c.Value))
+                            For Each _Rng2 As ExcelRange In pTable.Where(Function(c) Not Pelrevan.Common.CToolUtils.HejiRowLineDoubleReg.IsMatch(c.Value))
                                 _FormulateRng = DirectCast(pWsd, ExcelWorksheet).Cells(_Rng2.Start.Row, _Cell.Start.Column)
                                 _Sbd.Add(_FormulateRng.Address)
                             Next
@@ -164,7 +164,7 @@ MakeUnits:
     End Function
 
     Friend Shared Function IsFileOpened(pPath As Object) As Boolean
-        Return CToolUtils.isOpened(DirectCast(pPath, String))
+        Return Pelrevan.Common.CToolUtils.isOpened(DirectCast(pPath, String))
     End Function
 
     Friend Shared Function CheckAndAddComAreaJson(pPath As Object, pJson As Object) As Object

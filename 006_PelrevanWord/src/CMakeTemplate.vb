@@ -247,7 +247,7 @@ Partial Public Class CMakeTemplate
                 Else
                     c.Value = CellText
                     '非数字 要设置公式 并且是第一列
-                    If (SetBackColor Or SetSumFormula) AndAlso .ColIndex = 1 AndAlso CToolUtils.SumCellReg.IsMatch(CellText) Then
+                    If (SetBackColor Or SetSumFormula) AndAlso .ColIndex = 1 AndAlso Pelrevan.Common.CToolUtils.SumCellReg.IsMatch(CellText) Then
                         AllText.Add(c)
                     End If
                 End If

@@ -1,4 +1,4 @@
-Imports CReportFormat
+Imports Pelrevan.Word.CReportFormat
 
 Public Class CSectionPageInfo
     Inherits CPageSetup

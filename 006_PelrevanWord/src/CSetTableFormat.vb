@@ -302,7 +302,7 @@ Partial Public Class CSetTableFormat
                 ' falls through and gets text alignment.
                 If mySelectionText.Length = 0 AndAlso myColumnIndex > 1 Then
                     myCellList.Add(myCell)
-                ElseIf CToolUtils.SumCellReg.IsMatch(mySelectionText) Then
+                ElseIf Pelrevan.Common.CToolUtils.SumCellReg.IsMatch(mySelectionText) Then
                     ' Alignment combo indexes are cast straight to WdParagraphAlignment (0
                     ' left, 1 centre, 2 right, 3 justify), so each of those combos must keep
                     ' that item order.
@@ -310,7 +310,7 @@ Partial Public Class CSetTableFormat
                 Else
                     If myColumnIndex = 1 Then
                         myParagraphFormat.Alignment = CType(MyCTableFormatProperty.TextAliComboBox, MsWord.WdParagraphAlignment)
-                    ElseIf IsNumeric(mySelectionText) Or CToolUtils.ShitongZero.IsMatch(mySelectionText) Then
+                    ElseIf IsNumeric(mySelectionText) Or Pelrevan.Common.CToolUtils.ShitongZero.IsMatch(mySelectionText) Then
                         myParagraphFormat.Alignment = CType(MyCTableFormatProperty.NumberComboBox, MsWord.WdParagraphAlignment)
                         ' Only the topmost classified cell of each column is recorded, so a
                         ' later cell of another kind does not change what the empty cells in
@@ -355,7 +355,7 @@ Partial Public Class CSetTableFormat
             Dim currentCell As CCell_Com = myBodyCells(cellIndex)
             Dim myWordCell As MsWord.Cell = currentCell.Cell
             If currentCell.WordCoIndex = 1 Then
-                If Not CToolUtils.SumCellReg.IsMatch(currentCell.CellText) Then
+                If Not Pelrevan.Common.CToolUtils.SumCellReg.IsMatch(currentCell.CellText) Then
                     myWordCell.Range.ParagraphFormat.Alignment = CType(MyCTableFormatProperty.FirstColumn, MsWord.WdParagraphAlignment)
                 Else
                     myWordCell.Range.ParagraphFormat.Alignment = CType(MyCTableFormatProperty.TotalTextCell, MsWord.WdParagraphAlignment)

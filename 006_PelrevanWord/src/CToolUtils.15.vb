@@ -99,7 +99,7 @@ Partial Public Class CToolUtils
                 worksheet.Cells.AutoFitColumns()
 
                 Dim wordReadHelper As New CWordReadHelper(fileName)
-                Dim body = wordReadHelper.GetDocumentBody()
+                Dim body = wordReadHelper.Body
                 Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
                 Dim dicP = TableExport.DocumentTableHelper.BuildTableTitlePaths(body)
                 Dim lstTitles As New List(Of String)
@@ -114,7 +114,7 @@ Partial Public Class CToolUtils
                     Dim cBookmarkStarts = wordTable.Descendants(Of BookmarkStart)()
                     Dim bHasBookmark = cBookmarkStarts.Count() > 0
                     If bHasBookmark Then
-                        Dim bmExit = cBookmarkStarts.FirstOrDefault(Function(cNode) cNode.Name = Application.WaterMakName)
+                        Dim bmExit = cBookmarkStarts.FirstOrDefault(Function(cNode) cNode.Name = WaterMakName)
                         Dim bHasWaterMark = bmExit Is Nothing = False
                         If bHasWaterMark Then
                             ' Tables and titles are added in pairs, so index i of lstExpTables
@@ -131,7 +131,7 @@ Partial Public Class CToolUtils
                 ' Save must come before Dispose, or the written cells are lost.
                 package.Save()
                 package.Dispose()
-                wordReadHelper.Close(fileName)
+                wordReadHelper.docApp.Dispose() : wordReadHelper.fs.Close()
                 Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
                 _isExporting = True
             End If

@@ -38,7 +38,7 @@ Partial Public Class CToolUtils
 
             For Each n As KeyValuePair(Of String, String) In DicComment
 
-                If Not IsExcelNameExist(MySoruceSheet, n.Key, True) Then
+                If Not Pelrevan.Common.CToolUtils.IsExcelNameExist(MySoruceSheet, n.Key, True) Then
                     ' The template address is rebound to the target sheet. For sheet "Report 1"
                     ' and address $B$2:$D$5 this gives ='Report 1'!$B$2:$D$5. The quotes keep
                     ' sheet names with spaces valid.
@@ -70,7 +70,7 @@ Partial Public Class CToolUtils
             Next
 
             If NumberFormatStr IsNot Nothing Then
-                ApplySheetNumberFormat(MySoruceSheet, NumberFormatStr)
+                SetNumberFormat(MySoruceSheet, NumberFormatStr)
             End If
 
         End With

@@ -208,7 +208,7 @@ Partial Public Class CToolUtils
             .Tag = SqlitConnstr
             .UpdateTable = UpdateTable
             ' SelectionSQL is read back here, so it must be set first.
-            .DataSource = LoadDataTable(SqlitConnstr, .SelectionSQL)
+            .DataSource = GetDataTable(SqlitConnstr, .SelectionSQL)
             .BindDataSource()
         End With
     End Sub

@@ -34,12 +34,12 @@ Partial Public Class CToolUtils
     Public Shared Function GetDataTable(SqlitConstr As String, sql As String) As DataTable
         Dim ds As DataTable
         Dim ds1 As New DataTable
-        Dim cnn As New SQLite.SQLiteConnection(SqlitConstr)
+        Dim cnn As New Mono.Data.Sqlite.SqliteConnection(SqlitConstr)
         Try
             If cnn.State = ConnectionState.Closed Then
                 cnn.Open()
             End If
-            Dim myCommand As New SQLite.SQLiteDataAdapter(sql, cnn)
+            Dim myCommand As New Mono.Data.Sqlite.SqliteDataAdapter(sql, cnn)
             myCommand.Fill(ds1)
             myCommand.Dispose()
         Catch ex As Exception
@@ -243,7 +243,7 @@ Partial Public Class CToolUtils
         Try
             ' Documents with a single paragraph are left untouched.
             If Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp.ActiveDocument.Paragraphs.Count > 1 Then
-                SetUpdateAndAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp)
+                AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp)
                 Dim Mywdapp = CType(Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp, Microsoft.Office.Interop.Word.Application)
                 ' All replacements are grouped into one undo step.
                 Mywdapp.UndoRecord.StartCustomRecord("")
@@ -254,14 +254,14 @@ Partial Public Class CToolUtils
                 Mywdapp.UndoRecord.EndCustomRecord()
                 NotisFyShow(Nothing, msg4084, ToolTipIcon.Info, 200)
                 Mywdapp = Nothing
-                SetUpdateAndAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp)
+                AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.ToString, NoticeNameStrSys, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' This also runs after an error, so screen updating and alerts are always turned back
             ' on.
-            SetUpdateAndAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp)
+            AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp)
         End Try
     End Sub
 

@@ -64,7 +64,7 @@ Partial Public Class CToolUtils
                     ' running the add twice does not give "12‰‰".
                     NoBfh = Not Cell.Range.Characters.Last.Text.Equals("‰")
                     If NoBfh Then
-                        IsNum = IsNumeric(ReplaceHiddenChars(Cell.Range.Text))
+                        IsNum = IsNumeric(CStringUtils.ReplaceHideChar(Cell.Range.Text))
                         If IsNum Then
                             Cell.Range.Characters.Last.InsertAfter("‰")
                         End If
@@ -75,7 +75,7 @@ Partial Public Class CToolUtils
                     ' Word cell text ends with the end-of-cell marker (vbCr & Chr(7)). It is
                     ' stripped so the marker is neither tested as text nor written back into
                     ' the cell.
-                    CellText = ReplaceHiddenChars(Cell.Range.Text).Replace(vbCr & Chr(7), "")
+                    CellText = CStringUtils.ReplaceHideChar(Cell.Range.Text).Replace(vbCr & Chr(7), "")
                     If CellText.Contains("‰") AndAlso IsNumeric(CellText.Replace("‰", "")) Then
                         ' This replaces the whole cell content and removes every ‰ in it, not
                         ' only a trailing one. For example, "12‰" becomes "12".
@@ -179,7 +179,7 @@ Partial Public Class CToolUtils
                 mywindowname = "OpusApp"
             End If
             Dim o As Excel.Workbook = Nothing
-            If IsDocumentOpened(FilePath) Then
+            If Pelrevan.Common.CToolUtils.isOpened(FilePath) Then
                 o = CType(GetObject(FilePath), Excel.Workbook)
 
             Else
@@ -216,7 +216,7 @@ Partial Public Class CToolUtils
                 ' Find returns the first window whose title contains the path, or Nothing when
                 ' none matches.
                 curInfo = relistMain.Find(Function(x)
-                                              If CType(x, Pelrevan.Tools.CFilehWnd.WindowInfo).WindowTitleName.Contains(Pelrevan.Word.CToolUtils.FixedNewLineAndString(FilePath)) Then
+                                              If CType(x, Pelrevan.Tools.CFilehWnd.WindowInfo).szWindowName.Contains(Pelrevan.Word.CToolUtils.FixedNewLineAndString(FilePath)) Then
                                                   Return True
                                               Else
                                                   Return False

@@ -115,7 +115,7 @@ Partial Public Class CToolUtils
         WordApp.UndoRecord.EndCustomRecord()
         WordApp = Nothing
 
-        SetUpdateAndAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+        AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
 
         NotisFyShow(Nothing, GetResourceString(81090), ToolTipIcon.Info, 200)
 
@@ -217,12 +217,12 @@ Partial Public Class CToolUtils
         If Not IsInTable Then GoTo NoushowHasGs
 
         For Each msg As Cell In SemiRng.Cells
-            ReleaseObject(msg.Range.Text)
+            StartPageLoad(msg.Range.Text)
         Next
 
         Exit Sub
 NoushowHasGs:
-        ReleaseObject(SemiRng.Range.Text)
+        StartPageLoad(SemiRng.Range.Text)
     End Sub
 
 #End Region

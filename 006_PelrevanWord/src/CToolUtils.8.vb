@@ -240,6 +240,6 @@ Partial Public Class CToolUtils
     End Function
 
     Public Shared Function BackTableSelHeading(ByVal Table As MsWord.Table) As String
-        WordFieldProcessing.WordFieldHelpers.ProcessSelection(GetSelection(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication), 1, 0, GetResourceString(55860), False, True, True)
+        WordFieldProcessing.WordFieldHelpers.GetOutlineTitles(GetSelection(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication), 1, 0, GetResourceString(55860), False, True, True)
     End Function
 End Class

@@ -60,7 +60,7 @@ Partial Public Class CToolUtils
                 Dim HeaderStack As New Stack(Of CTitleOutLinelevel.CXmlDocMapTree)
                 HeaderStack.Push(Title)
 
-                Dim CellsValue = CWordTableInfo.CellsValue.Where(Function(x) x.sbCotent.Length > 0)
+                Dim CellsValue = CWordTableInfo.CellsValue.Where(Function(x) x.CellText.Length > 0)
                 ' Lets the status bar repaint during a long export.
                 Application.DoEvents()
                 app.StatusBar = String.Format("正在输出第{0}/{1}个表格的内容到Excel", .TableIndex, TotalCount)

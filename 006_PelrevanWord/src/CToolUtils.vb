@@ -102,7 +102,7 @@ Partial Public Class CToolUtils
         Catch ex As Exception
             MessageBox.Show(ex.ToString, "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            CToolUtils.SetApplicationDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
         End Try
     End Sub
 

@@ -464,9 +464,9 @@ Partial Public Class CWordTableUtils
         With aRange.ParagraphFormat
             ' The checks run in this order, so a total line that is also numeric gets the total
             ' alignment. Text that is neither, including an empty string, gets text alignment.
-            If CToolUtils.SumCellReg.IsMatch(CellText) Then
+            If Pelrevan.Common.CToolUtils.SumCellReg.IsMatch(CellText) Then
                 .Alignment = My.Settings.TableFormat_Cell_TotalTextCellPostionAli
-            ElseIf IsNumeric(CellText.Replace(CStr(ResourceLookup.ResourceStrings.BoxInt(66028)), "")) Or CToolUtils.ShitongZero.IsMatch(CellText) Then
+            ElseIf IsNumeric(CellText.Replace(CStr(ResourceLookup.ResourceStrings.BoxInt(66028)), "")) Or Pelrevan.Common.CToolUtils.ShitongZero.IsMatch(CellText) Then
                 .Alignment = My.Settings.TableFormat_Cell_NumberCell
             Else
                 .Alignment = My.Settings.TableFormat_Cell_TextCell

@@ -6,5 +6,5 @@ Partial Class FAduitTools_PdfMergeAndSplit
     Friend WithEvents LabelX14 As DevComponents.DotNetBar.LabelX
     Friend WithEvents BasePanel1 As LiuZhenHong.Controls.WFNew.DockPanel.BasePanel
     Friend WithEvents ExpandableSplitter1 As DevComponents.DotNetBar.ExpandableSplitter
-    Friend WithEvents PdfViewer1 As PdfiumViewer.PdfRenderer
+    Friend WithEvents PdfViewer As PdfiumViewer.PdfViewer
 End Class

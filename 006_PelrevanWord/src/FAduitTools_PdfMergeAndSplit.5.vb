@@ -72,7 +72,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                     ' produced for it.
                     document.Cell(i, 5).Value = 0
                     Dim tempaddress As String = CStr(document.Cell(i, 3).Value)
-                    Me.LabelTip.Text = String.Format("start address:", tempaddress, i, hasnocontenttable)
+                    Me.Tip.Text = String.Format("start address:", tempaddress, i, hasnocontenttable)
 
                     Select Case invoiceType
                         Case 0
@@ -82,7 +82,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                                 If filename.ToLower = "送出统计表" Then
 
                                     For Each tempin In zgnrq
-                                        Me.LabelTip.Text = "存在文件名相符的文件份数：" & tempin
+                                        Me.Tip.Text = "存在文件名相符的文件份数：" & tempin
 
                                         ' Each entry must be two integers joined by an
                                         ' underscore; "1_3" gives 1 and 3. An entry with no
@@ -90,7 +90,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                                         ' whole run with nothing written.
                                         Dim pdflis = CPdfMergeAndSplit.PDFToImage(tempaddress, temfolder, CInt(Split(tempin, "_")(0)), CInt(Split(tempin, "_")(1)))
                                         For Each item In pdflis
-                                            Me.LabelTip.Text = "generate image::" & item
+                                            Me.Tip.Text = "generate image::" & item
                                             inovicehead = RunBaiduOcr(apiKey, secretKey, item, 1, tempaddress)
                                             ' One address can be added once for each page that
                                             ' failed, so the failure list may hold duplicates.
@@ -104,7 +104,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                                     Next
 
                                 Else
-                                    Me.LabelTip.Text = "generate image::" & tempaddress
+                                    Me.Tip.Text = "generate image::" & tempaddress
                                     ' The compressed copy goes to _defaultFolder, and that
                                     ' copy, not the original file, is the one sent to
                                     ' recognition.
@@ -140,7 +140,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                         document.Cell(i, 5).Value = 1 '生成识别结果
                     End If
                 Next
-                Me.LabelTip.Text = ""
+                Me.Tip.Text = ""
                 Dim d As String
                 Dim c As String
                 ' d and c stay Nothing for an invoiceType outside 0 to 2.
@@ -160,7 +160,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                 If emptylist.Count > 0 Then
                     Me.ListBoxAdv1.DataSource = emptylist
                 End If
-                MOcrToDt.DataTableToExcel(d, c, custome)
+                DataTableToExcel(d, c, custome)
             End If
             document = Nothing
         Catch ex As Exception
@@ -216,7 +216,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     Private Sub OnFormLoad(sender As Object, e As EventArgs)
         Dim setting = My.Settings
         ' Copies the text box value into user settings and persists it at once.
-        setting.BaiduApiKey = Me.TextBoxBaiduApiKey.Text
+        setting.BaiduApiKey = Me.BaiduApikey.Text
         setting.Save()
         setting = Nothing
     End Sub
@@ -230,7 +230,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     Private Sub OnSettingsSaved(sender As Object, e As EventArgs)
         Dim setting = My.Settings
         ' Copies the customs key text into user settings and persists it at once.
-        setting.ChinaCustomsAppKey = Me.TextBoxCustomsAKey.Text
+        setting.ChinaCustomsAppKey = Me.CustomsAkey.Text
         setting.Save()
         setting = Nothing
     End Sub

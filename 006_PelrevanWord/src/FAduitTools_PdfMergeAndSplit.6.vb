@@ -46,7 +46,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
         ' Both options are read once, so changing them during the loop has no effect on this
         ' batch.
         Dim autoRotateChecked As Boolean = AutoRotate.Checked
-        Dim saveToSource As Boolean = SaveToSourceCheckBox.Checked
+        Dim saveToSource As Boolean = OverOldFile.Checked
         ' With no collected files nothing is processed and no message is shown.
         If files.Count > 0 Then
             For Each filePath As String In files
@@ -143,9 +143,9 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
         CollectedFiles.Clear()
         ' Rows are removed from index 1 onward, which keeps row 0 with its select-all cell.
         ' For example, 5 rows removes 4 rows starting at row 1.
-        current.RemoveRows(1, current.Rows - 1)
+        current.RemoveRows(1, current.RowCount - 1)
         current = Nothing
-        PdfListBox.Items.Clear()
+        ListBoxAdv3.Items.Clear()
     End Sub
 
     ''' <summary>
@@ -156,11 +156,11 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     ''' <remarks></remarks>
     Private Sub UpdateButtonStates(sender As Object, e As EventArgs)
         ' All custom-split controls follow the checkbox together.
-        Dim isEnabled As Boolean = CustomPageSplit.Checked
+        Dim isEnabled As Boolean = zidingyiPageSplit.Checked
         IntegerInput1.Enabled = isEnabled
         IntegerInput2.Enabled = isEnabled
-        DelPageSplit.Enabled = isEnabled
-        AddPageSplit.Enabled = isEnabled
+        DelpageSpit.Enabled = isEnabled
+        AddpageSpit.Enabled = isEnabled
         ListBoxAdv1.Enabled = isEnabled
     End Sub
 
@@ -194,7 +194,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
         Dim setting As My.MySettings
         setting = My.Settings
         ' Only the Baidu secret key is written here. Save persists it to user settings.
-        setting.BaiduSecretKey = BaiduSecretKey2.Text
+        setting.BaiduSecretKey = BaiduSecretKey.Text
         setting.Save()
         setting = Nothing
     End Sub
@@ -213,8 +213,8 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 
 #Region "点击入口,响应调用PDF预览窗体"
     Private Sub ShowSelectedItemText(sender As Object, e As MouseEventArgs)
-        If PdfListBox.SelectedItem IsNot Nothing Then
-            ShowPdfByPath(PdfListBox.SelectedItem.ToString())
+        If ListBoxAdv3.SelectedItem IsNot Nothing Then
+            ShowPdfByPath(ListBoxAdv3.SelectedItem.ToString())
         End If
     End Sub
 #End Region

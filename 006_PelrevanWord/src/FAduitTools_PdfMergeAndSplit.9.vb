@@ -16,7 +16,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                 Me.Tip.Text = "文件合并"
 
                 ' A new GUID name per run keeps earlier merged files from being overwritten.
-                Dim OutputPath As String = Path.Combine(AppConfigPath.ProcessedPath, "PdfFile001", Guid.NewGuid().ToString & ".pdf")
+                Dim OutputPath As String = Path.Combine(AppGlobals.ProcessedPath, "PdfFile001", Guid.NewGuid().ToString & ".pdf")
 
                 ' Math.Max turns a SelectedIndex of -1 (no style chosen) into 0, so CByte gets a
                 ' value in range.
@@ -27,7 +27,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                     If Not String.IsNullOrEmpty(WatermarkFile) Then
                         ' The watermark goes to a separate file. OutputPath is then switched to
                         ' it, so the later steps use the watermarked copy.
-                        Dim TempOutputPath As String = Path.Combine(AppConfigPath.ProcessedPath, "PdfFile001", Guid.NewGuid().ToString & ".pdf")
+                        Dim TempOutputPath As String = Path.Combine(AppGlobals.ProcessedPath, "PdfFile001", Guid.NewGuid().ToString & ".pdf")
                         Dim ImageExtensions() As String = {".jpg", ".jpeg", ".png", ".bmp"}
                         Me.Tip.Text = "生成PDF水印"
                         If File.Exists(WatermarkFile) AndAlso ImageExtensions.Contains(Path.GetExtension(WatermarkFile)) Then
@@ -44,7 +44,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                     Process.Start(OutputPath)
                     Me.WindowState = FormWindowState.Minimized
                     ' Cleanup of the folder happens only when the user chooses to open the result.
-                    CPdfMergeAndSplit.DeleteAllPdf(Path.Combine(AppConfigPath.ProcessedPath, "PdfFile001"), Path.GetFileNameWithoutExtension(OutputPath))
+                    CPdfMergeAndSplit.DeleteAllPdf(Path.Combine(AppGlobals.ProcessedPath, "PdfFile001"), Path.GetFileNameWithoutExtension(OutputPath))
                 End If
             Catch Failure As Exception
                 MessageBox.Show(Me, Failure.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

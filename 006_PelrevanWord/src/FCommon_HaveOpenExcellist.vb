@@ -31,7 +31,7 @@ Partial Public Class FCommon_HaveOpenExcellist
                 str = Nothing
             End If
             'OpenExcel添加
-            Pelrevan.Common.CToolUtils.ListHaveOpenFiles(Me.ListBoxAdv1, ".xls,.xlsx", str)
+            CToolUtils.ListHaveOpenFiles(Me.ListBoxAdv1, ".xls,.xlsx", str)
         Catch exception As Exception
             MsgBox(exception.ToString, MsgBoxStyle.Information, "提示")
         End Try
@@ -46,7 +46,7 @@ Partial Public Class FCommon_HaveOpenExcellist
 
         str = Me.ListBoxAdv1.SelectedItem.ToString
 
-        flag6 = CToolUtils.isOpened(str)
+        flag6 = Pelrevan.Common.CToolUtils.isOpened(str)
         ' The file may have been closed after the list was filled, so it is checked before it is
         ' used.
         If Not flag6 Then

@@ -15,7 +15,7 @@ Partial Public Class FFormat_ParFormatApply
     Private Sub AutoLoadWordStyle_CheckedChanged(a As Object, b As EventArgs)
         Try
             ApplyParagraphFormat(False)
-            Dim FFStyle = (From v In SqlClient.GetConnection("").Queryable(Of CSystem_Table.CParApplyTextList)() Where Not v.Style.Equals("")).Select("").ToList
+            Dim FFStyle = (From v In CType(SqlClient, SqlSugarClient).GetConnection("").Queryable(Of CSystem_Table.CParApplyTextList)() Where Not v.Style.Equals("")).Select("").ToList
             ' Items are appended, not replaced.
             Me.ComboBox1.Items.AddRange(FFStyle.Select(Function(v) v.FFormat).ToArray)
             With CType(Me.Report2, Reporting.Report)

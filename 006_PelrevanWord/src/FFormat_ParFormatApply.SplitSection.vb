@@ -84,7 +84,7 @@ Partial Public Class FFormat_ParFormatApply
                 ' This tip stays visible while the template is read and is cleared on both
                 ' outcomes.
                 _parentForm.Tip.Text = "STRING_140502"
-                Dim aApplyStyleList As List(Of CSystem_Table.ParApply_FromTitleApplyStyle) = _parentForm.ReadGyrToApplyStyleList()
+                Dim aApplyStyleList As List(Of CSystem_Table.ParApply_FromTitleApplyStyle) = _parentForm.GetTitleApply_FromDoc()
                 Dim aGrid As Reporting.Report = _parentForm.Report1
                 ' The layout is opened only when rows exist, so an empty list leaves the report's
                 ' current contents in place.

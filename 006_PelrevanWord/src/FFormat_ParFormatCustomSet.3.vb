@@ -40,8 +40,8 @@ Partial Public Class FFormat_ParFormatCustomSet
     Private Sub OnFormLoad(sender As Object, e As EventArgs)
         Try
             BindFormatItems()
-            CToolUtils.LoadFont(StyleList, "幼圆")
-            CToolUtils.LoadFont(FontName, "微软雅黑")
+            CToolUtils.LoadFont(ChineseFont, "幼圆")
+            CToolUtils.LoadFont(EnglishFont, "微软雅黑")
 
             FindWords(Nothing) '查找单词
             AddHandlParagraphForm(True)

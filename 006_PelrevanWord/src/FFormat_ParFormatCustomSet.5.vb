@@ -178,7 +178,7 @@ Partial Public Class FFormat_ParFormatCustomSet
         _emptyPrefixItems(0) = GetListBoxSelectedItem(GetTitleLevelValue(Me)).ToString()
         _emptyPrefixItems(1) = CStr(GetToolStripControlHostText(ReadStyleName(Me)))
         _emptyPrefixItems(2) = CStr(IntToText(GetListBoxSelectedIndex(GetTitleLevelValue(Me))))
-        R2A3ks6XnM()
+        PopulateStyleList()
     End Sub
 
     Private Sub UpdateStatusBar(ByVal sender As System.Object, ByVal e As System.EventArgs)

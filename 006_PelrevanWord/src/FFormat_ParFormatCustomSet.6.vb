@@ -97,12 +97,12 @@ Partial Public Class FFormat_ParFormatCustomSet
     Private Sub ApplyPageSetup(sender As Object, e As EventArgs)
         Dim pageSetup As CReportFormat.CPageSetup = BuildPageSetup()
         With pageSetup
-            DoubleInputTopMargin.Value = .TopMargin
-            DoubleInputBottomMargin.Value = .BottomMargin
-            DoubleInputLeftMargin.Value = .LeftMargin
-            DoubleInputRightMargin.Value = .RightMargin
-            DoubleInputHeaderDistance.Value = .HeaderDistance
-            DoubleInputFooterDistance.Value = .FooterDistance
+            TopMargin.Value = .TopMargin
+            BottomMargin.Value = .BottomMargin
+            LeftMargin.Value = .LeftMargin
+            RightMargin.Value = .RightMargin
+            HeaderDistance.Value = .HeaderDistance
+            FooterDistance.Value = .FooterDistance
         End With
     End Sub
 
@@ -113,10 +113,10 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub AddRowsToReport(sender As Object, e As EventArgs)
-        Dim flage As Boolean = Not String.IsNullOrEmpty(ComboBoxSingleList.Text)
+        Dim flage As Boolean = Not String.IsNullOrEmpty(SingleList.Text)
         If Not flage Then Return
 
-        ListNumReport(CToolUtils.AddRows(ListNumReport, 25, -1, Nothing), 2).Value = ComboBoxSingleList.Text
+        ListNumReport(CToolUtils.AddRows(ListNumReport, 25, -1, Nothing), 2).Value = SingleList.Text
     End Sub
 
     ''' <summary>

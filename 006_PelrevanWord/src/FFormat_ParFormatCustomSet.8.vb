@@ -44,7 +44,7 @@ Partial Public Class FFormat_ParFormatCustomSet
             If res Then
                 ' The gallery is rebuilt only after a successful rewrite, so it lists the new
                 ' format.
-                Addin.CurrentInstance.ParagraphFormatsGallery()
+                HelperHost.GalleryModule.PopulateGalleryAsync(Addin.CurrentInstance.ParagraphFormatsGallery)
                 If Not StyleName.Items.Contains(StyleName.Text) Then
                     StyleName.Items.Add(StyleName.Text)
                 End If

@@ -9,40 +9,19 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' declarations may be lost. WithEvents lets a handler attach through a Handles clause, so
     ''' renaming a field means renaming it in every Handles clause that names it.
     ''' </summary>
-    Friend WithEvents _styleManager1 As DevComponents.DotNetBar.StyleManager
     Friend WithEvents _toolStrip As System.Windows.Forms.ToolStrip
     Friend WithEvents _writeExcelTemplateButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents _styleNameComboBox As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents _picPathButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents _deleteStyleNameButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents _tableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents _createDotmTemplateButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents _tabControl1 As Norneto.Windows.Forms.TabControl
-    Friend WithEvents _tabPage1 As Norneto.Windows.Forms.TabPage
-    Friend WithEvents _tableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _labelX1 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX2 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX3 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX4 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX5 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX6 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX8 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX9 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX18 As DevComponents.DotNetBar.LabelX
     Friend WithEvents _leftIndentInput As DevComponents.Editors.DoubleInput
     Friend WithEvents _rightIndentInput As DevComponents.Editors.DoubleInput
-    Friend WithEvents _labelX10 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX11 As DevComponents.DotNetBar.LabelX
     Friend WithEvents _spaceBeforeInput As DevComponents.Editors.DoubleInput
-    Friend WithEvents _labelX12 As DevComponents.DotNetBar.LabelX
     Friend WithEvents _spaceAfterInput As DevComponents.Editors.DoubleInput
-    Friend WithEvents _labelX13 As DevComponents.DotNetBar.LabelX
     Friend WithEvents _lineSpacingInput As DevComponents.Editors.DoubleInput
     Friend WithEvents _lineSpacingCharLabel As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX7 As DevComponents.DotNetBar.LabelX
     Friend WithEvents _firstLineIndentInput As DevComponents.Editors.DoubleInput
-    Friend WithEvents _tabPage2 As Norneto.Windows.Forms.TabPage
-    Friend WithEvents _tabPage3 As Norneto.Windows.Forms.TabPage
     Friend WithEvents _tipLabel As DevComponents.DotNetBar.LabelX
     Friend WithEvents _selectAllLevelCheckBox As Norneto.Windows.Forms.CheckBox
     Friend WithEvents _chineseFontComboBox As System.Windows.Forms.ComboBox
@@ -55,12 +34,6 @@ Partial Public Class FFormat_ParFormatCustomSet
     Friend WithEvents _lineSpacingRuleComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents _openNormalFolderButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents _openDotmButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents _tableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _labelX19 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX17 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX20 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _listNumReport As Reporting.Report
-    Friend WithEvents _labelX16 As DevComponents.DotNetBar.LabelX
     Friend WithEvents _addOneListButton As DevComponents.DotNetBar.ButtonX
     Friend WithEvents _saveReportButton As DevComponents.DotNetBar.ButtonX
     Friend WithEvents _listNumberStyleComboBox As System.Windows.Forms.ComboBox
@@ -68,27 +41,17 @@ Partial Public Class FFormat_ParFormatCustomSet
     Friend WithEvents _delOneListButton As DevComponents.DotNetBar.ButtonX
     Friend WithEvents _clearReportButton As DevComponents.DotNetBar.ButtonX
     Friend WithEvents _addStyleListButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents _tableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents _bottomMarginInput As DevComponents.Editors.DoubleInput
-    Friend WithEvents _labelX15 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX21 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX22 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX23 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX24 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX25 As DevComponents.DotNetBar.LabelX
     Friend WithEvents _topMarginInput As DevComponents.Editors.DoubleInput
     Friend WithEvents _leftMarginInput As DevComponents.Editors.DoubleInput
     Friend WithEvents _rightMarginInput As DevComponents.Editors.DoubleInput
     Friend WithEvents _headerDistanceInput As DevComponents.Editors.DoubleInput
     Friend WithEvents _footerDistanceInput As DevComponents.Editors.DoubleInput
-    Friend WithEvents _labelX26 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents _labelX27 As DevComponents.DotNetBar.LabelX
     Friend WithEvents _setPageSetupButton As DevComponents.DotNetBar.ButtonX
     Friend WithEvents _getPageSetupButton As DevComponents.DotNetBar.ButtonX
     Friend WithEvents _spaceCharComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents _comboItem29 As DevComponents.Editors.ComboItem
     Friend WithEvents _comboItem28 As DevComponents.Editors.ComboItem
-    Friend WithEvents _checkBoxItem1 As DevComponents.DotNetBar.CheckBoxItem
     Friend WithEvents _titleLevelCheckedListBox As System.Windows.Forms.CheckedListBox
     Friend WithEvents _aliGridCheckBox As Norneto.Windows.Forms.CheckBox
     Friend WithEvents _notifyIcon1 As System.Windows.Forms.NotifyIcon

@@ -9,13 +9,13 @@ Partial Public Class FFormat_Set
     Inherits DevComponents.DotNetBar.Office2007Form
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs)
-        CToolUtils.InitionalFrm("Pelrevan.Word.FFormat_Set", TableLayoutPanel2)
+        Pelrevan.Tools.CToolUtils.InitionalFrm("Pelrevan.Word.FFormat_Set", TableLayoutPanel2)
         '读取配置文件
         Dim MySet As My.MySettings = My.Settings
-        LastRowFirstColText.Text = MySet.LastRowFirstColText
+        LastRowFirstColTextBox.Text = MySet.LastRowFirstColText
         ' Setting Checked runs OnBottomBorderChanged whenever the value changes, which sets
         ' LastRowFirstColText.Enabled to match.
-        SetBottomBorderDif.Checked = MySet.SetBottomBorderDif
+        BottomBorderDifCheckBox.Checked = MySet.SetBottomBorderDif
         AddThousandNoEndwith.Text = MySet.AddThousandNoEndwith
         _savedStyleIndex = MySet.SelectParStyle
         MySet = Nothing
@@ -48,11 +48,11 @@ Partial Public Class FFormat_Set
         MySet.SelectParStyle = CByte(SelectParStyle.SelectedIndex)
         MySet.FormatSetSplitBasicRow = SplitBasicRow.Checked
         MySet.FormatSetMergeCellIsBlank = MergeCellIsBlank.Checked
-        MySet.LastRowFirstColText = LastRowFirstColText.Text
-        MySet.SetBottomBorderDif = SetBottomBorderDif.Checked
+        MySet.LastRowFirstColText = LastRowFirstColTextBox.Text
+        MySet.SetBottomBorderDif = BottomBorderDifCheckBox.Checked
         MySet.Save()
         MySet = Nothing
-        CToolUtils.SaveFrmSet("", TableLayoutPanel2, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("", TableLayoutPanel2, Nothing)
         Me.Close()
     End Sub
 
@@ -130,7 +130,7 @@ Partial Public Class FFormat_Set
         End Select
     End Sub
 
-    Private Sub OnBottomBorderChanged(sender As Object, e As EventArgs) Handles SetBottomBorderDif.CheckedChanged
-        LastRowFirstColText.Enabled = SetBottomBorderDif.Checked
+    Private Sub OnBottomBorderChanged(sender As Object, e As EventArgs) Handles BottomBorderDifCheckBox.CheckedChanged
+        LastRowFirstColTextBox.Enabled = BottomBorderDifCheckBox.Checked
     End Sub
 End Class

@@ -26,8 +26,8 @@ Partial Public Class FFormat_Set
     'Windows 窗体设计器所必需的
     Private _components As System.ComponentModel.IContainer
 
-    Friend WithEvents SetBottomBorderDif As Norneto.Windows.Forms.CheckBox
-    Friend WithEvents LastRowFirstColText As TextBoxX
+    Friend WithEvents BottomBorderDifCheckBox As Norneto.Windows.Forms.CheckBox
+    Friend WithEvents LastRowFirstColTextBox As TextBoxX
     Friend WithEvents LabelX13 As LabelX
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 

@@ -13,7 +13,7 @@ Partial Public Class FFormat_TableBorderSet
         Dim oShading As CTableShading
 
         CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK)
-        Dim vba11 = oWordApplication.UndoRecord
+        Dim vba11 = Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK.UndoRecord
         ' Start the custom undo record before any table changes, so that every change up to
         ' EndCustomRecord undoes as one step.
         vba11.StartCustomRecord(CStr(ResourceLookup.ResourceStrings.BoxInt(141594)))

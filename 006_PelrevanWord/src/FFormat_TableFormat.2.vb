@@ -13,9 +13,9 @@ Partial Public Class FFormat_TableFormat
 
         ' Awaited one at a time, so each panel starts loading only after the previous panel's task
         ' completes.
-        Await CToolUtils.InitionalFrm("Alignment", Me.TableLayoutPanel1)
-        Await CToolUtils.InitionalFrm("IsHeading", Me.TableLayoutPanel3)
-        Await CToolUtils.InitionalFrm("InnerNumber", Me.TableLayoutPanel4)
-        Await CToolUtils.InitionalFrm("ParagraphStyle", Me.TableLayoutPanel5)
+        Await Pelrevan.Tools.CToolUtils.InitionalFrm("Alignment", Me.TableLayoutPanel1)
+        Await Pelrevan.Tools.CToolUtils.InitionalFrm("IsHeading", Me.TableLayoutPanel3)
+        Await Pelrevan.Tools.CToolUtils.InitionalFrm("InnerNumber", Me.TableLayoutPanel4)
+        Await Pelrevan.Tools.CToolUtils.InitionalFrm("ParagraphStyle", Me.TableLayoutPanel5)
     End Sub
 End Class

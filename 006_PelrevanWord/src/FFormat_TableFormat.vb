@@ -50,13 +50,13 @@ Partial Public Class FFormat_TableFormat
                         Exit Sub
                     End If
                 End If
-                UpdateAppAndShowAlerts(False, msg1)
+                UpdateAppAndDisplayAlerts(False, msg1)
                 Dim cst As New CSetTableFormat
-                cst.TableFormatProperty = paras
+                cst.MyCTableFormatProperty = paras
                 ' Groups every change in the loop into one undo step.
                 msg1.UndoRecord.StartCustomRecord("表格格式化")
                 ' Paired with DeleteOldSelectBookmarks after the loop.
-                AddOldSelectBookmark()
+                CBackOpenWordObjects.AddPelrevanOldSelectBM()
                 Dim i As Integer
                 For Each yy As Table In tables
                     i = i + 1
@@ -64,12 +64,12 @@ Partial Public Class FFormat_TableFormat
                     System.Windows.Forms.Application.DoEvents()
                     msg1.StatusBar = String.Format("正在处理表格{0}/{1}", i, count)
                     ' Tables for which IsTableFormatSet(1, yy) returns True are skipped.
-                    If Not IsTableFormatSet(1, yy) Then
+                    If Not CWordTableUtils.IsSetTableFormat(1, yy) Then
                         cst.WordTable = yy
-                        cst.ApplyTableFormat()
+                        cst.SetFormat()
                     End If
                 Next
-                DeleteOldSelectBookmarks()
+                CBackOpenWordObjects.DeletePelrevanOldSelectBM()
                 msg1.UndoRecord.EndCustomRecord()
 
                 ' The completion notice is shown only for multi-table runs.
@@ -79,14 +79,14 @@ Partial Public Class FFormat_TableFormat
             Else
                 CToolUtils.NotisFyShow(Nothing, "未选择指定内容不执行，请开启表格格式设置项目", ToolTipIcon.Warning, 200)
             End If
-            UpdateAppAndShowAlerts(True, msg1)
+            UpdateAppAndDisplayAlerts(True, msg1)
         Catch ex As Exception
-            UpdateAppAndShowAlerts(True, msg1)
+            UpdateAppAndDisplayAlerts(True, msg1)
             DevComponents.DotNetBar.MessageBoxEx.Show(ex.Message, "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' This Finally block also runs on the Exit Sub paths at 49 and 56, so screen updating,
             ' alerts and the status bar are restored on every path, including after an error.
-            UpdateAppAndShowAlerts(True, msg1)
+            UpdateAppAndDisplayAlerts(True, msg1)
             msg1.StatusBar = ""
         End Try
     End Sub
@@ -127,7 +127,7 @@ Partial Public Class FFormat_TableFormat
         ' This setting is stored as the inverse of the check box.
         myset.NewTableDisableLineHeightGrid = Not Me.DisableLineHeightGrid.Checked
         myset.NewTableLeftPadding = CSng(Me.LeftPadding.Value)
-        myset.NewTableLineSpacingExactly = CInt(Me.LineSpacingExactly.Value)
+        myset.NewTableLineSpacingExactly = CInt(Me.LineSpacingExatrly.Value)
         ' Every combo box read here must have a selection, because CByte(-1) throws
         ' OverflowException.
         myset.NewTableLineSpacingRule = CByte(Me.LineSpacingRule.SelectedIndex)
@@ -159,10 +159,10 @@ Partial Public Class FFormat_TableFormat
         myset.Save()
         myset = Nothing
         ' The font boxes are left out because they are already saved through My.Settings above.
-        CToolUtils.SaveFrmSet("TableLayoutPanel1", TableLayoutPanel1, New List(Of String) From {"ChineseFontTextBox", "EnglishFontTextBox"})
-        CToolUtils.SaveFrmSet("TableLayoutPanel3", TableLayoutPanel3, Nothing)
-        CToolUtils.SaveFrmSet("TableLayoutPanel4", TableLayoutPanel4, Nothing)
-        CToolUtils.SaveFrmSet("TableLayoutPanel5", TableLayoutPanel5, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("TableLayoutPanel1", TableLayoutPanel1, New List(Of String) From {"ChineseFontTextBox", "EnglishFontTextBox"})
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("TableLayoutPanel3", TableLayoutPanel3, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("TableLayoutPanel4", TableLayoutPanel4, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("TableLayoutPanel5", TableLayoutPanel5, Nothing)
     End Sub
 
     Private Sub ToggleTableControls(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -27,7 +27,7 @@ Partial Public Class FMakeTemplate_CopyParamaterToExcel
         If File.Exists(TemplatePath) AndAlso File.Exists(TargetPath) AndAlso Not String.IsNullOrEmpty(CanshuSheet.Text) AndAlso Not String.IsNullOrEmpty(TargetSheet.Text) Then
             ' Both books must already be open, so GetObject below attaches to the loaded
             ' workbooks and copies into what the user sees.
-            If Not CToolUtils.isOpened(TemplatePath) OrElse Not CToolUtils.isOpened(TargetPath) Then '没有打开
+            If Not Pelrevan.Common.CToolUtils.isOpened(TemplatePath) OrElse Not Pelrevan.Common.CToolUtils.isOpened(TargetPath) Then '没有打开
                 CToolUtils.NotisFyShow(Nothing, "单证模板未打开", ToolTipIcon.Info, 200)
                 Exit Sub
             End If

@@ -56,7 +56,7 @@ Partial Public Class FMakeTemplate_Elrazo
             StepItem1.Value = 2
             ' Links are not refreshed automatically while sheets are copied in and links are
             ' re-pointed.
-            excel.UpdateLinks = Excel.XlUpdateLinks.xlUpdateLinksNever
+            excel.UpdateLinks = Microsoft.Office.Interop.Excel.XlUpdateLinks.xlUpdateLinksNever
             Dim selectTemplate, templateSheet As Excel.Worksheet
             Dim excelApp As Excel.Application = excel.Application
             StepItem1.Value = 5
@@ -64,7 +64,7 @@ Partial Public Class FMakeTemplate_Elrazo
             ' not count here.
             Dim sheetNames As List(Of String) = (From item In excel.Worksheets
                                                  Select ws = CType(item, Excel.Worksheet)
-                                                 Where ws.Visible = Excel.XlSheetVisibility.xlSheetHidden
+                                                 Where ws.Visible = Microsoft.Office.Interop.Excel.XlSheetVisibility.xlSheetHidden
                                                  Select ws.Name).ToList()
 
             If Not (sheetNames.Contains(模板) AndAlso Not sheetNames.Contains("封面")) OrElse sheetNames.Contains("目录") Then
@@ -82,7 +82,7 @@ Partial Public Class FMakeTemplate_Elrazo
             selectTemplate = CType(excel.Worksheets(模板), Excel.Worksheet)
 
             countExcel = excelApp.Workbooks.Open(Excel模板, False, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value)
-            countExcel.UpdateLinks = Excel.XlUpdateLinks.xlUpdateLinksNever
+            countExcel.UpdateLinks = Microsoft.Office.Interop.Excel.XlUpdateLinks.xlUpdateLinksNever
             ' The just-opened template is the active workbook, so this hides its window from the
             ' user.
             excelApp.ActiveWindow.Visible = False
@@ -121,7 +121,7 @@ Partial Public Class FMakeTemplate_Elrazo
             For Each sheetName As String In 所选模板列表
                 times += 1
                 工作表 = CType(excel.Worksheets(sheetName), Excel.Worksheet)
-                ApplyNumberFormat(工作表, _areaName)
+                CToolUtils.SetNumberFormat(工作表, _areaName)
                 ReplaceSheetText(工作表, 插入数)
                 StepItem5.Value = times * 5
             Next
@@ -139,19 +139,19 @@ Partial Public Class FMakeTemplate_Elrazo
                 File.Copy(Path.Combine(ProcessedPath, "配置总文件.xlsx"), id, True)
             End If
             If Len(id) > 0 Then
-                excel.UpdateLinks = Excel.XlUpdateLinks.xlUpdateLinksNever
+                excel.UpdateLinks = Microsoft.Office.Interop.Excel.XlUpdateLinks.xlUpdateLinksNever
                 excelApp = excel.Application
                 StepItem6.Maximum = 100
                 Application.DoEvents()
                 StepItem6.Value = 50
                 ' Both targets are files in the header file's folder. A link containing both
                 ' keywords is changed twice, and the consolidated report wins.
-                For Each i As Object In excel.LinkSources(Excel.XlLinkType.xlLinkTypeExcelLinks)
+                For Each i As Object In excel.LinkSources(Microsoft.Office.Interop.Excel.XlLinkType.xlLinkTypeExcelLinks)
                     If i.ToString().Contains("表头准备") Then
-                        excel.ChangeLink(i.ToString(), String.Format("{0}\{1}", 总文件目录, MugongsiReport.Text), Excel.XlLinkType.xlLinkTypeExcelLinks)
+                        excel.ChangeLink(i.ToString(), String.Format("{0}\{1}", 总文件目录, MugongsiReport.Text), Microsoft.Office.Interop.Excel.XlLinkType.xlLinkTypeExcelLinks)
                     End If
                     If i.ToString().Contains("封面") Then
-                        excel.ChangeLink(i.ToString(), String.Format("{0}\{1}", 总文件目录, HebingReport.Text), Excel.XlLinkType.xlLinkTypeExcelLinks)
+                        excel.ChangeLink(i.ToString(), String.Format("{0}\{1}", 总文件目录, HebingReport.Text), Microsoft.Office.Interop.Excel.XlLinkType.xlLinkTypeExcelLinks)
                     End If
                 Next
                 Application.DoEvents()

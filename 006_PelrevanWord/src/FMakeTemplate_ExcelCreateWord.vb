@@ -55,7 +55,7 @@ Public Class FMakeTemplate_ExcelCreateWord
                 If MessageBox.Show("确定开始生成Word模板?", "项目提示", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     Tip.Visible = True
                     If IO.Path.GetExtension(excelSavaPath).ToLower.Contains(".doc") Then
-                        If Not CToolUtils.isOpened(excelSavaPath) Then
+                        If Not Pelrevan.Common.CToolUtils.isOpened(excelSavaPath) Then
                             Dim ApP1 As Excel.Application = New Excel.ApplicationClass()
                             Dim exMyP As Excel.Application = ApP1
                             CToolUtils.AppUpdateAndDisplayAlerts(False, ApP1)

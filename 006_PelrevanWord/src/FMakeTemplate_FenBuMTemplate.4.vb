@@ -15,14 +15,14 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
             Case ""
                 Me.Text = ""
                 Dim WordApp As Microsoft.Office.Interop.Word.Application = App
-                Dim SelectedWordPath As String = If(String.IsNullOrEmpty(StepOne_SelectWordPath.Text), WordApp.ActiveDocument.FullName, StepOne_SelectWordPath.Text)
+                Dim SelectedWordPath As String = If(String.IsNullOrEmpty(StepOneWordPath.Text), WordApp.ActiveDocument.FullName, StepOneWordPath.Text)
                 If Not System.IO.File.Exists(SelectedWordPath) Then
-                    NotisFyShow(Nothing, "The word file mounted to Word Document Path does not exist.", ToolTipIcon.Error, 200)
+                    CToolUtils.NotisFyShow(Nothing, "The word file mounted to Word Document Path does not exist.", ToolTipIcon.Error, 200)
                     Exit Sub
                 End If
                 ' If Word already has this file open, save it first so the template is built from
                 ' the latest edits on disk.
-                If CToolUtils.isOpened(SelectedWordPath) = True Then
+                If Pelrevan.Common.CToolUtils.isOpened(SelectedWordPath) = True Then
                     Dim WordDocument As Microsoft.Office.Interop.Word.Document = GetObject(SelectedWordPath)
                     WordDocument.Save()
                 End If
@@ -34,7 +34,7 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
                 ' Success needs both a non-empty result list and the template file actually on
                 ' disk.
                 If GeneratedFiles.Count > 0 AndAlso System.IO.File.Exists(TemplatePath) Then
-                    NotisFyShow(Nothing, String.Format("", GeneratedFiles.Count, OutputFileName), ToolTipIcon.Info, 200)
+                    CToolUtils.NotisFyShow(Nothing, String.Format("", GeneratedFiles.Count, OutputFileName), ToolTipIcon.Info, 200)
                     Process.Start(TemplatePath)
                     With My.Settings
                         .MakeTP_RecentExcelPath = TemplatePath
@@ -42,7 +42,7 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
                         .Save()
                     End With
                 Else
-                    NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
+                    CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
                 End If
                 WordApp.StatusBar = ""
                 WordApp = Nothing
@@ -62,9 +62,9 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
                 If System.IO.File.Exists(WordPath.Text) AndAlso System.IO.File.Exists(ExcelPath.Text) AndAlso Len(SheetName.Text) > 0 Then
                     Me.Text = ""
                     If Await CMakeTemplate.MakeTemplate_StepThree(WordPath.Text, ExcelPath.Text, SheetName.Text) Then
-                        NotisFyShow(Nothing, "", ToolTipIcon.Info, 200)
+                        CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Info, 200)
                     Else
-                        NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
+                        CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
                     End If
                 End If
         End Select

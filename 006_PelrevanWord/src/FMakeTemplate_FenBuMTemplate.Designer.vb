@@ -10,28 +10,28 @@ Partial Class FMakeTemplate_FenBuMTemplate
     Friend WithEvents StepItem1 As DevComponents.DotNetBar.StepItem
     Friend WithEvents StepItem2 As DevComponents.DotNetBar.StepItem
     Friend WithEvents StepItem3 As DevComponents.DotNetBar.StepItem
-    Friend WithEvents DOMK As DevComponents.DotNetBar.StepItem
+    Friend WithEvents DomkStepItem As DevComponents.DotNetBar.StepItem
     Friend WithEvents MainPanel As System.Windows.Forms.Panel
-    Friend WithEvents Panel1_Frm As System.Windows.Forms.Panel
-    Friend WithEvents Panel1_Set As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel1Frm As System.Windows.Forms.Panel
+    Friend WithEvents Panel1Set As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
     Friend WithEvents ZeroShow As System.Windows.Forms.ComboBox
-    Friend WithEvents SetTitle As Norneto.Windows.Forms.CheckBox
+    Friend WithEvents TitleOption As Norneto.Windows.Forms.CheckBox
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents Panel2_Frm As System.Windows.Forms.Panel
-    Friend WithEvents Panel2_Set As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel2Frm As System.Windows.Forms.Panel
+    Friend WithEvents Panel2Set As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents AddSum As Norneto.Windows.Forms.CheckBox
     Friend WithEvents AddColor As Norneto.Windows.Forms.CheckBox
     Friend WithEvents TwoExcelPath As DevComponents.DotNetBar.Controls.TextBoxX
-    Friend WithEvents Panel3_Frm As System.Windows.Forms.Panel
-    Friend WithEvents Panel3_Set As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel3Frm As System.Windows.Forms.Panel
+    Friend WithEvents Panel3Set As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX4 As DevComponents.DotNetBar.LabelX
     Friend WithEvents WordPath As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents ExcelPath As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents SheetName As System.Windows.Forms.ComboBox
-    Friend WithEvents StepOne_SelectWordPath As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents StepOneWordPath As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents OpenAreaFolder As DevComponents.DotNetBar.ButtonX
     Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
     Friend WithEvents AreaText As DevComponents.DotNetBar.Controls.TextBoxX

@@ -14,7 +14,7 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
         Me.TitleBackColor.BackColor = set_FenBuTMP_fzg_setting.MakeTpColor
         Me.ZeroShow.Items.AddRange(Split(My.Settings.ZeroShowTextList, "", -1, CompareMethod.Binary))
         Me.ZeroShow.Text = set_FenBuTMP_fzg_setting.ZeroShowText
-        Me.SetTitle.Checked = set_FenBuTMP_fzg_setting.TitleFlag
+        Me.TitleOption.Checked = set_FenBuTMP_fzg_setting.TitleFlag
         Me.AddSum.Checked = set_FenBuTMP_fzg_setting.AddSumFormula
         Me.AddColor.Checked = set_FenBuTMP_fzg_setting.TotalRowColorFlag
         set_FenBuTMP_fzg_setting = Nothing
@@ -81,7 +81,7 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
         Dim set_FenBuTMP_fzg_setting As My.MySettings
         set_FenBuTMP_fzg_setting = My.Settings
         set_FenBuTMP_fzg_setting.MakeTpColor = Me.TitleBackColor.BackColor
-        set_FenBuTMP_fzg_setting.TitleFlag = Me.SetTitle.Checked
+        set_FenBuTMP_fzg_setting.TitleFlag = Me.TitleOption.Checked
         set_FenBuTMP_fzg_setting.TotalRowColorFlag = Me.AddColor.Checked
         set_FenBuTMP_fzg_setting.AddSumFormula = Me.AddSum.Checked
         set_FenBuTMP_fzg_setting.ZeroShowText = Me.ZeroShow.Text
@@ -96,12 +96,12 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
     End Sub
 
 
-    Private Sub BrowseForFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StepOne_SelectWordPath.ButtonCustomClick
+    Private Sub BrowseForFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StepOneWordPath.ButtonCustomClick
         Dim filePath As String
         filePath = CToolUtils.OpenFileDialoge("", "", Nothing)
         ' A Nothing result leaves the existing path in the box unchanged.
         If filePath IsNot Nothing Then
-            Me.StepOne_SelectWordPath.Text = filePath
+            Me.StepOneWordPath.Text = filePath
         End If
     End Sub
 

@@ -5,7 +5,7 @@ Public Class FMakeTemplate_Set
         Dim set_c As My.MySettings = Nothing
 
         ' This key must match the one used by SaveFrmSet and AddandSaveComBoxStr.
-        Call CToolUtils.InitionalFrm("Word.生成模板设置窗体_设置", TableLayoutPanel2)
+        Call Pelrevan.Tools.CToolUtils.InitionalFrm("Word.生成模板设置窗体_设置", TableLayoutPanel2)
 
         set_c = My.Settings
 
@@ -37,7 +37,7 @@ Public Class FMakeTemplate_Set
 
         set_c = Nothing
 
-        Call CToolUtils.SaveFrmSet("Word.生成模板设置窗体_设置", TableLayoutPanel2, Nothing)
+        Call Pelrevan.Tools.CToolUtils.SaveFrmSet("Word.生成模板设置窗体_设置", TableLayoutPanel2, Nothing)
 
     End Sub
 

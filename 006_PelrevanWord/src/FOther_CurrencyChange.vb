@@ -3,7 +3,7 @@ Imports Pelrevan.Tools
 
 Public Class FOther_CurrencyChange
     Private Sub ButtonX1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX1.Click
-        CToolUtils.SaveFrmSet("FOther_CurrencyChange", TableLayoutPanel1, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("FOther_CurrencyChange", TableLayoutPanel1, Nothing)
         ' DropDownList style means Text is one of the seven listed separators, or empty when
         ' nothing is selected.
         My.Settings.CurrencyChange_Left = StartComboBox.Text
@@ -19,6 +19,6 @@ Public Class FOther_CurrencyChange
     ''' Async Sub returns at the Await, so the form may appear before InitionalFrm finishes.
     ''' </summary>
     Private Async Sub FOther_CurrencyChange_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Await CToolUtils.InitionalFrm("FOther_CurrencyChange", TableLayoutPanel1)
+        Await Pelrevan.Tools.CToolUtils.InitionalFrm("FOther_CurrencyChange", TableLayoutPanel1)
     End Sub
 End Class

@@ -40,6 +40,6 @@ Partial Class FPublicData_StocksCompany
     Friend WithEvents 下载ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 文件夹ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 展开ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SeparatorItem1 As WelvaTo.Controls.WinForm.DockBar.SeparatorItem
+    Friend WithEvents SeparatorItem1 As LiuZhenHong.Controls.WinForm.DockBar.SeparatorItem
     Friend WithEvents 收缩ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -17,25 +17,18 @@ Partial Public Class FPublicData_StocksCompany
     ''' Replacing a control at run time therefore moves its event handlers to the new instance.
     ''' </summary>
     Friend WithEvents _navigationPane As DevComponents.DotNetBar.NavigationPane
-    Friend WithEvents _companyInfoPanel As DevComponents.DotNetBar.NavigationPanePanel
-    Friend WithEvents _companyInfoReport As Reporting.Report
     Friend WithEvents _menuButton As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents _financePanel As DevComponents.DotNetBar.NavigationPanePanel
     Friend WithEvents _tabControl As DevComponents.DotNetBar.SuperTabControl
     Friend WithEvents _firstTabPanel As DevComponents.DotNetBar.SuperTabControlPanel
     Friend WithEvents _liabilityReport2 As Reporting.Report
     Friend WithEvents _firstTab As DevComponents.DotNetBar.SuperTabItem
     Friend WithEvents _fourthTabPanel As DevComponents.DotNetBar.SuperTabControlPanel
-    Friend WithEvents _financialIndexReport As Reporting.Report
     Friend WithEvents _fourthTab As DevComponents.DotNetBar.SuperTabItem
     Friend WithEvents _thirdTabPanel As DevComponents.DotNetBar.SuperTabControlPanel
-    Friend WithEvents _cashReport As Reporting.Report
     Friend WithEvents _thirdTab As DevComponents.DotNetBar.SuperTabItem
     Friend WithEvents _secondTabPanel As DevComponents.DotNetBar.SuperTabControlPanel
-    Friend WithEvents _profitReport As Reporting.Report
     Friend WithEvents _secondTab As DevComponents.DotNetBar.SuperTabItem
     Friend WithEvents _secondMenuButton As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents _barManager As DevComponents.DotNetBar.DotNetBarManager
     Friend WithEvents _fourthDockSite As DevComponents.DotNetBar.DockSite
     Friend WithEvents _firstDockSite As DevComponents.DotNetBar.DockSite
     Friend WithEvents _thirdDockSite As DevComponents.DotNetBar.DockSite

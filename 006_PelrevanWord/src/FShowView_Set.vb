@@ -5,7 +5,7 @@ Imports Microsoft.Office.Interop.Word
 Public Class FShowView_Set
 
     Private Sub ButtonX1_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
-        CToolUtils.SaveFrmSet(Me.Name, Me.TableLayoutPanel1, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet(Me.Name, Me.TableLayoutPanel1, Nothing)
         ' Only the active window's view changes; other open windows keep their own bookmark
         ' display.
         Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveWindow.View.ShowBookmarks = Me.ShowBookMark.Checked
@@ -21,6 +21,6 @@ Public Class FShowView_Set
     End Sub
 
     Private Sub FShowViewSet_Load(sender As Object, e As EventArgs) Handles Me.Load
-        CToolUtils.InitionalFrm(Me.Name, Me.TableLayoutPanel1)
+        Pelrevan.Tools.CToolUtils.InitionalFrm(Me.Name, Me.TableLayoutPanel1)
     End Sub
 End Class

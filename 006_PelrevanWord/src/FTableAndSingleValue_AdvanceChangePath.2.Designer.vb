@@ -11,7 +11,7 @@ Partial Class FTableAndSingleValue_AdvanceChangePath
     Friend WithEvents Report1 As Reporting.Report
     Friend WithEvents ChangeMore As Norneto.Windows.Forms.RadioButton
     Friend WithEvents ChangeSheet As Norneto.Windows.Forms.RadioButton
-    Friend WithEvents ChangDir As Norneto.Windows.Forms.RadioButton
+    Friend WithEvents ChangeDir As Norneto.Windows.Forms.RadioButton
     Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
@@ -23,7 +23,7 @@ Partial Class FTableAndSingleValue_AdvanceChangePath
     Friend WithEvents SetVar As Norneto.Windows.Forms.RadioButton
     Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents Refresh_More As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents RefreshMore As DevComponents.DotNetBar.ButtonX
     Friend WithEvents SheetNameText As ComboBox
     Friend WithEvents ChangeSheetCheck As Norneto.Windows.Forms.CheckBox
     Friend WithEvents ChangeDirCheck As Norneto.Windows.Forms.CheckBox

@@ -62,7 +62,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                             ' The total counts every item, not just the matched ones. With 3
                             ' matches among 10 tables, the status bar shows 1/10, 2/10, 3/10.
                             Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = String.Format("{0}/{1}", i, total)
-                            t1.Table.ResetPath(newpath, bookname, sheetname)
+                            CChangePath.ChangOneTablePath(t1.Table, newpath, bookname, sheetname)
                         End If
                     Next
                     Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.UndoRecord.EndCustomRecord()
@@ -73,11 +73,11 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                     Dim i As Integer = 0
                     For Each value In _docVariables.Item1
                         Dim flag As Boolean = lists.Find(
-                                Function(x) x.Dir = value.Dir AndAlso x.BookName = value.BookName AndAlso x.SheetName = value.SheetName) IsNot Nothing
+                                Function(x) x.Dir = value.DirName AndAlso x.BookName = value.WorkBookName AndAlso x.SheetName = value.WorkSheetName) IsNot Nothing
                         If flag Then
                             i = i + 1
                             Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = String.Format("{0}/{1}", i, total)
-                            value.Field.ResetPath(newpath, bookname, sheetname)
+                            CChangePath.ChangeOneFieldPath(value.Field, newpath, bookname, sheetname)
                         End If
                     Next
                     Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.UndoRecord.EndCustomRecord()
@@ -95,7 +95,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
 
     Private Sub ChangDir_CheckedChanged(sender As Object, e As EventArgs)
         ' The mode byte is 0 for a folder change, 1 for a sheet change and 2 otherwise.
-        StartPathChange(SetTable.Checked, CByte(If(ChangDir.Checked, 0, If(ChangeSheet.Checked, 1, 2))))
+        StartPathChange(SetTable.Checked, CByte(If(ChangeDir.Checked, 0, If(ChangeSheet.Checked, 1, 2))))
     End Sub
     '选择文件
     Private Sub OnSelectFileClick(sender As Object, e As EventArgs)
@@ -111,7 +111,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
 
     Private Function ReadOldPaths() As List(Of COldPath)
         Dim lists As New List(Of COldPath)
-        Dim lst As Drarelin.Report = Report1
+        Dim lst As Reporting.Report = Report1
         If lst.RowCount > 1 Then
             ' Row 0 is the header, so data rows start at 1. A row counts as ticked only when
             ' column 0 is non-empty and equals 1. Columns 1 to 3 hold the folder, workbook and

@@ -13,14 +13,14 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
         Try
             Dim Title As String
             Dim Filter As String
-            Title = If(ChangDir.Checked, "选择参数目录", "选择参数设定表文件")
-            Filter = If(ChangDir.Checked, "所有文件(*.*)|*.*", "参数设定表文件(*.xls,*.xlsx)|*.xls;*.xlsx|所有文件(*.*)|*.*")
+            Title = If(ChangeDir.Checked, "选择参数目录", "选择参数设定表文件")
+            Filter = If(ChangeDir.Checked, "所有文件(*.*)|*.*", "参数设定表文件(*.xls,*.xlsx)|*.xls;*.xlsx|所有文件(*.*)|*.*")
             Dim Path As String = CToolUtils.OpenFileDialoge(Title, Filter, Nothing)
             Dim cBoxe As ComboBox = NewPath
             ' A Nothing result leaves the list and text unchanged.
             If Path IsNot Nothing Then
                 cBoxe.Items.Clear()
-                If Not ChangDir.Checked Then
+                If Not ChangeDir.Checked Then
                     cBoxe.DataSource = Await CExcelToolUtils.BackSheetsName(Path)
                 Else
                     ' Folder mode still asks for a file, and the folder that holds the chosen file

@@ -33,9 +33,9 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                             ' Documents with 50 or more tables take the bulk XML route. Fewer
                             ' tables are changed one by one.
                             If Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables.Count >= 50 Then
-                                Pelrevan.Common.CChangePath.Xml_ChangeTablePathMain(NewPath.Text, Nothing, Nothing)
+                                CChangePath.Xml_ChangeTablePathMain(NewPath.Text, Nothing, Nothing)
                             Else
-                                Pelrevan.Common.CChangePath.ChangeTablePathMain(
+                                CChangePath.ChangeTablePathMain(
                                     Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables,
                                     NewPath.Text, Nothing, Nothing)
                             End If
@@ -45,7 +45,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                             Dim fields As List(Of Microsoft.Office.Interop.Word.Field) =
                                 CBackOpenWordObjects.BackFields(True, True,
                                     Microsoft.Office.Interop.Word.WdFieldType.wdFieldDocVariable).Item1
-                            Pelrevan.Common.CChangePath.ChangeFieldPathMain(fields, NewPath.Text, Nothing, Nothing)
+                            CChangePath.ChangeFieldPathMain(fields, NewPath.Text, Nothing, Nothing)
                             remark = ""
                         End If
 
@@ -58,9 +58,9 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                             ' Here the bulk route starts above 50, so exactly 50 tables go one by
                             ' one.
                             If Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables.Count > 50 Then
-                                Pelrevan.Common.CChangePath.Xml_ChangeTablePathMain(Nothing, Nothing, NewPath.Text)
+                                CChangePath.Xml_ChangeTablePathMain(Nothing, Nothing, NewPath.Text)
                             Else
-                                Pelrevan.Common.CChangePath.ChangeTablePathMain(
+                                CChangePath.ChangeTablePathMain(
                                     Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables,
                                     Nothing, Nothing, NewPath.Text)
                             End If
@@ -69,7 +69,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                             Dim fields As List(Of Microsoft.Office.Interop.Word.Field) =
                                 CBackOpenWordObjects.BackFields(True, True,
                                     Microsoft.Office.Interop.Word.WdFieldType.wdFieldDocVariable).Item1
-                            Pelrevan.Common.CChangePath.ChangeFieldPathMain(fields, Nothing, Nothing, NewPath.Text)
+                            CChangePath.ChangeFieldPathMain(fields, Nothing, Nothing, NewPath.Text)
                             remark = ""
                         End If
 

@@ -8,7 +8,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
         ' Single-file and batch controls are mutually exclusive; each is enabled in exactly
         ' one mode.
         Me.SelectOneFile.Enabled = Not temp
-        Me.Refresh_More.Enabled = temp
+        Me.RefreshMore.Enabled = temp
         Me.DirText.Enabled = temp
         Me.BookText.Enabled = temp
         Me.SheetNameText.Enabled = temp

@@ -22,7 +22,7 @@ Partial Class FTableAndSingleValue_AdvanceChangePath
                     ' One row per ADDINDEX, toolbar and table name. For example, three titles
                     ' sharing all three give one row with COUNT 3.
                     Dim tableGroups As IEnumerable(Of Object) = (From tab In tableTitles
-                                                                 Group By Key = New With {Key tab.ADDINDEX, Key tab.ToolBarName, Key tab.TableName}
+                                                                 Group By Key = New With {Key .ADDINDEX = tab.Dir, Key .ToolBarName = tab.BookName, Key .TableName = tab.SheetName}
                                                                  Into grp = Group
                                                                  Select ADDINDEX = Key.ADDINDEX, ToolBarName = Key.ToolBarName, TableName = Key.TableName, COUNT = grp.Count).ToList()
                     Me.Report1.DataBind(tableGroups)
@@ -41,7 +41,7 @@ Partial Class FTableAndSingleValue_AdvanceChangePath
                     ' Variables are projected onto the table column names so one report layout
                     ' serves both modes.
                     Dim variableGroups As IEnumerable(Of Object) = (From v In docVariables
-                                                                    Group By Key = New With {Key v.ADDINDEX, Key v.GroupName, Key v.Name}
+                                                                    Group By Key = New With {Key .ADDINDEX = v.DirName, Key .GroupName = v.WorkBookName, Key .Name = v.WorkSheetName}
                                                                     Into grp = Group
                                                                     Select ADDINDEX = Key.ADDINDEX, ToolBarName = Key.GroupName, TableName = Key.Name, COUNT = grp.Count).ToList()
                     Me.Report1.DataBind(variableGroups)

@@ -399,8 +399,8 @@ Partial Class FTableAndSingleValue_AdvanceChangePath
         Me.ChangeSheetCheck.Location = New System.Drawing.Point(859, 275)
         Me.ChangeSheetCheck.Name = "ChangeSheetCheck"
         Me.ChangeSheetCheck.Size = New System.Drawing.Size(19, 22)
-        Me.ChangeSheetCheck.SkinHover.TickCheckedBackColor = System.Drawing.Color.FromArgb(CType(CType(52, Byte), Integer), CType(CType(188, Byte), Integer), CType(CType(223, Byte), Integer))
-        Me.ChangeSheetCheck.SkinHover.TickBorderColor = System.Drawing.Color.FromArgb(CType(CType(52, Byte), Integer), CType(CType(188, Byte), Integer), CType(CType(223, Byte), Integer))
+        Me.ChangeSheetCheck.SkinHover.BackColorTickChecked = System.Drawing.Color.FromArgb(CType(CType(52, Byte), Integer), CType(CType(188, Byte), Integer), CType(CType(223, Byte), Integer))
+        Me.ChangeSheetCheck.SkinHover.BorderColorTick = System.Drawing.Color.FromArgb(CType(CType(52, Byte), Integer), CType(CType(188, Byte), Integer), CType(CType(223, Byte), Integer))
         Me.ChangeSheetCheck.TabIndex = 24
         Me.TableLayoutPanel2.SetColumnSpan(Me.SheetNameText, 2)
         Me.SheetNameText.Dock = System.Windows.Forms.DockStyle.Fill

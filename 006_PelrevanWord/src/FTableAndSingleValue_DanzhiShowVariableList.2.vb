@@ -8,7 +8,7 @@ Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
     '当前检索值所有的记录数
 
 
-    Private Sub OnPrevClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrevpButton.Click
+    Private Sub OnPrevClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrevButton.Click
         ' Without this guard, wrapping with zero matches would set the position to 0 and ask for a
         ' bookmark that does not exist.
         If _matchCount <= 0 Then
@@ -23,7 +23,7 @@ Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
             _currentPosition -= 1
         End If
         '更新当前位置
-        CurrentIndex.Text = LanguageHelper.getInfo(114634) & _currentPosition
+        CurrentIndexLabel.Text = LanguageHelper.getInfo(114634) & _currentPosition
         ' Force a repaint so the new position shows before Word moves the selection.
         Me.Refresh()
         ' Bookmark names are a localized prefix plus the 1-based position, so match 3 jumps to the
@@ -45,14 +45,14 @@ Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
             _currentPosition += 1
         End If
         '更新当前位置
-        CurrentIndex.Text = LanguageHelper.getInfo(114634) & _currentPosition
+        CurrentIndexLabel.Text = LanguageHelper.getInfo(114634) & _currentPosition
         Me.Refresh()
         Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.GoTo(What:=Microsoft.Office.Interop.Word.WdGoToItem.wdGoToBookmark, Name:=LanguageHelper.getInfo(114652) & _currentPosition)
 
     End Sub
 
     Private Sub ShowResultText()
-        FindResultText.Text = LanguageHelper.getInfo(114714)
+        LabelItem1.Text = LanguageHelper.getInfo(114714)
     End Sub
 
 

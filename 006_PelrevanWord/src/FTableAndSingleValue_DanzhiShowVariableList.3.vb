@@ -44,7 +44,7 @@ Partial Class FTableAndSingleValue_DanzhiShowVariableList
                 Else
                     NextButton.Enabled = True
                 End If
-                FindResultText.Text = String.Format(CStr(ResourceLookup.ResourceStrings.BoxInt(114844)), _matchCount)
+                LabelItem1.Text = String.Format(CStr(ResourceLookup.ResourceStrings.BoxInt(114844)), _matchCount)
                 Me.Refresh()
             Else
                 MessageBox.Show(Me, CStr(ResourceLookup.ResourceStrings.BoxInt(114866)), CStr(ResourceLookup.ResourceStrings.BoxInt(12134)), MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -64,7 +64,7 @@ Partial Class FTableAndSingleValue_DanzhiShowVariableList
             If Len(position) > 0 Then
                 Dim tableName As String = CStr(report(report.CurrentCell.RowIndex, 0).Value)
                 Dim variableName As String = CStr(report(report.CurrentCell.RowIndex, 1).Value)
-                FindTableInExcelPosition(tableName, variableName, position)
+                CToolUtils.FindTableInExcelPostion(tableName, variableName, position)
             End If
         Else
             MessageBox.Show(Me, CStr(ResourceLookup.ResourceStrings.BoxInt(114866)), CStr(ResourceLookup.ResourceStrings.BoxInt(12134)), MessageBoxButtons.OK, MessageBoxIcon.Hand)

@@ -37,7 +37,7 @@ Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
                         Me.Invoke(New RefreshCallback(
                                   Sub()
                                       Me.Report1.DataBind(listCount)
-                                      Me.FindResultText.Text = String.Format("共 {0} 项变量", listCount.Count)
+                                      Me.LabelItem1.Text = String.Format("共 {0} 项变量", listCount.Count)
                                   End Sub))
                     Else
                         Me.Invoke(New RefreshCallback(AddressOf ShowResultText))

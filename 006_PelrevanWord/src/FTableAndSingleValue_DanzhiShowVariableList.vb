@@ -9,16 +9,16 @@ Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
     Private _components As System.ComponentModel.IContainer
 
     Friend WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
-    Friend WithEvents Bar1 As DevComponents.DotNetBar.Bar
-    Friend WithEvents SearchItem As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents FindInExcelItem As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents TopToolbar As DevComponents.DotNetBar.Bar
+    Friend WithEvents ButtonItem1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem2 As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents MetroStatusBar1 As DevComponents.DotNetBar.Metro.MetroStatusBar
-    Friend WithEvents FindResultText As DevComponents.DotNetBar.LabelItem
-    Friend WithEvents PrevpButton As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents LabelItem1 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents PrevButton As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents NextButton As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents Report1 As Reporting.Report
-    Friend WithEvents CurrentIndex As DevComponents.DotNetBar.LabelItem
-    Friend WithEvents RefreshList As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents CurrentIndexLabel As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents ButtonItem3 As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 
 #Region "字段"

@@ -9,8 +9,8 @@ Partial Class FTableAndSingleValue_TableModifySetting
     Private Sub CompareWorkbookWithTable(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim app As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
-            Dim sBookPath As String = System.IO.Path.Combine(Me.txbAfterDir.Text, Me.txbAfterBook.Text)
-            If IsWorkbookOpened(sBookPath) Then
+            Dim sBookPath As String = System.IO.Path.Combine(Me.AfterDirBox.Text, Me.AfterBookBox.Text)
+            If Pelrevan.Common.CToolUtils.isOpened(sBookPath) Then
                 Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet
                 Dim oBook As Microsoft.Office.Interop.Excel.Workbook = CType(GetObject(sBookPath), Microsoft.Office.Interop.Excel.Workbook)
                 ' Activation is needed because the sheet and range are taken from ActiveSheet and
@@ -23,32 +23,32 @@ Partial Class FTableAndSingleValue_TableModifySetting
                     ' Screen updating and alerts stay off until the Finally block. They are
                     ' restored only when app was assigned, which happens only after the workbook
                     ' was found.
-                    SetAppUpdateAndDisplayAlerts(False, app)
+                    CToolUtils.AppUpdateAndDisplayAlerts(False, app)
                     oSheet = CType(.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet)
                     sSheetName = oSheet.Name
                     oRange = .ActiveWindow.RangeSelection
                     With oRange
                         ' A single-cell selection is rejected before any field is overwritten.
                         If Not (.Cells.Count < 2) Then
-                            Me.txbAfterJds.Text = AddBackExcelName(oBook, oSheet)
-                            Me.txbAfterDir.Text = System.IO.Path.GetDirectoryName(sBookPath)
-                            Me.txbAfterBook.Text = System.IO.Path.GetFileName(sBookPath)
-                            Me.txbAfterSheet.Text = sSheetName
+                            Me.AfterJdsBox.Text = ADXWordTaskPane_TableArgumentSet.AddBackExcelName(oBook, oSheet)
+                            Me.AfterDirBox.Text = System.IO.Path.GetDirectoryName(sBookPath)
+                            Me.AfterBookBox.Text = System.IO.Path.GetFileName(sBookPath)
+                            Me.AfterSheetBox.Text = sSheetName
                             ' Tag True on the button image marks a field that differs from its
                             ' "Before" value. LoadTableTitleInfo writes only those fields into the
                             ' title.
-                            Me.SetTextBoxEnabled(Me.txbAfterDir, Not String.Equals(Me.txbBeforeDir.Text, Me.txbAfterDir.Text))
-                            Me.SetTextBoxEnabled(Me.txbAfterBook, Not String.Equals(Me.txbBeforeBook.Text, Me.txbAfterBook.Text))
-                            Me.SetTextBoxEnabled(Me.txbAfterSheet, Not String.Equals(Me.txbBeforeSheet.Text, Me.txbAfterSheet.Text))
-                            Me.SetTextBoxEnabled(Me.txbAfterJds, Not String.Equals(Me.txbBeforeJds.Text, Me.txbAfterJds.Text))
-                            Me.Report1.DataSources.Add(New Reporting.CellDataSource("ExcelData", Me.ReadExcelSheetToTable(sBookPath, sSheetName, Me.txbAfterJds.Text), Nothing, "Data", "Data"))
+                            Me.SetTextBoxEnabled(Me.AfterDirBox, Not String.Equals(Me.BeforeDirBox.Text, Me.AfterDirBox.Text))
+                            Me.SetTextBoxEnabled(Me.AfterBookBox, Not String.Equals(Me.BeforeBookBox.Text, Me.AfterBookBox.Text))
+                            Me.SetTextBoxEnabled(Me.AfterSheetBox, Not String.Equals(Me.BeforeSheetBox.Text, Me.AfterSheetBox.Text))
+                            Me.SetTextBoxEnabled(Me.AfterJdsBox, Not String.Equals(Me.BeforeJdsBox.Text, Me.AfterJdsBox.Text))
+                            Me.Report1.DataSources.Add(New Reporting.CellDataSource("ExcelData", Me.ReadExcelSheetToTable(sBookPath, sSheetName, Me.AfterJdsBox.Text), Nothing, "Data", "Data"))
                             ' CByte throws OverflowException above 255 columns. That exception is
                             ' reported by the catch block.
                             Dim targetColumnCount As Byte = CByte(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1).Columns.Count)
-                            Dim sourceColumnCount As Byte = CByte(CountVisibleColumns(oRange))
+                            Dim sourceColumnCount As Byte = CByte(ADXWordTaskPane_TableArgumentSet.GetVisibleColumnCount(oRange))
                             ' The prompt appears only when the counts differ. Only a Yes answer
-                            ' checks chkToCustomStyle; No leaves it as it was.
-                            If targetColumnCount <> sourceColumnCount AndAlso MessageBox.Show(Me, String.Format("报告模板表格有{0}{1}，而报告文档中单元格到表尾的行数是{2}{3}，是否拷贝？", sourceColumnCount, "行", targetColumnCount, "行"), "提示", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then Me.chkToCustomStyle.Checked = True
+                            ' checks ToCustomStyleCheck; No leaves it as it was.
+                            If targetColumnCount <> sourceColumnCount AndAlso MessageBox.Show(Me, String.Format("报告模板表格有{0}{1}，而报告文档中单元格到表尾的行数是{2}{3}，是否拷贝？", sourceColumnCount, "行", targetColumnCount, "行"), "提示", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then Me.ToCustomStyleCheck.Checked = True
                         Else
                             MessageBox.Show(Me, "请选择至少两个单元格的区域！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                         End If
@@ -60,18 +60,18 @@ Partial Class FTableAndSingleValue_TableModifySetting
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message, "提示", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         Finally
-            If app IsNot Nothing Then SetAppUpdateAndDisplayAlerts(True, app)
+            If app IsNot Nothing Then CToolUtils.AppUpdateAndDisplayAlerts(True, app)
         End Try
     End Sub
 
     Private Sub SetTextBoxEnabled(ByVal textBox As DevComponents.DotNetBar.Controls.TextBoxX, ByVal enabled As Boolean)
         If enabled Then
-            textBox.ButtonCustom.Image = GetSharedSource()
+            textBox.ButtonCustom.Image = My.Resources.SharedSource
             ' The Tag on the image is the only record of whether this field is written to the
             ' title.
             textBox.ButtonCustom.Image.Tag = True
         Else
-            textBox.ButtonCustom.Image = GetDataSource()
+            textBox.ButtonCustom.Image = My.Resources.DataSource
             textBox.ButtonCustom.Image.Tag = False
         End If
     End Sub
@@ -87,10 +87,10 @@ Partial Class FTableAndSingleValue_TableModifySetting
     End Sub
 
     Private Sub LoadTextBoxValues(ByVal sender As Object, ByVal e As System.EventArgs)
-        Me.txbAfterDir.Text = Me.txbBeforeDir.Text
-        Me.txbAfterBook.Text = Me.txbBeforeBook.Text
-        Me.txbAfterSheet.Text = Me.txbBeforeSheet.Text
-        Me.txbAfterJds.Text = Me.txbBeforeJds.Text
+        Me.AfterDirBox.Text = Me.BeforeDirBox.Text
+        Me.AfterBookBox.Text = Me.BeforeBookBox.Text
+        Me.AfterSheetBox.Text = Me.BeforeSheetBox.Text
+        Me.AfterJdsBox.Text = Me.BeforeJdsBox.Text
     End Sub
 
     Private Sub LoadTableTitleInfo(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -116,11 +116,11 @@ Partial Class FTableAndSingleValue_TableModifySetting
         If bIncludeTitleInfo Then
             oTableTitleInfo.TitleInfo = sTableTitleInfo
         Else
-            Me.SetTextBoxEnabled(Me.txbAfterDir, True)
-            Me.SetTextBoxEnabled(Me.txbAfterBook, True)
-            Me.SetTextBoxEnabled(Me.txbAfterSheet, True)
-            Me.SetTextBoxEnabled(Me.txbAfterJds, True)
-            If Me.txbAfterDir.Text.Length = 0 AndAlso Me.txbAfterBook.Text.Length = 0 AndAlso Me.txbAfterSheet.Text.Length = 0 AndAlso Me.txbAfterJds.Text.Length = 0 Then
+            Me.SetTextBoxEnabled(Me.AfterDirBox, True)
+            Me.SetTextBoxEnabled(Me.AfterBookBox, True)
+            Me.SetTextBoxEnabled(Me.AfterSheetBox, True)
+            Me.SetTextBoxEnabled(Me.AfterJdsBox, True)
+            If Me.AfterDirBox.Text.Length = 0 AndAlso Me.AfterBookBox.Text.Length = 0 AndAlso Me.AfterSheetBox.Text.Length = 0 AndAlso Me.AfterJdsBox.Text.Length = 0 Then
                 MessageBox.Show(Me, "请至少填写一项更新后的位置信息！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                 Return
             End If
@@ -131,43 +131,43 @@ Partial Class FTableAndSingleValue_TableModifySetting
 
         ' Each enabled field must be non-empty. An early Return leaves tbl.Title untouched,
         ' because it is assigned only after every check passes.
-        If Me.txbAfterDir.ButtonCustom.Image.Tag = True Then
-            If Len(Me.txbAfterDir.Text) > 0 Then
-                oCopiedTableTitleInfo.Directory = Me.txbAfterDir.Text
+        If Me.AfterDirBox.ButtonCustom.Image.Tag = True Then
+            If Len(Me.AfterDirBox.Text) > 0 Then
+                oCopiedTableTitleInfo.Dir = Me.AfterDirBox.Text
             Else
                 MessageBox.Show(Me, "更新后的目录不能为空！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                 Return
             End If
         End If
 
-        If Me.txbAfterBook.ButtonCustom.Image.Tag = True Then
-            If Len(Me.txbAfterBook.Text) > 0 Then
-                oCopiedTableTitleInfo.BookName = Me.txbAfterBook.Text
+        If Me.AfterBookBox.ButtonCustom.Image.Tag = True Then
+            If Len(Me.AfterBookBox.Text) > 0 Then
+                oCopiedTableTitleInfo.BookName = Me.AfterBookBox.Text
             Else
                 MessageBox.Show(Me, "更新后的工作簿不能为空！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                 Return
             End If
         End If
 
-        If Me.txbAfterSheet.ButtonCustom.Image.Tag = True Then
-            If Len(Me.txbAfterSheet.Text) > 0 Then
-                oCopiedTableTitleInfo.SheetName = Me.txbAfterSheet.Text
+        If Me.AfterSheetBox.ButtonCustom.Image.Tag = True Then
+            If Len(Me.AfterSheetBox.Text) > 0 Then
+                oCopiedTableTitleInfo.SheetName = Me.AfterSheetBox.Text
             Else
                 MessageBox.Show(Me, "更新后的工作表不能为空！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                 Return
             End If
         End If
 
-        If Me.txbAfterJds.ButtonCustom.Image.Tag = True Then
-            If Len(Me.txbAfterJds.Text) > 0 Then
-                oCopiedTableTitleInfo.AreaName = Me.txbAfterJds.Text
+        If Me.AfterJdsBox.ButtonCustom.Image.Tag = True Then
+            If Len(Me.AfterJdsBox.Text) > 0 Then
+                oCopiedTableTitleInfo.AreaName = Me.AfterJdsBox.Text
             Else
                 MessageBox.Show(Me, "更新后的区域不能为空！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                 Return
             End If
         End If
 
-        If Me.chkToCustomStyle.Checked Then
+        If Me.ToCustomStyleCheck.Checked Then
             ' Column headers are stored only when custom style is on. Otherwise the value is
             ' cleared.
             oCopiedTableTitleInfo.LieRelationship = Me.CollectReportHeaders()
@@ -175,19 +175,19 @@ Partial Class FTableAndSingleValue_TableModifySetting
             oCopiedTableTitleInfo.LieRelationship = ""
         End If
 
-        oCopiedTableTitleInfo.BlankCols = If(Me.txbBlankCols.ButtonCustom.Image.Tag = True, Me.txbBlankCols.Text, "")
-        oCopiedTableTitleInfo.ReptTableTitle = CByte(If(Me.chkReptTableTitle.Checked, 1, 0))
-        oCopiedTableTitleInfo.UpdateHeader = CByte(If(Me.chkUpdateHeader.Checked, 1, 0))
+        oCopiedTableTitleInfo.BlankCols = If(Me.BlankColIndexBox.ButtonCustom.Image.Tag = True, Me.BlankColIndexBox.Text, "")
+        oCopiedTableTitleInfo.ReptTableTitle = CByte(If(Me.ReptTableTitleCheck.Checked, 1, 0))
+        oCopiedTableTitleInfo.UpdateHeader = CByte(If(Me.UpdateHeaderCheck.Checked, 1, 0))
 
-        If Me.chkSortColSet.Checked Then
+        If Me.SortColCheck.Checked Then
             ' SortColumn 0 means no sort column. The index must fit in a byte.
-            oCopiedTableTitleInfo.SortColumn = CByte(Me.iiSortColIndex.Value)
+            oCopiedTableTitleInfo.SortCol = CByte(Me.SortColIndex.Value)
         Else
-            oCopiedTableTitleInfo.SortColumn = 0
+            oCopiedTableTitleInfo.SortCol = 0
         End If
 
         ' Any text other than the ascending option is stored as "Desc".
-        oCopiedTableTitleInfo.SortStyle = If(Me.cmbSortStyle.Text = "升序", "Asc", "Desc")
+        oCopiedTableTitleInfo.SortStyle = If(Me.SortStyle.Text = "升序", "Asc", "Desc")
         tbl.Title = oCopiedTableTitleInfo.TitleInfo
         Me.LoadTableTitleInfo(tbl)
         CToolUtils.NotisFyShow(Nothing, "表格设置已更新！", ToolTipIcon.Info, 200)
@@ -198,7 +198,7 @@ Partial Class FTableAndSingleValue_TableModifySetting
         ' A click in column 2 of a Detail row deletes that row. Header and other bands are
         ' ignored.
         If e.Cell.ColumnIndex = 2 AndAlso e.Cell.OwningRow.Band = Reporting.Band.Detail Then
-            DeleteReportRow(Me.Report1, e.Cell.RowIndex)
+            ADXWordTaskPane_TableArgumentSet.DeleteReportRow(Me.Report1, e.Cell.RowIndex)
         End If
     End Sub
 

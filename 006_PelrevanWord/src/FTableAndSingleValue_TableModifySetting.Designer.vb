@@ -10,8 +10,8 @@ Partial Class FTableAndSingleValue_TableModifySetting
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
+            If disposing AndAlso _components IsNot Nothing Then
+                _components.Dispose()
             End If
         Finally
             MyBase.Dispose(disposing)
@@ -19,47 +19,47 @@ Partial Class FTableAndSingleValue_TableModifySetting
     End Sub
 
     'Windows 窗体设计器所必需的
-    Private components As System.ComponentModel.IContainer
+    Private _components As System.ComponentModel.IContainer
 
     Friend WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
 
     Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
 
-    Friend WithEvents Beforedir As DevComponents.DotNetBar.Controls.TextBoxX
-    Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents LabelX4 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents BeforeBook As DevComponents.DotNetBar.Controls.TextBoxX
-    Friend WithEvents BeforeSheet As DevComponents.DotNetBar.Controls.TextBoxX
-    Friend WithEvents BeforeJds As DevComponents.DotNetBar.Controls.TextBoxX
-    Friend WithEvents LabelX7 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents LabelX8 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents LabelX9 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents ListBoxAdv1 As DevComponents.DotNetBar.ListBoxAdv
-    Friend WithEvents ExcelExistPathtip As DevComponents.DotNetBar.LabelX
-    Friend WithEvents Tip As DevComponents.DotNetBar.LabelX
-    Friend WithEvents RefreshTableSet As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents SetExcelJds As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents SetWordTitle As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents BeforeDirBox As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Label2 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Label4 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Label5 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Label6 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents BeforeBookBox As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents BeforeSheetBox As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents BeforeJdsBox As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Label7 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Label8 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Label9 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Label1 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Label3 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ListBox1 As DevComponents.DotNetBar.ListBoxAdv
+    Friend WithEvents ExcelExistPathLabel As DevComponents.DotNetBar.LabelX
+    Friend WithEvents TipLabel As DevComponents.DotNetBar.LabelX
+    Friend WithEvents RefreshTableButton As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ExcelJdsButton As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents WordTitleButton As DevComponents.DotNetBar.ButtonX
     Friend WithEvents SortColIndex As DevComponents.Editors.IntegerInput
-    Friend WithEvents BlankColIndex As DevComponents.DotNetBar.Controls.TextBoxX
-    Friend WithEvents AfterDir As DevComponents.DotNetBar.Controls.TextBoxX
-    Friend WithEvents AfterBook As DevComponents.DotNetBar.Controls.TextBoxX
-    Friend WithEvents AfterJds As DevComponents.DotNetBar.Controls.TextBoxX
-    Friend WithEvents AfterSheet As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents BlankColIndexBox As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents AfterDirBox As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents AfterBookBox As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents AfterJdsBox As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents AfterSheetBox As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents AddRow As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents ToZidingyiStyle As Norneto.Windows.Forms.CheckBox
+    Friend WithEvents AddRowButton As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ToCustomStyleCheck As Norneto.Windows.Forms.CheckBox
     Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents SortColSet As Norneto.Windows.Forms.CheckBox
+    Friend WithEvents SortColCheck As Norneto.Windows.Forms.CheckBox
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents SortStyle As System.Windows.Forms.ComboBox
-    Friend WithEvents UpdateHeaderSet As Norneto.Windows.Forms.CheckBox
-    Friend WithEvents ReptTableTitle As Norneto.Windows.Forms.CheckBox
+    Friend WithEvents UpdateHeaderCheck As Norneto.Windows.Forms.CheckBox
+    Friend WithEvents ReptTableTitleCheck As Norneto.Windows.Forms.CheckBox
     Friend WithEvents Report1 As Reporting.Report
     Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
 End Class

@@ -6,7 +6,7 @@ Partial Public Class FTableAndSingleValue_TableModifySetting
 
     Private Sub HandleTableAction(sender As Object, e As EventArgs)
         Report1.DetailRows(0).Cells(1).EditType = GetType(ComboBox)
-        CToolUtils.ListHaveOpenFiles(ListBox1, "", ReadToolProperties(""))
+        CToolUtils.ListHaveOpenFiles(ListBox1, "", ADXWordTaskPane_TableArgumentSet.CToolProperties.Read(""))
         LoadTableTitleInfo(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1))
     End Sub
 
@@ -15,20 +15,20 @@ Partial Public Class FTableAndSingleValue_TableModifySetting
         Dim excelWorkbook As Excel.Workbook
 
         nFileName = ListBox1.SelectedItem.ToString()
-        AfterDir.Text = IO.Path.GetDirectoryName(nFileName)
-        AfterBook.Text = IO.Path.GetFileName(nFileName)
+        AfterDirBox.Text = IO.Path.GetDirectoryName(nFileName)
+        AfterBookBox.Text = IO.Path.GetFileName(nFileName)
         excelWorkbook = GetObject(nFileName)
-        AfterSheet.Text = excelWorkbook.ActiveSheet.Name
+        AfterSheetBox.Text = excelWorkbook.ActiveSheet.Name
         ' The stored range is copied over only when no range has been entered yet, so a typed
         ' range is kept.
-        If AfterJds.Text.Length = 0 Then
-            AfterJds.Text = BeforeJds.Text
+        If AfterJdsBox.Text.Length = 0 Then
+            AfterJdsBox.Text = BeforeJdsBox.Text
         End If
         ToolTip1.SetToolTip(ListBox1, nFileName)
     End Sub
 
     Private Sub ShowOpenFilesWarning(sender As Object, e As EventArgs)
-        CToolUtils.ListHaveOpenFiles(ListBox1, "", ReadToolProperties(""))
+        CToolUtils.ListHaveOpenFiles(ListBox1, "", ADXWordTaskPane_TableArgumentSet.CToolProperties.Read(""))
     End Sub
 
     Private Sub LoadTableTitleInfo(ByVal tb As Microsoft.Office.Interop.Word.Table)
@@ -47,63 +47,63 @@ Partial Public Class FTableAndSingleValue_TableModifySetting
             If cContentTmp.Length > 0 AndAlso Pelrevan.Common.CWordTableTitleInfo.TableTitleReg.IsMatch(cContentTmp) Then
                 Dim tb1 As New Pelrevan.Common.CWordTableTitleInfo
 
-                tb1.SetValueByRangeText(cContentTmp)
+                tb1.TitleInfo = cContentTmp
                 With tb1
                     sSheetName = .SheetName
                     sAreaName = .AreaName
                     sExcelPath = .ExcelPath
 
-                    BeforeDir.Text = IO.Path.GetDirectoryName(sExcelPath)
-                    BeforeBook.Text = IO.Path.GetFileName(sExcelPath)
-                    BeforeSheet.Text = sSheetName
-                    BeforeJds.Text = sAreaName
+                    BeforeDirBox.Text = IO.Path.GetDirectoryName(sExcelPath)
+                    BeforeBookBox.Text = IO.Path.GetFileName(sExcelPath)
+                    BeforeSheetBox.Text = sSheetName
+                    BeforeJdsBox.Text = sAreaName
                     ' Shows the warning when the stored workbook path no longer exists on disk.
-                    ExcelExistPathtip.Visible = Not IO.File.Exists(sExcelPath)
-                    ReptTableTitle.Checked = .ReptTableTitle <> 0
-                    UpdateHeaderSet.Checked = .UpdateHeader <> 0
-                    SortColIndex.Value = .SortColumn
+                    ExcelExistPathLabel.Visible = Not IO.File.Exists(sExcelPath)
+                    ReptTableTitleCheck.Checked = .ReptTableTitle <> 0
+                    UpdateHeaderCheck.Checked = .UpdateHeader <> 0
+                    SortColIndex.Value = .SortCol
                     ' An empty stored sort style maps to "合并多页"; any other value maps to "不合并多页".
                     SortStyle.Text = If(.SortStyle.ToLower().Equals(""), "合并多页", "不合并多页")
                     ' A sort column of 0 means no sort column, so the checkbox is ticked only for
                     ' a positive index.
-                    SortColSet.Checked = (SortColIndex.Value > 0)
-                    BlankColIndex.Text = .BlankCols
-                    SetTextBoxEnabled(BlankColIndex, (BlankColIndex.Text.Length > 0))
+                    SortColCheck.Checked = (SortColIndex.Value > 0)
+                    BlankColIndexBox.Text = .BlankCols
+                    SetTextBoxEnabled(BlankColIndexBox, (BlankColIndexBox.Text.Length > 0))
 
                     sLieRelationship = .LieRelationship
                     If sLieRelationship.Length > 0 Then
                         TipLabel.Text = ""
-                        ToZidingyiStyle.Checked = True
+                        ToCustomStyleCheck.Checked = True
                     Else
                         ' An empty relationship is set to Nothing so the check before reading the
                         ' source treats it as absent.
                         sLieRelationship = Nothing
                         TipLabel.Text = ""
-                        ToZidingyiStyle.Checked = False
+                        ToCustomStyleCheck.Checked = False
                     End If
                 End With
             Else
-                BeforeDir.Text = ""
-                BeforeBook.Text = ""
-                BeforeSheet.Text = ""
-                BeforeJds.Text = ""
-                ExcelExistPathtip.Visible = False
+                BeforeDirBox.Text = ""
+                BeforeBookBox.Text = ""
+                BeforeSheetBox.Text = ""
+                BeforeJdsBox.Text = ""
+                ExcelExistPathLabel.Visible = False
                 SortColIndex.Value = 0
                 SortStyle.Text = "不合并多页"
-                ReptTableTitle.Checked = True
-                UpdateHeaderSet.Checked = False
-                SortColSet.Checked = False
-                BlankColIndex.Text = ""
+                ReptTableTitleCheck.Checked = True
+                UpdateHeaderCheck.Checked = False
+                SortColCheck.Checked = False
+                BlankColIndexBox.Text = ""
                 TipLabel.Text = ""
-                ToZidingyiStyle.Checked = False
+                ToCustomStyleCheck.Checked = False
             End If
 
             ' CByte raises OverflowException for a table with more than 255 columns, and the Catch
             ' below reports it.
-            oTable = BackTableTitleLieRelationship(sLieRelationship, CByte(tb.Columns.Count))
+            oTable = Pelrevan.Common.CWordTableTitleInfo.BackTableTitleLieRelationship(sLieRelationship, CByte(tb.Columns.Count))
             ' The source range is read only when a relationship is stored and the workbook exists
             ' and is open. In every other case the column table is built without source columns.
-            If sLieRelationship IsNot Nothing AndAlso IO.File.Exists(sExcelPath) AndAlso IsWorkbookOpened(sExcelPath) Then
+            If sLieRelationship IsNot Nothing AndAlso IO.File.Exists(sExcelPath) AndAlso Pelrevan.Common.CToolUtils.isOpened(sExcelPath) Then
                 Dim sourceTable As DataTable = ReadExcelSheetToTable(sExcelPath, sSheetName, sAreaName)
                 If sourceTable IsNot Nothing Then
                     ModifyTablesAsync(oTable, sourceTable)
@@ -115,7 +115,7 @@ Partial Public Class FTableAndSingleValue_TableModifySetting
             End If
         Catch ex As Exception
             ' Any failure while loading is shown in an error dialog, and the form stays open.
-            MessageBox.Show(Me, GetExceptionStr(ex), "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Me, ex.ToString, "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
 
         End Try
@@ -149,7 +149,7 @@ Partial Public Class FTableAndSingleValue_TableModifySetting
 
             Return oDatatable
         Catch ex As Exception
-            MessageBox.Show(Me, GetExceptionStr(ex), "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Me, ex.ToString, "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Nothing
         Finally
 

@@ -24,10 +24,10 @@ Partial Class FTableAndSingleValue_TableNav
     Friend WithEvents ButtonX1 As DevComponents.DotNetBar.ButtonX
     Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
     Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
-    Friend WithEvents SectionNavigation As UC_Navigation
-    Friend WithEvents TableNavigation As UC_Navigation
+    Friend WithEvents UC_Navigation1 As UC_Navigation
+    Friend WithEvents UC_Navigation2 As UC_Navigation
 
-    Friend WithEvents ScrollValue As Norneto.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown1 As Norneto.Windows.Forms.NumericUpDown
     Friend WithEvents AutoScrollButton As DevComponents.DotNetBar.ButtonX
     Friend WithEvents SearchTextBox As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents FieldNavigation As UC_Navigation
@@ -40,8 +40,6 @@ Partial Class FTableAndSingleValue_TableNav
     Private _timer As System.Windows.Forms.Timer
     Private _isLoaded As Boolean = False
 
-    Private Declare Function SendMessageA Lib "user32.dll" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Private Declare Function ReleaseCapture Lib "user32.dll" () As Integer
 
     Public Sub New()
         InitializeComponent()

@@ -54,23 +54,23 @@ Partial Public Class FTableAndSingleValue_TableNav
             Me.Location = New Drawing.Point(x, y)
             set1 = Nothing
 
-            With CType(Me.SectionNavigation, UC_Navigation)
+            With CType(Me.UC_Navigation1, UC_Navigation)
                 AddHandler .FirstButton.Click, AddressOf ButtonFirst_Click
-                AddHandler .BackButton.Click, AddressOf ButtonBack_Click
+                AddHandler .PrevButton.Click, AddressOf ButtonBack_Click
                 AddHandler .NextButton.Click, AddressOf ButtonNext_Click
                 AddHandler .LastButton.Click, AddressOf ButtonLast_Click
             End With
 
-            With CType(Me.TableNavigation, UC_Navigation)
+            With CType(Me.UC_Navigation2, UC_Navigation)
                 AddHandler .FirstButton.Click, AddressOf TableButtonFirst_Click
-                AddHandler .BackButton.Click, AddressOf TableButtonBack_Click
+                AddHandler .PrevButton.Click, AddressOf TableButtonBack_Click
                 AddHandler .NextButton.Click, AddressOf TableButtonNext_Click
                 AddHandler .LastButton.Click, AddressOf TableButtonLast_Click
             End With
 
             With CType(Me.FieldNavigation, UC_Navigation)
                 AddHandler .FirstButton.Click, AddressOf FieldFirst_Click
-                AddHandler .BackButton.Click, AddressOf FieldBack_Click
+                AddHandler .PrevButton.Click, AddressOf FieldBack_Click
                 AddHandler .NextButton.Click, AddressOf FieldNext_Click
                 AddHandler .LastButton.Click, AddressOf FieldLast_Click
             End With
@@ -96,7 +96,7 @@ Partial Public Class FTableAndSingleValue_TableNav
         set1.TableNavFormY = Me.Location.Y
         set1.Save()
         set1 = Nothing
-        AddinModule.CurrentInstance.TableNavButton.Pressed = False
+        Addin.CurrentInstance.TableNav.Pressed = False
         PendingState = Nothing
     End Sub
 

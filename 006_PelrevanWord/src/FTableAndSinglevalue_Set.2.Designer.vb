@@ -611,8 +611,8 @@ Partial Class FTableAndSinglevalue_Set
         Me.TabControl2.SelectedTab = Me.TabPage3
         Me.TabControl2.ShowButton = False
         Me.TabControl2.Size = New System.Drawing.Size(572, 346)
-        Me.TabControl2.SkinSelected.FlagColor = System.Drawing.Color.FromArgb(CType(CType(52, Byte), Integer), CType(CType(188, Byte), Integer), CType(CType(223, Byte), Integer))
-        Me.TabControl2.SkinSelected.ForeColor = System.Drawing.Color.DarkGray
+        Me.TabControl2.SkinSeleted.ForeColorFlag = System.Drawing.Color.FromArgb(CType(CType(52, Byte), Integer), CType(CType(188, Byte), Integer), CType(CType(223, Byte), Integer))
+        Me.TabControl2.SkinSeleted.ForeColorItem = System.Drawing.Color.DarkGray
         Me.TabControl2.TabIndex = 29
         Me.TabControl2.TabPages.AddRange(New Norneto.Windows.Forms.TabPage() {Me.TabPage3, Me.TabPage4})
         Me.TabControl2.Text = "TabControl2"

@@ -23,7 +23,7 @@ Partial Class FTableAndSinglevalue_Set
     Friend WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
     Friend WithEvents TableWidthStyle As System.Windows.Forms.ComboBox
     Friend WithEvents TableDistributeWidthBoolean As Norneto.Windows.Forms.CheckBox
-    Friend WithEvents Undodiwen As Norneto.Windows.Forms.CheckBox
+    Friend WithEvents UndoOption As Norneto.Windows.Forms.CheckBox
     Friend WithEvents UpdateSingleValue As Norneto.Windows.Forms.CheckBox
     Friend WithEvents UnlinkTable As Norneto.Windows.Forms.CheckBox
     Friend WithEvents UnlinkSingleValue As Norneto.Windows.Forms.CheckBox

@@ -34,12 +34,7 @@ Partial Class FTableAndSinglevalue_Set
     Friend WithEvents _layoutPanel3 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents _fourteenthLabel As DevComponents.DotNetBar.LabelX
     Friend WithEvents _settingsTabs As Norneto.Windows.Forms.TabControl
-    Friend WithEvents _tabPage3 As Norneto.Windows.Forms.TabPage
-    Friend WithEvents _tabPage4 As Norneto.Windows.Forms.TabPage
     Friend WithEvents _actionButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents _comboItem3 As DevComponents.Editors.ComboItem
-    Friend WithEvents _comboItem2 As DevComponents.Editors.ComboItem
-    Friend WithEvents _comboItem1 As DevComponents.Editors.ComboItem
     Friend WithEvents _styleManager As DevComponents.DotNetBar.StyleManager
     Friend WithEvents _tableWidthStyleBox As System.Windows.Forms.ComboBox
     Friend WithEvents _distributeWidthCheck As Norneto.Windows.Forms.CheckBox

@@ -15,7 +15,7 @@ Partial Public Class FTableAndSinglevalue_Set
             ' OverflowException, so a style must be selected before saving.
             .FTableAndSinglevalue_Set_TableWidthStyle = CByte(Me.TableWidthStyle.SelectedIndex)
             .FTableAndSinglevalue_Set_TableWidthcm = CSng(Me.TableWidthcm.Value)
-            .FTableAndSinglevalue_Set_Undo = Me.Undodiwen.Checked
+            .FTableAndSinglevalue_Set_Undo = Me.UndoOption.Checked
             .FTableAndSinglevalue_Set_UnlinkTable = Me.UnlinkTable.Checked
             .FTableAndSinglevalue_Set_UnlinkSingleValue = Me.UnlinkSingleValue.Checked
             .FTableAndSinglevalue_Set_ChangePathTableandSinglevalue = Me.ChangePathTableandSinglevalue.Checked
@@ -29,8 +29,8 @@ Partial Public Class FTableAndSinglevalue_Set
             .Save()
         End With
 
-        CToolUtils.SaveFrmSet("", Me.TableLayoutPanel1, Nothing)
-        CToolUtils.SaveFrmSet("", Me.TableLayoutPanel2, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("", Me.TableLayoutPanel1, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("", Me.TableLayoutPanel2, Nothing)
 
         ' Dispose runs last because every control value above must be read before the form is
         ' released.
@@ -38,8 +38,8 @@ Partial Public Class FTableAndSinglevalue_Set
     End Sub
 
     Private Sub RestoreFormLayouts(sender As Object, e As EventArgs)
-        CToolUtils.InitionalFrm("", Me.TableLayoutPanel1)
-        CToolUtils.InitionalFrm("", Me.TableLayoutPanel2)
+        Pelrevan.Tools.CToolUtils.InitionalFrm("", Me.TableLayoutPanel1)
+        Pelrevan.Tools.CToolUtils.InitionalFrm("", Me.TableLayoutPanel2)
     End Sub
 
     Private Sub UpdateWidthEnabled(sender As Object, e As EventArgs)

@@ -7,11 +7,11 @@ Public Class FTableCalculate_Set
 
     Private Sub FTableCalculate_Set_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         '窗体初始化
-        CToolUtils.InitionalFrm(Me.GetType().Name, TableLayoutPanel1)
+        Pelrevan.Tools.CToolUtils.InitionalFrm(Me.GetType().Name, TableLayoutPanel1)
     End Sub
 
     Private Sub ButtonX1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonX1.Click
-        CToolUtils.SaveFrmSet(Me.GetType().Name, TableLayoutPanel1, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet(Me.GetType().Name, TableLayoutPanel1, Nothing)
         '保持属性
         With My.Settings
             .TableCalculate_RightShowPercent = RightShowPercent.Checked

@@ -48,7 +48,7 @@ Public Class FZhangjiehao_UpdateQuoteListResult
 
                 Dim datasource As Object = bookMarks.ToList()
                 Dim report As Reporting.Report = Report1
-                report.OpenGyrFile(IO.Path.Combine(AddInApplication.ProcessedPath, "章节号更新结果.gyr"))
+                report.OpenGyrFile(IO.Path.Combine(AppGlobals.ProcessedPath, "章节号更新结果.gyr"))
                 report.DataBind(datasource)
                 report = Nothing
 
@@ -83,7 +83,7 @@ Public Class FZhangjiehao_UpdateQuoteListResult
                 TipLabel.Text = "共找到" & CStr(mBookMarkCount) & "处引用"
                 PrevButton.Enabled = True
                 NextButton.Enabled = True
-                Dim wordApp As Microsoft.Office.Interop.Word.Application = AddInApplication.msg1
+                Dim wordApp As Microsoft.Office.Interop.Word.Application = AppGlobals.msg1
                 wordApp.Selection.SetRange(CInt(Split(mBookMark(0), ",")(0)), CInt(Split(mBookMark(0), ",")(1)))
                 ' Collapses the range to its start, so the cursor lands on the reference without
                 ' leaving its text highlighted.
@@ -110,7 +110,7 @@ Public Class FZhangjiehao_UpdateQuoteListResult
 
     Private Async Function RefreshBookmarksAsync() As Task(Of Boolean)
         Await Task.Run(Sub()
-                           Dim wordApp As Microsoft.Office.Interop.Word.Application = AddInApplication.msg1
+                           Dim wordApp As Microsoft.Office.Interop.Word.Application = AppGlobals.msg1
                            Dim bookMarks As List(Of BookmarkUpdate) = WordFieldHelpers.GetZhangJieHaoBookmarks().Item2
                            ' An empty list leaves the previous grid content in place.
                            If bookMarks.Count > 0 Then
@@ -120,7 +120,7 @@ Public Class FZhangjiehao_UpdateQuoteListResult
                                            Select VarName, BookmarkName, Before, BookMarkExist, Nums = g.Count
                                Dim datasource As Object = group.ToList()
                                Dim report As Reporting.Report = Report1
-                               report.OpenGyrFile(IO.Path.Combine(AddInApplication.ProcessedPath, ""))
+                               report.OpenGyrFile(IO.Path.Combine(AppGlobals.ProcessedPath, ""))
                                report.DataBind(datasource)
                                report = Nothing
                            End If
@@ -139,7 +139,7 @@ Public Class FZhangjiehao_UpdateQuoteListResult
             Else
                 mNowSelectIndex = mNowSelectIndex - 1
             End If
-            Dim wordApp As Microsoft.Office.Interop.Word.Application = AddInApplication.msg1
+            Dim wordApp As Microsoft.Office.Interop.Word.Application = AppGlobals.msg1
             wordApp.Selection.SetRange(CInt(Split(mBookMark(mNowSelectIndex), ",")(0)), CInt(Split(mBookMark(mNowSelectIndex), ",")(1)))
             wordApp.Selection.MoveLeft()
             wordApp.Selection.Select()

@@ -7,7 +7,7 @@ Public Class Fzhangjiehao_Set
     Private Sub Fzhangjiehao_Set_Load(sender As Object, e As EventArgs) Handles Me.Load
         JoinCharIndex.Items.Clear()
         JoinCharIndex.Items.AddRange(Split(CStr(CType(CDoSql.SearchSetDbToDic(CSetDbStyleName), Dictionary(Of String, Object)).Values.FirstOrDefault), ""))
-        CToolUtils.InitionalFrm(CSetName, TableLayoutPanel1)
+        Pelrevan.Tools.CToolUtils.InitionalFrm(CSetName, TableLayoutPanel1)
         ' Set only after the saved values are restored, so filling the controls during Load does
         ' not trigger the live preview handler below.
         FistLoad = True
@@ -51,7 +51,7 @@ Public Class Fzhangjiehao_Set
     End Sub
 
     Private Sub ButtonX2_Click(sender As Object, e As EventArgs) Handles ButtonX2.Click
-        Call CToolUtils.SaveFrmSet(CSetName, TableLayoutPanel1, Nothing)
+        Call Pelrevan.Tools.CToolUtils.SaveFrmSet(CSetName, TableLayoutPanel1, Nothing)
         With My.Settings
             ' ShowStyle needs a selection here; with none, CByte(-1) throws OverflowException.
             .Zhangjieyinyong_ShowStyle = CByte(ShowStyle.SelectedIndex)

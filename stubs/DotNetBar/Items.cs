@@ -98,6 +98,8 @@ namespace DevComponents.DotNetBar
         public DockContainerItem(string name, string text) { Name = name; Text = text; }
         public Control Control { get; set; }
         public bool Expanded { get; set; }
+        /// <summary>The item whose panel is in front of its bar.</summary>
+        public new bool Selected { get => Checked; set { Checked = value; if (value) Control?.BringToFront(); } }
     }
 
     /// <summary>A bar of items: a ToolStrip.</summary>

@@ -10,6 +10,25 @@ namespace Microsoft.Office.Core
     public enum MsoAutoShapeType { msoShapeRectangle = 1 }
     public enum MsoLineDashStyle { msoLineSolid = 1, msoLineDash = 4 }
     public class CommandBar { public string Name { get; set; } = ""; public bool Visible { get; set; } public bool Enabled { get; set; } = true; public System.Collections.Generic.List<object> Controls { get; } = new System.Collections.Generic.List<object>(); }
+    /// <summary>The host's command bars by name; the plain host holds an empty bar for each name asked for.</summary>
+    public class CommandBars : System.Collections.Generic.IEnumerable<CommandBar>
+    {
+        readonly System.Collections.Generic.List<CommandBar> bars = new System.Collections.Generic.List<CommandBar>();
+        public int Count => bars.Count;
+        public CommandBar this[object Index]
+        {
+            get
+            {
+                if (Index is int i) return bars[i - 1];
+                string name = Convert.ToString(Index);
+                var bar = bars.FirstOrDefault(b => string.Equals(b.Name, name, StringComparison.OrdinalIgnoreCase));
+                if (bar == null) bars.Add(bar = new CommandBar { Name = name });
+                return bar;
+            }
+        }
+        public System.Collections.Generic.IEnumerator<CommandBar> GetEnumerator() => bars.GetEnumerator();
+        System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator() => GetEnumerator();
+    }
 }
 
 namespace Microsoft.Office.Interop

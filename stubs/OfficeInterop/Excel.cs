@@ -179,6 +179,8 @@ namespace Microsoft.Office.Interop.Excel
     {
         readonly Workbook wb;
         internal Sheets(Workbook b) : base(() => b.P.Workbook.Worksheets.Select(w => b.Sheet(w)).ToList(), w => w.Name) { wb = b; }
+        /// <summary>Selecting all sheets leaves the first one active.</summary>
+        public void Select(object Replace = null) { if (Count > 0) this[1].Activate(); }
         public Worksheet Add(object Before = null, object After = null, object Count = null, object Type = null)
         {
             int n = wb.P.Workbook.Worksheets.Count + 1; while (wb.P.Workbook.Worksheets[$"Sheet{n}"] != null) n++;

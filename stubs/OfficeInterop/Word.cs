@@ -44,6 +44,7 @@ namespace Microsoft.Office.Interop.Word
         internal Document active;
         public _Application() { Documents = new Documents(this); }
         public Documents Documents { get; }
+        public Microsoft.Office.Core.CommandBars CommandBars { get; } = new Microsoft.Office.Core.CommandBars();
         public Document ActiveDocument => active ?? throw new COMException("This command is not available because no document is open.");
         public Selection Selection => ActiveDocument.Sel;
         public Window ActiveWindow => ActiveDocument.ActiveWindow;
@@ -110,6 +111,8 @@ namespace Microsoft.Office.Interop.Word
     public class Options
     {
         public bool UpdateLinksAtOpen { get; set; } = true;
+        public bool UpdateFieldsAtPrint { get; set; }
+        public bool UpdateLinksAtPrint { get; set; }
         public WdColorIndex DefaultHighlightColorIndex { get; set; } = WdColorIndex.wdYellow;
     }
 
@@ -232,6 +235,10 @@ namespace Microsoft.Office.Interop.Word
     public class Document : _Document
     {
         internal Document(_Application app, WDoc model, string path) : base(app, model, path) { }
+        /// <summary>A new blank document in a new Word application, as creating the COM class does.</summary>
+        public Document() : base(new Application(), new WDoc(), null) { App.docs.Add(this); App.active = this; }
+        /// <summary>The plain model keeps no undo history.</summary>
+        public void UndoClear() { }
     }
 
     public class DocumentClass : Document { internal DocumentClass(_Application app, WDoc model, string path) : base(app, model, path) { } }
@@ -399,6 +406,13 @@ namespace Microsoft.Office.Interop.Word
     public class Selection : Range
     {
         internal Selection(Document doc, int s, int e) : base(doc, s, e) { }
+        /// <summary>Inserts the text of the paragraphs of a .docx file at the selection.</summary>
+        public void InsertFile(string FileName, object Range = null, object ConfirmConversions = null, object Link = null, object Attachment = null)
+        {
+            var m = WDoc.Load(FileName); Text = m.Text; Collapse(WdCollapseDirection.wdCollapseEnd);
+        }
+        /// <summary>The style separator is a hidden paragraph mark; the plain model keeps no hidden marks.</summary>
+        public void InsertStyleSeparator() { }
         internal override void Moved() => Doc?.Application?.OnSelection(this);
         public Range Range => new Range(Doc, Start, End);
         public WdSelectionType Type => Start == End ? WdSelectionType.wdSelectionIP : WdSelectionType.wdSelectionNormal;
@@ -606,6 +620,7 @@ namespace Microsoft.Office.Interop.Word
     {
         readonly Document doc;
         internal Tables(Document d, Func<List<Table>> src) : base(src) { doc = d; }
+        public _Application Application => doc.Application;
         public Table Add(Range Range, int NumRows, int NumColumns, object DefaultTableBehavior = null, object AutoFitBehavior = null)
         {
             int at = Range.Start; Range.Text = "";
@@ -710,6 +725,12 @@ namespace Microsoft.Office.Interop.Word
         }
         public float Width { get; set; }
         public void Select() { }
+        /// <summary>Gives every cell of a row the same share of the row's width.</summary>
+        public void DistributeWidth()
+        {
+            foreach (var r in t.Rows) { float w = r.Cells.Sum(x => x.Width) / Math.Max(1, r.Cells.Count); foreach (var x in r.Cells) x.Width = w; }
+            doc.Changed();
+        }
     }
 
     public class Column
@@ -734,7 +755,7 @@ namespace Microsoft.Office.Interop.Word
         public float Height { get; set; }
         public void SetWidth(float ColumnWidth, object RulerStyle = null) => Width = ColumnWidth;
         public void Merge() { var l = this.ToList(); if (l.Count > 1) l[0].Merge(l.Last()); }
-        public void Split(object NumRows = null, object NumColumns = null) { }
+        public void Split(object NumRows = null, object NumColumns = null, object MergeBeforeSplit = null) { foreach (var c in this.ToList()) c.Split(NumRows, NumColumns); }
         public void Delete(object ShiftCells = null) { foreach (var c in this.ToList()) c.Delete(); }
     }
 
@@ -833,6 +854,7 @@ namespace Microsoft.Office.Interop.Word
             }
         }
         public bool Locked { get; set; }
+        public bool ShowCodes { get; set; }
         public int Index => M == null ? 0 : M.Fields.IndexOf(this) + 1;
         public bool Update()
         {

@@ -79,6 +79,8 @@ namespace Microsoft.Office.Interop.Word
     public class ListFormat
     {
         public string ListString => "";
+        /// <summary>List numbers are not kept, so there is nothing to turn into text.</summary>
+        public void ConvertNumbersToText(object NumberType = null) { }
     }
 
     public class Revisions

@@ -52,6 +52,8 @@ namespace PdfiumViewer
         public PdfViewer() { Renderer = new PdfRenderer { Dock = DockStyle.Fill }; Controls.Add(Renderer); }
 
         public PdfRenderer Renderer { get; }
+        /// <summary>The bookmark panel; the viewer shows pages only, so the setting is kept and does nothing.</summary>
+        public bool ShowBookmarks { get; set; }
         public IPdfDocument Document { get => Renderer.Document; set => Renderer.Document = value; }
         public PdfViewerZoomMode ZoomMode { get => Renderer.ZoomMode; set => Renderer.ZoomMode = value; }
     }

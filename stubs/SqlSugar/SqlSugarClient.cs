@@ -65,8 +65,11 @@ namespace SqlSugar
     }
 
     /// <summary>One connection: a database of one ConnectionConfig.</summary>
-    public class SqlSugarProvider
+    public class SqlSugarProvider : IDisposable
     {
+        /// <summary>Each call opens and closes its own connection, so there is nothing held to release.</summary>
+        public void Dispose() { }
+
         internal readonly ConnectionConfig Config;
 
         public SqlSugarProvider(ConnectionConfig config) { Config = config; Ado = new AdoProvider(this); }

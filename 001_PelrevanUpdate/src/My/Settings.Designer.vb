@@ -183,6 +183,53 @@ Namespace My
                 Me("Checknums") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property ChannelCode7() As String
+            Get
+                Return CType(Me("ChannelCode7"),String)
+            End Get
+            Set
+                Me("ChannelCode7") = value
+            End Set
+        End Property
+        
+        '''<summary>The registration server (UpdateJsonClient, ApiClient).</summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://update.example/api/update")>  _
+        Public Property UpdateApiUrl() As String
+            Get
+                Return CType(Me("UpdateApiUrl"),String)
+            End Get
+            Set
+                Me("UpdateApiUrl") = value
+            End Set
+        End Property
+        
+        '''<summary>The time service MGetBeijingDate reads.</summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://a.jd.com//ajax/queryServerData.html")>  _
+        Public Property TimeApiUrl() As String
+            Get
+                Return CType(Me("TimeApiUrl"),String)
+            End Get
+            Set
+                Me("TimeApiUrl") = value
+            End Set
+        End Property
+        
+        '''<summary>Two settings MCheckOutDate reads by names that are no identifiers: empty, like ChannelCode7.</summary>
+        Public Sub New()
+            For Each name As String In New String() {"Z0jtai0v8BAvfxSDZQSQYWA==", "XHcuai0w877uC7Ca+7DjX+Q="}
+                Dim p As New Global.System.Configuration.SettingsProperty(Properties("ChannelCode7"))
+                p.Name = name
+                Properties.Add(p)
+            Next
+        End Sub
     End Class
 End Namespace
 

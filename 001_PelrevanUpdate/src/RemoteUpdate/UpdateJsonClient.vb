@@ -3,7 +3,7 @@ Namespace Global.RemoteUpdate
 Module UpdateJsonClient
 
   Dim strParam = ""
-  Dim strUrl = "http://update.example/api/update"
+  Dim strUrl = My.Settings.UpdateApiUrl
   Dim request = Nothing
   Dim response = Nothing
 

@@ -42,10 +42,10 @@ Module LinqToDataTable
             .Values = columnHeaders.GroupJoin(rowGroup, Function(c) c, Function(r) columnSelector(r), Function(c, columnGroup) aggregate(columnGroup))})
 
         '加入资料至DataTable
-        For Each data In result
+        For Each item In result
             Dim row = table.NewRow()
-            Dim itemArray As List(Of Object) = data.Values.Cast(Of Object).ToList()
-            itemArray.Insert(0, data.Key)
+            Dim itemArray As List(Of Object) = item.Values.Cast(Of Object).ToList()
+            itemArray.Insert(0, item.Key)
             row.ItemArray = itemArray.ToArray()
             table.Rows.Add(row)
         Next

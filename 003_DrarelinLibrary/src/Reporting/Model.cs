@@ -16,9 +16,12 @@ namespace Reporting
         Detail = 4, Data = Detail, Body = Detail, DataBand = Detail, ItemBand = Detail, fkTH = Detail
     }
 
-    public enum CellDrawMode { Normal = 0, CheckBox = 1, Button = 2, RowNumber = 3, Custom = 4, Rect = 5 }
+    public enum CellDrawMode { Normal = 0, CheckBox = 1, Button = 2, RowNumber = 3, Custom = 4, Rect = 5, IsHidden = 6 }
 
-    public enum TextFormat { Text = 0, SingleLineEllipsis = 1, WordWrap = 2, MultiLine = 3, Number = 5 }
+    public enum TextFormat { Text = 0, SingleLineEllipsis = 1, WordWrap = 2, MultiLine = 3, EditControl = 4, Number = 5 }
+
+    /// <summary>How an image fills its cell.</summary>
+    public enum ImageFillMode { Stretch = 0 }
 
     public enum ColumnValueType { Text = 0, Int = 1, Number = 2, Numeric = Number, DateTime = 3, Image = 4 }
 
@@ -70,6 +73,7 @@ namespace Reporting
 
     public class Cell
     {
+        public ImageFillMode ImageFillMode { get; set; }
         private object _value;
         public object Value
         {

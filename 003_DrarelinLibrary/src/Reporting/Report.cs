@@ -71,6 +71,14 @@ namespace Reporting
         public Color BorderColor { get; set; } = Color.Silver;
         public Margins PrintMargins { get; set; } = new Margins(50, 50, 50, 50);
         public bool PrintLandscape { get; set; }
+        public Margins PageMargins { get => PrintMargins; set => PrintMargins = value; }
+        public bool PageLandscape { get => PrintLandscape; set => PrintLandscape = value; }
+        public bool AllowColumnResize { get; set; }
+        public bool AllowRowResize { get => AllowResizeRows; set => AllowResizeRows = value; }
+        public bool HScrollVisible { get; set; } = true;
+        public bool ShowToolBar { get; set; }
+        /// <summary>The kind of each outline level of a grouped list (level -> type), kept for the caller.</summary>
+        public IDictionary<byte, byte> LevelTypes { get; } = new Dictionary<byte, byte>();
         public int FixedColumnCount { get; set; }
         public int FixedColumns { get => FixedColumnCount; set => FixedColumnCount = value; }
         public int GroupTreeStyleColumnIndex { get; set; }
@@ -158,6 +166,11 @@ namespace Reporting
         }
 
         public void DeleteRow(int row) => RemoveRow(row);
+
+        public void RemoveRows(int row, int count)
+        {
+            for (int i = row + count - 1; i >= row; i--) RemoveRow(i);
+        }
 
         /// <summary>Removes all detail and group rows; the header rows stay.</summary>
         public void DeleteRows()
@@ -426,7 +439,7 @@ namespace Reporting
             var fore = current ? SystemColors.HighlightText : !cell.ForeColor.IsEmpty ? cell.ForeColor : ForeColor;
             using (var bb = new SolidBrush(back)) g.FillRectangle(bb, r);
             g.DrawRectangle(pen, r.X, r.Y, r.Width - 1, r.Height - 1);
-            var text = cell.DrawMode == CellDrawMode.RowNumber && row.Band == Band.Detail ? number.ToString() : DisplayText(cell);
+            var text = cell.DrawMode == CellDrawMode.IsHidden ? "" : cell.DrawMode == CellDrawMode.RowNumber && row.Band == Band.Detail ? number.ToString() : DisplayText(cell);
             var tr = Rectangle.Inflate(r, -3, -2);
             if (row.Band == Band.GroupHeader && ShowGroupExpand && cell.ColumnIndex == GroupTreeStyleColumnIndex)
             {

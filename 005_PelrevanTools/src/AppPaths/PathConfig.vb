@@ -12,6 +12,6 @@ Namespace Global.AppPaths
         Public DataPath As Object = Path.Combine(CStr(AppDirectory), "")
         Public SecondaryPath As Object = Path.Combine(CStr(AppDirectory), "")
         Public NestedDataPath As Object = Path.Combine(CStr(AppDirectory), "", "")
-        Public ReservedPath As Object
+        Public ReservedPath As SqlSugar.SqlSugarClient
     End Module
 End Namespace

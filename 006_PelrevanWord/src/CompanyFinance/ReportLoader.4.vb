@@ -24,9 +24,9 @@ Namespace Global.CompanyFinance
                 For Each dName As String In DateList
                     ' Contains is a substring match on reportType, so one account can count toward
                     ' several kinds.
-                    Dim listDate = list.FindAll(Function(b) b.reportType.Contains(dName)).ToList()
+                    Dim listDate = list.FindAll(Function(b) b.ReportName.Contains(dName)).ToList()
                     If listDate.Count > 0 Then
-                        dicDataList.Add(dName, String.Join(",", listDate.Select(Function(b) b.rptTitle).ToArray()))
+                        dicDataList.Add(dName, String.Join(",", listDate.Select(Function(b) b.Accounts).ToArray()))
                         matchCount += listDate.Distinct().Count()
                     End If
                 Next

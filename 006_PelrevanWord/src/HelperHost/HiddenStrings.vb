@@ -146,7 +146,26 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         Return ResourceLookup.ResourceStrings.BoxInt(id)
     End Function
 
+    Friend Shared Function bulidString(kind As Integer, id As Integer) As String
+        Return CStr(ResourceLookup.ResourceStrings.BoxInt(id))
+    End Function
+
+    Friend NotInheritable Class PublicFunc
+        Friend Shared Function bulidString(kind As Integer, id As Integer) As String
+            Return CStr(ResourceLookup.ResourceStrings.BoxInt(id))
+        End Function
+    End Class
+
     Friend Shared Function GetResourceObject(resources As Object, name As Object) As Object
         Return Nothing
     End Function
 End Class
+
+Namespace BaseFunction
+    ''' <summary>The keyed lookup FFormat_Set reads at creation (key = the add-in folder).</summary>
+    Friend NotInheritable Class veri
+        Friend Shared Function GetValue(key As Object, id As Integer) As String
+            Return CStr(ResourceLookup.ResourceStrings.BoxInt(id))
+        End Function
+    End Class
+End Namespace

@@ -1534,12 +1534,84 @@ Namespace My
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property TaskPane_TableArgumentSetShown() As Boolean
+            Get
+                Return CType(Me("TaskPane_TableArgumentSetShown"),Boolean)
+            End Get
+            Set
+                Me("TaskPane_TableArgumentSetShown") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property TaskPane_TableDetailEqualsTotalShown() As Boolean
+            Get
+                Return CType(Me("TaskPane_TableDetailEqualsTotalShown"),Boolean)
+            End Get
+            Set
+                Me("TaskPane_TableDetailEqualsTotalShown") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
         Public Property TaskPane_DanZhiListShown() As Boolean
             Get
                 Return CType(Me("TaskPane_DanZhiListShown"),Boolean)
             End Get
             Set
                 Me("TaskPane_DanZhiListShown") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property TaskPane_PelrevanPublicDataShown() As Boolean
+            Get
+                Return CType(Me("TaskPane_PelrevanPublicDataShown"),Boolean)
+            End Get
+            Set
+                Me("TaskPane_PelrevanPublicDataShown") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property TaskPane_ShareVBAShown() As Boolean
+            Get
+                Return CType(Me("TaskPane_ShareVBAShown"),Boolean)
+            End Get
+            Set
+                Me("TaskPane_ShareVBAShown") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property TaskPane_ZhangjieYinyongShown() As Boolean
+            Get
+                Return CType(Me("TaskPane_ZhangjieYinyongShown"),Boolean)
+            End Get
+            Set
+                Me("TaskPane_ZhangjieYinyongShown") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property UseSearch() As Boolean
+            Get
+                Return CType(Me("UseSearch"),Boolean)
+            End Get
+            Set
+                Me("UseSearch") = value
             End Set
         End Property
 
@@ -1816,6 +1888,102 @@ Namespace My
             End Get
             Set
                 Me("Zhangjieyinyong_YinyongStyle") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property TaskPane_FileNavShown() As Boolean
+            Get
+                Return CType(Me("TaskPane_FileNavShown"),Boolean)
+            End Get
+            Set
+                Me("TaskPane_FileNavShown") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property HuyanPageBackground() As Boolean
+            Get
+                Return CType(Me("HuyanPageBackground"),Boolean)
+            End Get
+            Set
+                Me("HuyanPageBackground") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property DataBaseUpdate() As Boolean
+            Get
+                Return CType(Me("DataBaseUpdate"),Boolean)
+            End Get
+            Set
+                Me("DataBaseUpdate") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property Ver() As Boolean
+            Get
+                Return CType(Me("Ver"),Boolean)
+            End Get
+            Set
+                Me("Ver") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property VerInit() As Boolean
+            Get
+                Return CType(Me("VerInit"),Boolean)
+            End Get
+            Set
+                Me("VerInit") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property CheckAddOneValue() As String
+            Get
+                Return CType(Me("CheckAddOneValue"),String)
+            End Get
+            Set
+                Me("CheckAddOneValue") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property CheckAddTabExcel_FileName() As String
+            Get
+                Return CType(Me("CheckAddTabExcel_FileName"),String)
+            End Get
+            Set
+                Me("CheckAddTabExcel_FileName") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property ShortKeyStyles() As String
+            Get
+                Return CType(Me("ShortKeyStyles"),String)
+            End Get
+            Set
+                Me("ShortKeyStyles") = value
             End Set
         End Property
     End Class

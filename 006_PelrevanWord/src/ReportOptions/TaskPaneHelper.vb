@@ -69,13 +69,13 @@ Module TaskPaneHelper
             Case "ADXTaskPane_Main"
                 pane = addin.GetTaskPaneItem.CurrentTaskPaneInstance
             Case "ADXTaskPane_PublicDocConfig"
-                pane = addin.PelrevanPublicDataTaskPane.CurrentTaskPaneInstance
+                pane = addin.TaskPane_PelrevanPublicData.CurrentTaskPaneInstance
             Case "ADXTaskPane_PublicDocDir"
                 pane = addin.GetTaskPaneCollectionItem.CurrentTaskPaneInstance
             Case "ADXTaskPane_PrivateDocAssign"
                 pane = addin.GetTaskPane2.CurrentTaskPaneInstance
             Case "ADXTaskPane_WordPartInsert"
-                pane = addin.ZhangjieYinyongTaskPane.CurrentTaskPaneInstance
+                pane = addin.TaskPane_ZhangjieYinyong.CurrentTaskPaneInstance
             Case "ADXTaskPane_IndexStat"
                 pane = addin.GetTaskPaneDanZhiList.CurrentTaskPaneInstance
             Case "ADXTaskPane_WBS"
@@ -87,7 +87,7 @@ Module TaskPaneHelper
             Case "ADXTaskPane_CodeColor"
                 pane = addin.GetTaskPaneItem4.CurrentTaskPaneInstance
             Case "ADXTaskPane_EditSafely"
-                pane = addin.JiaoyanResultTaskPane.CurrentTaskPaneInstance
+                pane = addin.TaskPane_JiaoyanResult.CurrentTaskPaneInstance
             Case "ADXTaskPane_UpdateResult"
                 pane = addin.TaskPane_UpdateResult.CurrentTaskPaneInstance
             Case "ADXTaskPane_DocCreateByTemp"

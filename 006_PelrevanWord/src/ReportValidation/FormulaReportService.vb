@@ -9,6 +9,8 @@ Imports DynamicExpresso
 Imports OfficeOpenXml
 Imports Pq8E0XGGov49QmYO0j
 Imports SqlSugar
+Imports CJiaoyanFormula = Pelrevan.Word.CSystem_Table.CJiaoyanFormula
+Imports CInstance = Pq8E0XGGov49QmYO0j.AppGlobals
 
 Namespace Global.ReportValidation
     Module FormulaReportService
@@ -118,7 +120,7 @@ Namespace Global.ReportValidation
                 Dim dateVAl As String = CStr(.Cells(datePoint.X, datePoint.Y).Value)
                 ' A numeric date value is treated as an Excel serial date and converted to text.
                 If IsNumeric(dateVAl) Then
-                    dateVAl = CStringUtils.DoubleToDate(dateVAl)
+                    dateVAl = Pelrevan.Common.CStringUtils.DoubleToDate(dateVAl)
                 End If
 
                 For Each cell In itemRange

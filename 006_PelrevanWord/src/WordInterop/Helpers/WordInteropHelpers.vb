@@ -1,5 +1,5 @@
 Imports Pelrevan.Word
-Namespace Global.WordInterop.Helpers
+Namespace Global.WordInteropPageSetup.Helpers
 
     ''' <summary>
     ''' 有关页面设置的一些工具

@@ -1,0 +1,8 @@
+Partial Class FFormat_PageSet
+    ''' <summary>The Word application the page settings are applied in.</summary>
+    Private ReadOnly Property app As Microsoft.Office.Interop.Word.Application
+        Get
+            Return Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK
+        End Get
+    End Property
+End Class
