@@ -13,7 +13,7 @@ Imports System.Web
 Public Class CChinaCustoms
     Private _path As String
     Private myjson As JToken
-    Private Shared abc() As String = {"http://decl.icinspection.cn/API/ChineseWord/", "https://decl.customs.gov.cn/API/ChineseWord/"}
+    Private Shared abc() As String = {My.Settings.CustomsInspectionOcrUrl, My.Settings.CustomsDeclOcrUrl}
     Private _description As String
     Sub New(Jsonstr As String, MyPath As String)
         ' If the result has no "content" member, myjson is Nothing and every field property

@@ -18,14 +18,17 @@ Public Class CCninfo
         Dim stream As Stream = response.GetResponseStream()
         ' The body is always decoded as UTF-8, whatever charset the response declares.
         Dim reader As New StreamReader(stream, Encoding.GetEncoding("utf-8"))
-        Return reader.ReadToEnd
+        ' Closing the response frees its connection for the next request.
+        Using response
+            Return reader.ReadToEnd
+        End Using
     End Function
     Public Class CdetailOfQuery
         '根据股票号码查询股票信息
         Public Sub New(Stockid As String)
 
             '得到返回的json数据
-            Dim url As Uri = New Uri(String.Format("https://www.cninfo.com.cn/new/information/topSearch/query?keyWord={0}&maxNum=10", Stockid))
+            Dim url As Uri = New Uri(My.Settings.CninfoUrl & String.Format("/new/information/topSearch/query?keyWord={0}&maxNum=10", Stockid))
             Dim jsonText As String = CCninfo.Backjsonstr(url)
             Dim keyWordObject As JObject = JObject.Parse(jsonText)
             ' Removes every occurrence of the texts "keyWord" and "searchFlag" anywhere in the
@@ -54,7 +57,7 @@ Public Class CCninfo
         '根据股票代码（6位数），期间日期('%Y-%m-%d~%Y-%m-%d'),页码数,公告类别查询公告基本信息
         Public Sub New(Stock As String, DatePeriod As String, pageNum As Integer, category As String)
             ' 获取公告信息
-            Dim announcementURI As Uri = New Uri(String.Format("https://www.cninfo.com.cn/new/hisAnnouncement/query?pageNum={1}&pageSize=30&column=szse&tabName=fulltext&plate=&stock={0},gssz0002065&searchkey=&secid=&category={2}&trade=&seDate={3}&sortName=time&sortType=desc&isHLtitle=true", Stock, pageNum, category, DatePeriod))
+            Dim announcementURI As Uri = New Uri(My.Settings.CninfoUrl & String.Format("/new/hisAnnouncement/query?pageNum={1}&pageSize=30&column=szse&tabName=fulltext&plate=&stock={0},gssz0002065&searchkey=&secid=&category={2}&trade=&seDate={3}&sortName=time&sortType=desc&isHLtitle=true", Stock, pageNum, category, DatePeriod))
             Dim announcementBackjson As String = CCninfo.Backjsonstr(announcementURI)
             classifiedAnnouncementlist = JsonConvert.DeserializeObject(Of classifiedAnnouncements)(announcementBackjson)
         End Sub

@@ -17,7 +17,7 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
     End Sub
 
 #End Region
-    Private Sub OnCalculateRangeClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddSubtractPercent.Click
+    Private Sub OnCalculateRangeClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddJiajianbaifenbi.Click
         ' The address is stored so that a later mode switch can reapply the calculation with the
         ' same address.
         _lastAddress = CStr(CallByName(sender, "", CallType.Get))

@@ -117,7 +117,7 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
 #End Region
 
 #Region "事件"
-    Private Sub UpdateWorkbookView(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateWorkbookView(ByVal sender As Object, ByVal e As System.EventArgs) Handles FrozenPanel.Click
         Dim MyCurrentSelectWorkbookView As SpreadsheetGear.Windows.Forms.WorkbookView = Me.WorkbookView
         ' The workbook set must be locked while its view and cells are changed, and released
         ' afterwards.
@@ -131,7 +131,7 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
         MyCurrentSelectWorkbookView = Nothing
     End Sub
 
-    Private Sub UpdateMenuStates(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub UpdateMenuStates(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         '根据选择的单元格数量显示可用的计算方式
         Dim SelectCount As Long
         SelectCount = Me.WorkbookView.RangeSelection.CellCount
@@ -144,37 +144,37 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
                 Me.AddJian.Visible = False
                 Me.AddChu.Visible = False
                 Me.AddCheng.Visible = False
-                Me.AddSubtractPercent.Visible = False
+                Me.AddJiajianbaifenbi.Visible = False
             Case 2
                 Me.AddSum.Visible = True
                 Me.AddJian.Visible = True
                 Me.AddChu.Visible = True
                 Me.AddCheng.Visible = True
-                Me.AddSubtractPercent.Visible = False
+                Me.AddJiajianbaifenbi.Visible = False
             Case 3
                 Me.AddSum.Visible = True
                 Me.AddJian.Visible = True
                 Me.AddChu.Visible = True
                 Me.AddCheng.Visible = True
-                Me.AddSubtractPercent.Visible = True
+                Me.AddJiajianbaifenbi.Visible = True
             Case Else
                 Me.AddSum.Visible = True
                 Me.AddJian.Visible = False
                 Me.AddChu.Visible = False
                 Me.AddCheng.Visible = True
-                Me.AddSubtractPercent.Visible = False
+                Me.AddJiajianbaifenbi.Visible = False
         End Select
         ' This button is shown only when the last stored calculation is one of the listed ways.
         Me.ChangeCalculate.Visible = _lastAddress = "" Or _lastAddress = "" Or _lastAddress = ""
     End Sub
 
-    Private Sub OnCalculateButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCalculateButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles CellStyle.TextChanged
         ' An empty decimal-places box falls back to 2. The value is converted with CByte, so it
         ' must be a whole number from 0 to 255.
         CalculateTableAsync(Me.WorkbookView.RangeSelection, Me.CellStyle.Text, CByte(If(Len(Me.NumberWeishu.Text) = 0, CObj(2), Me.NumberWeishu.Text)))
     End Sub
 
-    Private Sub OnApplySettingsClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnApplySettingsClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumberWeishu.SelectedIndexChanged
         Try
             '保存小数位数
             With My.Settings
@@ -189,15 +189,15 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
         End Try
     End Sub
 
-    Private Sub OnPlaceholderEvent(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPlaceholderEvent(ByVal sender As Object, ByVal e As System.EventArgs) Handles CellProperty.Click
     End Sub
 
-    Private Sub OnBeforeTaskPaneShow(ByVal sender As Object, ByVal e As AddinExpress.WD.ADXBeforeTaskPaneShowEventArgs)
+    Private Sub OnBeforeTaskPaneShow(ByVal sender As Object, ByVal e As AddinExpress.WD.ADXBeforeTaskPaneShowEventArgs) Handles MyBase.ADXBeforeTaskPaneShow
         ' Whether the pane appears is decided by the saved setting each time before it is shown.
         Me.Visible = My.Settings.ShowCalculateWordTable
     End Sub
 
-    Private Sub SyncWorkbookViewState(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SyncWorkbookViewState(ByVal sender As Object, ByVal e As System.EventArgs) Handles UnfreezeMenuItem.Click
         Dim MyCurrentSelectWorkbookView As SpreadsheetGear.Windows.Forms.WorkbookView = Me.WorkbookView
         MyCurrentSelectWorkbookView.ActiveWorkbookSet.GetLock()
         MyCurrentSelectWorkbookView.ActiveWorksheetWindowInfo.FreezePanes = False
@@ -205,14 +205,14 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
         MyCurrentSelectWorkbookView = Nothing
     End Sub
 
-    Private Sub OnAfterTaskPaneHide(ByVal sender As Object, ByVal e As AddinExpress.WD.ADXAfterTaskPaneHideEventArgs)
+    Private Sub OnAfterTaskPaneHide(ByVal sender As Object, ByVal e As AddinExpress.WD.ADXAfterTaskPaneHideEventArgs) Handles MyBase.ADXAfterTaskPaneHide
         ApplyVisibilityOverride("", False)
         ' Removing the handler on hide stops table calculations from being triggered while the
         ' pane is hidden.
         RemoveTableCalculateHandler(GetAddinModule())
     End Sub
 
-    Private Sub RefreshActiveSheet(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshActiveSheet(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim MyCurrentSelectWorkbookView As SpreadsheetGear.Windows.Forms.WorkbookView = Me.WorkbookView
         Dim MySheet As SpreadsheetGear.IWorksheet
         MyCurrentSelectWorkbookView.ActiveWorkbookSet.GetLock()

@@ -22,7 +22,7 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
             InputText = "0"
         End If
         Dim StyleName As String = If(My.Settings.TableCalculate_Set_Zerostyle = "", "", My.Settings.TableCalculate_Set_Zerostyle)
-        Dim View As WorkbookView = Me.WorkbookView1
+        Dim View As WorkbookView = Me.WorkbookView
         ' The lock is held while the number format is set, and each GetLock needs the ReleaseLock
         ' below.
         View.ActiveWorkbookSet.GetLock()

@@ -3,15 +3,16 @@
 Partial Public Class ADXWordTaskPane_CalculateWordTable
 
     Friend Shared Function GetWorkbookView(a As Object) As Object
-        Return DirectCast(a, ADXWordTaskPane_CalculateWordTable).WorkbookView1
+        Return DirectCast(a, ADXWordTaskPane_CalculateWordTable).WorkbookView
     End Function
 
     Friend Shared Function GetWorkbookRangeSelection(a As Object) As Object
         Return DirectCast(a, SpreadsheetGear.Windows.Forms.WorkbookView).RangeSelection
     End Function
 
+    ''' <summary>A flag name that is not among the settings (the pane passes an emptied literal) has nothing stored.</summary>
     Friend Shared Sub ApplyVisibilityOverride(a As Object, b As Boolean)
-        ReportOptions.TaskPaneHelper.StoreTaskPaneVisibility(a, b)
+        If My.Settings.Properties(CStr(a)) IsNot Nothing Then ReportOptions.TaskPaneHelper.StoreTaskPaneVisibility(a, b)
     End Sub
 
     Friend Shared Function GetAddinModule() As Object

@@ -54,7 +54,7 @@ Partial Public Class ADXWordTaskPane_EWdiff
     End Function
 
     Friend Shared Sub SetFormVisible(ByVal form As Object, ByVal visible As Boolean)
-        DirectCast(form, AddinExpress.Extensions.ADXForm).Visible = visible
+        DirectCast(form, System.Windows.Forms.Form).Visible = visible
     End Sub
 
     Friend Shared Sub SetPaneVisible(ByVal pane As Object, ByVal visible As Boolean)
@@ -275,7 +275,7 @@ Partial Public Class ADXWordTaskPane_EWdiff
         End Sub
 
         Friend Shared Sub SetFormText(ByVal form As Object, ByVal text As Object)
-            DirectCast(form, AddinExpress.Extensions.ADXForm).Text = DirectCast(text, String)
+            DirectCast(form, System.Windows.Forms.Form).Text = DirectCast(text, String)
         End Sub
 
         Friend Shared Function GetBody(ByVal reader As Object) As Object

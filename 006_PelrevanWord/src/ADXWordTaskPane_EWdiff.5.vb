@@ -12,7 +12,7 @@ Imports SqlSugar
 Partial Public Class ADXWordTaskPane_EWdiff
     Inherits AddinExpress.WD.ADXWordTaskPane
 
-    Private Async Sub RefreshTableReport(Sender As Object, EventArgs As System.EventArgs)
+    Private Async Sub RefreshTableReport(Sender As Object, EventArgs As System.EventArgs) Handles CheckDiff.Click
         ' With no tables in the active document the refresh does nothing and shows no message.
         If Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables.Count > 0 Then
             Try
@@ -32,7 +32,7 @@ Partial Public Class ADXWordTaskPane_EWdiff
                     ' holds only this batch.
                     Provider.Deleteable(Of CSystem_Table.ExceptTable)().ExecuteCommand()
                     Provider.Insertable(Of CSystem_Table.ExceptTable)(Batch.ExceptTables).ExecuteCommand()
-                    Dim ExceptTables As DataTable = Provider.Ado.GetDataTable("select * from except")
+                    Dim ExceptTables As DataTable = Provider.Ado.GetDataTable("select * from WEExcept")
                     ' The rows are already loaded into ExceptTables, so the report can be bound
                     ' after the connection is closed.
                     Provider.Close()

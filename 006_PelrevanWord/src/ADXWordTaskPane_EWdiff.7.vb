@@ -4,7 +4,7 @@ Partial Public Class ADXWordTaskPane_EWdiff
     Inherits AddinExpress.WD.ADXWordTaskPane
 
 
-    Private Async Sub HandleCellEvent(sender As Object, e As Reporting.CellEventArgs)
+    Private Async Sub HandleCellEvent(sender As Object, e As Reporting.CellEventArgs) Handles BothHave.CellDoubleClick
         If (e.Cell.OwningRow.Band = Reporting.Band.Head) Then
             ' Zero-based: the third column exports the report instead of locating its table.
             If e.Cell.ColumnIndex = 2 Then

@@ -134,7 +134,7 @@ Partial Public Class ADXWordTaskPane_EWdiff
         Dim result As New List(Of CExcelRangeName)
         For Each excelPath As String In excelPaths
             If Not System.IO.File.Exists(excelPath) Then Continue For
-            Dim book As Microsoft.Office.Interop.Excel.Workbook = DirectCast(GetObject(excelPath), Microsoft.Office.Interop.Excel.Workbook)
+            Dim book As Microsoft.Office.Interop.Excel.Workbook = CExcelOpenUtils.GetExcelWorkBook(excelPath, False, True).Item1
             For Each nm As Microsoft.Office.Interop.Excel.Name In book.Names
                 Try
                     Dim rng As Microsoft.Office.Interop.Excel.Range = nm.RefersToRange

@@ -9,7 +9,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
     ''' Runs the whole check: validates the inputs, loads the document items in the background,
     ''' evaluates the scheme, then binds the report.
     ''' </summary>
-    Private Async Sub OnSaveClicked(sender As Object, e As EventArgs)
+    Private Async Sub OnSaveClicked(sender As Object, e As EventArgs) Handles StartJiaoYan.Click
         Try
             Dim runner As New ExcelImportRunner
             runner.Owner = Me
@@ -61,7 +61,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Friend Sub SaveWordItems()
             Dim copiedPath As String = CToolUtils.CopyFile(DocumentPath, "").Result
             Dim items As List(Of CSystem_Table.CJiaoyanWordItem) = ReportValidation.FormulaReportService.ReadWordItems(copiedPath, Owner.GetNotesDates(FangAnName), Owner.GetRowItems(FangAnName), SaveDataName2)
-            Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("")
+            Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
             db.Deleteable(Of CSystem_Table.CJiaoyanWordItems_Data)().Where(String.Format("", SaveDataName2), Nothing).ExecuteCommand()
             db.Insertable(Of CSystem_Table.CJiaoyanWordItem)(items).AS("").ExecuteCommand()
             db = Nothing
@@ -72,7 +72,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         ''' </summary>
         Friend Sub SaveResults()
             Dim results As List(Of CSystem_Table.CJiaoyanResult) = ReportValidation.FormulaReportService.EvaluateFormulas(FangAnName, SaveDataName2)
-            Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("")
+            Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
             db.Deleteable(Of CSystem_Table.CJiaoyanResult)().Where(String.Format("", SaveDataName2), Nothing).ExecuteCommand()
             db.Insertable(Of CSystem_Table.CJiaoyanResult)(results).ExecuteCommand()
             db.Close()

@@ -20,11 +20,11 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Next
     End Sub
 
-    Private Sub ShowOpenFilesList(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowOpenFilesList(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelListLabel.Click
         CToolUtils.ListHaveOpenFiles(Me.ExcelListBox, "Excel", Nothing)
     End Sub
 
-    Private Sub ValidateAndOpenReport(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ValidateAndOpenReport(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteRow.Click
         Try
             Dim fangAnName As String = Me.FangAnNameSelect.Text
 
@@ -47,7 +47,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         End Try
     End Sub
 
-    Private Sub ImportExcelRows(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ImportExcelRows(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddRow.Click
         Dim fangAnName As String = Me.FangAnNameSelect.Text
         Dim isNil As Boolean = fangAnName = "nil"
 
@@ -81,11 +81,11 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         End If
     End Sub
 
-    Private Sub HandleReportCellClick2(ByVal sender As Object, ByVal e As Reporting.CellEventArgs)
+    Private Sub HandleReportCellClick2(ByVal sender As Object, ByVal e As Reporting.CellEventArgs) Handles WordItems.CellDoubleClick
         FillWordTableCell(Me.WordItems, 0, 2)
     End Sub
 
-    Private Sub SaveJiaoyanItems(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveJiaoyanItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles CreateExcelItems.Click
         Dim fangAnName As String = Me.FangAnNameSelect.Text
         Dim selectedItem As ListBoxItem = CType(Me.ExcelListBox.SelectedItem, ListBoxItem)
 
@@ -120,7 +120,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         End If
     End Sub
 
-    Private Sub ConfirmAndCheckFormulas(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ConfirmAndCheckFormulas(ByVal sender As Object, ByVal e As System.EventArgs) Handles AutoCreateFormulas.Click
         Dim fangAnName As String = Me.FangAnNameSelect.Text
         Dim isEmpty As Boolean = String.IsNullOrEmpty(fangAnName)
 
@@ -155,7 +155,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         CToolUtils.NotisFyShow(Nothing, "公式生成完成", ToolTipIcon.Info, 200)
     End Sub
 
-    Private Sub UpdateBandSelection(ByVal sender As Object, ByVal e As Reporting.CellEventArgs)
+    Private Sub UpdateBandSelection(ByVal sender As Object, ByVal e As Reporting.CellEventArgs) Handles FormulaReport.CellClick
         ' The sender becomes the active grid for any clicked band, before the detail-row check.
         _activeReport = DirectCast(sender, Reporting.Report)
 
@@ -169,7 +169,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Me.FormulaNoteTextBox.Text = CStr(Me.FormulaReport.Cells(e.Cell.RowIndex, 3).Value)
     End Sub
 
-    Private Sub HandleCellSelection(ByVal sender As Object, ByVal e As Reporting.CellEventArgs)
+    Private Sub HandleCellSelection(ByVal sender As Object, ByVal e As Reporting.CellEventArgs) Handles WordItems.CellClick
         Dim rowIndex As Integer
         Dim isDetail As Boolean
         Dim isGroupHeader As Boolean
@@ -196,7 +196,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         _activeReport = DirectCast(sender, Reporting.Report)
     End Sub
 
-    Private Sub OnPaneVisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPaneVisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Save.Click
         ' Panel names are compared in lower case, so the casing of the designer names does not
         ' matter.
         Dim panelName As String = Me.NavigationPane1.SelectedPanel.Name.ToLower()

@@ -51,7 +51,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Return lst
     End Function
 
-    Private Sub OnCellEvent(sender As Object, e As Reporting.CellEventArgs)
+    Private Sub OnCellEvent(sender As Object, e As Reporting.CellEventArgs) Handles JiaoyanReport.CellClick
         Dim isItemBand As Boolean = e.Cell.OwningRow.Band = Reporting.Band.ItemBand
         If Not isItemBand Then
             Return
@@ -59,11 +59,11 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         JianyanNoteText.Text = CStr(JiaoyanReport.Cells(e.Cell.RowIndex, 4).Value)
     End Sub
 
-    Private Sub OnPaneHidden(sender As Object, e As EventArgs)
+    Private Sub OnPaneHidden(sender As Object, e As EventArgs) Handles SaveDataName.SelectedIndexChanged
         RunExportAsync(False)
     End Sub
 
-    Private Sub OnPanelChanging(sender As Object, e As PanelChangingEventArgs)
+    Private Sub OnPanelChanging(sender As Object, e As PanelChangingEventArgs) Handles NavigationPane1.PanelChanging
         Dim isCheckPanel As Boolean = e.OldPanel.Name = ResourceStrings.BoxInt(69518)
         If isCheckPanel Then
             StartJiaoYan.Visible = True
@@ -91,11 +91,11 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Me.Refresh()
     End Sub
 
-    Private Sub OnTabChanged(sender As Object, e As TabStripTabChangedEventArgs)
+    Private Sub OnTabChanged(sender As Object, e As TabStripTabChangedEventArgs) Handles TabControl1.SelectedTabChanged
         UpdateButtonStates()
     End Sub
 
-    Private Sub OnToolItemClicked(sender As Object, e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub OnToolItemClicked(sender As Object, e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ContextMenuStrip1.ItemClicked
         Dim book1 = DirectCast(ContextMenuStrip1.SourceControl, Reporting.Report)
         With book1
             Select Case e.ClickedItem.Text
@@ -143,7 +143,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         BindObjectToReport(FormulaReport, GetSqliteConnectionString(), String.Format(ResourceStrings.BoxInt(72292), value, If(flag, ResourceStrings.BoxInt(72416), ""), If(filter = ResourceStrings.BoxInt(66272), "", String.Format(ResourceStrings.BoxInt(72454), filter))), ResourceStrings.BoxInt(72504))
     End Sub
 
-    Private Sub RecalculateTextCount(sender As Object, e As EventArgs)
+    Private Sub RecalculateTextCount(sender As Object, e As EventArgs) Handles JiaButton.Click, JianButton.Click, ChengButton.Click, ChuButton.Click, DengButton.Click, DaYuButton.Click, XiaoYuButton.Click, DaandDengButton.Click, XiaAndDengButton.Click, KuoHaoButton.Click
         Try
             With AddFormulaText
                 Dim selStart As Integer = .SelectionStart

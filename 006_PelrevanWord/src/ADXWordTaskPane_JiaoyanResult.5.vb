@@ -39,7 +39,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         End If
     End Sub
 
-    Private Sub HandleCellQuery(sender As Object, e As CellEventArgs)
+    Private Sub HandleCellQuery(sender As Object, e As CellEventArgs) Handles ExplainFormulaOrArgumentReport.CellClick
         Try
             With ExplainFormulaOrArgumentReport
                 ' Reacts only when the grid has no groups and a detail row was clicked.
@@ -65,7 +65,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         End Try
     End Sub
 
-    Private Sub HandleReportCellClick(sender As Object, e As CellEventArgs)
+    Private Sub HandleReportCellClick(sender As Object, e As CellEventArgs) Handles ArgumentAllFormulaReport.CellClick
         With ArgumentAllFormulaReport
             If e.Cell.OwningRow.Band = Band.Detail Then
                 SearchFormulaStr.Text = CStr(.Cells(e.Cell.RowIndex, 3).Value)
@@ -73,13 +73,13 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         End With
     End Sub
 
-    Private Sub OnKeyDownSearch(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyDownSearch(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SearchTextBox.KeyDown
         If e.KeyCode = Keys.Return Then
             btnSearchRecord_Click()
         End If
     End Sub
 
-    Private Sub MarkDefaultCell(sender As Object, e As CellEventArgs)
+    Private Sub MarkDefaultCell(sender As Object, e As CellEventArgs) Handles JiaoyanReport.CellDoubleClick
         ' In JiaoyanReport, column 8 holds the Word table index and column 9 the cell position.
         FillWordTableCell(JiaoyanReport, 8, 9)
     End Sub
@@ -141,7 +141,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
     ''' 根据选中的值，
     ''' 在下面的数据中查找有这个值对应的值
     ''' </summary>
-    Private Sub RunSearchQuery(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RunSearchQuery(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckTableTitleOnly.Click
         Dim beginString, endString As String
         Dim similarList As List(Of CSystem_Table.CJiaoyanWordItem)
         Dim beginValue, sql As String
@@ -181,7 +181,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         End With
     End Sub
 
-    Private Sub ExportSelectedReports(sender As Object, e As EventArgs)
+    Private Sub ExportSelectedReports(sender As Object, e As EventArgs) Handles OutToExcel.Click
         Dim report As New List(Of Report)
         Dim fileName As String
         If NavigationPane1.SelectedPanel.Equals(JiaoyanPanel) Then

@@ -15,7 +15,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Partial Public Class ADXWordTaskPane_JiaoyanResult
     Inherits ADXWordTaskPane
 
-    Private Sub OnTaskPaneClosing(sender As Object, e As CancelEventArgs)
+    Private Sub OnTaskPaneClosing(sender As Object, e As CancelEventArgs) Handles ContextMenuStrip1.Opening
         ' Comment and Error entries show only for the check grid, and Filter only for the formula
         ' grid.
         批注ToolStripMenuItem.Visible = ContextMenuStrip1.SourceControl.Equals(JiaoyanReport)
@@ -84,7 +84,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Return result
     End Function
 
-    Private Sub OnUpdateFormulaClick(sender As Object, e As EventArgs)
+    Private Sub OnUpdateFormulaClick(sender As Object, e As EventArgs) Handles AddFormula_FormulaString.ButtonCustomClick
         Try
             If FormulaReport.CurrentCell Is Nothing Then Return
             Dim row As Reporting.Row = FormulaReport.CurrentCell.OwningRow
@@ -129,26 +129,26 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         End If
     End Sub
 
-    Private Sub ResetReport(sender As Object, e As EventArgs)
+    Private Sub ResetReport(sender As Object, e As EventArgs) Handles TabControl1.SelectedTabChanged
         _activeReport = Nothing
     End Sub
 
-    Private Sub Me_BeforeTaskPaneShow(sender As Object, e As ADXBeforeTaskPaneShowEventArgs)
+    Private Sub Me_BeforeTaskPaneShow(sender As Object, e As ADXBeforeTaskPaneShowEventArgs) Handles Me.ADXBeforeTaskPaneShow
         Me.Visible = My.Settings.TaskPaneResultShown
     End Sub
 
-    Private Sub OnAfterTaskPaneHide(sender As Object, e As ADXAfterTaskPaneHideEventArgs)
+    Private Sub OnAfterTaskPaneHide(sender As Object, e As ADXAfterTaskPaneHideEventArgs) Handles Me.ADXAfterTaskPaneHide
         SetFlag("UpdateTuHaoRiqi", False)
     End Sub
 
-    Private Sub LoadFangAnNames(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LoadFangAnNames(ByVal sender As Object, ByVal e As EventArgs) Handles AddNewFangAn.Click
         Dim FangAnNames As List(Of String)
         Dim SqlSugarClient As SqlSugarProvider
         Dim FangAnName As String
         Dim IsNew As Boolean
         Dim ComboboxSelectItem As ComboBox
 
-        SqlSugarClient = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("")
+        SqlSugarClient = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
         FangAnNames = SqlSugarClient.Queryable(Of CJiaoyanbasicSet)().Distinct().Select("").Select(Of String)(Function(item) item.FangAnName).ToList()
 
         FangAnName = FangAnNameSelect.Text
@@ -178,7 +178,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         SqlSugarClient = Nothing
     End Sub
 
-    Private Sub DeleteJiaoyanRecords(a As Object, b As EventArgs)
+    Private Sub DeleteJiaoyanRecords(a As Object, b As EventArgs) Handles DeleteFangan.Click
         Dim jiaoyanresultId As String
         Dim IsDefault As Boolean
         Dim resultbool As Boolean
@@ -199,7 +199,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             Exit Sub
         End If
 
-        SqlSugarClient = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("")
+        SqlSugarClient = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
         ' Single quotes are doubled because the name goes into SQL text, e.g. a'b becomes a''b.
         Dim SafeId As String = jiaoyanresultId.Replace("'", "''")
 

@@ -8,7 +8,7 @@ Imports SqlSugar
 Partial Public Class ADXWordTaskPane_JiaoyanResult
     Inherits AddinExpress.WD.ADXWordTaskPane
 
-    Private Sub ConfirmAndClearResults(sender As Object, e As EventArgs)
+    Private Sub ConfirmAndClearResults(sender As Object, e As EventArgs) Handles DeleteSaveName.Click
         Dim FangAn As String
         Dim IsEmpty As Boolean
         Dim Result As Boolean
@@ -32,11 +32,11 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         End If
     End Sub
 
-    Private Sub SetActiveReport(sender As Object, e As EventArgs)
+    Private Sub SetActiveReport(sender As Object, e As EventArgs) Handles BasicSet.CellClick, RowItems.CellClick, SpecialItemReport.CellClick
         _activeReport = sender
     End Sub
 
-    Private Sub SyncSettings(sender As Object, e As EventArgs)
+    Private Sub SyncSettings(sender As Object, e As EventArgs) Handles 自动公式ToolStripMenuItem.Click, 特殊公式ToolStripMenuItem.Click, 自定义公式ToolStripMenuItem.Click, 全部ToolStripMenuItem.Click
         Dim settings As My.MySettings
         Dim style As String
         Dim changed As Boolean
@@ -52,7 +52,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         settings = Nothing
     End Sub
 
-    Private Sub ApplyPaneSettings(sender As Object, e As EventArgs)
+    Private Sub ApplyPaneSettings(sender As Object, e As EventArgs) Handles 启用ToolStripMenuItem1.Click
         Dim settings As My.MySettings
         settings = GetMySettings()
         SetShowYiqiYongFormulas(settings, IsToolStripMenuItemChecked(GetEnableMenuItem(Me)))
@@ -69,7 +69,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Return Value
     End Function
 
-    Private Sub OnReportCellClick(sender As Object, e As Reporting.CellEventArgs)
+    Private Sub OnReportCellClick(sender As Object, e As Reporting.CellEventArgs) Handles ExplainFormulaOrArgumentReport.CellDoubleClick
         Dim report As Reporting.Report
         Dim rowIndex As Integer
         Dim tableIndex As Integer
@@ -100,7 +100,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         report = Nothing
     End Sub
 
-    Private Sub RefreshWordItemErrors(sender As Object, e As EventArgs)
+    Private Sub RefreshWordItemErrors(sender As Object, e As EventArgs) Handles HaveErroinfo.Click
         Dim hasName As Boolean
         Dim Report As Reporting.Report
         Dim Result_Items As List(Of CSystem_Table.CWordItemError)

@@ -11,7 +11,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
     ''' <summary>
     ''' Async Sub matches the event handler signature; callers cannot await it.
     ''' </summary>
-    Private Async Sub HandleEventAsync(ByVal sender As Object, ByVal e As EventArgs)
+    Private Async Sub HandleEventAsync(ByVal sender As Object, ByVal e As EventArgs) Handles FangAnNameSelect.SelectedIndexChanged
         Await RunExportAsync(True)
         ' Runs only after the export has completed, never alongside it.
         FormatReportCells()

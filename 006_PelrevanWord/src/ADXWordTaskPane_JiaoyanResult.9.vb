@@ -10,7 +10,7 @@ Imports ReportValidation
 Partial Public Class ADXWordTaskPane_JiaoyanResult
     Inherits AddinExpress.WD.ADXWordTaskPane
 
-    Private Async Sub OnWordImportRequested(sender As Object, e As EventArgs)
+    Private Async Sub OnWordImportRequested(sender As Object, e As EventArgs) Handles CreateWordItems.Click
         Dim itemTxt$ = FangAnNameSelect.Text
         ' Without a scheme there is nothing to key the stored items on, so warn and stop before
         ' copying or touching the database.
@@ -21,7 +21,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         ' Items are read from a copy of the file, leaving the open document itself untouched.
         Dim tem = Await CToolUtils.CopyFile(Pq8E0XGGov49QmYO0j.AppGlobals.msg1.ActiveDocument.FullName, "")
         Dim tableNames = FormulaReportService.ReadWordItems(tem, GetNotesDates(itemTxt), GetRowItems(itemTxt), itemTxt)
-        Dim db = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("")
+        Dim db = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
         ' Removing this scheme's rows first makes a repeated import replace its items instead of
         ' adding duplicates.
         db.Deleteable(Of CSystem_Table.CJiaoyanWordItem)().Where("FangAnName=@FangAnName", New With {.FangAnName = itemTxt}).ExecuteCommand()

@@ -6,7 +6,7 @@ Imports SqlSugar
 Partial Public Class ADXWordTaskPane_PelrevanPublicData
     Inherits AddinExpress.WD.ADXWordTaskPane
 
-    Private Async Sub OnSearchClickAsync(sender As Object, e As EventArgs)
+    Private Async Sub OnSearchClickAsync(sender As Object, e As EventArgs) Handles SearchInfo.Click
         If Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession Is Nothing Then
             CToolUtils.NotisFyShow(Nothing, "当前没有可用的数据连接!", System.Windows.Forms.ToolTipIcon.Error, 200)
             Return

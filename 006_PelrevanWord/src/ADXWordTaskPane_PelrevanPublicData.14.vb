@@ -47,7 +47,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
 
 
 
-	Private Async Sub HandleToolStripItemClickedAsync(sender As Object, e As ToolStripItemClickedEventArgs)
+	Private Async Sub HandleToolStripItemClickedAsync(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip1.ItemClicked
 		' Runs only when the selected node's text matches _codeRegex; the first match becomes
 		' pageUrl.
 		If SECFenLeiTree.SelectedNode IsNot Nothing AndAlso _codeRegex.IsMatch(SECFenLeiTree.SelectedNode.Text) Then

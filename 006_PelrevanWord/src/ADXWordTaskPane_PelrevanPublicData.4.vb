@@ -17,7 +17,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         InitializeControls()
     End Sub
 
-    Private Sub RefreshTaskPaneVisibility(sender As Object, e As EventArgs)
+    Private Sub RefreshTaskPaneVisibility(sender As Object, e As EventArgs) Handles SearchStyle.SelectedIndexChanged
         Dim flag As Boolean = SearchStyle.SelectedIndex = 1
         If flag = False Then Exit Sub
         RefreshStockSearch()
@@ -83,7 +83,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         End If
     End Sub
 
-    Private Sub OnEnterKeyPressed(sender As Object, e As KeyEventArgs)
+    Private Sub OnEnterKeyPressed(sender As Object, e As KeyEventArgs) Handles SearchStocksText.KeyDown
         Dim flag As Boolean = e.KeyCode = Keys.Enter
         If flag = False Then Exit Sub
         ' Enter runs the same path as the Search button, with Nothing for both sender and

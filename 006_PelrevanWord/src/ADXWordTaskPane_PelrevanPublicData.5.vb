@@ -96,7 +96,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
                 YearNums.Value = CInt(GetWrappedObject(ss))
         End Select
     End Sub
-    Private Sub OnDateListBoxChanged(sender As Object, e As System.EventArgs)
+    Private Sub OnDateListBoxChanged(sender As Object, e As System.EventArgs) Handles ZidingyiDateListBox.DoubleClick
         Dim lb As DevComponents.DotNetBar.ListBoxAdv = ZidingyiDateListBox
         If lb.SelectedItem IsNot Nothing Then
             Dim i As Integer = lb.SelectedIndex
@@ -105,7 +105,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
             lb.SelectedIndex = i - 1
         End If
     End Sub
-    Private Sub BuildMonthItems(sender As Object, e As System.EventArgs)
+    Private Sub BuildMonthItems(sender As Object, e As System.EventArgs) Handles AddNewDate.ValueChanged
         Dim dt As Date = AddNewDate.Value
         ' A date in year 1, such as Date.MinValue, adds nothing.
         Dim flag As Boolean = dt.Year > 1
@@ -134,14 +134,14 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
             lb.Items.Add(item)
         End If
     End Sub
-    Private Sub SaveSettingsOnClose(sender As Object, e As System.EventArgs)
+    Private Sub SaveSettingsOnClose(sender As Object, e As System.EventArgs) Handles TimeFirst.CheckedChanged
         With My.Settings
             ' CInt(True) is -1 in VB, so this stores 1 when checked and 0 when not.
             .PublicData_TimeFirst = CByte(-CInt(TimeFirst.Checked))
             .Save()
         End With
     End Sub
-    Private Sub OnPaneInitialized(sender As Object, e As System.EventArgs)
+    Private Sub OnPaneInitialized(sender As Object, e As System.EventArgs) Handles ClearText.Click
         SearchStocksText.Clear()
         ' Invoke runs ResetTreeNodes on the thread that owns the pane.
         Me.Invoke(New RefreshCallback(AddressOf ResetTreeNodes))

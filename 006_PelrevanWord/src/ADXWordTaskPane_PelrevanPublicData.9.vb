@@ -77,7 +77,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Async Sub ToolStripMenuItemSearchShankuai_Click(sender As Object, e As EventArgs)
+    Private Async Sub ToolStripMenuItemSearchShankuai_Click(sender As Object, e As EventArgs) Handles StartSearchStock.ButtonCustomClick
         Dim searchText As String = StartSearchStock.Text
         If Not String.IsNullOrEmpty(searchText) Then
             Dim reser = Await CompanyFinance.ReportLoader.SearchStocksAsync(searchText, CByte(SearchStyle.SelectedIndex))

@@ -39,10 +39,10 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
             Dim project As String = If(ProjectName, "").Replace("'", "''")
             ' The union joins types 001/002 with all other types; both halves skip the 0,0 header
             ' cell and cells whose value is numerically zero.
-            data = DbHelper.Query(_cachedText, String.Format("select * from V_TotalAndDetailForReport where ( chtype='001' or chtype='002' ) and (fangan='{0}' and t1.ProjectName='{1}')
+            data = DbHelper.Query(_cachedText, String.Format("select * from V_TotalAndDetailForReport t1 where ( chtype='001' or chtype='002' ) and (fangan='{0}' and t1.ProjectName='{1}')
 and Not (ColIndex=0 and RowIndex=0) and not (t1.datavalue+0='0')
 union
-select * from V_TotalAndDetailForReport where  chtype not in ('001','002') and (fangan='{2}' and t1.ProjectName='{3}')
+select * from V_TotalAndDetailForReport t1 where  chtype not in ('001','002') and (fangan='{2}' and t1.ProjectName='{3}')
 and Not (ColIndex=0 and RowIndex=0) and not (t1.datavalue+0='0')
 Order by ProjectId1,ColIndex,RowIndex,dif Desc", New Object() {fangAn, project, fangAn, project, fangAn, project}))
 
@@ -62,7 +62,7 @@ Order by ProjectId1,ColIndex,RowIndex,dif Desc", New Object() {fangAn, project, 
     ''' Acts on whichever navigation panel is shown; differs from ToggleTableVisibility only in the
     ''' last argument.
     ''' </summary>
-    Private Sub RefreshTableVisibility(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshTableVisibility(ByVal sender As Object, ByVal e As EventArgs) Handles Collapse.Click
         If NavigationPane1.SelectedPanel.Equals(NavigationPanePanel1) Then
             ReportTool.ReportMulitSelect(Report1, 0, False)
         Else
@@ -71,7 +71,7 @@ Order by ProjectId1,ColIndex,RowIndex,dif Desc", New Object() {fangAn, project, 
     End Sub
 
 
-    Private Sub ToggleTableVisibility(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToggleTableVisibility(ByVal sender As Object, ByVal e As EventArgs) Handles Explan.Click
         If NavigationPane1.SelectedPanel.Equals(NavigationPanePanel1) Then
             ReportTool.ReportMulitSelect(Report1, 0, True)
         Else
@@ -138,7 +138,7 @@ Order by ProjectId1,ColIndex,RowIndex,dif Desc", New Object() {fangAn, project, 
         HighlightTableCell(Report1, 0)
     End Sub
 
-    Private Sub CollectTableComments(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CollectTableComments(ByVal sender As Object, ByVal e As EventArgs) Handles 批注ToolStripMenuItem.Click
         Dim w As Report = Report1
 
         If w.CurrentCell IsNot Nothing Then
@@ -176,7 +176,7 @@ Order by ProjectId1,ColIndex,RowIndex,dif Desc", New Object() {fangAn, project, 
         w = Nothing
     End Sub
 
-    Private Sub ExportReportToFile(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ExportReportToFile(ByVal sender As Object, ByVal e As EventArgs) Handles exportToExcel.Click
         Dim FileName As String = CToolUtils.SaveFileDialoge("", "", Nothing, "")
         If FileName IsNot Nothing Then
             ' Export always uses Report1, whatever panel is selected.
@@ -187,7 +187,7 @@ Order by ProjectId1,ColIndex,RowIndex,dif Desc", New Object() {fangAn, project, 
         End If
     End Sub
 
-    Private Sub OnDetailDiffRequested(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnDetailDiffRequested(ByVal sender As Object, ByVal e As EventArgs) Handles 错误ToolStripMenuItem.CheckedChanged
         ' Checking BtnOnlyError passes False, which selects the non-zero-difference query.
         LoadDetailAndTotalDiff(Not 错误ToolStripMenuItem.Checked, FangAnName.Text, ProjectSelect.Text)
     End Sub

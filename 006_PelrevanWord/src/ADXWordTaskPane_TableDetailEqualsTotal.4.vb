@@ -12,8 +12,8 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
 
     Private SelectionIsTotal As Boolean
 
-    Private Sub RefreshSpecialItemList(sender As Object, e As EventArgs)
-        Me.ProjectSelect.SelectedIndex = 0
+    Private Sub RefreshSpecialItemList(sender As Object, e As EventArgs) Handles Me.Load
+        If Me.ProjectSelect.Items.Count > 0 Then Me.ProjectSelect.SelectedIndex = 0
         Dim list As List(Of String) = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("").Queryable(Of CTableCellsInfo_Specialitem)().Select("").Where(Function(x As CTableCellsInfo_Specialitem) Not SqlFunc.IsNullOrEmpty(x.FangAnName)).Distinct().ToList(Function(x As CTableCellsInfo_Specialitem) x.FangAnName)
         ' Same guard: with no stored schemes the list stays as it is.
         If list.Count > 0 Then
@@ -23,12 +23,12 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         LoadProjectNames()
     End Sub
 
-    Private Sub HideTaskPane(sender As Object, e As EventArgs)
+    Private Sub HideTaskPane(sender As Object, e As EventArgs) Handles Me.AfterTaskPaneHide
         ' Hiding the pane writes the grid to the local database so unsaved edits are kept.
         Me.Report2.SaveToSqlite()
     End Sub
 
-    Private Sub FillReportCells(sender As Object, e As EventArgs)
+    Private Sub FillReportCells(sender As Object, e As EventArgs) Handles AddRow.Click
         Dim fangAnName As String = Me.FangAnName.Text
         If String.IsNullOrEmpty(fangAnName) Then
             CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
@@ -66,11 +66,11 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         wordSelection = Nothing
     End Sub
 
-    Private Sub ReloadPane(sender As Object, e As EventArgs)
+    Private Sub ReloadPane(sender As Object, e As EventArgs) Handles DelRow.Click
         Me.Report2.DeleteRows()
     End Sub
 
-    Private Sub OnReportCellChanged(sender As Object, e As Reporting.CellEventArgs)
+    Private Sub OnReportCellChanged(sender As Object, e As Reporting.CellEventArgs) Handles Report3.CellDoubleClick
         Try
             Dim report As Report = Me.Report3
             Dim rowIndex As Integer = e.Cell.RowIndex
@@ -87,7 +87,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         End Try
     End Sub
 
-    Private Sub DeleteSelectedDetails(sender As Object, e As EventArgs)
+    Private Sub DeleteSelectedDetails(sender As Object, e As EventArgs) Handles DelFangAn.Click
         Dim itemName As String = Me.FangAnName.Text
         ' An empty scheme name skips the prompt, so nothing is deleted.
         If Len(itemName) > 0 AndAlso MessageBox.Show(Me, String.Format("", itemName), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
@@ -107,7 +107,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         End If
     End Sub
 
-    Private Sub SaveAndClose(sender As Object, e As EventArgs)
+    Private Sub SaveAndClose(sender As Object, e As EventArgs) Handles SaveReport.Click
         ValidateCellValues(Me.FangAnName.Text, Me.ProjectSelect.Text)
         ApplyComboText(Nothing, Nothing)
     End Sub
@@ -131,15 +131,15 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         End If
     End Sub
 
-    Private Sub OnValidateRequested(sender As Object, e As EventArgs)
+    Private Sub OnValidateRequested(sender As Object, e As EventArgs) Handles FangAnName.SelectedIndexChanged
         ValidateCellValues(Me.FangAnName.Text, Me.ProjectSelect.Text)
     End Sub
 
-    Private Sub HandleNoOp(sender As Object, e As EventArgs)
+    Private Sub HandleNoOp(sender As Object, e As EventArgs) Handles StyleSelect.SelectedIndexChanged
 
     End Sub
 
-    Private Sub UpdateCellText(sender As Object, e As EventArgs)
+    Private Sub UpdateCellText(sender As Object, e As EventArgs) Handles AddFangAn.Click
         Dim ADXComboBox_Title_Text As String = Me.FangAnName.Text
         If Not String.IsNullOrEmpty(ADXComboBox_Title_Text) Then
             If Not Me.FangAnName.Items.Contains(ADXComboBox_Title_Text) Then

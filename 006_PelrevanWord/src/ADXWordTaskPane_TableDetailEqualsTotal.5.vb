@@ -11,7 +11,7 @@ Imports TableExport
 Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
     Inherits ADXWordTaskPane
 
-    Private Sub ExportTableDetails(sender As Object, e As EventArgs)
+    Private Sub ExportTableDetails(sender As Object, e As EventArgs) Handles ImportComplexFormula.Click
         ' Without tables there is nothing to export, so the user is not even prompted.
         If ADXWordApp.ActiveDocument.Tables.Count = 0 Then Exit Sub
         Dim isContinue As Boolean = MessageBox.Show(Me, "是否继续处理？", vbNullString, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes
@@ -86,7 +86,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
 
     End Sub
 
-    Private Sub HandlePanelChanging(sender As Object, e As PanelChangingEventArgs)
+    Private Sub HandlePanelChanging(sender As Object, e As PanelChangingEventArgs) Handles NavigationPane1.PanelChanging
         ' The toolbar buttons are shown only while the NewData panel is active.
         Dim istoHand As Boolean = String.Equals(e.NewPanel.Name, NavigationPanePanel2.Name)
         LabelItem1.Visible = istoHand
@@ -98,7 +98,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
 
     End Sub
 
-    Private Sub HandleReportCellEvent(sender As Object, e As Reporting.CellEventArgs)
+    Private Sub HandleReportCellEvent(sender As Object, e As Reporting.CellEventArgs) Handles Report2.CellDoubleClick
         Dim report As Reporting.Report = Report2
         Dim index As Integer = e.Cell.RowIndex
         ' Column 4 holds a Word table number, and Word's Tables collection counts from one. Only
@@ -109,7 +109,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         report = Nothing
     End Sub
 
-    Private Sub ApplyComboText(sender As Object, e As EventArgs)
+    Private Sub ApplyComboText(sender As Object, e As EventArgs) Handles ProjectSelect.SelectedIndexChanged
         Dim projectText As String = ProjectSelect.Text
         Dim fangAnText As String = Me.FangAnName.Text
         If Len(projectText) > 0 AndAlso Len(fangAnText) > 0 Then
@@ -119,7 +119,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         End If
     End Sub
 
-    Private Sub DeleteProjectDifferences(sender As Object, e As EventArgs)
+    Private Sub DeleteProjectDifferences(sender As Object, e As EventArgs) Handles DelProject.Click
         Dim primary As String = ProjectSelect.Text
         Dim secondary As String = Me.FangAnName.Text
         ' Both names are required, so a delete always targets one project and scheme pair.

@@ -4,7 +4,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
     Inherits ADXWordTaskPane
 
 #Region "Project管理事件"
-    Private Async Sub SaveReportClick(sender As Object, e As EventArgs)
+    Private Async Sub SaveReportClick(sender As Object, e As EventArgs) Handles DoCheck.Click
         Try
             Dim ReportName As String = FangAnName.Text
             If Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables.Count <= 0 OrElse Len(ReportName) <= 0 Then Exit Sub

@@ -4,7 +4,7 @@ Imports Pq8E0XGGov49QmYO0j
 Partial Public Class Addin
     Inherits AddinExpress.MSO.ADXAddinModule
 
-    Private Async Sub OnBreakPageButtonClick(ByVal Sender As Object, ByVal RibbonControl As AddinExpress.MSO.IRibbonControl, ByVal Pressed As Boolean)
+    Private Async Sub OnBreakPageButtonClick(ByVal Sender As Object, ByVal RibbonControl As AddinExpress.MSO.IRibbonControl, ByVal Pressed As Boolean) Handles PrevBreakTable.Click, NextBreakTable.Click, SearchBreakTable.Click, LastBreakTable.Click
         Dim button As ADXRibbonButton = CType(Sender, ADXRibbonButton)
         ' Dispatch is by caption text, so changing a button's caption stops its branch from
         ' running.

@@ -16,7 +16,7 @@ Partial Public Class Addin
     ''' <param name="pressed"></param>
     Private Async Sub ShowUpdateResultAsync(ByVal sender As Object,
                                        ByVal RibbonControl As IRibbonControl,
-                                       ByVal pressed As Boolean)
+                                       ByVal pressed As Boolean) Handles UpdateAllTB.Click
 
         ' Async Sub exceptions cannot reach the ribbon caller, so this catch is the only place
         ' update failures are reported.

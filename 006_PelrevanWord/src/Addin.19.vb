@@ -4,7 +4,7 @@ Imports SqlSugar
 Partial Public Class Addin
     Inherits AddinExpress.MSO.ADXAddinModule
 
-    Private Async Sub OnAddinStartup(sender As Object, e As EventArgs)
+    Private Async Sub OnAddinStartup(sender As Object, e As EventArgs) Handles MyBase.AddinStartupComplete
         Try
             CToolUtils.ModifyWordOptions()
             Pelrevan.Update.MPublic.SoftName = "编制软件"

@@ -13,7 +13,7 @@ Partial Public Class Addin
     ''' Asks for confirmation with the chosen button's caption and applies its caption and screen
     ''' tip only when the user answers Yes.
     ''' </summary>
-    Private Sub ConfirmAndInsertButtonClick(sender As Object, control As IRibbonControl, pressed As String, selectedIndex As Integer)
+    Private Sub ConfirmAndInsertButtonClick(sender As Object, control As IRibbonControl, pressed As String, selectedIndex As Integer) Handles TableGallery.Click
         Dim btn As ADXRibbonButton
         Dim btnAction As Boolean
         btn = CType(GetAsRibbonButton(GetRibbonControl(GetDropDownItems2(GetAddinSelection(Me)), selectedIndex)), ADXRibbonButton)
@@ -24,7 +24,7 @@ Partial Public Class Addin
         End If
     End Sub
 
-    Private Sub InsertFieldAtSelection(sender As Object, control As IRibbonControl, pressed As String, selectedIndex As Integer)
+    Private Sub InsertFieldAtSelection(sender As Object, control As IRibbonControl, pressed As String, selectedIndex As Integer) Handles AddAutoListGallery.Click
         Dim gall As ADXRibbonItem
         Dim bSwitch As Boolean
         gall = CType(GetAsRibbonItem(GetRibbonControl(GetDropDownItems2(GetAddinMenus(Me)), selectedIndex)), ADXRibbonItem)
@@ -100,11 +100,11 @@ Partial Public Class Addin
         End Try
     End Sub
 
-    Private Sub ApplyWordSettings(sender As Object, control As IRibbonControl, pressed As Boolean)
+    Private Sub ApplyWordSettings(sender As Object, control As IRibbonControl, pressed As Boolean) Handles AddStyleSeparator.Click
         InvokeInsertStyleSeparator(GetWordSelection(WordApp))
     End Sub
 
-    Private Sub SelectBreakPageTable(sender As Object, control As IRibbonControl, pressed As Boolean)
+    Private Sub SelectBreakPageTable(sender As Object, control As IRibbonControl, pressed As Boolean) Handles SelectBreakTableAll.Click, SelectBreakTablePreRow.Click, SelectBreakTableNextRow.Click
         ' Stays 0 when the sender's value matches none of the three cases.
         Dim iSelValue As Byte
         SetStatusBarText(WordApp, GetLocalizedText(12530))
@@ -160,20 +160,20 @@ Partial Public Class Addin
         End Try
     End Sub
 
-    Private Sub OpenBreakPageTool(sender As Object, control As IRibbonControl, pressed As Boolean)
+    Private Sub OpenBreakPageTool(sender As Object, control As IRibbonControl, pressed As Boolean) Handles Insertdocvariable.Click
         InvokeShowExcelSourceSelector(GetLocalizedText(12582))
     End Sub
 
-    Private Sub OpenTableDialog(sender As Object, control As IRibbonControl, pressed As Boolean)
+    Private Sub OpenTableDialog(sender As Object, control As IRibbonControl, pressed As Boolean) Handles InsertdocvariableDefaultPath.Click
         InvokeSetAddTableDefaultPath(GetLocalizedText(12582))
     End Sub
 
-    Private Sub OpenFieldDialog(sender As Object, control As IRibbonControl, pressed As Boolean)
+    Private Sub OpenFieldDialog(sender As Object, control As IRibbonControl, pressed As Boolean) Handles AddTableDefaultPath.Click
         InvokeSetAddTableDefaultPath(GetLocalizedText(12616))
     End Sub
 
     '页面设置
-    Private Sub ShowPageSetup(sender As Object, control As IRibbonControl, pressed As Boolean)
+    Private Sub ShowPageSetup(sender As Object, control As IRibbonControl, pressed As Boolean) Handles StartPageNum.Click
         Dim fFormatPageSet As New FFormat_PageSet
         ' The form is owned by the active Word window.
         ShowFormOwned(fFormatPageSet, New CGetWinHandle(CToolUtils.GetActiveWindow()))
@@ -186,7 +186,7 @@ Partial Public Class Addin
         RemoveWindowSelectionChangeHandler(GetAddinValueE(Me), _hostActiveObjectHandler)
     End Sub
 
-    Private Sub OpenHelpPage(sender As Object, control As IRibbonControl, pressed As Boolean)
+    Private Sub OpenHelpPage(sender As Object, control As IRibbonControl, pressed As Boolean) Handles AddWordTable.Click
         InvokeShowExcelSourceSelector(GetLocalizedText(12616))
     End Sub
 End Class

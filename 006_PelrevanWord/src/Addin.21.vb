@@ -38,7 +38,7 @@ Partial Public Class Addin
     ''' 功能区开关的处理
     ''' </summary>
     ''' <remarks></remarks>
-    Private Async Sub HandleRibbonToggle(ByVal sender As Object, ByVal control As IRibbonControl, ByVal pressed As Boolean)
+    Private Async Sub HandleRibbonToggle(ByVal sender As Object, ByVal control As IRibbonControl, ByVal pressed As Boolean) Handles SaveTableSet.Click
         ' The pressed state is not read; every toggle saves.
         Await SaveTableSetToJsonAsync(True)
     End Sub
@@ -47,7 +47,7 @@ Partial Public Class Addin
     ''' 保存文档前的处理
     ''' </summary>
     ''' <remarks></remarks>
-    Private Async Sub OnBeforeSave(ByVal sender As Object, ByVal e As ADXHostBeforeSaveEventArgs)
+    Private Async Sub OnBeforeSave(ByVal sender As Object, ByVal e As ADXHostBeforeSaveEventArgs) Handles AdxWordAppEvents1.DocumentBeforeSave
         If My.Settings.AddTableSet_SaveTableSetToJson Then
             Dim resultCount As Integer = Await SaveTableSetToJsonAsync(False)
             ' A notice appears only when at least one item was saved.

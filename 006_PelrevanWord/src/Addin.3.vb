@@ -139,15 +139,15 @@ Partial Public Class Addin
         MyWordApp = Nothing
     End Sub
 
-    Private Sub OnChangeAllPathsClick(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnChangeAllPathsClick(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles NormalChange.Click
         ChangePaths(3)
     End Sub
 
-    Private Sub OnChangeTablePathClick(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnChangeTablePathClick(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles TableNormalChangeExcelPath.Click
         ChangePaths(1)
     End Sub
 
-    Private Sub OnChangeFieldPathClick(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnChangeFieldPathClick(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles SingleValueNormalChangeExcelPath.Click
         ChangePaths(2)
     End Sub
 
@@ -156,7 +156,7 @@ Partial Public Class Addin
         GetPropertyValue(GetLocalizedText(13256), True)
     End Sub
 
-    Private Sub OnShowUpdateResult(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnShowUpdateResult(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles UpdateResultinfo.Click
         Dim AddInTaskPane As ADXWordTaskPane
         SetPropertyFlag(GetLocalizedText(7352), True)
         AddInTaskPane = CType(GetPropertyValue(GetLocalizedText(13264), True), ADXWordTaskPane)
@@ -173,7 +173,7 @@ Partial Public Class Addin
         ' empty list only clears the child nodes under each top-level tree node, keeping the
         ' top-level nodes. Nothing happens when the pane is also Nothing.
         If MyUpdateErrorList IsNot Nothing AndAlso MyUpdateErrorList.Count > 0 Then
-            ReportOptions.TaskPaneHelper.StoreTaskPaneVisibility(ResourceLookup.ResourceStrings.BoxInt(7352), True)
+            SetPropertyFlag(ResourceLookup.ResourceStrings.BoxInt(7352), True)
             ReportOptions.TaskPaneHelper.ShowUpdateErrors(MyUpdateErrorList, adxWordTaskPane)
         ElseIf adxWordTaskPane IsNot Nothing Then
             Dim MyTreeView = CType(adxWordTaskPane.Controls(ResourceLookup.ResourceStrings.BoxInt(13272)), TreeView)
@@ -187,14 +187,14 @@ Partial Public Class Addin
         SetSharedOptionFlag(GetSetCellFormatSetting(GetSettings()))
     End Sub
 
-    Private Sub OnToggleAutoUpdate(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnToggleAutoUpdate(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles AllTablesInfos.Click
         ' The previous list is passed back in. The returned flag, not the clicked state, sets
         ' the button, so the button can end up unpressed after a press.
         _autoUpdateState = WordTableTools.WordTableHelper.CheckTableTitles(pressed, _autoUpdateState.Item2)
         SetRibbonButtonPressed(GetAddinValueF(Me), _autoUpdateState.Item1)
     End Sub
 
-    Private Sub OnRibbonPropertyChanging4(ByVal sender As Object, ByVal e As ADXRibbonPropertyChangingEventArgs)
+    Private Sub OnRibbonPropertyChanging4(ByVal sender As Object, ByVal e As ADXRibbonPropertyChangingEventArgs) Handles VBAShareGallery.PropertyChanging
         If GetRibbonPropertyType(e) = ADXRibbonControlPropertyType.Enabled Then
             ' Forwards only when the Enabled property is being set to True.
             If CompareObjectsEqual(GetRibbonPropertyChangingValue(e), True, False) Then
@@ -203,7 +203,7 @@ Partial Public Class Addin
         End If
     End Sub
 
-    Private Sub OnRunMacroAction(ByVal sender As Object, ByVal control As IRibbonControl, ByVal id As String, ByVal index As Integer)
+    Private Sub OnRunMacroAction(ByVal sender As Object, ByVal control As IRibbonControl, ByVal id As String, ByVal index As Integer) Handles VBAShareGallery.Click
         ' The button is picked by drop-down index. Its screen tip holds the path of the file
         ' whose text is imported as a macro module.
         Dim btn As ADXRibbonButton = CType(GetAsRibbonButton(GetRibbonControl(GetDropDownItems2(GetAddinValueG(Me)), index)), ADXRibbonButton)
@@ -226,15 +226,15 @@ Partial Public Class Addin
         MyDic = Nothing
     End Sub
 
-    Private Sub OnEnableAll(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnEnableAll(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles AddBaifenhao.Click
         AddOrDeletePercentSignEntry(True)
     End Sub
 
-    Private Sub OnDisableAll(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnDisableAll(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles DeleteBaifenhao.Click
         AddOrDeletePercentSignEntry(False)
     End Sub
 
-    Private Sub OnReplaceInSelection(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnReplaceInSelection(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles ClearBlankChrAndFangkuang.Click
         Dim MyDicRangeData As (MSWord.Range, Boolean)
         Dim BoolExpandRow As Boolean
         Dim MyFind As MSWord.Find
@@ -261,16 +261,16 @@ Partial Public Class Addin
         MyFind = Nothing
     End Sub
 
-    Private Sub OnRunMaintenance(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnRunMaintenance(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles ClearSelShading.Click
         InvokeClearAllShading()
     End Sub
 
-    Private Sub OnOpenPdfMergeAndSplit(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnOpenPdfMergeAndSplit(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles PDFAndOCR.Click
         Dim DocMerge As New FAduitTools_PdfMergeAndSplit
         ShowControl(DocMerge)
     End Sub
 
-    Private Sub OnSaveSettings(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnSaveSettings(ByVal sender As Object, ByVal e As IRibbonControl, ByVal pressed As Boolean) Handles BreakLink.Click
         Dim MySettings As My.MySettings
         MySettings = CType(GetSettings(), My.MySettings)
         ' The third flag is always passed as False.

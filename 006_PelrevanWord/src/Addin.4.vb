@@ -9,11 +9,11 @@ Imports Drarelin.Report
 Partial Public Class Addin
     Inherits AddinExpress.MSO.ADXAddinModule
 
-    Private Sub OpenHelp(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub OpenHelp(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles HelpDoc.Click
         Process.Start(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetLocalizedText(13426)))
     End Sub
 
-    Private Sub UnmergeCells(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub UnmergeCells(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles AutoSplitCell.Click
         Try
             Dim app As _Application = WordApp
             ' Screen updating and alerts are off while cells change. The undo record groups the
@@ -44,7 +44,7 @@ Partial Public Class Addin
         End Try
     End Sub
 
-    Private Sub ShowFenBuTemplate(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub ShowFenBuTemplate(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles FenbuMakeTemplate.Click
         Dim f = New FMakeTemplate_FenBuMTemplate()
         ShowControl(f)
     End Sub
@@ -66,7 +66,7 @@ Partial Public Class Addin
     ''' <param name="arg1"></param>
     ''' <param name="arg2"></param>
     ''' <remarks></remarks>
-    Private Sub LoadNavTreeDocument(ByVal sender As System.Object, ByVal arg1 As Object, ByVal arg2 As Object)
+    Private Sub LoadNavTreeDocument(ByVal sender As System.Object, ByVal arg1 As Object, ByVal arg2 As Object) Handles AdxWordAppEvents1.WindowActivate
         Try
             Dim sets = My.Settings
             If GetKeyBindingsSetting(sets) Then
@@ -112,7 +112,7 @@ Partial Public Class Addin
         sets = Nothing
     End Sub
 
-    Private Sub MoveToNextTable(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub MoveToNextTable(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles DeleteTableBlankRows.Click
         ' With no tables found, the method returns before asking, so nothing is prompted or
         ' recorded.
         Dim tables As Tables = CBackOpenWordObjects.BackTables(WordApp.ActiveDocument, WordApp.Selection).Item2
@@ -135,11 +135,11 @@ Partial Public Class Addin
         CToolUtils.NotisFyShow(Nothing, String.Format(GetLocalizedText(13548), tables.Count, count), ToolTipIcon.Info, 200)
     End Sub
 
-    Private Sub RunUtility(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub RunUtility(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles CopyCellsAndPasteToWord.Click
         InvokeCopyDataFromExcel()
     End Sub
 
-    Private Sub ToggleTableSum(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub ToggleTableSum(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles TableCalculate.Click
         Try
             If pressed Then
                 If GetOpenCalculateTaskSetting(My.Settings) Then
@@ -167,23 +167,23 @@ Partial Public Class Addin
         End Try
     End Sub
 
-    Private Sub EnableTableOptions(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub EnableTableOptions(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles ShowTableCalculateTask.Click
         SetPropertyFlag(GetLocalizedText(9842), True)
         GetPropertyValue(GetLocalizedText(13608), True)
     End Sub
 
-    Private Sub ApplySettingsValues(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub ApplySettingsValues(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles CurrencyChange.Click
         Dim sets = My.Settings
         InvokeExternalYLs(GetCurrencyChangeLeft(sets), GetCurrencyChangeRight(sets), GetCurrencyLastIsDanweiSetting(sets), GetCurrencyOptionSetting(sets))
         sets = Nothing
     End Sub
 
-    Private Sub ShowCurrencyChange(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub ShowCurrencyChange(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles CurrencyChangeSet.Click
         Dim f = New FOther_CurrencyChange()
         ShowFormOwned(f, New CGetWinHandle(CToolUtils.GetActiveWindow()))
     End Sub
 
-    Private Sub ShowTableFormat(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub ShowTableFormat(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles TBCellFomart.Click
         Dim f = New FFormat_TableFormat()
         ShowFormOwned(f, New CGetWinHandle(CToolUtils.GetActiveWindow()))
     End Sub
@@ -215,7 +215,7 @@ Partial Public Class Addin
         descr = Nothing
     End Sub
 
-    Private Sub ShowTableBorderSet(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub ShowTableBorderSet(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles TBborder.Click
         Dim f = New FFormat_TableBorderSet()
         ShowFormOwned(f, New CGetWinHandle(CToolUtils.GetActiveWindow()))
     End Sub
@@ -243,10 +243,10 @@ Partial Public Class Addin
         SetKeyboardShortcutEnabled(GetAddinValueL(Me), CreateorDel)
     End Sub
 
-    Private Sub HandleRibbonText(ByVal sender As Object, ByVal CustomUI As String)
+    Private Sub HandleRibbonText(ByVal sender As Object, ByVal CustomUI As String) Handles MyBase.OnRibbonBeforeCreate
     End Sub
 
-    Private Sub ApplyTableFormat(ByVal sender As Object)
+    Private Sub ApplyTableFormat(ByVal sender As Object) Handles ShortcutCtrlF2SetTableFormat.Action
         Try
             Dim app As _Application = WordApp
             ' A selection without tables does nothing and shows no notice.
@@ -285,7 +285,7 @@ Partial Public Class Addin
         End Try
     End Sub
 
-    Private Sub OnRibbonPropertyChanging(ByVal sender As Object, ByVal e As ADXRibbonPropertyChangingEventArgs)
+    Private Sub OnRibbonPropertyChanging(ByVal sender As Object, ByVal e As ADXRibbonPropertyChangingEventArgs) Handles ShortKeysSet.PropertyChanging
         Dim isTarget As Boolean = e.PropertyType = CType(4, ADXRibbonControlPropertyType)
         If Not isTarget Then
             Return

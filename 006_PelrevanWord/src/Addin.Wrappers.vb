@@ -142,7 +142,9 @@ Partial Public Class Addin
         End Get
     End Property
 
+    ''' <summary>Stores a pane's shown flag; a name that is no setting (a hidden token) stores nothing.</summary>
     Private Shared Sub SetPropertyFlag(name As Object, value As Boolean)
+        If My.Settings.Properties(CStr(name)) Is Nothing Then Return
         ReportOptions.TaskPaneHelper.StoreTaskPaneVisibility(name, value)
     End Sub
     Private Shared Function GetPropertyValue(name As Object, visible As Boolean) As Object
@@ -151,8 +153,14 @@ Partial Public Class Addin
 #End Region
 
 #Region "Forms and message boxes"
+    ''' <summary>Shows the form owned by the window of that handle; a window that is no form of this process (Word's) owns nothing here.</summary>
     Private Shared Sub ShowFormOwned(form As Object, owner As Object)
-        DirectCast(form, Form).Show(DirectCast(owner, IWin32Window))
+        Dim ownerControl As Control = Control.FromHandle(DirectCast(owner, IWin32Window).Handle)
+        If ownerControl Is Nothing Then
+            DirectCast(form, Form).Show()
+        Else
+            DirectCast(form, Form).Show(ownerControl)
+        End If
     End Sub
     Private Shared Sub ShowControl(form As Object)
         DirectCast(form, Control).Show()

@@ -86,7 +86,7 @@ Partial Public Class Addin
 #Region "   Add-in Express automatic code   "
 
     ' Handles the click event, triggered by the user
-    Private Sub OnTableSingleValueSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnTableSingleValueSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles TalbeAndSinglevalueDialog.Click
         Dim dlg As FTableAndSinglevalue_Set = New FTableAndSinglevalue_Set
         ' A new dialog instance is created on every click and owned by the window that is
         ' active at that moment.
@@ -94,25 +94,25 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnFormatSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnFormatSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles FormatSetDialog.Click
         Dim dlg As FFormat_Set = New FFormat_Set
         ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnZhangjiehaoSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnZhangjiehaoSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles zhangjieDialog.Click
         Dim dlg As Fzhangjiehao_Set = New Fzhangjiehao_Set
         ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnTableSingleValueAdvanceChangePath(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnTableSingleValueAdvanceChangePath(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles AdvanceChangeExcelPath.Click
         Dim dlg As FTableAndSingleValue_AdvanceChangePath = New FTableAndSingleValue_AdvanceChangePath
         ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnFormatAutoListConvert(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnFormatAutoListConvert(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles ListToAutolist.Click
         Dim dlg As FFormat_AutoListConvert = New FFormat_AutoListConvert
         ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
@@ -128,12 +128,12 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the ribbon load event
-    Private Sub OnRibbonLoad(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonUI)
+    Private Sub OnRibbonLoad(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonUI) Handles MyBase.OnRibbonLoaded
 
     End Sub
 
     ' Handles the BeforeTaskPaneInstanceCreate event
-    Private Sub OnBeforeTaskPaneInstanceCreate(ByVal sender As System.Object, ByVal e As AddinExpress.WD.ADXBeforeTaskPaneInstanceCreateEventArgs)
+    Private Sub OnBeforeTaskPaneInstanceCreate(ByVal sender As System.Object, ByVal e As AddinExpress.WD.ADXBeforeTaskPaneInstanceCreateEventArgs) Handles AdxWordTaskPanesManager1.ADXBeforeTaskPaneInstanceCreate
 
     End Sub
 
@@ -144,7 +144,7 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnMakeTemplateFunction(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnMakeTemplateFunction(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles MakeTemplate_OneKey.Click
         Dim dlg As FMakeTemplate_Elrazo = New FMakeTemplate_Elrazo
         ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
@@ -157,13 +157,13 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnParFormatApply(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnParFormatApply(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles ParagraghFromatsApply.Click
         Dim dlg As FFormat_ParFormatApply = New FFormat_ParFormatApply
         ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnParFormatCustomSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnParFormatCustomSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles ParagraghFromatSet.Click
         Dim dlg As FFormat_ParFormatCustomSet = New FFormat_ParFormatCustomSet
         ' This dialog is shown with ShowControl rather than being owned by the active window
         ' handle like the other dialogs.
@@ -177,13 +177,13 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnMakeTemplateSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnMakeTemplateSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles MakeTemplateDialogBoxL.Click
         Dim dlg As FMakeTemplate_Set = New FMakeTemplate_Set
         ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnTaskPaneVisibilityChanged(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnTaskPaneVisibilityChanged(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles WebsCollection.Click
         ' The pane's visibility follows the pressed state of the toggle.
         Dim taskPane As AddinExpress.WD.ADXWordTaskPane = CType(GetCurrentTaskPane(GetAddinInstanceData(GetCurrentAddin())), AddinExpress.WD.ADXWordTaskPane)
         SetFormVisible(taskPane, pressed)
@@ -195,7 +195,7 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnBackTablesProcess(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnBackTablesProcess(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles TableTitleRept.Click
         ' Item2 of the returned tuple holds the tables to process. Nothing means there is no
         ' table to work on, and the user gets an information message instead.
         Dim tables As Microsoft.Office.Interop.Word.Tables = CBackOpenWordObjects.BackTables(CType(GetActiveDocument(WordApp), Microsoft.Office.Interop.Word.Document), CType(GetWordSelection(WordApp), Microsoft.Office.Interop.Word.Selection)).Item2
@@ -222,7 +222,7 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnTablesHeadingOff(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnTablesHeadingOff(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles UndoTBtitlelRept.Click
         ' The lookup is the same as in OnBackTablesProcess, so Nothing again leads to the
         ' information message.
         Dim tables As Microsoft.Office.Interop.Word.Tables = CBackOpenWordObjects.BackTables(CType(GetActiveDocument(WordApp), Microsoft.Office.Interop.Word.Document), CType(GetWordSelection(WordApp), Microsoft.Office.Interop.Word.Selection)).Item2
@@ -241,65 +241,65 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnSelectWordTableRange(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnSelectWordTableRange(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles SelectTableRange.Click
         ' The selection follows the page-orientation style read from the settings on each
         ' click.
         CBackOpenWordObjects.SelectWordTableRng(GetTableSelectPageOrientationStyle(GetSettings()), False)
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnSelectTableContentFirst(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnSelectTableContentFirst(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles SelectTbTitle.Click
         ' Index 0 maps to the first button. The five buttons use indices 0 to 4 in order.
         CBackOpenWordObjects.SelectTableContent(0, False)
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnSelectTableContentSecond(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnSelectTableContentSecond(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles SelectTbFirstCol.Click
         ' The second and fourth buttons honour the first-and-last setting. The first, third
         ' and fifth always pass False.
         CBackOpenWordObjects.SelectTableContent(1, GetSelectContainsFirstAndLast(GetSettings()))
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnSelectTableContentThird(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnSelectTableContentThird(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles SelectTbMidCol.Click
         CBackOpenWordObjects.SelectTableContent(2, False)
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnSelectTableContentFourth(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnSelectTableContentFourth(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles SelectTbLastRow.Click
         CBackOpenWordObjects.SelectTableContent(3, GetSelectContainsFirstAndLast(GetSettings()))
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnSelectTableContentFifth(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnSelectTableContentFifth(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles SelectTbLastCol.Click
         CBackOpenWordObjects.SelectTableContent(4, False)
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnRunWdAction(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnRunWdAction(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles autoListToText.Click
         ' The auto-list conversion runs at once, without the dialog that
         ' OnFormatAutoListConvert opens.
         ConvertAutoListToText()
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnSetFlagOn(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnSetFlagOn(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles AddThousandseparator.Click
         SetApplicationFlag(True)
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnSetFlagOff(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnSetFlagOff(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles DelThousandseparator.Click
         SetApplicationFlag(False)
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnTableCalculateSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnTableCalculateSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles TableCalculate_DialogBoxLauncher1.Click
         Dim dlg As FTableCalculate_Set = New FTableCalculate_Set
         ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnInvokeWithArguments(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnInvokeWithArguments(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles AdxRibbonCheckBox1.Click, AdxRibbonCheckBox2.Click, AdxRibbonCheckBox3.Click, AdxRibbonCheckBox4.Click, AdxRibbonCheckBox5.Click, AdxRibbonCheckBox6.Click, AdxRibbonCheckBox7.Click, AdxRibbonCheckBox8.Click, AdxRibbonCheckBox9.Click, AdxRibbonCheckBox10.Click
         ' This is late bound and relies on Option Strict Off. CallByName reads a property
         ' named by localized text from the sender, and the result is converted to String
         ' before it is set.
@@ -307,7 +307,7 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnCheckBoxChanged(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnCheckBoxChanged(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles SelectPar.Click
         ' The caption is read from the late value of the menus, not from the sender, so the
         ' checkbox that was clicked does not decide which action runs.
         Dim checkBox As AddinExpress.MSO.ADXRibbonCheckBox = CType(GetLateValue(GetSelectParMenus(Me)), AddinExpress.MSO.ADXRibbonCheckBox)
@@ -337,7 +337,7 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the click event, triggered by the user
-    Private Sub OnTableNavChanged(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub OnTableNavChanged(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles TableNav.Click
         ' The Pq8E0XGGov49QmYO0j.AppGlobals.PendingState field is the only record of the
         ' navigation form. A press creates and shows a form only when none exists. Any other
         ' call, including a press while a form already exists, disposes the current form and
@@ -354,7 +354,7 @@ Partial Public Class Addin
     End Sub
 
     ' Handles the propertyChanging event, triggered by the user
-    Private Sub OnRibbonPropertyChanging3(ByVal sender As System.Object, ByVal e As AddinExpress.MSO.ADXRibbonPropertyChangingEventArgs)
+    Private Sub OnRibbonPropertyChanging3(ByVal sender As System.Object, ByVal e As AddinExpress.MSO.ADXRibbonPropertyChangingEventArgs) Handles TableGallery.PropertyChanging
         ' Only property type 2 releases the selection COM object. All other property changes
         ' pass through untouched.
         If GetRibbonPropertyType(e) = CType(2, AddinExpress.MSO.ADXRibbonControlPropertyType) Then

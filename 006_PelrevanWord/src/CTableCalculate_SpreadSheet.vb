@@ -186,7 +186,7 @@ Public Class CTableCalculate_SpreadSheet
 
                             ' Two decimals with digit grouping, so a sum of 1234.5 is copied
                             ' as "1,234.50" under a comma-grouping culture.
-                            System.Windows.Clipboard.SetDataObject(FormatNumber(DT.MySum, 2, TriState.UseDefault, TriState.UseDefault, TriState.True))
+                            System.Windows.Forms.Clipboard.SetDataObject(FormatNumber(DT.MySum, 2, TriState.UseDefault, TriState.UseDefault, TriState.True))
 
                             LoadNumberDataToSpreadsheet(CalcWorkbookView, DT)
 
@@ -219,7 +219,7 @@ Public Class CTableCalculate_SpreadSheet
                     ' bar and a notification.
                     Dim Msg As String = CStr(CToolUtils.CalculateAllNumberFromSel(CType(Hostobj, Microsoft.Office.Interop.Word.Selection), My.Settings.TableCalculate_LastRowIsTotal))
 
-                    System.Windows.Clipboard.SetDataObject(Msg)
+                    System.Windows.Forms.Clipboard.SetDataObject(Msg)
 
                     Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK.StatusBar = Msg
 
@@ -241,7 +241,7 @@ Public Class CTableCalculate_SpreadSheet
 
             ' This runs on every path, including early exit when the selection is not in a
             ' table. The caller must not use the passed Selection after this returns.
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(Hostobj)
+            If System.Runtime.InteropServices.Marshal.IsComObject(Hostobj) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(Hostobj)
 
             Hostobj = Nothing
 

@@ -40,16 +40,17 @@ Partial Public Class CToolUtils
                                    Dim t = defaultName.Split("0").ToList
                                    ' Target path is FileStyle, then year\month\day\ folders, then
                                    ' the prefix, a 14-digit timestamp and the original extension.
-                                   If CToolUtils.FtpService.UploadFile(sFile, FileStyle + Now.ToString("yyyy\\MM\\dd\\") + t(0) + Now.ToString("yyyyMMddHHmmss") + Path.GetExtension(sFile)) Then
-                                       sCopyFile = sFile
+                                   Dim remoteName As String = FileStyle + Now.ToString("yyyy\\MM\\dd\\") + t(0) + Now.ToString("yyyyMMddHHmmss") + Path.GetExtension(sFile)
+                                   If CToolUtils.FtpService.UploadFile(sFile, remoteName) Then
+                                       sCopyFile = Path.Combine(Path.GetTempPath(), "Pelrevan", remoteName)
                                        ISautomatic = False
                                    End If
                                End While
                            Catch ex As Exception
 
                            End Try
-                       End Sub)
-        If ISautomatic Then
+                       End Sub).ConfigureAwait(False)
+        If Not ISautomatic Then
             Do Until File.Exists(sCopyFile)
             Loop
             Return sCopyFile

@@ -17,7 +17,7 @@ Partial Public Class FFormat_PageSet
         Me.Tip.Text = String.Format(CStr(GetResourceString(93024)), Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Sections.Count, nSection)
     End Sub
 
-    Private Sub SaveSettingsOnClose(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub SaveSettingsOnClose(ByVal a As Object, ByVal b As EventArgs) Handles Me.FormClosing
         ' SplitChars is rewritten only when the typed separator is new; the layout below is saved
         ' on every close.
         If Not Me.SplitChar.Items.Contains(Me.SplitChar.Text) Then
@@ -31,7 +31,7 @@ Partial Public Class FFormat_PageSet
         Pelrevan.Tools.CToolUtils.SaveFrmSet(CStr(GetResourceString(93086)), Me.TableLayoutPanel2, Nothing)
     End Sub
 
-    Private Sub UpdateControlsEnabled(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub UpdateControlsEnabled(ByVal a As Object, ByVal b As EventArgs) Handles PageStyle.SelectedIndexChanged
         ' Only page styles 1, 3 and 4 use a split character.
         If Me.PageStyle.SelectedIndex = 1 Or Me.PageStyle.SelectedIndex = 3 Or Me.PageStyle.SelectedIndex = 4 Then
             Me.SplitChar.Enabled = True
@@ -40,7 +40,7 @@ Partial Public Class FFormat_PageSet
         End If
     End Sub
 
-    Private Sub HandleCellNavigation(ByVal a As Object, ByVal b As CellEventArgs)
+    Private Sub HandleCellNavigation(ByVal a As Object, ByVal b As CellEventArgs) Handles Report1.CellDoubleClick
         Dim nRowIndex As Integer
         Dim nSectionIndex As Integer
         If b.Cell.OwningRow.Band = Band.fkTH Then
@@ -58,7 +58,7 @@ Partial Public Class FFormat_PageSet
         _activeCell.Value = Me.ComboBox1.Text
     End Sub
 
-    Private Sub PositionComboBox(ByVal sender As Object, ByVal e As CellEventArgs)
+    Private Sub PositionComboBox(ByVal sender As Object, ByVal e As CellEventArgs) Handles Report1.CellClick
         Dim nRowIndex As Integer
         Dim nSectionIndex As Integer
         Dim tempSection As MsWord.Section

@@ -16,7 +16,7 @@ Partial Public Class FFormat_PageSet
     ''' Async Sub so the two layout loads below can be awaited without blocking the form. Exceptions
     ''' from the awaited calls still reach the Catch below.
     ''' </summary>
-    Private Async Sub OnPageSetLoad(sender As Object, e As EventArgs)
+    Private Async Sub OnPageSetLoad(sender As Object, e As EventArgs) Handles Me.Load
         Dim sectionCount As Integer
         Dim currentPage As Integer
         Try

@@ -17,7 +17,7 @@ Partial Public Class FFormat_PageSet
     ''' Applies the selected tab's settings inside a single custom undo record, so the user can
     ''' reverse the whole change in one step.
     ''' </summary>
-    Private Async Sub ApplyPageSetClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Async Sub ApplyPageSetClick(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonX1.Click
         Try
             app.UndoRecord.StartCustomRecord("页面设置")
             Select Case TabControl1.SelectedIndex

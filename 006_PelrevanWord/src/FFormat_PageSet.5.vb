@@ -22,7 +22,7 @@ Partial Public Class FFormat_PageSet
 #Region "连续多节"
 
 
-    Private Async Sub Button8_Click(sender As Object, e As EventArgs)
+    Private Async Sub Button8_Click(sender As Object, e As EventArgs) Handles TabControl1.Selected
 
         Dim sectionPages = Await LoadSectionPagesAsync()
         Report1.DataBind(sectionPages)

@@ -12,7 +12,7 @@ Imports WordInterop = Microsoft.Office.Interop.Word
 Partial Public Class FFormat_ParFormatApply
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub AutoLoadWordStyle_CheckedChanged(a As Object, b As EventArgs)
+    Private Sub AutoLoadWordStyle_CheckedChanged(a As Object, b As EventArgs) Handles AutoLoadWordStyle.CheckedChanged
         Try
             ApplyParagraphFormat(False)
             Dim FFStyle = (From v In CType(SqlClient, SqlSugarClient).GetConnection("").Queryable(Of CSystem_Table.CParApplyTextList)() Where Not v.Style.Equals("")).Select("").ToList

@@ -55,11 +55,11 @@ Partial Class FFormat_ParFormatApply
         End Try
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         ApplyParagraphFormat(AutoLoadWordStyle.Checked)
     End Sub
 
-    Private Sub SwitchTabs(sender As Object, e As EventArgs)
+    Private Sub SwitchTabs(sender As Object, e As EventArgs) Handles TabControl1.Selected
         RefreshTab(0)
         RefreshTab(1)
     End Sub
@@ -92,7 +92,7 @@ Partial Class FFormat_ParFormatApply
         Return result
     End Function
 
-    Private Sub ApplyCellSettings(sender As Object, e As EventArgs)
+    Private Sub ApplyCellSettings(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         ' This writes into the cell last picked in PositionComboBox. _currentCell stays Nothing
         ' until such a cell has been clicked.
         _currentCell.Value = ComboBox1.Text

@@ -37,7 +37,7 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' error is shown as a message box instead of escaping the load handler, so the lists filled
     ''' later can stay empty.
     ''' </summary>
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         Try
             BindFormatItems()
             CToolUtils.LoadFont(ChineseFont, "幼圆")

@@ -164,7 +164,7 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub OnApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StyleName.SelectedIndexChanged
         ' An index of -1 or less means nothing was recorded, so nothing is saved and the first
         ' level is selected instead. "And" evaluates both sides.
         If ParseInteger(_emptyPrefixItems(2)) > -1 And _initializing = False Then
@@ -189,7 +189,7 @@ Partial Public Class FFormat_ParFormatCustomSet
 #End Region
 
 #Region "属性函数"
-    Private Sub OnPathButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnPathButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenDotm.Click
         OpenWordDocument(CStr(GetToolStripControlHostText(ReadStyleName(Me))))
     End Sub
 
@@ -209,7 +209,7 @@ Partial Public Class FFormat_ParFormatCustomSet
         End If
     End Sub
 
-    Private Sub OnOpenDocumentClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenDocumentClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenNormalFolder.Click
         StartProcess(CombinePathPair(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(103478)))
     End Sub
 
@@ -219,7 +219,7 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub OnBrowseFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnBrowseFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicPath.Click
         Dim tmpOldPath As String = CStr(GetToolStripItemTag(ReadPicPath(Me)))
         Dim tmpSelectedPath As String = CToolUtils.OpenFileDialoge(CStr(GetResourceString(103496)), CStr(GetResourceString(103514)), Nothing)
         ' The tag keeps only the file name, while the tooltip keeps the full path.
@@ -234,7 +234,7 @@ Partial Public Class FFormat_ParFormatCustomSet
         End If
     End Sub
 
-    Private Sub OnOpenWorkbookClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenWorkbookClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteExcelTemplate.Click
         Try
             Dim tmpFile As String = CStr(CombinePathPair(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(103540)))
             ' An open workbook is activated through its running instance rather than started a

@@ -9,7 +9,7 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub ImportExcelListTemplates(sender As Object, e As EventArgs)
+    Private Sub ImportExcelListTemplates(sender As Object, e As EventArgs) Handles LoadFromExcel.Click
         Dim path As String = CType(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath + "\Template\序号样式模板.xls", String)
 
         Dim flage As Boolean = IsFileOpened(path)
@@ -94,7 +94,7 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub ApplyPageSetup(sender As Object, e As EventArgs)
+    Private Sub ApplyPageSetup(sender As Object, e As EventArgs) Handles GetPageSetup.Click
         Dim pageSetup As CReportFormat.CPageSetup = BuildPageSetup()
         With pageSetup
             TopMargin.Value = .TopMargin
@@ -112,7 +112,7 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub AddRowsToReport(sender As Object, e As EventArgs)
+    Private Sub AddRowsToReport(sender As Object, e As EventArgs) Handles AddOneList.Click
         Dim flage As Boolean = Not String.IsNullOrEmpty(SingleList.Text)
         If Not flage Then Return
 
@@ -139,7 +139,7 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub DeleteReportRows(sender As Object, e As EventArgs)
+    Private Sub DeleteReportRows(sender As Object, e As EventArgs) Handles ClearReport.Click
         With ListNumReport
             ' Deleting from the bottom up keeps the remaining indices valid. Row 0, the header, is
             ' kept.
@@ -178,7 +178,7 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub SaveListNumberStyle(sender As Object, e As EventArgs)
+    Private Sub SaveListNumberStyle(sender As Object, e As EventArgs) Handles SaveReport.Click
         Dim listSql As List(Of String) = CollectReportLines()
         Dim flage As Boolean = listSql Is Nothing
 
@@ -261,7 +261,7 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub DeleteListTemplates(sender As Object, e As EventArgs)
+    Private Sub DeleteListTemplates(sender As Object, e As EventArgs) Handles DelOneList.Click
         Dim flage As Boolean = ListNumberStyle.Text.Length > 0 AndAlso MessageBox.Show(Me, "是否确定删除该‘重复定义项’所选项？", "提示", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes
         If Not flage Then Return
 
@@ -273,7 +273,7 @@ Partial Public Class FFormat_ParFormatCustomSet
         CToolUtils.NotisFyShow(Nothing, "删除成功！", ToolTipIcon.Info, 200)
     End Sub
 
-    Private Sub CloseForm(sender As Object, e As EventArgs)
+    Private Sub CloseForm(sender As Object, e As EventArgs) Handles InsertRow.Click
         ListNumReport.InsertRow()
     End Sub
 End Class

@@ -16,7 +16,7 @@ Imports Pelrevan.Update
 Partial Public Class FFormat_ParFormatCustomSet
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles NewWordFile.Click
         Dim sTemplatePath As String
         Me.Hide()
         sTemplatePath = Path.Combine(CStr(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath), CStr(GetResourceString(81946)), String.Format(CStr(GetResourceString(104830)), Me.StyleName.Text))

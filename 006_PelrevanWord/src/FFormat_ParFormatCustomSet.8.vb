@@ -16,7 +16,7 @@ Imports System.Runtime.CompilerServices
 Partial Public Class FFormat_ParFormatCustomSet
     Inherits Office2007Form
 
-    Private Async Sub SaveButtonClick(sender As Object, e As EventArgs)
+    Private Async Sub SaveButtonClick(sender As Object, e As EventArgs) Handles CreateDotmTempalte.Click
         Try
             Dim listTitle = TitleLevel.CheckedItems.Cast(Of Object).Select(Function(c) c.ToString).ToList()
             Dim levnum As Byte = listTitle.Select(Function(t) CommonUtils.StrIsNum(t, String.Empty)).Sum()

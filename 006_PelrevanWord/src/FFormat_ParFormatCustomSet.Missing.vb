@@ -11,45 +11,6 @@ Partial Public Class FFormat_ParFormatCustomSet
     Inherits DevComponents.DotNetBar.Office2007Form
 
 #Region "Control fields"
-    ''' <summary>
-    ''' Creates the container and the controls the code reaches, so they are never Nothing. Their
-    ''' layout and properties belong to the designer body.
-    ''' </summary>
-    Private Sub InitializeComponent()
-        _components = New System.ComponentModel.Container()
-        StyleManager1 = New DevComponents.DotNetBar.StyleManager(_components)
-        ToolStrip1 = New ToolStrip() : WriteExcelTemplate = New ToolStripButton() : StyleName = New ToolStripComboBox()
-        PicPath = New ToolStripButton() : DeleteStyleName = New ToolStripButton() : OpenNormalFolder = New ToolStripButton()
-        OpenDotm = New ToolStripButton() : LoadFromExcel = New ToolStripButton() : NewWordFile = New ToolStripButton()
-        TableLayoutPanel1 = New TableLayoutPanel() : TableLayoutPanel2 = New TableLayoutPanel()
-        TableLayoutPanel3 = New TableLayoutPanel() : TableLayoutPanel4 = New TableLayoutPanel()
-        TabControl1 = New Norneto.Windows.Forms.TabControl() : TabPage1 = New Norneto.Windows.Forms.TabPage()
-        TabPage2 = New Norneto.Windows.Forms.TabPage() : TabPage3 = New Norneto.Windows.Forms.TabPage()
-        LabelX1 = New DevComponents.DotNetBar.LabelX() : LabelX2 = New DevComponents.DotNetBar.LabelX() : LabelX3 = New DevComponents.DotNetBar.LabelX() : LabelX4 = New DevComponents.DotNetBar.LabelX()
-        LabelX5 = New DevComponents.DotNetBar.LabelX() : LabelX6 = New DevComponents.DotNetBar.LabelX() : LabelX7 = New DevComponents.DotNetBar.LabelX() : LabelX8 = New DevComponents.DotNetBar.LabelX()
-        LabelX9 = New DevComponents.DotNetBar.LabelX() : LabelX10 = New DevComponents.DotNetBar.LabelX() : LabelX11 = New DevComponents.DotNetBar.LabelX() : LabelX12 = New DevComponents.DotNetBar.LabelX()
-        LabelX13 = New DevComponents.DotNetBar.LabelX() : LabelX15 = New DevComponents.DotNetBar.LabelX() : LabelX16 = New DevComponents.DotNetBar.LabelX() : LabelX17 = New DevComponents.DotNetBar.LabelX()
-        LabelX18 = New DevComponents.DotNetBar.LabelX() : LabelX19 = New DevComponents.DotNetBar.LabelX() : LabelX20 = New DevComponents.DotNetBar.LabelX() : LabelX21 = New DevComponents.DotNetBar.LabelX()
-        LabelX22 = New DevComponents.DotNetBar.LabelX() : LabelX23 = New DevComponents.DotNetBar.LabelX() : LabelX24 = New DevComponents.DotNetBar.LabelX() : LabelX25 = New DevComponents.DotNetBar.LabelX()
-        LabelX26 = New DevComponents.DotNetBar.LabelX() : LabelX27 = New DevComponents.DotNetBar.LabelX() : LineSpacingChar = New DevComponents.DotNetBar.LabelX() : Tip = New DevComponents.DotNetBar.LabelX()
-        LeftIndent = New DevComponents.Editors.DoubleInput() : RightIndent = New DevComponents.Editors.DoubleInput() : SpaceBefore = New DevComponents.Editors.DoubleInput() : SpaceAfter = New DevComponents.Editors.DoubleInput()
-        LineSpacing = New DevComponents.Editors.DoubleInput() : FirstLineIndent = New DevComponents.Editors.DoubleInput() : TopMargin = New DevComponents.Editors.DoubleInput() : BottomMargin = New DevComponents.Editors.DoubleInput()
-        LeftMargin = New DevComponents.Editors.DoubleInput() : RightMargin = New DevComponents.Editors.DoubleInput() : HeaderDistance = New DevComponents.Editors.DoubleInput() : FooterDistance = New DevComponents.Editors.DoubleInput()
-        ChineseFont = New ComboBox() : EnglishFont = New ComboBox() : FontSize = New ComboBox() : TextAligment = New ComboBox()
-        indentChar = New ComboBox() : FirstIndentChar = New ComboBox() : LineSpacingRule = New ComboBox() : SpaceChar = New ComboBox()
-        ListNumberStyle = New ComboBox() : SingleList = New ComboBox()
-        CreateDotmTempalte = New DevComponents.DotNetBar.ButtonX() : AddOneList = New DevComponents.DotNetBar.ButtonX() : SaveReport = New DevComponents.DotNetBar.ButtonX() : DelOneList = New DevComponents.DotNetBar.ButtonX()
-        ClearReport = New DevComponents.DotNetBar.ButtonX() : AddStyleList = New DevComponents.DotNetBar.ButtonX() : SetPageSetup = New DevComponents.DotNetBar.ButtonX() : GetPageSetup = New DevComponents.DotNetBar.ButtonX()
-        DeletePlan = New DevComponents.DotNetBar.ButtonX() : InsertRow = New DevComponents.DotNetBar.ButtonX()
-        SelectAllLevel = New Norneto.Windows.Forms.CheckBox() : FontBold = New Norneto.Windows.Forms.CheckBox() : AliGrid = New Norneto.Windows.Forms.CheckBox()
-        ListNumReport = New Reporting.Report()
-        SpaceCharItem = New DevComponents.Editors.ComboItem() : TitleLevelItem = New DevComponents.Editors.ComboItem()
-        CheckBoxItem1 = New DevComponents.DotNetBar.CheckBoxItem()
-        TitleLevel = New CheckedListBox()
-        TrayIcon = New NotifyIcon(_components)
-        Name = "FFormat_ParFormatCustomSet"
-    End Sub
-
     Private Shared Function ReadTip(f As FFormat_ParFormatCustomSet) As Object
         Return f.Tip
     End Function

@@ -8,7 +8,7 @@ Imports Microsoft.Office.Interop.Excel
 Partial Public Class FFormat_Set
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         Pelrevan.Tools.CToolUtils.InitionalFrm("Pelrevan.Word.FFormat_Set", TableLayoutPanel2)
         '读取配置文件
         Dim MySet As My.MySettings = My.Settings
@@ -22,7 +22,7 @@ Partial Public Class FFormat_Set
         GallerySelect.SelectedIndex = 0
     End Sub
 
-    Private Sub SaveButton_Click(sender As Object, e As EventArgs)
+    Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
         Dim MySet As My.MySettings = My.Settings
         ' CInt(True) is -1 in VB, so the sum is -2 when both boxes are checked, 0 when neither is,
         ' and -1 when only one is. -2 Mod 2 and 0 Mod 2 give 0, so "both" and "neither" both save
@@ -56,14 +56,14 @@ Partial Public Class FFormat_Set
         Me.Close()
     End Sub
 
-    Private Sub InitializeFormState(sender As Object, e As EventArgs)
+    Private Sub InitializeFormState(sender As Object, e As EventArgs) Handles SetFormatPaiChuxiang.Click
         ApplyHelperFlag("", True)
         Me.Close()
         QueryHelperFlag("", True)
         Me.Dispose()
     End Sub
 
-    Private Sub ImportPageFormats(sender As Object, e As EventArgs)
+    Private Sub ImportPageFormats(sender As Object, e As EventArgs) Handles GallerySelect.SelectedIndexChanged
         Try
             Dim DataPath As String = ResolveSettingsPath()
             Dim mlist As List(Of String) = HelperHost.GalleryModule.ListMatchingFiles(DataPath)

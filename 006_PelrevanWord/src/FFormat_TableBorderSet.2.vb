@@ -9,7 +9,7 @@ Partial Public Class FFormat_TableBorderSet
 
 #Region "功能按钮"
     '窗口加载
-    Private Sub ApplyBorderSettings(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyBorderSettings(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 
         ' Rows are added in ItemNames order, so grid row i matches ItemNames(i). The code below
         ' writes rows 0 to 7 and saving reads ItemNames(0 To 7), so there must be at least eight
@@ -79,25 +79,25 @@ Partial Public Class FFormat_TableBorderSet
     End Sub
 
     '保存设置
-    Private Sub RefreshSettings(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshSettings(ByVal sender As Object, ByVal e As EventArgs) Handles Me.FormClosing
         BuildSettingsList()
     End Sub
 
     '单元格单击事件处理
-    Private Sub HandleCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub HandleCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         ' Choosing "无" as the style forces the shading back to "0".
         If e.ColumnIndex = 1 AndAlso e.RowIndex >= 0 AndAlso DataGridView1(1, e.RowIndex).Value = "无" Then
             DataGridView1(2, e.RowIndex).Value = "0"
         End If
     End Sub
 
-    Private Sub ReadGridRows(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ReadGridRows(ByVal sender As Object, ByVal e As EventArgs) Handles CheckAll.CheckedChanged
         For Each row As DataGridViewRow In Me.DataGridView1.Rows
             row.Cells(3).Value = Me.CheckAll.Checked
         Next
     End Sub
 
-    Private Sub ValidateGridSelection(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ValidateGridSelection(ByVal sender As Object, ByVal e As EventArgs) Handles DataGridView1.CellEnter
         If DataGridView1.CurrentCell.ColumnIndex = 2 Or DataGridView1.CurrentCell.ColumnIndex = 3 Then
             ' F4 opens the drop-down of the cell editor, so one click on columns 2 or 3 shows the
             ' list.
@@ -106,7 +106,7 @@ Partial Public Class FFormat_TableBorderSet
     End Sub
 
     '选择颜色
-    Private Sub PickAndApplyColor(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PickAndApplyColor(ByVal sender As Object, ByVal e As EventArgs) Handles CheckColor.Click
         ' A cancelled dialog clears the box, so a checked box always comes with a picked colour.
         If CheckColor.Checked AndAlso ColorDialog1.ShowDialog() = DialogResult.OK Then
             ColorLable.BackColor = ColorDialog1.Color
@@ -115,7 +115,7 @@ Partial Public Class FFormat_TableBorderSet
         End If
     End Sub
 
-    Private Sub ApplyColorChoice(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyColorChoice(ByVal sender As Object, ByVal e As EventArgs) Handles ColorLable.Click
         If ColorDialog1.ShowDialog() = DialogResult.OK Then
             ColorLable.BackColor = ColorDialog1.Color
         End If

@@ -6,7 +6,7 @@ Imports DevComponents.DotNetBar
 Partial Public Class FFormat_TableBorderSet
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+    Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles BorderButton.Click
         ' Every border line that is set gets this red colour, whatever the grid holds.
         Dim oLinearBackColor As WdColor = CToolUtils.GetWordColor(Color.Red)
         Dim oBorder As CWordTableBorder

@@ -14,7 +14,7 @@ Partial Public Class FFormat_TableBorderSet
 	''' <param name="sender"></param>
 	''' <param name="e"></param>
 	''' <remarks></remarks>
-	Private Async Sub OnBorderSetClick(sender As Object, e As EventArgs)
+	Private Async Sub OnBorderSetClick(sender As Object, e As EventArgs) Handles FastSetBorder.Click
 		Me.Close()
 		Dim wordApp As Microsoft.Office.Interop.Word.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
 		Dim wordappini_File As String = Nothing

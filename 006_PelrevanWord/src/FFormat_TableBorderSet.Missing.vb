@@ -5,9 +5,6 @@ Imports Microsoft.Office.Interop.Word
 Partial Public Class FFormat_TableBorderSet
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    ''' <summary>The button OK_Button_Click handles; the designer body gives it its place.</summary>
-    Friend WithEvents OK_Button As DevComponents.DotNetBar.ButtonX
-
     ''' <summary>The tables of the selection, or of the document when none is selected.</summary>
     Private ReadOnly Property Tables As Tables
         Get

@@ -10,7 +10,7 @@ Partial Public Class FFormat_TableFormat
     ''' <summary>
     ''' 按所选选项设置表格单元格格式
     ''' </summary>
-    Private Async Sub OnApplyFormatClick(sender As Object, e As EventArgs)
+    Private Async Sub OnApplyFormatClick(sender As Object, e As EventArgs) Handles Xml_SetCellFormat.Click
 
         Try
 

@@ -17,7 +17,7 @@ Imports Pq8E0XGGov49QmYO0j
 Partial Public Class FFormat_TableFormat
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub ApplyTableFormat(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ApplyTableFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         Try
             SaveFormLayout()
             Dim paras As New CTableFormatProperty
@@ -91,7 +91,7 @@ Partial Public Class FFormat_TableFormat
         End Try
     End Sub
 
-    Private Sub RefreshColumnState(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshColumnState(ByVal sender As Object, ByVal e As System.EventArgs) Handles LineSpacingRule.SelectedIndexChanged
         Dim cbx As System.Windows.Forms.ComboBox = Me.LineSpacingRule
         ' Rule indices 3 and 4 take the value in points. All other rules take a multiple.
         Dim c As Boolean = cbx.SelectedIndex = 3 Or cbx.SelectedIndex = 4
@@ -103,7 +103,7 @@ Partial Public Class FFormat_TableFormat
         cbx = Nothing
     End Sub
 
-    Private Sub ApplyPanelLayouts(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyPanelLayouts(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         Dim cbxs As New List(Of System.Windows.Forms.TableLayoutPanel) From {TableLayoutPanel1, TableLayoutPanel3, TableLayoutPanel4, TableLayoutPanel5}
         For Each tabLayout In cbxs
             For Each cbx As Object In tabLayout.Controls
@@ -116,7 +116,7 @@ Partial Public Class FFormat_TableFormat
         Next
     End Sub
 
-    Private Sub SaveSettings(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveSettings(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosing
         Dim myset As My.MySettings
         myset = My.Settings
         myset.ChineseFontName = Me.ChineseFontTextBox.Text
@@ -159,13 +159,13 @@ Partial Public Class FFormat_TableFormat
         myset.Save()
         myset = Nothing
         ' The font boxes are left out because they are already saved through My.Settings above.
-        Pelrevan.Tools.CToolUtils.SaveFrmSet("TableLayoutPanel1", TableLayoutPanel1, New List(Of String) From {"ChineseFontTextBox", "EnglishFontTextBox"})
-        Pelrevan.Tools.CToolUtils.SaveFrmSet("TableLayoutPanel3", TableLayoutPanel3, Nothing)
-        Pelrevan.Tools.CToolUtils.SaveFrmSet("TableLayoutPanel4", TableLayoutPanel4, Nothing)
-        Pelrevan.Tools.CToolUtils.SaveFrmSet("TableLayoutPanel5", TableLayoutPanel5, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("Lue", TableLayoutPanel1, New List(Of String) From {"ChineseFontTextBox", "EnglishFontTextBox"})
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("Rud", TableLayoutPanel3, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("Rue", TableLayoutPanel4, Nothing)
+        Pelrevan.Tools.CToolUtils.SaveFrmSet("Lud", TableLayoutPanel5, Nothing)
     End Sub
 
-    Private Sub ToggleTableControls(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToggleTableControls(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetCellAliCheckBox.Click
         ' This always clears PostionAliCheckBox, whatever the sender. RefreshTableOptions does the
         ' same for SetCellAliCheckBox.
         Dim c As Boolean = Me.PostionAliCheckBox.Checked
@@ -174,7 +174,7 @@ Partial Public Class FFormat_TableFormat
         End If
     End Sub
 
-    Private Sub RefreshTableOptions(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshTableOptions(ByVal sender As Object, ByVal e As System.EventArgs) Handles PostionAliCheckBox.Click
         Dim c As Boolean = Me.SetCellAliCheckBox.Checked
         If c Then
             Me.SetCellAliCheckBox.Checked = False

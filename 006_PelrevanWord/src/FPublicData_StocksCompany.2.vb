@@ -20,7 +20,7 @@ Partial Public Class FPublicData_StocksCompany
     ''' Closing only hides the window, so the same instance and its loaded data are kept for the
     ''' next time it is shown.
     ''' </summary>
-    Private Sub OnFormClosing(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnFormClosing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.FormClosing
         e.Cancel = True
         Me.Hide()
     End Sub
@@ -48,7 +48,7 @@ Partial Public Class FPublicData_StocksCompany
         Return False
     End Function
 
-    Private Sub OnCellClick(sender As Object, e As CellEventArgs)
+    Private Sub OnCellClick(sender As Object, e As CellEventArgs) Handles announcementReport.CellClick
 
         Dim c As Cell = e.Cell
         If c.Row.Band = CType(4, Band) Then
@@ -65,7 +65,7 @@ Partial Public Class FPublicData_StocksCompany
 
     End Sub
 
-    Private Sub OnContextMenuOpening(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnContextMenuOpening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
 
         Dim b As String = ContextMenuStrip1.SourceControl.Parent.Text
 
@@ -96,7 +96,7 @@ Partial Public Class FPublicData_StocksCompany
 
     End Sub
 
-    Private Sub OnFormActivated(sender As Object, e As EventArgs)
+    Private Sub OnFormActivated(sender As Object, e As EventArgs) Handles Me.Activated
         Me.TopMost = True
 
     End Sub

@@ -9,7 +9,7 @@ Partial Public Class FPublicData_StocksCompany
    ''' The clicked item's caption selects the action, so renaming a menu item changes which branch
    ''' runs.
    ''' </summary>
-   Private Async Sub ExportSelectedReports(sender As Object, e As ToolStripItemClickedEventArgs)
+   Private Async Sub ExportSelectedReports(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip1.ItemClicked
       Dim reportInfo As Report = CType(Me.ContextMenuStrip1.SourceControl, Report)
 
       Select Case e.ClickedItem.Text

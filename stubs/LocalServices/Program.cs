@@ -23,6 +23,8 @@ namespace LocalServices
             string user = args[1], password = args[2];
             Routes["/api/loginuser.json"] = req =>
                 "{\"success\":\"true\",\"user\":" + Json(user) + ",\"password\":" + Json(password) + "}";
+            CninfoRoutes.Add(Routes);
+            LicenceRoutes.Add(Routes);
 
             var listener = new HttpListener();
             listener.Prefixes.Add("http://127.0.0.1:" + int.Parse(args[0]) + "/");

@@ -437,6 +437,13 @@ namespace Microsoft.Office.Interop.Word
         }
         public void SelectRow() { var c = M.CellsIn(Start, Start).FirstOrDefault(); if (c != null) SetRange(c.Row.Start, c.Row.End); }
         public void SelectColumn() { }
+        /// <summary>Adds NumRows rows, each as wide as the last selected row, below that row.</summary>
+        public void InsertRowsBelow(object NumRows = null)
+        {
+            var last = M.CellsIn(Start, Math.Max(Start, End - 1)).LastOrDefault()?.Row; if (last == null) return;
+            for (int i = 0; i < (NumRows == null ? 1 : Convert.ToInt32(NumRows)); i++) last.Table.AddRow(last.Cells.Count, last.Table.Rows.IndexOf(last) + 1);
+            Doc.Changed();
+        }
         public void SelectCell() { var c = M.CellsIn(Start, Start).FirstOrDefault(); if (c != null) SetRange(c.Start, c.End); }
         public new Range GoTo(object What = null, object Which = null, object Count = null, object Name = null)
         { var r = base.GoTo(What, Which, Count, Name); SetRange(r.Start, r.Start); return this.Range; }

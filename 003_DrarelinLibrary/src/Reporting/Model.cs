@@ -103,6 +103,7 @@ namespace Reporting
         public int MergeEndColumnIndexDiffer { get; set; }
         public Type EditType { get; set; }
         public object Tag { get; set; }
+        public string ToolTipText { get; set; } = "";
 
         public Row OwningRow { get; internal set; }
         public Row OwnerRow => OwningRow;

@@ -23,7 +23,7 @@ Partial Friend Module ReportLoader
             Dim CompanyIDs As List(Of Int32) = Companies.Select(Function(x) x.ID).ToList()
             ' ToDictionary throws if two companies share an ID.
             builder.CompanyNames = Companies.AsEnumerable().Select(Function(x) New With {x.ID, x.ShortName}).ToDictionary(Function(x) x.ID, Function(x) x.ShortName)
-            builder.WhereClause = String.Format("CompanyID in ({0}) and ForecastDate in ({1})", String.Join(",", CompanyIDs), String.Join(",", DateList))
+            builder.WhereClause = String.Format("CompanyID in ({0}) and ForecastDate in ({1})", String.Join(",", CompanyIDs), String.Join(",", DateList.Select(Function(d) d.ToString("\'yyyy-MM-dd\'"))))
             ' Any ReportType other than 1 uses the new balance-sheet order.
             builder.OrderByClause = IIf(ReportType = 1, "StandardBalanceSheet", "StandardNewBalanceSheet")
             builder.Tables = New Dictionary(Of Byte, DataTable)

@@ -1114,7 +1114,7 @@ Friend Module DesignerAccessors
     End Sub
 
     Friend Sub SetCellFormula(a As Object, b As Object)
-        a.Formula = b
+        a.FormulaExpression = b
     End Sub
 
     Friend Sub SetCellFormulaExpression(a As Object, b As Object)
@@ -1509,11 +1509,11 @@ Friend Module DesignerAccessors
     End Sub
 
     Friend Sub SetGroupExpression(a As Object, b As Object)
-        a.Expression = b
+        a.GroupExpression = b
     End Sub
 
     Friend Sub SetGroupInfoExpression(a As Object, b As Object)
-        a.Expression = b
+        a.GroupExpression = b
     End Sub
 
     Friend Sub SetGroupInfoIncludeHeader(a As Object, b As Object)

@@ -21,7 +21,7 @@ Namespace Global.Pq8E0XGGov49QmYO0j
         ''' <summary>
         ''' Must be set to a SqlSugarClient before any text-list query runs.
         ''' </summary>
-        Public SqlClient As Object = Nothing
+        Public SqlClient As SqlSugar.SqlSugarClient = Nothing
         Public ActiveSession As Object = Nothing
         Public CurrentDocument As Object = Nothing
         Public NavFiles As Dictionary(Of Integer, Pelrevan.Tools.CNavFile) = Nothing

@@ -427,7 +427,7 @@ and b.TableTitle like '%' || @TitleKey || '%'
             Dim engine As Interpreter = New Interpreter()
             Dim tableindex As String
 
-            Dim patternItem = New Regex("(?:[0-9]+)")
+            Dim patternItem = New Regex("\[[0-9]+\]") ' only tokens left without an amount count as 0
             Dim expNew, cellpoint As String
 
             For Each fm In FormulaList

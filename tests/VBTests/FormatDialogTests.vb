@@ -1,0 +1,147 @@
+Imports System.IO
+Imports System.Reflection
+Imports DocumentFormat.OpenXml.Packaging
+Imports W = DocumentFormat.OpenXml.Wordprocessing
+Imports Word = Microsoft.Office.Interop.Word
+
+''' <summary>
+''' 006 format dialogs of issue 13, each shown (not ShowDialog), its fields set and its main button pressed,
+''' against a .docx made here and opened in the Word stand-in as the add-in's host. Message boxes are
+''' answered Yes by a watcher thread and their texts kept.
+''' </summary>
+Public Class FormatDialogTests
+    Implements IDisposable
+    Private Shared ReadOnly Boxes As New Concurrent.ConcurrentQueue(Of String)
+    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006f" & Guid.NewGuid().ToString("N"))
+
+    Shared Sub New()
+        Dim watcher As New Threading.Thread(
+            Sub()
+                Do
+                    Threading.Thread.Sleep(200)
+                    Try
+                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                            If f.GetType().Name.Contains("MessageBox") AndAlso f.Visible Then
+                                Boxes.Enqueue(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                f.BeginInvoke(Sub() f.DialogResult = DialogResult.Yes)
+                            End If
+                        Next
+                    Catch ' the list of open forms changed meanwhile
+                    End Try
+                Loop
+            End Sub) With {.IsBackground = True}
+        watcher.Start()
+    End Sub
+
+    Public Sub New()
+        Directory.CreateDirectory(Dir)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Dir, True)
+    End Sub
+
+#Region "Host, files and form members"
+    ''' <summary>Word (the stand-in) with the document open, as the add-in's host, and the add-in's database client.</summary>
+    Private Shared Function StartWord(docx As String) As Word.Application
+        Dim word As New Word.Application()
+        If docx IsNot Nothing Then word.Documents.Open(docx)
+        Dim moduleType = GetType(AddinExpress.MSO.ADXAddinModule)
+        Dim addin As Object = AddinExpress.MSO.ADXAddinModule.CurrentInstance
+        If TypeOf addin IsNot Pelrevan.Word.Addin Then
+            addin = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Pelrevan.Word.Addin))
+            moduleType.GetField("<CurrentInstance>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, addin)
+        End If
+        moduleType.GetField("<HostApplication>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(addin, word)
+        Dim globals = GetType(Pelrevan.Word.Addin).Assembly.GetType("Pq8E0XGGov49QmYO0j.AppGlobals")
+        globals.GetField("WordApp").SetValue(Nothing, word)
+        globals.GetField("SqlClient").SetValue(Nothing, New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB)
+        Return word
+    End Function
+
+    ''' <summary>A form's own (Friend or Private) control or member.</summary>
+    Private Shared Function Member(form As Object, name As String) As Object
+        Dim flags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+        Dim p = form.GetType().GetProperty(name, flags)
+        Return If(p IsNot Nothing, p.GetValue(form), form.GetType().GetField(name, flags).GetValue(form))
+    End Function
+
+    ''' <summary>006's My.Settings value of the given name.</summary>
+    Private Shared Function Setting(name As String) As Object
+        Dim settings = GetType(Pelrevan.Word.Addin).Assembly.GetType("Pelrevan.Word.My.MySettings")
+        Dim inst = settings.GetProperty("Default", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return settings.GetProperty(name).GetValue(inst)
+    End Function
+
+    ''' <summary>Pumps messages until the condition holds (the dialogs' jobs are Async Subs).</summary>
+    Private Shared Sub WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 30)
+        Dim until = Now.AddSeconds(seconds)
+        Do Until cond() OrElse Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>A .docx of the given paragraphs (text, outline level 1-9 or 0) and one table of the given rows.</summary>
+    Private Function MakeDocx(paras As (Text As String, Level As Integer)(), rows As String()()) As String
+        Dim path = IO.Path.Combine(Dir, "report.docx")
+        Using doc = WordprocessingDocument.Create(path, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
+            Dim body As New W.Body()
+            For Each p In paras
+                Dim para As New W.Paragraph(New W.Run(New W.Text(p.Text)))
+                If p.Level > 0 Then para.PrependChild(New W.ParagraphProperties(New W.OutlineLevel With {.Val = p.Level - 1}))
+                body.Append(para)
+            Next
+            If rows IsNot Nothing Then
+                Dim table As New W.Table()
+                For Each r In rows
+                    table.Append(New W.TableRow(r.Select(Function(c) New W.TableCell(New W.Paragraph(New W.Run(New W.Text(c))))).ToArray()))
+                Next
+                body.Append(table)
+            End If
+            body.Append(New W.Paragraph())
+            doc.AddMainDocumentPart().Document = New W.Document(body)
+        End Using
+        Return path
+    End Function
+#End Region
+
+    <Fact>
+    Public Sub CurrencyChangeKeepsTheChosenUnits()
+        StartWord(Nothing)
+        Dim f As New Pelrevan.Word.FOther_CurrencyChange()
+        f.Show()
+        WaitFor(Function() False, 1) ' the settings load runs on a pool thread
+        DirectCast(Member(f, "LastIsDanwei"), Norneto.Windows.Forms.CheckBox).Checked = True
+        DirectCast(Member(f, "AddThousandNoEndwith"), Control).Text = "年"
+        DirectCast(Member(f, "ButtonX1"), DevComponents.DotNetBar.ButtonX).PerformClick()
+        Assert.True(f.IsDisposed OrElse Not f.Visible)
+        Assert.Equal(True, Setting("CurrencyChange_LastIsDanwei"))
+        Assert.Equal("年", Setting("AddThousandNoEndwith"))
+        Dim saved = Pelrevan.Tools.CDoSql.SearchSetDbToDic("FOther_CurrencyChange")
+        Assert.Equal("True", CStr(saved("LastIsDanwei")))
+        Assert.Equal("年", CStr(saved("AddThousandNoEndwith")))
+    End Sub
+
+    <Fact>
+    Public Sub ParagraphPlanApplyGivesHeadingsTheirLevelStyle()
+        Dim word = StartWord(MakeDocx({("Chapter one", 1), ("Body text", 0), ("Section one", 2)}, Nothing))
+        Dim db = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB.GetConnection("")
+        db.Ado.ExecuteCommand("insert into ParApply_FromTitleApplyStyle (TitleLevel, StyleName, SetCheck) values ('1', 'Heading 1', '1'), ('2', 'Heading 2', '1')")
+        Try
+            Dim f As New Pelrevan.Word.FFormat_ParFormatApply()
+            f.Show()
+            DirectCast(Member(f, "TabControl1"), Norneto.Windows.Forms.TabControl).SelectedIndex = 0
+            DirectCast(Member(f, "ButtonX1"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Dim styleOf = Function(i As Integer) CType(word.ActiveDocument.Paragraphs(i).Style, Microsoft.Office.Interop.Word.Style).NameLocal
+            WaitFor(Function() styleOf(3) = "Heading 2")
+            f.Close()
+            Assert.Equal("Heading 1", styleOf(1))
+            Assert.NotEqual("Heading 1", styleOf(2))
+            Assert.Equal("Heading 2", styleOf(3))
+        Finally
+            db.Ado.ExecuteCommand("delete from ParApply_FromTitleApplyStyle where StyleName in ('Heading 1', 'Heading 2')")
+        End Try
+    End Sub
+
+End Class

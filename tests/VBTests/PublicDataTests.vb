@@ -1,0 +1,51 @@
+Imports System.Net
+Imports Pelrevan.Common
+Imports Pelrevan.Tools
+
+''' <summary>
+''' Public data (issue 16): the stock-information server's keyword search and announcement query
+''' (002 CCninfo, as 006 CompanyFinance.ReportLoader calls it) against stubs/LocalServices on
+''' 127.0.0.1:48080, and the listed-company statements in MariaDB on 127.0.0.1:43306 (the company
+''' 000999 of stubs/LocalServices/data/cninfo.json and tests/mariadb-setup.sh). Needs
+''' tests/start-services.sh.
+''' </summary>
+Public Class PublicDataTests
+    Private Const Services As String = "http://127.0.0.1:48080"
+
+    Public Sub New()
+        Pelrevan.Common.My.MySettings.Default.CninfoUrl = Services
+    End Sub
+
+    <Fact>
+    Public Sub KeywordSearch_FindsTheCompanyOfTheDataFile()
+        Dim found = New CCninfo.CdetailOfQuery("示例").keyBoardList
+        Assert.Equal("000999", found.code)
+        Assert.Equal("gssz0000999", found.orgId)
+        Assert.Null(New CCninfo.CdetailOfQuery("no such company").keyBoardList)
+    End Sub
+
+    <Fact>
+    Public Sub Announcements_AreListedForTheStockAndPeriod_NewestFirst()
+        Dim page = New CCninfo.CclassifiedAnnouncements("000999", "2023-01-01~2023-12-31", 1, "").classifiedAnnouncementlist
+        Assert.Equal({"2023年半年度报告", "2022年年度报告"}, page.announcements.Select(Function(a) a.announcementTitle).ToArray())
+        Assert.Equal(1, page.totalpages)
+        Assert.Null(New CCninfo.CclassifiedAnnouncements("000999", "2023-01-01~2023-12-31", 2, "").classifiedAnnouncementlist.announcements)
+    End Sub
+
+    <Fact>
+    Public Sub Statement_IsLoadedFromMariaDB_ForTheCompany()
+        Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
+        Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
+        Dim db = New CSqlconfig.NetWorkSugarDb().DB
+        Dim company = db.Queryable(Of CHangyeData.CCompany)().Where(Function(c) c.serialNo = "000999").First()
+        Dim profit = db.Queryable(Of CHangyeData.Cprofit)().Where(Function(r) r.companyId = company.id AndAlso r.day = New Date(2023, 12, 31)).ToList()
+        Assert.Equal("示例科技", company.shortName)
+        Assert.Equal("5600000.00", profit.Single(Function(r) r.name = "营业收入").money)
+    End Sub
+
+    <Fact>
+    Public Sub UnreachableServer_SearchFailsWithAWebError()
+        Pelrevan.Common.My.MySettings.Default.CninfoUrl = "http://127.0.0.1:9"
+        Assert.Throws(Of WebException)(Function() New CCninfo.CdetailOfQuery("示例"))
+    End Sub
+End Class

@@ -1,0 +1,197 @@
+Imports System.IO
+Imports System.Linq.Expressions
+Imports System.Reflection
+Imports DocumentFormat.OpenXml.Packaging
+Imports NPOI.XSSF.UserModel
+Imports OfficeOpenXml
+Imports Pelrevan.Word.CSystem_Table
+Imports W = DocumentFormat.OpenXml.Wordprocessing
+Imports Word = Microsoft.Office.Interop.Word
+
+''' <summary>
+''' 006 business modules that run without the ribbon (number conversion, table titles, pivot, formula
+''' report validation, table update), called as the program calls them (the modules are Friend: by
+''' reflection) on documents and workbooks made here, with the Word stand-in as the add-in's host.
+''' Message boxes are answered Yes by a watcher thread and their texts kept.
+''' </summary>
+Public Class WordBusinessTests
+    Implements IDisposable
+    Private Shared ReadOnly Boxes As New Concurrent.ConcurrentQueue(Of String)
+    Private Shared ReadOnly Asm As Assembly = GetType(Pelrevan.Word.Addin).Assembly
+    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006b" & Guid.NewGuid().ToString("N"))
+
+    Shared Sub New()
+        Dim watcher As New Threading.Thread(
+            Sub()
+                Do
+                    Threading.Thread.Sleep(200)
+                    Try
+                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                            If f.GetType().Name.Contains("MessageBox") AndAlso f.Visible Then
+                                Boxes.Enqueue(String.Join(" ", f.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))))
+                                f.BeginInvoke(Sub() f.DialogResult = DialogResult.Yes)
+                            End If
+                        Next
+                    Catch ' the list of open forms changed meanwhile
+                    End Try
+                Loop
+            End Sub) With {.IsBackground = True}
+        watcher.Start()
+    End Sub
+
+    Public Sub New()
+        Directory.CreateDirectory(Dir)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Dir, True)
+    End Sub
+
+#Region "Host, files and module calls"
+    ''' <summary>A member of one of 006's (Friend) modules, called as the program calls it.</summary>
+    Private Shared Function Run(moduleName As String, name As String, ParamArray args As Object()) As Object
+        Return Asm.GetType(moduleName).GetMethod(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, args)
+    End Function
+
+    ''' <summary>Word (the stand-in) with the document open, as the add-in's host, and the add-in's database client.</summary>
+    Private Shared Function StartWord(docx As String) As Word.Application
+        Dim word As New Word.Application()
+        word.Documents.Open(docx)
+        Dim moduleType = GetType(AddinExpress.MSO.ADXAddinModule)
+        Dim addin As Object = AddinExpress.MSO.ADXAddinModule.CurrentInstance
+        If TypeOf addin IsNot Pelrevan.Word.Addin Then
+            addin = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Pelrevan.Word.Addin))
+            moduleType.GetField("<CurrentInstance>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, addin)
+        End If
+        moduleType.GetField("<HostApplication>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(addin, word)
+        Dim globals = Asm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals")
+        globals.GetField("WordApp").SetValue(Nothing, word)
+        globals.GetField("SqlClient").SetValue(Nothing, New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB)
+        Return word
+    End Function
+
+    ''' <summary>An .xlsx with rows on the named sheet (numbers as numbers) and optional names scoped to it.</summary>
+    Private Function MakeXlsx(sheetName As String, rows As String()(), ParamArray names As String()) As String
+        Dim book As New XSSFWorkbook()
+        Dim sheet = book.CreateSheet(sheetName)
+        For r = 0 To rows.Length - 1
+            Dim row = sheet.CreateRow(r)
+            For c = 0 To rows(r).Length - 1
+                If IsNumeric(rows(r)(c)) Then row.CreateCell(c).SetCellValue(CDbl(rows(r)(c))) Else row.CreateCell(c).SetCellValue(rows(r)(c))
+            Next
+        Next
+        For Each n In names
+            Dim nm = book.CreateName()
+            nm.NameName = n.Split("="c)(0) : nm.SheetIndex = 0 : nm.RefersToFormula = n.Split("="c)(1)
+        Next
+        Dim p = Path.Combine(Dir, "book.xlsx")
+        Using fs As New FileStream(p, FileMode.Create) : book.Write(fs) : End Using
+        Return p
+    End Function
+
+    ''' <summary>A .docx of headings (outline level 1-9 given) and tables (caption, rows), in the order given.</summary>
+    Private Function MakeDocx(ParamArray parts As Object()) As String
+        Dim p = Path.Combine(Dir, "report.docx")
+        Using doc = WordprocessingDocument.Create(p, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
+            Dim body As New W.Body()
+            For Each part In parts
+                If TypeOf part Is (Integer, String) Then
+                    Dim h = DirectCast(part, (Level As Integer, Text As String))
+                    body.Append(New W.Paragraph(New W.ParagraphProperties(New W.OutlineLevel With {.Val = h.Level - 1}), New W.Run(New W.Text(h.Text))))
+                Else
+                    Dim t = DirectCast(part, (Caption As String, Rows As String()()))
+                    Dim table As New W.Table(New W.TableProperties(New W.TableCaption With {.Val = t.Caption}))
+                    For Each r In t.Rows
+                        table.Append(New W.TableRow(r.Select(Function(c) New W.TableCell(New W.Paragraph(New W.Run(New W.Text(c))))).ToArray()))
+                    Next
+                    body.Append(table, New W.Paragraph())
+                End If
+            Next
+            doc.AddMainDocumentPart().Document = New W.Document(body)
+        End Using
+        Return p
+    End Function
+#End Region
+
+    <Fact>
+    Public Sub NumberConversionScalesByUnitFactorsAndLeavesTheTableAlone()
+        ' Units are hidden strings: the tokens of ids 112218..112250 carry the factors 100 .. 10^9.
+        Dim factor = Function(id As Integer) CInt(Run("NumberConversion.WordNumberTools", "GetUnitMultiplier", "#" & id))
+        Assert.Equal({100, 1000, 10000, 1000000, 100000000, 1000000000, 1}, {112218, 112224, 112230, 112236, 112244, 112250, 1}.Select(factor).ToArray())
+        ' 2,500 in the 100-unit is 250 in the 1000-unit; grouping only when the source had separators.
+        Dim value As Double = 2500 * factor(112218) / factor(112224)
+        Assert.Equal("250", Run("NumberConversion.WordNumberTools", "FormatAmount", value, True, CByte(0)))
+        Assert.Equal(1234567.ToString("N0"), Run("NumberConversion.WordNumberTools", "FormatAmount", 1234567.0, True, CByte(0)))
+        Assert.Equal("1234567", Run("NumberConversion.WordNumberTools", "FormatAmount", 1234567.0, False, CByte(0)))
+        ' The job on a selected table cell: its number pattern is a hidden string, so no number is
+        ' found and the cell stays; the undo record is closed and screen updating restored.
+        Dim word = StartWord(MakeDocx(("", {New String() {"2500"}})))
+        word.ActiveDocument.Tables(1).Cell(1, 1).Select()
+        Run("NumberConversion.WordNumberTools", "ProcessSelection", "#112218", "#112224", False, False)
+        Assert.Equal("2500", word.ActiveDocument.Tables(1).Cell(1, 1).Range.Text.TrimEnd(ChrW(13), ChrW(7)))
+        Assert.False(word.UndoRecord.IsRecordingCustomRecord)
+        Assert.True(word.ScreenUpdating)
+    End Sub
+
+    <Fact>
+    Public Sub TableTitlesPutEachTableUnderItsNearestHeading()
+        Dim word = StartWord(MakeDocx((1, "Chapter A"), ("T1", {New String() {"a"}}), (2, "Section A.1"), ("T2", {New String() {"b"}}),
+                                      (1, "Chapter B"), ("T3", {New String() {"c"}})))
+        Dim doc = word.ActiveDocument
+        Dim map = DirectCast(Run("TableTitles.TableTitleBuilder", "BuildDocMap", doc, False), List(Of CDocMapTree))
+        Assert.Equal({"1|0||Chapter A", "2|1|1|Section A.1", "3|0||Chapter B"},
+                     map.Select(Function(n) $"{n.NodeID}|{n.Level - 1}|{n.ParentID}|{n.RngText}").ToArray())
+        Dim tables = Enumerable.Range(1, doc.Tables.Count).Select(Function(i) New MT_TableLocation With {
+            .TableIndex = i, .TableTitle = doc.Tables(i).Title, .StartLocation = doc.Tables(i).Range.Start}).ToList()
+        Dim titles = DirectCast(Run("TableTitles.TableTitleBuilder", "BuildTableTitles", map, tables), List(Of BackWordTableTitleInfo))
+        Assert.Equal({"1|T1|1|1", "2|T2|2|2", "3|T3|3|1"},
+                     titles.Select(Function(t) $"{t.TableIndex}|{t.TableText}|{t.ParTitleid}|{t.ParLevel}").ToArray())
+    End Sub
+
+    Public Class Money
+        Public Property Name As String
+        Public Property Year As String
+        Public Property Amount As Double
+    End Class
+
+    <Fact>
+    Public Sub PivotTurnsRecordsIntoOneRowPerNameAndOneColumnPerYear()
+        Dim records As New List(Of Money) From {
+            New Money With {.Name = "Cash", .Year = "2023", .Amount = 1}, New Money With {.Name = "Debt", .Year = "2023", .Amount = 3},
+            New Money With {.Name = "Cash", .Year = "2024", .Amount = 2}, New Money With {.Name = "Cash", .Year = "2024", .Amount = 4}}
+        Dim pivot = Asm.GetType("DataPivot.PivotHelper").GetMethod("ToPivotTable").MakeGenericMethod(GetType(Money), GetType(String), GetType(String), GetType(Double))
+        Dim rowName As Expression(Of Func(Of Money, String)) = Function(m) m.Name
+        Dim table = DirectCast(pivot.Invoke(Nothing, New Object() {records, New Func(Of Money, String)(Function(m) m.Year), rowName,
+                                                                  New Func(Of IEnumerable(Of Money), Double)(Function(g) g.Sum(Function(m) m.Amount))}), DataTable)
+        Assert.Equal({"Name", "2023", "2024"}, table.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
+        Assert.Equal({"Cash|1|6", "Debt|3|0"}, table.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub TableUpdateWritesTheExcelAreaIntoItsWordTable()
+        Dim xlsx = MakeXlsx("Sheet1", {New String() {"Item", "Amount"}, New String() {"Cash", "100"}, New String() {"Debt", "200"}}, "Area1=Sheet1!$A$1:$B$3")
+        Dim caption = String.Format("Table:""{0}!{1}:Sheet1"":Col:""Area1"",0,,,"""",0,0", Dir, "book.xlsx")
+        Dim word = StartWord(MakeDocx((caption, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}), ("untitled", {New String() {"x"}})))
+        Dim task = DirectCast(Run("WordTableUpdate.TableUpdater", "UpdateAllTablesAsync", False, True), Threading.Tasks.Task(Of List(Of Pelrevan.Common.CUpdateErrorResult)))
+        Dim errors = task.Result
+        Dim t = word.ActiveDocument.Tables(1)
+        Dim cell = Function(r As Integer, c As Integer) t.Cell(r, c).Range.Text.TrimEnd(ChrW(13), ChrW(7))
+        Assert.Equal(3, t.Rows.Count)
+        Assert.Equal({"Item", "Amount", "Cash", "100", "Debt", "200"}, {cell(1, 1), cell(1, 2), cell(2, 1), cell(2, 2), cell(3, 1), cell(3, 2)})
+        ' The table whose title names no Excel area is reported with code 3.
+        Assert.Equal({3}, errors.Select(Function(e) CInt(e.ErrResultIndex)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub FormulaValidationFailsAnEqualityWhoseAmountsDiffer()
+        StartWord(MakeDocx(("", {New String() {"x"}})))
+        Dim plan = "p" & Guid.NewGuid().ToString("N"), saved = "s" & plan
+        Dim db = DirectCast(Asm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("SqlClient").GetValue(Nothing), SqlSugar.SqlSugarClient).GetConnection("Jiaoyan")
+        db.Ado.ExecuteCommand("insert into JiaoyanExcelItems(FangAnName,ArgumentId,Amout,Account) values(@s,'[1]','1200',@p)", New SqlSugar.SugarParameter("@s", saved), New SqlSugar.SugarParameter("@p", plan))
+        db.Ado.ExecuteCommand("insert into JiaoyanWordItems(FangAnName,ArgumentId,Amout,Account) values(@s,'[2]','1300',@p),(@s,'[3]','1200',@p)", New SqlSugar.SugarParameter("@s", saved), New SqlSugar.SugarParameter("@p", plan))
+        db.Ado.ExecuteCommand("insert into JiaoyanFormula(FangAnName,Formula,SelectItem) values(@p,'[1]==[2]',1),(@p,'[1]==[3]',1)", New SqlSugar.SugarParameter("@p", plan))
+        Dim results = DirectCast(Run("ReportValidation.FormulaReportService", "EvaluateFormulas", plan, saved), List(Of CJiaoyanResult))
+        Assert.Equal({"1200==1300|0", "1200==1200|1"}, results.Select(Function(r) $"{r.FormulaValue}|{r.Result}").ToArray())
+    End Sub
+
+End Class
