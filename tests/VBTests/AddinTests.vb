@@ -14,27 +14,7 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 ''' </summary>
 Public Class AddinTests
     Implements IDisposable
-    Private Shared ReadOnly Boxes As New Concurrent.ConcurrentQueue(Of String)
     Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006" & Guid.NewGuid().ToString("N"))
-
-    Shared Sub New()
-        Dim watcher As New Threading.Thread(
-            Sub()
-                Do
-                    Threading.Thread.Sleep(200)
-                    Try
-                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If f.GetType().Name.Contains("MessageBox") AndAlso f.Visible Then
-                                Boxes.Enqueue(f.Text)
-                                f.BeginInvoke(Sub() f.DialogResult = DialogResult.Yes)
-                            End If
-                        Next
-                    Catch ' the list of open forms changed meanwhile: look again
-                    End Try
-                Loop
-            End Sub) With {.IsBackground = True}
-        watcher.Start()
-    End Sub
 
     Public Sub New()
         Directory.CreateDirectory(Dir)
@@ -73,15 +53,6 @@ Public Class AddinTests
         Return CType(addin.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(addin), T)
     End Function
 
-    ''' <summary>Pumps the message loop until done() holds or 30 s pass.</summary>
-    Private Shared Function WaitFor(done As Func(Of Boolean)) As Boolean
-        Dim until = Now.AddSeconds(30)
-        Do Until done() OrElse Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
-        Return done()
-    End Function
 
     ''' <summary>The add-in's registry key (Software\ + the product name 001 uses at start).</summary>
     Private Shared Sub ResetRegistry()

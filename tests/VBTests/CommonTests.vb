@@ -13,27 +13,7 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 ''' </summary>
 Public Class CommonTests
     Implements IDisposable
-    Private Shared ReadOnly Boxes As New Concurrent.ConcurrentQueue(Of String)
     Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p002" & Guid.NewGuid().ToString("N"))
-
-    Shared Sub New()
-        Dim watcher As New Threading.Thread(
-            Sub()
-                Do
-                    Threading.Thread.Sleep(200)
-                    Try
-                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If f.GetType().Name.Contains("MessageBox") AndAlso f.Visible Then
-                                Boxes.Enqueue(f.Text)
-                                f.BeginInvoke(Sub() f.DialogResult = DialogResult.Yes)
-                            End If
-                        Next
-                    Catch ' the list of open forms changed meanwhile: look again
-                    End Try
-                Loop
-            End Sub) With {.IsBackground = True}
-        watcher.Start()
-    End Sub
 
     Public Sub New()
         Directory.CreateDirectory(Dir)
@@ -44,24 +24,6 @@ Public Class CommonTests
     End Sub
 
 #Region "Files the tests make"
-    ''' <summary>An .xlsx with rows on Sheet1 (numbers as numbers) and names scoped to Sheet1.</summary>
-    Private Function MakeXlsx(name As String, rows As String()(), ParamArray names As String()) As String
-        Dim book As New XSSFWorkbook()
-        Dim sheet = book.CreateSheet("Sheet1")
-        For r = 0 To rows.Length - 1
-            Dim row = sheet.CreateRow(r)
-            For c = 0 To rows(r).Length - 1
-                If IsNumeric(rows(r)(c)) Then row.CreateCell(c).SetCellValue(CDbl(rows(r)(c))) Else row.CreateCell(c).SetCellValue(rows(r)(c))
-            Next
-        Next
-        For Each n In names
-            Dim nm = book.CreateName()
-            nm.NameName = n.Split("="c)(0) : nm.SheetIndex = 0 : nm.RefersToFormula = n.Split("="c)(1)
-        Next
-        Dim path = IO.Path.Combine(Dir, name)
-        Using fs = File.Create(path) : book.Write(fs) : End Using
-        Return path
-    End Function
 
     Private Function MakeDocx(name As String, ParamArray body As DocumentFormat.OpenXml.OpenXmlElement()) As String
         Dim path = IO.Path.Combine(Dir, name)
@@ -128,7 +90,7 @@ Public Class CommonTests
 
     <Fact>
     Public Sub UpdateWordTables_WritesTheExcelRangeIntoTheCaptionedTable()
-        MakeXlsx("src.xlsx", {({"名称", "金额"}), ({"现金", "100"}), ({"存款", "250.5"})}, "Area1=Sheet1!$A$1:$B$3")
+        MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"}), ({"存款", "250.5"})}, "Area1=Sheet1!$A$1:$B$3")
         Dim docx = MakeDocx("rep.docx", Tbl(Caption("src.xlsx", "Sheet1", "Area1"), {"名称", "金额"}, {"现金", "1"}, {"存款", "2"}))
         Dim writer As New CWriteExcelToWord_xml(docx, WordFont, New CWordTableBorder_Xml)
         Dim errors = CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 0).Result
@@ -138,7 +100,7 @@ Public Class CommonTests
 
     <Fact>
     Public Sub UpdateWordTables_RewritesATableWhoseRowsDiffer()
-        MakeXlsx("src.xlsx", {({"名称", "金额"}), ({"现金", "100"}), ({"存款", "250"}), ({"合计", "350"})}, "Area1=Sheet1!$A$1:$B$4")
+        MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"}), ({"存款", "250"}), ({"合计", "350"})}, "Area1=Sheet1!$A$1:$B$4")
         Dim docx = MakeDocx("rep.docx", Tbl(Caption("src.xlsx", "Sheet1", "Area1"), {"名称", "金额"}, {"现金", "1"}))
         Dim writer As New CWriteExcelToWord_xml(docx, WordFont, New CWordTableBorder_Xml)
         Assert.Empty(CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 454).Result)
@@ -147,7 +109,7 @@ Public Class CommonTests
 
     <Fact>
     Public Sub UpdateWordTables_ReportsEachTableWhoseSourceIsMissing()
-        MakeXlsx("src.xlsx", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$2")
+        MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$2")
         Dim docx = MakeDocx("rep.docx",
             Tbl(Caption("src.xlsx", "NoSheet", "Area1"), {"a", "b"}, {"1", "2"}),
             Tbl(Caption("src.xlsx", "Sheet1", "NoName"), {"a", "b"}, {"1", "2"}),
@@ -166,7 +128,7 @@ Public Class CommonTests
     Public Sub UpdateDocVariable_FindsTheFieldButCannotReadItsSource()
         ' The pattern that splits a field code into folder, book, sheet and name is an emptied literal,
         ' so every DOCVARIABLE field names no workbook and is reported as "file not found".
-        MakeXlsx("src.xlsx", {({"100"})}, "Cash=Sheet1!$A$1")
+        MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"100"})}, "Cash=Sheet1!$A$1")
         Dim field As New W.Paragraph(New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.Begin}),
             New W.Run(New W.FieldCode($" DOCVARIABLE ""{Dir}\src.xlsx|Sheet1|Cash"" ")),
             New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.Separate}),
@@ -182,7 +144,7 @@ Public Class CommonTests
     <Fact>
     Public Sub ExcelToNewWord_MakesNoDocumentWithoutItsTemplate()
         ' The template's file name is an emptied literal, so there is nothing to copy from.
-        Dim xlsx = MakeXlsx("src.xlsx", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$2")
+        Dim xlsx = MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$2")
         Dim shown = Boxes.Count
         Dim made = CMakeTemplate_ExcelToNewWord.ExcelToNewWordMain(xlsx, New List(Of String) From {"Sheet1"}, False, (WordFont, New Dictionary(Of String, Byte), New CWordTableBorder_Xml, 0)).Result
         Assert.Null(made)
@@ -238,7 +200,7 @@ Public Class CommonTests
 
     <Fact>
     Public Sub NpoiReader_ReadsSheetsNamesAndCellText()
-        Dim xlsx = MakeXlsx("src.xlsx", {({"名称", "金额"}), ({"现金", "1234.5"})}, "bookmark_cash=Sheet1!$B$2", "Area1=Sheet1!$A$1:$B$2")
+        Dim xlsx = MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "1234.5"})}, "bookmark_cash=Sheet1!$B$2", "Area1=Sheet1!$A$1:$B$2")
         Dim sheet = CNpoiExcelReaderHelper.GetISheet(xlsx, "Sheet1").Item2
         Assert.Equal("Sheet1!$A$1:$B$2", CNpoiExcelReaderHelper.GetIName(sheet, "Area1").RefersToFormula)
         Assert.Null(CNpoiExcelReaderHelper.GetIName(sheet, "NoName"))
@@ -249,7 +211,7 @@ Public Class CommonTests
 
     <Fact>
     Public Sub EpplusReader_ReadsCellsAndNamesButNotAnOpenedBook()
-        Dim xlsx = MakeXlsx("src.xlsx", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$2")
+        Dim xlsx = MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$2")
         Dim book = CEpplusReader.GetESheetAndApp(xlsx, "Sheet1")
         Using book.Item1
             Assert.Equal("现金", CEpplusUtils.GetCellValue_Epplus(book.Item2, 2, 1))

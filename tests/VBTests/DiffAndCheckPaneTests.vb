@@ -12,27 +12,7 @@ Imports Word = Microsoft.Office.Interop.Word
 ''' </summary>
 Public Class DiffAndCheckPaneTests
     Implements IDisposable
-    Private Shared ReadOnly Boxes As New Concurrent.ConcurrentQueue(Of String)
     Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006d" & Guid.NewGuid().ToString("N"))
-
-    Shared Sub New()
-        Dim watcher As New Threading.Thread(
-            Sub()
-                Do
-                    Threading.Thread.Sleep(200)
-                    Try
-                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If f.GetType().Name.Contains("MessageBox") AndAlso f.Visible Then
-                                Boxes.Enqueue(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)))
-                                f.BeginInvoke(Sub() f.DialogResult = DialogResult.Yes)
-                            End If
-                        Next
-                    Catch ' the list of open forms changed meanwhile
-                    End Try
-                Loop
-            End Sub) With {.IsBackground = True}
-        watcher.Start()
-    End Sub
 
     Public Sub New()
         Directory.CreateDirectory(Dir)
@@ -44,36 +24,8 @@ Public Class DiffAndCheckPaneTests
     End Sub
 
 #Region "Host, files and pane members"
-    ''' <summary>Word (the stand-in) with the document open, as the add-in's host, and the add-in's database client.</summary>
-    Private Shared Function StartWord(docx As String) As Word.Application
-        Dim word As New Word.Application()
-        If docx IsNot Nothing Then word.Documents.Open(docx)
-        Dim moduleType = GetType(AddinExpress.MSO.ADXAddinModule)
-        Dim addin As Object = AddinExpress.MSO.ADXAddinModule.CurrentInstance
-        If TypeOf addin IsNot Pelrevan.Word.Addin Then
-            addin = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Pelrevan.Word.Addin))
-            moduleType.GetField("<CurrentInstance>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, addin)
-        End If
-        moduleType.GetField("<HostApplication>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(addin, word)
-        Dim globals = GetType(Pelrevan.Word.Addin).Assembly.GetType("Pq8E0XGGov49QmYO0j.AppGlobals")
-        globals.GetField("WordApp").SetValue(Nothing, word)
-        globals.GetField("SqlClient").SetValue(Nothing, New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB)
-        Return word
-    End Function
 
-    ''' <summary>Sets the add-in's setting that lets the pane show (as its ribbon toggle does).</summary>
-    Private Shared Sub AllowShow(settingName As String)
-        Dim settings = GetType(Pelrevan.Word.Addin).Assembly.GetType("Pelrevan.Word.My.MySettings")
-        Dim current = settings.GetProperty("Default", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        settings.GetProperty(settingName).SetValue(current, True)
-    End Sub
 
-    ''' <summary>A pane's own (Friend or Private) member.</summary>
-    Private Shared Function Member(pane As Object, name As String) As Object
-        Dim flags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-        Dim p = pane.GetType().GetProperty(name, flags)
-        Return If(p IsNot Nothing, p.GetValue(pane), pane.GetType().GetField(name, flags).GetValue(pane))
-    End Function
 
     ''' <summary>Raises the grid's CellDoubleClick on a cell, as a double-click on it does.</summary>
     Private Shared Sub DoubleClick(report As Reporting.Report, cell As Reporting.Cell)
@@ -82,30 +34,7 @@ Public Class DiffAndCheckPaneTests
         handler.DynamicInvoke(report, New Reporting.CellEventArgs(cell))
     End Sub
 
-    ''' <summary>Pumps messages until the condition holds (the panes' actions are Async Subs).</summary>
-    Private Shared Sub WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 60)
-        Dim until = Now.AddSeconds(seconds)
-        Do Until cond() OrElse Now > until OrElse Not Boxes.IsEmpty
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
 
-    Private Function MakeXlsx(rows As String()(), name As String) As String
-        Dim book As New XSSFWorkbook()
-        Dim sheet = book.CreateSheet("Sheet1")
-        For r = 0 To rows.Length - 1
-            Dim row = sheet.CreateRow(r)
-            For c = 0 To rows(r).Length - 1
-                If IsNumeric(rows(r)(c)) Then row.CreateCell(c).SetCellValue(CDbl(rows(r)(c))) Else row.CreateCell(c).SetCellValue(rows(r)(c))
-            Next
-        Next
-        Dim nm = book.CreateName()
-        nm.NameName = name.Split("="c)(0) : nm.SheetIndex = 0 : nm.RefersToFormula = name.Split("="c)(1)
-        Dim path = IO.Path.Combine(Dir, "book.xlsx")
-        Using fs As New FileStream(path, FileMode.Create) : book.Write(fs) : End Using
-        Return path
-    End Function
 
     ''' <summary>A .docx with a heading paragraph and one table per entry (caption, rows).</summary>
     Private Function MakeDocx(ParamArray tables As (Caption As String, Rows As String()())()) As String
@@ -129,7 +58,7 @@ Public Class DiffAndCheckPaneTests
 
     <Fact>
     Public Sub ExcelWordDifferenceListsTheDifferingCellAndDoubleClickSelectsIt()
-        Dim xlsx = MakeXlsx({New String() {"Item", "Amount"}, New String() {"Cash", "100"}}, "Area1=Sheet1!$A$1:$B$2")
+        Dim xlsx = MakeXlsx(Path.Combine(Dir, "book.xlsx"), "Sheet1", {New String() {"Item", "Amount"}, New String() {"Cash", "100"}}, "Area1=Sheet1!$A$1:$B$2")
         Dim caption = String.Format("Table:""{0}!{1}:Sheet1"":Col:""Area1"",0,,,"""",0,0", Dir, "book.xlsx")
         Dim word = StartWord(MakeDocx((caption, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}})))
         Dim pane As New Pelrevan.Word.ADXWordTaskPane_EWdiff()
@@ -156,7 +85,7 @@ Public Class DiffAndCheckPaneTests
         Dim db = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB.GetConnection("")
         db.Insertable(New List(Of Pelrevan.Word.CSystem_Table.CDetailAndTotalDif) From {
             New Pelrevan.Word.CSystem_Table.CDetailAndTotalDif With {.TableIndex = "1", .TablePreText = "Notes", .DetailSum = "30", .TotalText = "40", .dif = "-10", .FangAnName = "S1", .ProjectName = project}}).IgnoreColumns("ID").ExecuteCommand()
-        AllowShow("TaskPane_TableDetailEqualsTotalShown")
+        Settings()("TaskPane_TableDetailEqualsTotalShown") = True
         Dim pane As New Pelrevan.Word.ADXWordTaskPane_TableDetailEqualsTotal()
         pane.Show()
         Dim projects = DirectCast(Member(pane, "ProjectSelect"), ComboBox)

@@ -11,27 +11,7 @@ Imports Word = Microsoft.Office.Interop.Word
 ''' </summary>
 Public Class FormatDialogTests
     Implements IDisposable
-    Private Shared ReadOnly Boxes As New Concurrent.ConcurrentQueue(Of String)
     Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006f" & Guid.NewGuid().ToString("N"))
-
-    Shared Sub New()
-        Dim watcher As New Threading.Thread(
-            Sub()
-                Do
-                    Threading.Thread.Sleep(200)
-                    Try
-                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If f.GetType().Name.Contains("MessageBox") AndAlso f.Visible Then
-                                Boxes.Enqueue(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-                                f.BeginInvoke(Sub() f.DialogResult = DialogResult.Yes)
-                            End If
-                        Next
-                    Catch ' the list of open forms changed meanwhile
-                    End Try
-                Loop
-            End Sub) With {.IsBackground = True}
-        watcher.Start()
-    End Sub
 
     Public Sub New()
         Directory.CreateDirectory(Dir)
@@ -42,45 +22,9 @@ Public Class FormatDialogTests
     End Sub
 
 #Region "Host, files and form members"
-    ''' <summary>Word (the stand-in) with the document open, as the add-in's host, and the add-in's database client.</summary>
-    Private Shared Function StartWord(docx As String) As Word.Application
-        Dim word As New Word.Application()
-        If docx IsNot Nothing Then word.Documents.Open(docx)
-        Dim moduleType = GetType(AddinExpress.MSO.ADXAddinModule)
-        Dim addin As Object = AddinExpress.MSO.ADXAddinModule.CurrentInstance
-        If TypeOf addin IsNot Pelrevan.Word.Addin Then
-            addin = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Pelrevan.Word.Addin))
-            moduleType.GetField("<CurrentInstance>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, addin)
-        End If
-        moduleType.GetField("<HostApplication>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(addin, word)
-        Dim globals = GetType(Pelrevan.Word.Addin).Assembly.GetType("Pq8E0XGGov49QmYO0j.AppGlobals")
-        globals.GetField("WordApp").SetValue(Nothing, word)
-        globals.GetField("SqlClient").SetValue(Nothing, New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB)
-        Return word
-    End Function
 
-    ''' <summary>A form's own (Friend or Private) control or member.</summary>
-    Private Shared Function Member(form As Object, name As String) As Object
-        Dim flags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-        Dim p = form.GetType().GetProperty(name, flags)
-        Return If(p IsNot Nothing, p.GetValue(form), form.GetType().GetField(name, flags).GetValue(form))
-    End Function
 
-    ''' <summary>006's My.Settings value of the given name.</summary>
-    Private Shared Function Setting(name As String) As Object
-        Dim settings = GetType(Pelrevan.Word.Addin).Assembly.GetType("Pelrevan.Word.My.MySettings")
-        Dim inst = settings.GetProperty("Default", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Return settings.GetProperty(name).GetValue(inst)
-    End Function
 
-    ''' <summary>Pumps messages until the condition holds (the dialogs' jobs are Async Subs).</summary>
-    Private Shared Sub WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 30)
-        Dim until = Now.AddSeconds(seconds)
-        Do Until cond() OrElse Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
 
     ''' <summary>A .docx of the given paragraphs (text, outline level 1-9 or 0) and one table of the given rows.</summary>
     Private Function MakeDocx(paras As (Text As String, Level As Integer)(), rows As String()()) As String
@@ -116,8 +60,8 @@ Public Class FormatDialogTests
         DirectCast(Member(f, "AddThousandNoEndwith"), Control).Text = "年"
         DirectCast(Member(f, "ButtonX1"), DevComponents.DotNetBar.ButtonX).PerformClick()
         Assert.True(f.IsDisposed OrElse Not f.Visible)
-        Assert.Equal(True, Setting("CurrencyChange_LastIsDanwei"))
-        Assert.Equal("年", Setting("AddThousandNoEndwith"))
+        Assert.Equal(True, Settings()("CurrencyChange_LastIsDanwei"))
+        Assert.Equal("年", Settings()("AddThousandNoEndwith"))
         Dim saved = Pelrevan.Tools.CDoSql.SearchSetDbToDic("FOther_CurrencyChange")
         Assert.Equal("True", CStr(saved("LastIsDanwei")))
         Assert.Equal("年", CStr(saved("AddThousandNoEndwith")))

@@ -22,26 +22,16 @@ Public Class TableCalculateTests
 
     ' The pane as Word shows it (its BeforeTaskPaneShow keeps it hidden unless the setting is on).
     Private Shared Function ShownPane() As ADXWordTaskPane_CalculateWordTable
-        Dim settings As Object = GetType(Pelrevan.Word.Addin).Assembly.GetType("Pelrevan.Word.My.MySettings").GetProperty("Default").GetValue(Nothing)
-        settings("ShowCalculateWordTable") = True
+        Settings()("ShowCalculateWordTable") = True
         Dim pane As New ADXWordTaskPane_CalculateWordTable()
         pane.Show()
         Return pane
     End Function
 
-    Private Shared Sub WaitFor(done As Func(Of Boolean))
-        Dim until = DateTime.Now.AddSeconds(20)
-        While Not done() AndAlso DateTime.Now < until
-            System.Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Assert.True(done())
-    End Sub
-
     Private Shared Sub LoadTable(view As WorkbookView)
         CTableCalculate_SpreadSheet.LoadWdTableDataToSpreadSheet(view, Pelrevan.Common.CWordTableInfo_ExplainTable.Com_GetOneTableCellsInfo(NumberTable()), "")
         ' The load ends by selecting the table's cells.
-        WaitFor(Function() view.RangeSelection.CellCount = 9)
+        Assert.True(WaitFor(Function() view.RangeSelection.CellCount = 9))
     End Sub
 
     <Fact>
@@ -85,7 +75,7 @@ Public Class TableCalculateTests
             view.ActiveWorkbookSet.ReleaseLock()
             sumBox.Text = ""
             CTableCalculate_SpreadSheet.CalculateCellSum()
-            WaitFor(Function() sumBox.Text <> "")
+            Assert.True(WaitFor(Function() sumBox.Text <> ""))
             ' 1 + 2 + 3 + 4 + 6: the text cell is left out.
             Assert.Equal(16.0, Double.Parse(sumBox.Text))
         Finally

@@ -16,28 +16,7 @@ Imports Word = Microsoft.Office.Interop.Word
 ''' </summary>
 Public Class WordBusinessTests
     Implements IDisposable
-    Private Shared ReadOnly Boxes As New Concurrent.ConcurrentQueue(Of String)
-    Private Shared ReadOnly Asm As Assembly = GetType(Pelrevan.Word.Addin).Assembly
     Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006b" & Guid.NewGuid().ToString("N"))
-
-    Shared Sub New()
-        Dim watcher As New Threading.Thread(
-            Sub()
-                Do
-                    Threading.Thread.Sleep(200)
-                    Try
-                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If f.GetType().Name.Contains("MessageBox") AndAlso f.Visible Then
-                                Boxes.Enqueue(String.Join(" ", f.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))))
-                                f.BeginInvoke(Sub() f.DialogResult = DialogResult.Yes)
-                            End If
-                        Next
-                    Catch ' the list of open forms changed meanwhile
-                    End Try
-                Loop
-            End Sub) With {.IsBackground = True}
-        watcher.Start()
-    End Sub
 
     Public Sub New()
         Directory.CreateDirectory(Dir)
@@ -48,46 +27,8 @@ Public Class WordBusinessTests
     End Sub
 
 #Region "Host, files and module calls"
-    ''' <summary>A member of one of 006's (Friend) modules, called as the program calls it.</summary>
-    Private Shared Function Run(moduleName As String, name As String, ParamArray args As Object()) As Object
-        Return Asm.GetType(moduleName).GetMethod(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, args)
-    End Function
 
-    ''' <summary>Word (the stand-in) with the document open, as the add-in's host, and the add-in's database client.</summary>
-    Private Shared Function StartWord(docx As String) As Word.Application
-        Dim word As New Word.Application()
-        word.Documents.Open(docx)
-        Dim moduleType = GetType(AddinExpress.MSO.ADXAddinModule)
-        Dim addin As Object = AddinExpress.MSO.ADXAddinModule.CurrentInstance
-        If TypeOf addin IsNot Pelrevan.Word.Addin Then
-            addin = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Pelrevan.Word.Addin))
-            moduleType.GetField("<CurrentInstance>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, addin)
-        End If
-        moduleType.GetField("<HostApplication>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(addin, word)
-        Dim globals = Asm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals")
-        globals.GetField("WordApp").SetValue(Nothing, word)
-        globals.GetField("SqlClient").SetValue(Nothing, New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB)
-        Return word
-    End Function
 
-    ''' <summary>An .xlsx with rows on the named sheet (numbers as numbers) and optional names scoped to it.</summary>
-    Private Function MakeXlsx(sheetName As String, rows As String()(), ParamArray names As String()) As String
-        Dim book As New XSSFWorkbook()
-        Dim sheet = book.CreateSheet(sheetName)
-        For r = 0 To rows.Length - 1
-            Dim row = sheet.CreateRow(r)
-            For c = 0 To rows(r).Length - 1
-                If IsNumeric(rows(r)(c)) Then row.CreateCell(c).SetCellValue(CDbl(rows(r)(c))) Else row.CreateCell(c).SetCellValue(rows(r)(c))
-            Next
-        Next
-        For Each n In names
-            Dim nm = book.CreateName()
-            nm.NameName = n.Split("="c)(0) : nm.SheetIndex = 0 : nm.RefersToFormula = n.Split("="c)(1)
-        Next
-        Dim p = Path.Combine(Dir, "book.xlsx")
-        Using fs As New FileStream(p, FileMode.Create) : book.Write(fs) : End Using
-        Return p
-    End Function
 
     ''' <summary>A .docx of headings (outline level 1-9 given) and tables (caption, rows), in the order given.</summary>
     Private Function MakeDocx(ParamArray parts As Object()) As String
@@ -159,7 +100,7 @@ Public Class WordBusinessTests
         Dim records As New List(Of Money) From {
             New Money With {.Name = "Cash", .Year = "2023", .Amount = 1}, New Money With {.Name = "Debt", .Year = "2023", .Amount = 3},
             New Money With {.Name = "Cash", .Year = "2024", .Amount = 2}, New Money With {.Name = "Cash", .Year = "2024", .Amount = 4}}
-        Dim pivot = Asm.GetType("DataPivot.PivotHelper").GetMethod("ToPivotTable").MakeGenericMethod(GetType(Money), GetType(String), GetType(String), GetType(Double))
+        Dim pivot = WordAsm.GetType("DataPivot.PivotHelper").GetMethod("ToPivotTable").MakeGenericMethod(GetType(Money), GetType(String), GetType(String), GetType(Double))
         Dim rowName As Expression(Of Func(Of Money, String)) = Function(m) m.Name
         Dim table = DirectCast(pivot.Invoke(Nothing, New Object() {records, New Func(Of Money, String)(Function(m) m.Year), rowName,
                                                                   New Func(Of IEnumerable(Of Money), Double)(Function(g) g.Sum(Function(m) m.Amount))}), DataTable)
@@ -169,7 +110,7 @@ Public Class WordBusinessTests
 
     <Fact>
     Public Sub TableUpdateWritesTheExcelAreaIntoItsWordTable()
-        Dim xlsx = MakeXlsx("Sheet1", {New String() {"Item", "Amount"}, New String() {"Cash", "100"}, New String() {"Debt", "200"}}, "Area1=Sheet1!$A$1:$B$3")
+        Dim xlsx = MakeXlsx(Path.Combine(Dir, "book.xlsx"), "Sheet1", {New String() {"Item", "Amount"}, New String() {"Cash", "100"}, New String() {"Debt", "200"}}, "Area1=Sheet1!$A$1:$B$3")
         Dim caption = String.Format("Table:""{0}!{1}:Sheet1"":Col:""Area1"",0,,,"""",0,0", Dir, "book.xlsx")
         Dim word = StartWord(MakeDocx((caption, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}), ("untitled", {New String() {"x"}})))
         Dim task = DirectCast(Run("WordTableUpdate.TableUpdater", "UpdateAllTablesAsync", False, True), Threading.Tasks.Task(Of List(Of Pelrevan.Common.CUpdateErrorResult)))
@@ -186,7 +127,7 @@ Public Class WordBusinessTests
     Public Sub FormulaValidationFailsAnEqualityWhoseAmountsDiffer()
         StartWord(MakeDocx(("", {New String() {"x"}})))
         Dim plan = "p" & Guid.NewGuid().ToString("N"), saved = "s" & plan
-        Dim db = DirectCast(Asm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("SqlClient").GetValue(Nothing), SqlSugar.SqlSugarClient).GetConnection("Jiaoyan")
+        Dim db = DirectCast(WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("SqlClient").GetValue(Nothing), SqlSugar.SqlSugarClient).GetConnection("Jiaoyan")
         db.Ado.ExecuteCommand("insert into JiaoyanExcelItems(FangAnName,ArgumentId,Amout,Account) values(@s,'[1]','1200',@p)", New SqlSugar.SugarParameter("@s", saved), New SqlSugar.SugarParameter("@p", plan))
         db.Ado.ExecuteCommand("insert into JiaoyanWordItems(FangAnName,ArgumentId,Amout,Account) values(@s,'[2]','1300',@p),(@s,'[3]','1200',@p)", New SqlSugar.SugarParameter("@s", saved), New SqlSugar.SugarParameter("@p", plan))
         db.Ado.ExecuteCommand("insert into JiaoyanFormula(FangAnName,Formula,SelectItem) values(@p,'[1]==[2]',1),(@p,'[1]==[3]',1)", New SqlSugar.SugarParameter("@p", plan))

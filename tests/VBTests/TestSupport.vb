@@ -1,0 +1,97 @@
+Imports System.IO
+Imports System.Reflection
+Imports NPOI.XSSF.UserModel
+Imports Word = Microsoft.Office.Interop.Word
+
+''' <summary>
+''' What the test classes share. One watcher thread for the whole run answers each message box Yes and
+''' keeps its text in Boxes (one watcher only: two would take each other's boxes). The add-in's host,
+''' settings and members are reached as the program reaches them.
+''' </summary>
+Public Module TestSupport
+    Public ReadOnly Boxes As Concurrent.ConcurrentQueue(Of String) = StartWatcher()
+    Public ReadOnly WordAsm As Assembly = GetType(Pelrevan.Word.Addin).Assembly
+
+    Private Function StartWatcher() As Concurrent.ConcurrentQueue(Of String)
+        Dim queue As New Concurrent.ConcurrentQueue(Of String)
+        Dim watcher As New Threading.Thread(
+            Sub()
+                Do
+                    Threading.Thread.Sleep(100)
+                    Try
+                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                            If f.GetType().Name.Contains("MessageBox") AndAlso f.Visible Then
+                                queue.Enqueue(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)))
+                                f.BeginInvoke(Sub() f.DialogResult = DialogResult.Yes)
+                            End If
+                        Next
+                    Catch ' the list of open forms changed meanwhile: look again
+                    End Try
+                Loop
+            End Sub) With {.IsBackground = True}
+        watcher.Start()
+        Return queue
+    End Function
+
+    ''' <summary>Word (the stand-in) with the document open, as the add-in's host, and the add-in's database client.</summary>
+    Public Function StartWord(docx As String) As Word.Application
+        Dim word As New Word.Application()
+        If docx IsNot Nothing Then word.Documents.Open(docx)
+        Dim moduleType = GetType(AddinExpress.MSO.ADXAddinModule)
+        Dim addin As Object = AddinExpress.MSO.ADXAddinModule.CurrentInstance
+        If TypeOf addin IsNot Pelrevan.Word.Addin Then
+            addin = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Pelrevan.Word.Addin))
+            moduleType.GetField("<CurrentInstance>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, addin)
+        End If
+        moduleType.GetField("<HostApplication>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(addin, word)
+        Dim globals = WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals")
+        globals.GetField("WordApp").SetValue(Nothing, word)
+        globals.GetField("SqlClient").SetValue(Nothing, New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB)
+        Return word
+    End Function
+
+    ''' <summary>A member of one of 006's (Friend) modules, called as the program calls it.</summary>
+    Public Function Run(moduleName As String, name As String, ParamArray args As Object()) As Object
+        Return WordAsm.GetType(moduleName).GetMethod(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, args)
+    End Function
+
+    ''' <summary>A form's or pane's own (Friend or Private) control or member.</summary>
+    Public Function Member(form As Object, name As String) As Object
+        Dim flags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+        Dim p = form.GetType().GetProperty(name, flags)
+        Return If(p IsNot Nothing, p.GetValue(form), form.GetType().GetField(name, flags).GetValue(form))
+    End Function
+
+    ''' <summary>006's My.Settings (Default), whose values are read and set by name.</summary>
+    Public Function Settings() As Object
+        Return WordAsm.GetType("Pelrevan.Word.My.MySettings").GetProperty("Default", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+    End Function
+
+    ''' <summary>Pumps messages until the condition holds or the time is up (the jobs are Async Subs); gives the condition.</summary>
+    Public Function WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 30) As Boolean
+        Dim until = Now.AddSeconds(seconds)
+        Do Until cond() OrElse Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return cond()
+    End Function
+
+    ''' <summary>An .xlsx at the path with rows on the named sheet (numbers as numbers) and names ("Name=Ref") scoped to it.</summary>
+    Public Function MakeXlsx(path As String, sheetName As String, rows As String()(), ParamArray names As String()) As String
+        Dim book As New XSSFWorkbook()
+        Dim sheet = book.CreateSheet(sheetName)
+        For r = 0 To rows.Length - 1
+            Dim row = sheet.CreateRow(r)
+            For c = 0 To rows(r).Length - 1
+                If IsNumeric(rows(r)(c)) Then row.CreateCell(c).SetCellValue(CDbl(rows(r)(c))) Else row.CreateCell(c).SetCellValue(rows(r)(c))
+            Next
+        Next
+        For Each n In names
+            Dim nm = book.CreateName()
+            nm.NameName = n.Split("="c)(0) : nm.SheetIndex = 0 : nm.RefersToFormula = n.Split("="c)(1)
+        Next
+        Using fs As New FileStream(path, FileMode.Create) : book.Write(fs) : End Using
+        Return path
+    End Function
+End Module
