@@ -4,66 +4,59 @@ Imports AddinExpress.MSO
 ' holds, written from the code that does each job, in the style of the handlers of Addin.vb.
 Partial Public Class Addin
 
-    ''' <summary>
-    ''' The window a dialog is owned by: the active form of the add-in (0, no owner, when none is
-    ''' active). The managed way to what CToolUtils.GetActiveWindow asks of user32.
-    ''' </summary>
-    Private Shared Function ActiveWindowHandle() As Integer
-        Return If(Form.ActiveForm Is Nothing, 0, Form.ActiveForm.Handle.ToInt32())
-    End Function
 
     ' Handles the click event, triggered by the user
     Private Sub OnTableModifySetting(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles TableSetting.Click
         Dim dlg As FTableAndSingleValue_TableModifySetting = New FTableAndSingleValue_TableModifySetting
-        ShowFormOwned(dlg, New CGetWinHandle(ActiveWindowHandle))
+        ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
     Private Sub OnModifyOtherSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles ModifyOtherSet.Click
         Dim dlg As FTableAndSingleValue_SetMoreOtherSetting = New FTableAndSingleValue_SetMoreOtherSetting
-        ShowFormOwned(dlg, New CGetWinHandle(ActiveWindowHandle))
+        ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
     Private Sub OnShowDocVariable(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles Showdocvariable.Click
         Dim dlg As FTableAndSingleValue_DanzhiShowVariableList = New FTableAndSingleValue_DanzhiShowVariableList
-        ShowFormOwned(dlg, New CGetWinHandle(ActiveWindowHandle))
+        ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
     Private Sub OnOtherSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles OtherDialog.Click
         Dim dlg As FOther_Set = New FOther_Set
-        ShowFormOwned(dlg, New CGetWinHandle(ActiveWindowHandle))
+        ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
     Private Sub OnPublicDataSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles PublicAdxRibbonDialogBoxLauncher.Click
         Dim dlg As FPublicData_Set = New FPublicData_Set
-        ShowFormOwned(dlg, New CGetWinHandle(ActiveWindowHandle))
+        ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user
     Private Sub OnShowViewSet(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles ShowViewDialogBoxLauncher.Click
         Dim dlg As FShowView_Set = New FShowView_Set
-        ShowFormOwned(dlg, New CGetWinHandle(ActiveWindowHandle))
+        ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user: the update check of 001
     Private Sub OnCheckUpdate(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles CheckUpdate.Click
         Dim dlg As Pelrevan.Update.UpdateMainForm = New Pelrevan.Update.UpdateMainForm
-        ShowFormOwned(dlg, New CGetWinHandle(ActiveWindowHandle))
+        ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user: the registration of 001
     Private Sub OnRegisterSoft(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles RegisterSoft.Click
         Dim dlg As Pelrevan.Update.FRegMain = New Pelrevan.Update.FRegMain
-        ShowFormOwned(dlg, New CGetWinHandle(ActiveWindowHandle))
+        ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user: the user information of 001
     Private Sub OnUserInfo(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles UserInfoDialog.Click
         Dim dlg As Pelrevan.Update.FUserinfo = New Pelrevan.Update.FUserinfo
-        ShowFormOwned(dlg, New CGetWinHandle(ActiveWindowHandle))
+        ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub
 
     ' Handles the click event, triggered by the user

@@ -22,7 +22,10 @@ Partial Public Class CToolUtils
     Private Declare Function WindowFromPoint Lib "user32" (ByVal Point_x As Long, ByVal Point_y As Long) As Long
     Public Const GWL_HINSTANCE = (-6)
     Private Declare Function GetWindowLongA Lib "user32" (ByVal hWnd As Integer, ByVal nIndex As Integer) As Integer
-    Declare Function GetActiveWindow Lib "user32" () As Integer
+    ''' <summary>The add-in's active form (0 when none): the managed way to user32's GetActiveWindow, which Mono lacks.</summary>
+    Shared Function GetActiveWindow() As Integer
+        Return If(Form.ActiveForm Is Nothing, 0, Form.ActiveForm.Handle.ToInt32())
+    End Function
     Declare Function SetFocus Lib "user32" (ByVal hwnd As Integer) As Integer
     Declare Function SetActiveWindow Lib "user32" (ByVal hwnd As Integer) As Integer
     Public Shared Function FileNoHavehWnd(hWnd As Integer) As Integer
