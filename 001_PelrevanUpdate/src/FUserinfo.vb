@@ -9,7 +9,8 @@ Public Class FUserinfo
         ' Each entry must match a control's Name and a registry value name.
         Dim names As String() = {"ename", "authorizationDate", "outDate", "fenLei"}
         For Each item As String In names
-            Me.FlowLayoutPanel1.Controls(item).Text = MWriteOrReadReg.ReadRegistry(item)
+            ' Mono raises TextChanged for Nothing on an empty box (.NET does not): "" keeps the empty profile's box as it is.
+            Me.FlowLayoutPanel1.Controls(item).Text = If(MWriteOrReadReg.ReadRegistry(item), "")
         Next
     End Sub
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles authorizationDate.TextChanged

@@ -27,6 +27,7 @@ Public Class UpdateTests
             f.Show()
             Application.DoEvents()
             Assert.Equal("2.1.0", f.CurrentVersiontip.Text)
+            Assert.InRange(f.CheckLastVersion.Bottom, 1, f.ClientSize.Height) ' the button row lies inside the form
             Assert.False(f.AutoCheckUpdate.Checked)
             f.AutoCheckUpdate.Checked = True
         End Using
@@ -96,6 +97,20 @@ Public Class UpdateTests
             Assert.Equal("Audit", f.fenLei.Text)
             Assert.Equal(FormatDateTime(#2026-01-05#, DateFormat.ShortDate), f.authorizationDate.Text)
             Assert.Equal("2027-01-05", f.outDate.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UserInfo_NoLicenceDatesYet_ShowsTheRest()
+        MWriteOrReadReg.WriteRegistry("fenLei", "Audit")
+        Using key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\" & MPublic.SoftName)
+            key.DeleteValue("authorizationDate", False)
+            key.DeleteValue("outDate", False)
+        End Using
+        Using f As New FUserinfo()
+            f.Show() ' authorizationDate's TextChanged reads the date back: no date, no change
+            Assert.Equal("", f.authorizationDate.Text)
+            Assert.Equal("Audit", f.fenLei.Text)
         End Using
     End Sub
 
