@@ -239,7 +239,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
         End If
     End Sub
 
-    Private Sub OnDeleteRelationClick(sender As Object, e As EventArgs)
+    Private Sub OnDeleteRelationClick(sender As Object, e As EventArgs) Handles DelFangAn.Click
         Dim fangAn As String = Me.FangAn.Text
         ' Nothing happens when no scheme name is entered.
         If fangAn.Length <= 0 Then Exit Sub
@@ -256,7 +256,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
         CToolUtils.NotisFyShow(Nothing, "数据删除成功", ToolTipIcon.Info, 200)
     End Sub
 
-    Private Sub OnPanelChanging(sender As Object, e As PanelChangingEventArgs)
+    Private Sub OnPanelChanging(sender As Object, e As PanelChangingEventArgs) Handles NavigationPane1.PanelChanging
         ' The row add and delete buttons are hidden only on the "表格" panel.
         AddRow.Visible = Not e.NewPanel.Name.Equals("表格")
         DelRow.Visible = Not e.NewPanel.Name.Equals("表格")
@@ -264,15 +264,15 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
         Bar1.RecalcLayout()
     End Sub
 
-    Private Sub OnAddRowsClick(sender As Object, e As EventArgs)
+    Private Sub OnAddRowsClick(sender As Object, e As EventArgs) Handles AddRow.Click
         CToolUtils.AddRows(Report2, 25, -1, Nothing)
     End Sub
 
-    Private Sub OnReportButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnReportButtonClick(sender As Object, e As EventArgs) Handles DelRow.Click
         Report2.DeleteLastRows()
     End Sub
 
-    Private Sub OnInsertNoteClick(sender As Object, e As EventArgs)
+    Private Sub OnInsertNoteClick(sender As Object, e As EventArgs) Handles FangAn.SelectedIndexChanged
         Dim _Spacefangan As String = FangAn.Text
         ' Single quotes are doubled so the scheme name stays inside the SQL string literal.
         Report2.BindObjectToReport(GetSqliteConnectionString(), String.Format("SELECT * FROM AddNotesSpecialItemRelations WHERE FangAn = '{0}'", Replace(_Spacefangan, "'", "''")), "底表方案")

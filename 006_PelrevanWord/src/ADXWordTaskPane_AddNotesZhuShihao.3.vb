@@ -45,7 +45,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
         Return Convert.ToString(value).Replace("'", "''")
     End Function
 
-    Private Sub OnOpenFilesClick(sender As Object, e As EventArgs)
+    Private Sub OnOpenFilesClick(sender As Object, e As EventArgs) Handles RefreshListToolStripMenuItem.Click
         CToolUtils.ListHaveOpenFiles(ListBoxAdv1, "", Nothing)
     End Sub
 

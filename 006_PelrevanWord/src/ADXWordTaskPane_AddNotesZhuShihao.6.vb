@@ -11,7 +11,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     Inherits ADXWordTaskPane
 
 #Region "添加问题备注处理 "
-    Private Async Sub ExportNotes(sender As Object, e As MouseEventArgs)
+    Private Async Sub ExportNotes(sender As Object, e As MouseEventArgs) Handles ListBoxAdv1.ItemDoubleClick
         If ListBoxAdv1.SelectedItem Is Nothing Then
             Return
         End If

@@ -4,7 +4,7 @@ Imports Microsoft.Office.Interop
 Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     Inherits AddinExpress.WD.ADXWordTaskPane
 
-    Private Async Sub OnAddNotesClicked2(sender As Object, e As EventArgs)
+    Private Async Sub OnAddNotesClicked2(sender As Object, e As EventArgs) Handles SaveSet.Click
         ' Notes are saved only when a scheme name is entered.
         If NavigationPane1.SelectedPanel.Equals(NavigationPanePanel1) Then
             SaveSettingsToDatabase()

@@ -3,7 +3,7 @@ Imports Pelrevan.Common
 Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     Inherits AddinExpress.WD.ADXWordTaskPane
 
-    Private Async Sub OnAddNotesClicked(sender As Object, e As EventArgs)
+    Private Async Sub OnAddNotesClicked(sender As Object, e As EventArgs) Handles WriteItemToExcel.Click
         If Not Pelrevan.Common.CToolUtils.isOpened(WorkbookPath) Then
             CToolUtils.NotisFyShow(Nothing, String.Format("", WorkbookPath), ToolTipIcon.Info, 200)
         Else

@@ -14,7 +14,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
     ''' loads the sheet data into the report, and offers the custom style when the Word and Excel
     ''' column counts differ.
     ''' </summary>
-    Private Sub OnRefreshTableClick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshTableClick(sender As Object, e As EventArgs) Handles ExcelJdsButton.Click
 
 
         ' This is declared outside the Try so that Finally can restore the Excel settings. It
@@ -136,7 +136,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
     ''' The sender must be a TextBoxX, or the DirectCast throws. A chain of three late-bound member
     ''' reads on the sender is converted to Boolean, and its negation is passed on.
     ''' </summary>
-    Private Sub OnSelectionChanged(sender As Object, e As EventArgs)
+    Private Sub OnSelectionChanged(sender As Object, e As EventArgs) Handles AfterDir.ButtonCustomClick, AfterBook.ButtonCustomClick, AfterSheet.ButtonCustomClick, AfterJds.ButtonCustomClick
 
         SetControlEnabled(DirectCast(sender, DevComponents.DotNetBar.Controls.TextBoxX),
                           Not ObjectToBoolean(LateGetMember(LateGetMember(LateGetMember(sender, Nothing, GetResourceString(57782), New Object() {}, Nothing, Nothing, Nothing),
@@ -148,7 +148,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
     ''' <summary>
     ''' Every click passes a fixed count of 25 to AddRows.
     ''' </summary>
-    Private Sub OnAddRowClick(sender As Object, e As EventArgs)
+    Private Sub OnAddRowClick(sender As Object, e As EventArgs) Handles AddRow.Click
         CToolUtils.AddRows(DirectCast(GetReport(Me), Reporting.Report), 25, -1, Nothing)
 
 
@@ -158,23 +158,23 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
     ''' Only a change in column index 2 of a header-band row deletes that row. Changes in other
     ''' columns or bands are ignored.
     ''' </summary>
-    Private Sub OnReportCellChanged(sender As Object, e As Reporting.CellEventArgs)
+    Private Sub OnReportCellChanged(sender As Object, e As Reporting.CellEventArgs) Handles Report1.CellClick
         If GetCellColumnIndex(GetEventCell(e)) = 2 AndAlso GetRowBand(GetCellOwningRow(GetEventCell(e))) = Reporting.Band.Header Then
             DeleteReportRow(GetReport(Me), GetCellRowIndex(GetEventCell(e)))
         End If
 
     End Sub
 
-    Private Sub OnPaneClosing(sender As Object, e As CancelEventArgs)
+    Private Sub OnPaneClosing(sender As Object, e As CancelEventArgs) Handles Me.Closing
 
     End Sub
 
-    Private Sub OnAfterTaskPaneHide(sender As Object, e As ADXAfterTaskPaneHideEventArgs)
+    Private Sub OnAfterTaskPaneHide(sender As Object, e As ADXAfterTaskPaneHideEventArgs) Handles Me.ADXAfterTaskPaneHide
         ' Clears the pane's display flag when it hides, so the flag tracks what the user last saw.
         ApplyDisplayFlag(GetResourceString(11318), False)
     End Sub
 
-    Private Sub OnBeforeTaskPaneShow(sender As Object, e As ADXBeforeTaskPaneShowEventArgs)
+    Private Sub OnBeforeTaskPaneShow(sender As Object, e As ADXBeforeTaskPaneShowEventArgs) Handles Me.ADXBeforeTaskPaneShow
         ' Visibility before showing is taken from the application settings, not from the pane's
         ' previous state.
         SetFormVisible(Me, GetTableArgumentSetShown(GetAppSettings()))

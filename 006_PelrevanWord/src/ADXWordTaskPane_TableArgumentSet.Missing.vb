@@ -115,8 +115,9 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
     End Function
 
     Friend Shared Function GetVbObject(a As Object, b As Object) As Object
-        ' VB GetObject with a path returns the running instance that has the file open.
-        Return If(b Is Nothing, GetObject(DirectCast(a, String)), GetObject(DirectCast(a, String), DirectCast(b, String)))
+        ' VB GetObject with a path returns the running instance that has the file open; Mono has no COM, so the
+        ' host's own way to that instance is asked.
+        Return Microsoft.Office.Interop.OfficeObjects.GetObject(a, b)
     End Function
 
     Friend Shared Sub ActivateWorkbook(a As Object)
@@ -256,7 +257,9 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
         DirectCast(a, Reporting.Report).DeleteRow(b)
     End Sub
 
+    ''' <summary>Stores a pane's shown flag; a name that is no setting (a hidden token) stores nothing.</summary>
     Friend Shared Sub ApplyDisplayFlag(a As Object, b As Boolean)
+        If My.Settings.Properties(CStr(a)) Is Nothing Then Return
         ReportOptions.TaskPaneHelper.StoreTaskPaneVisibility(a, b)
     End Sub
 

@@ -20,17 +20,17 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
         End If
     End Sub
 
-    Private Sub OnOpenWorkbook(sender As Object, e As EventArgs)
+    Private Sub OnOpenWorkbook(sender As Object, e As EventArgs) Handles ListBoxAdv1.ItemDoubleClick
         ' With no item selected, SelectedItem is Nothing and this line throws.
         Dim filePath As String = Me.ListBoxAdv1.SelectedItem.ToString()
         Me.AfterDir.Text = Path.GetDirectoryName(filePath)
         Me.AfterBook.Text = Path.GetFileName(filePath)
-        Dim workbook As Microsoft.Office.Interop.Excel.Workbook = GetObject(filePath)
+        Dim workbook As Microsoft.Office.Interop.Excel.Workbook = GetVbObject(filePath, Nothing)
         Me.AfterSheet.Text = CStr(workbook.ActiveSheet.Name)
         Me.ToolTip4.SetToolTip(Me.ListBoxAdv1, filePath)
     End Sub
 
-    Private Sub OnRefreshOpenFiles(sender As Object, e As EventArgs)
+    Private Sub OnRefreshOpenFiles(sender As Object, e As EventArgs) Handles RefreshTableSet.Click
         CToolUtils.ListHaveOpenFiles(Me.ListBoxAdv1, "TableStandard", CToolProperties.Read("GetFromExcel"))
     End Sub
 
@@ -127,7 +127,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
             Dim dt As New DataTable
             dt.Columns.Add("ColumnNames")
 
-            Dim workbook As Microsoft.Office.Interop.Excel.Workbook = GetObject(filePath)
+            Dim workbook As Microsoft.Office.Interop.Excel.Workbook = GetVbObject(filePath, Nothing)
             Dim tgtSheet As Object = workbook.Worksheets(sheetName)
             Dim tgtRng As Microsoft.Office.Interop.Excel.Range = tgtSheet.Range(rangeName)
             ' A range wider than 255 columns makes CByte throw, so Nothing is returned and the

@@ -32,8 +32,8 @@ namespace Microsoft.Office.Interop.Excel
         public void Quit() { foreach (var b in books.ToList()) b.Close(false); }
         public int Hwnd => 0;
         public Window ActiveWindow => active?.Windows[1];
-        /// <summary>The selected range: the first cell of the active sheet (a plain Excel has no user selection).</summary>
-        public object Selection => (active?.ActiveSheet as Worksheet)?.Range("A1");
+        /// <summary>The selected range: the range last selected on the active sheet, else its first cell (a plain Excel has no user selection).</summary>
+        public object Selection => active?.SelectionOf(active.ActiveSheet as Worksheet);
         public WorksheetFunction WorksheetFunction { get; } = new WorksheetFunction();
         /// <summary>No one answers the prompt: with Type 8 (a range) the default address is given back as a range of the active sheet, else the default.</summary>
         public object InputBox(string Prompt, object Title = null, object Default = null, object Left = null, object Top = null, object HelpFile = null, object HelpContextID = null, object Type = null)
@@ -99,6 +99,9 @@ namespace Microsoft.Office.Interop.Excel
     public class _Workbook
     {
         internal ExcelPackage P; internal readonly _Application App; internal IWorkbook Xls; static int untitled;
+        /// <summary>The range last selected by Range.Select; the selection while its sheet is active.</summary>
+        internal Range Selected;
+        internal Range SelectionOf(Worksheet s) => s == null ? null : Selected != null && Selected.S.Equals(s) ? Selected : s.Range("A1");
         internal _Workbook(_Application app, string path)
         {
             App = app; FullName = path ?? "Book" + (++untitled);
@@ -460,7 +463,7 @@ namespace Microsoft.Office.Interop.Excel
             }
             S.B.Saved = false; return true;
         }
-        public object Select() { S.Activate(); return true; }
+        public object Select() { S.Activate(); S.B.Selected = this; return true; }
         public object Activate() => Select();
         public object Clear() { X.Clear(); S.B.Saved = false; return true; }
         public object Delete(object Shift = null) { if (byRows) W.DeleteRow(Row1, Row2 - Row1 + 1); else if (byCols) W.DeleteColumn(Col1, Col2 - Col1 + 1); else X.Value = null; S.B.Saved = false; return true; }
@@ -691,7 +694,7 @@ namespace Microsoft.Office.Interop.Excel
         public string Caption => wb.Name;
         public bool Visible { get; set; } = true;
         public bool DisplayZeros { get; set; } = true;
-        public Range RangeSelection => (wb.ActiveSheet as Worksheet)?.Range("A1");
+        public Range RangeSelection => wb.SelectionOf(wb.ActiveSheet as Worksheet);
         public void Activate() => wb.Activate();
     }
 
