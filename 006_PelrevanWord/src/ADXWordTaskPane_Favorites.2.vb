@@ -8,7 +8,7 @@ Partial Public Class ADXWordTaskPane_Favorites
   Inherits ADXWordTaskPane
 
   '收藏夹
-  Private Sub WebCollectionAdvTree_NodeMouseDoubleClick(sender As Object, e As DevComponents.AdvTree.TreeNodeMouseEventArgs)
+  Private Sub WebCollectionAdvTree_NodeMouseDoubleClick(sender As Object, e As DevComponents.AdvTree.TreeNodeMouseEventArgs) Handles WebCollectionAdvTree.NodeMouseDoubleClick
     ' Only leaf nodes are links. A node with children is a folder, so double-clicking it opens
     ' nothing and records nothing.
     If Not e.Node.HasChildNodes Then
@@ -28,7 +28,7 @@ Partial Public Class ADXWordTaskPane_Favorites
     End If
   End Sub
 
-  Private Sub OnTabStripTabChanged(sender As Object, e As DevComponents.DotNetBar.TabStripTabChangedEventArgs)
+  Private Sub OnTabStripTabChanged(sender As Object, e As DevComponents.DotNetBar.TabStripTabChangedEventArgs) Handles TabControl1.SelectedTabChanged
     Dim bb As Boolean = e.NewTab.Text = "Favorites"
     If bb Then
       PageExists(Nothing)
@@ -42,25 +42,25 @@ Partial Public Class ADXWordTaskPane_Favorites
     Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Collection").Updateable(Of CWebCollectionCommon)().Where(Function(x) x.WebText.Equals(e.Cell.Value)).SetColumns(Function(x) x.Count = x.Count + 1).ExecuteCommand()
   End Sub
 
-  Private Sub OnPaneLoad(sender As Object, e As EventArgs)
+  Private Sub OnPaneLoad(sender As Object, e As EventArgs) Handles Me.Activated
     If Commonreport.DataSource IsNot Nothing Then
       Commonreport.ClearSelection()
       Commonreport.Refresh()
     End If
   End Sub
 
-  Private Sub OnAfterTaskPaneHide(ByVal sender As System.Object, ByVal e As AddinExpress.WD.ADXAfterTaskPaneHideEventArgs)
+  Private Sub OnAfterTaskPaneHide(ByVal sender As System.Object, ByVal e As AddinExpress.WD.ADXAfterTaskPaneHideEventArgs) Handles Me.ADXAfterTaskPaneHide
     ' Hiding the pane turns the search flag off and unchecks the ribbon button, keeping both in
     ' step with the pane.
     Globals.Select("UseSearch", False)
     CurrentRibbon.Bar1.Checked = False
   End Sub
 
-  Private Sub OnBeforeTaskPaneShow(ByVal sender As System.Object, ByVal e As AddinExpress.WD.ADXBeforeTaskPaneShowEventArgs)
+  Private Sub OnBeforeTaskPaneShow(ByVal sender As System.Object, ByVal e As AddinExpress.WD.ADXBeforeTaskPaneShowEventArgs) Handles Me.ADXBeforeTaskPaneShow
     SetControlClickSearch(Me, CurrentRibbon.SearchChecked)
   End Sub
 
-  Private Sub OnSearchKeyDown(sender As Object, e As KeyEventArgs)
+  Private Sub OnSearchKeyDown(sender As Object, e As KeyEventArgs) Handles TextBoxX1.KeyDown
     Dim tk As Boolean = e.KeyCode = Keys.Enter
     If Not tk Then Return
     HandleFavoritesLoad(Nothing, Nothing)

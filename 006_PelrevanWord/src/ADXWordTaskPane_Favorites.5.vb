@@ -16,7 +16,7 @@ Partial Public Class ADXWordTaskPane_Favorites
         Return list
     End Function
 
-    Private Async Sub HandleLoadFavorites(ByVal sender As Object, ByVal e As EventArgs)
+    Private Async Sub HandleLoadFavorites(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshWeb.Click
 
         Try
             If Pelrevan.Common.CToolUtils.CheckNetwork.IsNetworkConnected Then

@@ -1,7 +1,7 @@
 Partial Public Class ADXWordTaskPane_Favorites
     Inherits AddinExpress.WD.ADXWordTaskPane
 
-    Private Async Sub HandleFavoritesLoad(sender As Object, e As EventArgs)
+    Private Async Sub HandleFavoritesLoad(sender As Object, e As EventArgs) Handles ButtonItem2.Click
         '获取变量
         Dim IsSilent As Boolean
         ' An empty search box passes Nothing, not an empty string, to every later call.

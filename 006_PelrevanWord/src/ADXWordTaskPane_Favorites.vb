@@ -11,6 +11,8 @@ Partial Public Class ADXWordTaskPane_Favorites
 
         ' 此调用是设计器所必需的。
         InitializeComponent()
+        ' The code names the controls InitializeComponent creates under their other names.
+        TextBoxX1 = SearchBox : TabControl1 = PaneTabs : WebCollectionAdvTree = WebCollectionTree : ButtonItem2 = FavoritesButton : RefreshWeb = RefreshWebButton
 
         ' 在 InitializeComponent() 调用之后添加任何初始化。
 

@@ -19,7 +19,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
         SaveToLocal.Enabled = _paneState <> 0
     End Sub
 
-    Private Sub HandleCellEdit(sender As Object, e As CellEventArgs)
+    Private Sub HandleCellEdit(sender As Object, e As CellEventArgs) Handles Report1.CellClick
         Try
             Dim activeReport As Report = Report1
             Dim row As Integer = GetSelectedRowIndex()
@@ -61,7 +61,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
         ReloadPaneAsync()
     End Sub
 
-    Private Sub SaveReportToDatabase(sender As Object, e As EventArgs)
+    Private Sub SaveReportToDatabase(sender As Object, e As EventArgs) Handles SaveToLocal.Click
         Try
             Dim row As Integer = GetSelectedRowIndex()
             ' An empty editor saves nothing.
@@ -90,7 +90,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
         Return Convert.ToString(value).Replace("'", "''")
     End Function
 
-    Private Sub ConfirmAndImport(sender As Object, e As EventArgs)
+    Private Sub ConfirmAndImport(sender As Object, e As EventArgs) Handles importToVBE.Click
         If GetSelectedRowIndex() > 0 Then
             ' Import always checks the document against column 1, whereas the run handler picks
             ' the column from the style text.
@@ -111,7 +111,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
         End If
     End Sub
 
-    Private Sub RunSelectedMacro(sender As Object, e As EventArgs)
+    Private Sub RunSelectedMacro(sender As Object, e As EventArgs) Handles DoMarco.Click
         If GetSelectedRowIndex() > 0 Then
             Dim column As Integer
             If SelectStyle.Text = CStr(GetResourceObject(63064)) Then
@@ -155,7 +155,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
         Return String.Equals(expected, fileType.ToLower())
     End Function
 
-    Private Sub FillReportTable(sender As Object, e As EventArgs)
+    Private Sub FillReportTable(sender As Object, e As EventArgs) Handles SearchText.ButtonCustomClick
         ' Does nothing until the data table has been loaded.
         If _dataTable IsNot Nothing Then
             Dim activeReport As Report = Report1

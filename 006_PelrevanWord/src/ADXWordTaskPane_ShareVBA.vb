@@ -191,6 +191,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
         'ImageList2
         '
         Me.ImageList2.ImageStream = CType(resources.GetObject(GetResourceObject(37144)), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList2.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(16, 16), 4).ToArray()) ' The images are not shipped: blank placeholders, one per key below.
         Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList2.Images.SetKeyName(0, GetResourceObject(62638))
         Me.ImageList2.Images.SetKeyName(1, GetResourceObject(62674))
@@ -328,6 +329,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
         'ImageList1
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject(GetResourceObject(37602)), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(16, 16), 4).ToArray()) ' The images are not shipped: blank placeholders, one per key below.
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, GetResourceObject(62638))
         Me.ImageList1.Images.SetKeyName(1, GetResourceObject(62674))

@@ -42,6 +42,7 @@ Partial Class ADXWordTaskPane_UpdateResult
         'ImageList1
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(16, 16), 8).ToArray()) ' The images are not shipped: blank placeholders, one per key below.
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "mdi-leaf-24x24.ico")
         Me.ImageList1.Images.SetKeyName(1, "1031.ico")

@@ -30,7 +30,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
 
     End Sub
 
-    Private Sub ClearBookmark(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ClearBookmark(ByVal sender As Object, ByVal e As EventArgs) Handles CurrentChapterList.SelectedIndexChanged
         Try
             ' Uncheck the previously recorded item before recording the new selection, so at most
             ' one item stays checked.
@@ -46,7 +46,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
         End Try
     End Sub
 
-    Private Sub InsertBookmark(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub InsertBookmark(ByVal sender As Object, ByVal e As EventArgs) Handles InsertChapterButton.Click
         Try
 
             Const bookmark As String = "zhangjieyinyong"
@@ -93,7 +93,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
         End Try
     End Sub
 
-    Private Sub LoadDocMapTree(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LoadDocMapTree(ByVal sender As Object, ByVal e As EventArgs) Handles LoadAllTitleButton.Click
         Dim docmaptree As List(Of CDocMapTree)
 
         GetAdvTree(Me).Nodes.Clear()
@@ -108,7 +108,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
         GetBackSelectionButton(Me).Visible = (GetAdvTree(Me).Nodes.Count > 0)
     End Sub
 
-    Private Sub ExpandTreeNodes(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ExpandTreeNodes(ByVal sender As Object, ByVal e As EventArgs) Handles CollapseTreeButton.Click
         GetAdvTree(Me).CollapseAll()
     End Sub
 
@@ -125,7 +125,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
         tree = Nothing
     End Sub
 
-    Private Sub GoToSelectedNode(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub GoToSelectedNode(ByVal sender As Object, ByVal e As EventArgs) Handles GotoButton.Click
         Dim hasNode As Boolean
         Dim seList As Selection
         Dim exists As Boolean
@@ -148,7 +148,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
         End If
     End Sub
 
-    Private Sub OnPaneMessage(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPaneMessage(ByVal sender As Object, ByVal e As EventArgs) Handles BackSelectionButton.Click
         WordFieldProcessing.WordFieldHelpers.GoToBookmark("")
     End Sub
 

@@ -10,7 +10,7 @@ Imports WordInterop = Microsoft.Office.Interop.Word
 Partial Public Class ADXWordTaskPane_ZhangjieYinyong
     Inherits ADXWordTaskPane
 
-    Private Sub OnGenerateReport(sender As Object, e As EventArgs)
+    Private Sub OnGenerateReport(sender As Object, e As EventArgs) Handles UpdateButton.Click
         Try
 
 
@@ -50,7 +50,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
 
     End Sub
 
-    Private Sub ProcessSelectedRow(sender As Object, e As EventArgs)
+    Private Sub ProcessSelectedRow(sender As Object, e As EventArgs) Handles FindTextButton.Click
         Dim rpt As Report = YGReport1
         ' CurrentCell can be Nothing, and only detail-band rows carry data.
         Dim IsDetail As Boolean = rpt.CurrentCell IsNot Nothing AndAlso rpt.CurrentCell.Row.Band = Band.Detail
@@ -104,7 +104,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
 
     Private mxb As List(Of String)
 
-    Private Sub StepBackward(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub StepBackward(ByVal sender As Object, ByVal e As EventArgs) Handles PrevButton.Click
         ' The guard avoids indexing when no matches have been loaded.
         Dim IsHaveItems As Boolean = ItemCount > 0
         If IsHaveItems Then
@@ -119,7 +119,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
         End If
     End Sub
 
-    Private Sub StepForward(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub StepForward(ByVal sender As Object, ByVal e As EventArgs) Handles NextButton.Click
         Dim IsHaveItems As Boolean = ItemCount > 0
         If IsHaveItems Then
             Dim IsLast As Boolean = CurrentIndex = ItemCount - 1

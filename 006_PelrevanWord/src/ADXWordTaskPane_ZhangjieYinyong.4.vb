@@ -5,7 +5,7 @@ Imports Pelrevan.Tools
 Partial Public Class ADXWordTaskPane_ZhangjieYinyong
     Inherits ADXWordTaskPane
 
-    Private Async Sub OnRefreshClicked(sender As Object, e As EventArgs)
+    Private Async Sub OnRefreshClicked(sender As Object, e As EventArgs) Handles RefreshListButton.Click
         ' RefreshPanel runs on a thread-pool thread, not the UI thread.
         Await Task.Run(AddressOf RefreshPanel)
     End Sub

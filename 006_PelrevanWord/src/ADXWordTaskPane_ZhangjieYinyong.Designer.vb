@@ -153,6 +153,7 @@ Partial Class ADXWordTaskPane_ZhangjieYinyong
         'ImgList
         '
         Me.ImgList.ImageStream = CType(resources.GetObject("ImgList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImgList.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(16, 16), 2).ToArray()) ' The images are not shipped: blank placeholders, one per key below.
         Me.ImgList.TransparentColor = System.Drawing.Color.Transparent
         Me.ImgList.Images.SetKeyName(0, "word.png")
         Me.ImgList.Images.SetKeyName(1, "")

@@ -86,4 +86,21 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
         SecondTipLabel.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' Lists the heading paths above the cursor, deepest first, for the reference to pick, and keeps
+    ''' the nearest heading's range with its start, which numbers the chapter bookmark.
+    ''' </summary>
+    Private Sub RefreshCurrentChapter(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshCurrentChapterButton.Click
+        Dim sel As Selection = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection
+        Dim p As Paragraph = sel.Range.Paragraphs(1)
+        While p IsNot Nothing AndAlso p.OutlineLevel = WdOutlineLevel.wdOutlineLevelBodyText
+            p = p.Previous()
+        End While
+        CurrentChapterList.Items.Clear()
+        _currentIndex = -1
+        If p Is Nothing Then Return
+        _bookmarkRange = (p.Range, p.Range.Start)
+        CurrentChapterList.Items.AddRange(WordFieldProcessing.WordFieldHelpers.GetOutlineTitles(sel, 1, 2, My.Settings.JoinCharIndex, True, True, True).ToArray())
+    End Sub
+
 End Class

@@ -46,7 +46,7 @@ namespace Microsoft.Office.Interop.Word
         public Documents Documents { get; }
         public Microsoft.Office.Core.CommandBars CommandBars { get; } = new Microsoft.Office.Core.CommandBars();
         public Document ActiveDocument => active ?? throw new COMException("This command is not available because no document is open.");
-        public Selection Selection => ActiveDocument.Sel;
+        public Selection Selection => ActiveDocument.StorySel ?? ActiveDocument.Sel;
         public Window ActiveWindow => ActiveDocument.ActiveWindow;
         public string StatusBar { get; set; } = "";
         public bool ScreenUpdating { get; set; } = true;
@@ -160,6 +160,9 @@ namespace Microsoft.Office.Interop.Word
     public class _Document
     {
         internal readonly WDoc M; internal readonly _Application App; internal Selection Sel; static int untitled;
+        // Header and footer stories: small documents of their own; StorySel is the selection while one is being edited.
+        internal _Document Main; internal Selection StorySel; readonly Dictionary<string, Document> stories = new Dictionary<string, Document>();
+        internal Document Story(string key) => stories.TryGetValue(key, out var d) ? d : stories[key] = new Document(App, new WDoc(), FullName + "#" + key) { Main = this };
         internal _Document(_Application app, WDoc model, string path)
         {
             App = app; M = model; M.Owner = (Document)this; FullName = path ?? "Document" + (++untitled);
@@ -320,7 +323,7 @@ namespace Microsoft.Office.Interop.Word
         {
             if (Direction != null && Convert.ToInt32(Direction) == (int)WdCollapseDirection.wdCollapseEnd) SetRange(End, End); else SetRange(Start, Start);
         }
-        public void Select() { Doc.Activate(); Doc.Sel.SetRange(Start, End); }
+        public void Select() { if (Doc.Main != null) { Doc.Main.StorySel = Doc.Sel; Doc.Sel.SetRange(Start, End); return; } Doc.Activate(); Doc.StorySel = null; Doc.Sel.SetRange(Start, End); }
         public void InsertAfter(string Text) { int s = Start, e = End; M.Replace(e, e, Text); Doc.Changed(); SetRange(s, e + Text.Length); }
         public object Delete(object Unit = null, object Count = null) { Text = ""; return 1; }
         public int Move(object Unit = null, object Count = null)
@@ -418,6 +421,8 @@ namespace Microsoft.Office.Interop.Word
         public WdSelectionType Type => Start == End ? WdSelectionType.wdSelectionIP : WdSelectionType.wdSelectionNormal;
         public void TypeText(string Text) { base.Text = Text; Collapse(WdCollapseDirection.wdCollapseEnd); }
         public int MoveRight(object Unit = null, object Count = null, object Extend = null) => Step(Count, 1, Extend);
+        /// <summary>Moves the insertion point forward to the first of the given characters (or the end of the story).</summary>
+        public int MoveUntil(object Cset, object Count = null) { string cs = Convert.ToString(Cset), t = M.Text; int p = End, from = p; while (p < t.Length && cs.IndexOf(t[p]) < 0) p++; SetRange(p, p); return p - from; }
         public int MoveLeft(object Unit = null, object Count = null, object Extend = null) => Step(Count, -1, Extend);
         public int MoveDown(object Unit = null, object Count = null, object Extend = null)
         {
@@ -447,8 +452,8 @@ namespace Microsoft.Office.Interop.Word
         public void SelectCell() { var c = M.CellsIn(Start, Start).FirstOrDefault(); if (c != null) SetRange(c.Start, c.End); }
         public new Range GoTo(object What = null, object Which = null, object Count = null, object Name = null)
         { var r = base.GoTo(What, Which, Count, Name); SetRange(r.Start, r.Start); return this.Range; }
-        public HeaderFooter HeaderFooter => new HeaderFooter(Doc);
-        public void EscapeKey() => Collapse();
+        public HeaderFooter HeaderFooter => new HeaderFooter((Document)(Doc.Main ?? Doc), Doc.Main != null ? Doc.FullName.Split('#').Last() : "Header");
+        public void EscapeKey() { if (Doc.Main != null) Doc.Main.StorySel = null; else Collapse(); }
     }
 
     public class Paragraphs : WordList<Paragraph>
@@ -593,24 +598,24 @@ namespace Microsoft.Office.Interop.Word
         public Range Range => doc.Content;
         public int Index => 1;
         public PageSetup PageSetup => doc.PageSetup;
-        public HeadersFooters Headers => new HeadersFooters(doc);
-        public HeadersFooters Footers => new HeadersFooters(doc);
+        public HeadersFooters Headers => new HeadersFooters(doc, "Header");
+        public HeadersFooters Footers => new HeadersFooters(doc, "Footer");
     }
 
     public class Sections : WordList<Section> { internal Sections(Func<List<Section>> s) : base(s) { } }
 
     public class HeadersFooters : WordList<HeaderFooter>
     {
-        internal HeadersFooters(Document d) : base(() => new List<HeaderFooter> { new HeaderFooter(d) }) { }
+        internal HeadersFooters(Document d, string kind) : base(() => new List<HeaderFooter> { new HeaderFooter(d, kind) }) { }
         protected override HeaderFooter Pick(object index) => First;
     }
 
-    /// <summary>Headers and footers are not kept: a plain document has none; this one is empty.</summary>
+    /// <summary>The one (primary) header or footer of the document, kept in memory as a story of its own (not saved).</summary>
     public class HeaderFooter
     {
-        readonly Document doc;
-        internal HeaderFooter(Document d) { doc = d; }
-        public Range Range => new Range(doc, 0, 0);
+        readonly Document doc; readonly string kind;
+        internal HeaderFooter(Document d, string kind) { doc = d; this.kind = kind; }
+        public Range Range => doc.Story(kind).Content;
         public bool Exists => false;
         public bool LinkToPrevious { get; set; } = true;
         public PageNumbers PageNumbers { get; } = new PageNumbers();
@@ -656,7 +661,7 @@ namespace Microsoft.Office.Interop.Word
         public _Application Application => doc.Application;
         public Document Parent => doc;
         public int NestingLevel => 1;
-        public Borders Borders { get; } = new Borders();
+        public Borders Borders => T.Borders;
         public Shading Shading { get; } = new Shading();
         public object Style { get => T.StyleName; set { T.StyleName = value is Style s ? s.NameLocal : Convert.ToString(value); } }
         public bool AllowAutoFit { get; set; }
@@ -885,11 +890,12 @@ namespace Microsoft.Office.Interop.Word
     {
         readonly Document doc;
         internal Bookmarks(Document d, Range within = null)
-            : base(() => d.M.Marks.Where(m => within == null || m.Value[0] >= within.Start && m.Value[1] <= within.End).OrderBy(m => m.Value[0]).Select(m => new Bookmark(d, m.Key)).ToList()) { doc = d; }
+            : base(() => d.M.Marks.Where(m => within == null || m.Value[0] >= within.Start && m.Value[1] <= within.End).OrderBy(m => m.Value[0]).Select(m => new Bookmark(d, m.Key)).ToList()) { doc = d; this.within = within; }
+        readonly Range within;
         protected override string NameOf(Bookmark b) => b.Name;
         public Bookmark Add(string Name, object Range = null)
         {
-            var r = Range as Range ?? doc.Sel; doc.M.Marks[Name] = new[] { r.Start, r.End }; doc.Saved = false; return new Bookmark(doc, Name);
+            var r = Range as Range ?? within ?? doc.Sel; doc.M.Marks[Name] = new[] { r.Start, r.End }; doc.Saved = false; return new Bookmark(doc, Name);
         }
         public bool Exists(string Name) => doc.M.Marks.ContainsKey(Name);
     }

@@ -97,4 +97,55 @@ Public Class DiffAndCheckPaneTests
         pane.Close()
     End Sub
 
+    <Fact>
+    Public Sub ValidationPaneListsTheSchemesOfTheCheckDatabaseAndRunsNoneUnchosen()
+        StartWord(MakeDocx(("", {New String() {"x"}})))
+        Dim scheme = "s" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim db = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB.GetConnection("Jiaoyan")
+        db.Insertable(New List(Of Pelrevan.Word.CSystem_Table.CJiaoyanbasicSet) From {
+            New Pelrevan.Word.CSystem_Table.CJiaoyanbasicSet With {.FangAnName = scheme, .ClassName = "一", .Item = "DataArea", .Value = "B2"}}).IgnoreColumns("ID").ExecuteCommand()
+        Settings()("TaskPaneResultShown") = True
+        Dim pane As New Pelrevan.Word.ADXWordTaskPane_JiaoyanResult()
+        Try
+            pane.Show()
+            Assert.Contains(scheme, DirectCast(Member(pane, "FangAnNameSelect"), ComboBox).Items.Cast(Of Object).Select(Function(o) CStr(o)))
+            ' No scheme and no workbook chosen: the run is refused before anything is read or stored.
+            DirectCast(Member(pane, "StartJiaoYan"), ToolStripItem).PerformClick()
+            WaitFor(Function() False, 1)
+            Assert.Null(DirectCast(Member(pane, "JiaoyanReport"), Reporting.Report).DataSource)
+            Assert.Equal(0, DirectCast(Member(pane, "SaveDataName"), ComboBox).Text.Length)
+            Assert.Empty(Boxes)
+        Finally
+            pane.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ValidationRunStoresTheWorkbookItemsAndStopsAtTheHiddenWordItemColumns()
+        Dim doc = Path.Combine(Dir, "v" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".docx")
+        File.Move(MakeDocx(("", {New String() {"x"}})), doc)
+        StartWord(doc)
+        Dim scheme = "s" & Path.GetFileNameWithoutExtension(doc)
+        Dim xlsx = MakeXlsx(Path.Combine(Dir, "check.xlsx"), "Sheet1", {New String() {"Item", "2024-12-31", "Note"}, New String() {"Cash", "100", "n1"}, New String() {"Debt", "200", "n2"}})
+        ' Class 一 of the scheme: items A1:A3 (a header row first) on Sheet1, notes C1:C3, amounts under the date cell B1.
+        ' The run reads the scheme by its id; the listed name differs, so typing the id loads no settings (their SQL is emptied).
+        Dim db = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB.GetConnection("Jiaoyan")
+        db.Ado.ExecuteCommand("insert into JiaoyanbasicSet(JiaoYanID,FangAnName,ClassName,Item,Value) values(@s,@n,'一','ItemArea','Sheet1'),(@s,@n,'一','ItemAreaSheetName','C1:C3'),(@s,@n,'一','DataArea','A1:A3'),(@s,@n,'一','DataAreaSheetName','B1')", {New SqlSugar.SugarParameter("@s", scheme), New SqlSugar.SugarParameter("@n", scheme & " plan")})
+        Settings()("TaskPaneResultShown") = True
+        Dim pane As New Pelrevan.Word.ADXWordTaskPane_JiaoyanResult()
+        Try
+            pane.Show()
+            DirectCast(Member(pane, "FangAnNameSelect"), ComboBox).Text = scheme
+            Dim books = DirectCast(Member(pane, "ExcelListBox"), DevComponents.DotNetBar.ListBoxAdv)
+            books.SelectedIndex = books.Items.Add(New DevComponents.DotNetBar.ListBoxItem With {.Text = xlsx})
+            DirectCast(Member(pane, "StartJiaoYan"), ToolStripItem).PerformClick()
+            ' The Word side selects columns whose names are hidden texts: the run ends in its error box.
+            Assert.True(WaitFor(Function() Boxes.Any(Function(b) b.StartsWith("运行错误") AndAlso b.Contains("#69692")), 60), String.Join(" | ", Boxes))
+            Dim items = db.Ado.GetDataTable("select Item, Amout, _Date from JiaoyanExcelItems_Data where FangAnName=@n", {New SqlSugar.SugarParameter("@n", Path.GetFileNameWithoutExtension(doc))})
+            Assert.Equal({"Cash|100|2024-12-31", "Debt|200|2024-12-31"}, items.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
+        Finally
+            pane.Close()
+        End Try
+    End Sub
+
 End Class
