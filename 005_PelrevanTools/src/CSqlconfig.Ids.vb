@@ -8,7 +8,7 @@ Partial Public Class CSqlconfig
     ''' The other connection ids callers ask for, each joined to the database its tables live in.
     ''' </summary>
     Private Shared ReadOnly IdAliases As New Dictionary(Of String, String()) From {
-        {"SettingCVsqliteId", {"1", "LocalConfigId", "", "SystemConfig", "Template", "Collection", "CONFIG_ID", "CONNECTION_CONFIG_ID", "ConfigId"}},
+        {"SettingCVsqliteId", {"1", "LocalConfigId", "", "SystemConfig", "Template", "Collection", "CONFIG_ID", "CONNECTION_CONFIG_ID", "ConfigId", "Config"}},
         {"Id2", {"2", "Jiaoyan", "JiaoyanDb", "JiaoyanRecord", "main", "#49894"}},
         {"Id3", {"3", "DefaultConfigId"}},
         {"grabSql", {"0"}}}

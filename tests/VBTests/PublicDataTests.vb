@@ -44,6 +44,28 @@ Public Class PublicDataTests
     End Sub
 
     <Fact>
+    Public Sub Pane_OnLoad_OpensTheDataServerSession()
+        Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
+        Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
+        StartWord(Nothing)
+        Dim session = WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("ActiveSession")
+        session.SetValue(Nothing, Nothing)
+        Settings()("TaskPane_PelrevanPublicDataShown") = True
+        Settings()("PublicData_DateList") = "2000-12-31"
+        Dim pane As New Pelrevan.Word.ADXWordTaskPane_PelrevanPublicData()
+        Try
+            ' The load reads the style list and the account grid from the settings database, then
+            ' opens the session of the data server, which the pane's searches query.
+            pane.Show()
+            Assert.True(WaitFor(Function() session.GetValue(Nothing) IsNot Nothing))
+            Dim db = DirectCast(session.GetValue(Nothing), SqlSugar.SqlSugarClient)
+            Assert.Equal("示例科技", db.Queryable(Of CHangyeData.CCompany)().Where(Function(c) c.serialNo = "000999").First().shortName)
+        Finally
+            pane.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UnreachableServer_SearchFailsWithAWebError()
         Pelrevan.Common.My.MySettings.Default.CninfoUrl = "http://127.0.0.1:9"
         Assert.Throws(Of WebException)(Function() New CCninfo.CdetailOfQuery("示例"))

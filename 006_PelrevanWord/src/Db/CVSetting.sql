@@ -251,7 +251,14 @@ CREATE TABLE Data_ReportStyle (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
   displayName TEXT,
   valueName TEXT,
-  notes INTEGER
+  notes INTEGER,
+  StyleName TEXT
+);
+
+-- The public-data pane's account-search grid (ADXWordTaskPane_PelrevanPublicData ConfigureGridBindings).
+CREATE TABLE HeadName (
+  id INTEGER PRIMARY KEY AUTOINCREMENT,
+  单位名称 TEXT
 );
 
 -- The rows the forms load and save: Style = the key the code composes (hidden strings as their
@@ -276,6 +283,10 @@ INSERT INTO settings (Style, SetName, Value, Notes) VALUES
 ('Word.生成模板设置窗体_设置', 'SetTitle', 'True', 'FMakeTemplate_Set'),
 ('Word.生成模板设置窗体_设置', 'AddSumFormula', 'True', 'FMakeTemplate_Set'),
 ('Word.生成模板设置窗体_设置', 'SetTotalRowColor', 'True', 'FMakeTemplate_Set'),
+('Fzhangjiehao_Set', 'YinyongStyle', 'True', 'Fzhangjiehao_Set'),
+('Fzhangjiehao_Set', 'TitleAddyinhao', 'True', 'Fzhangjiehao_Set'),
+('Fzhangjiehao_Set', 'ShowStyle', '', 'Fzhangjiehao_Set'),
+('Fzhangjiehao_Set', 'JoinCharIndex', '', 'Fzhangjiehao_Set'),
 ('', 'TableWidthStyle', '', 'FTableAndSinglevalue_Set'),
 ('', 'UpdateSingleValue', 'True', 'FTableAndSinglevalue_Set'),
 ('', 'ExplanGroup', 'True', 'FTableAndSinglevalue_Set'),
@@ -292,31 +303,18 @@ INSERT INTO settings (Style, SetName, Value, Notes) VALUES
 ('', 'ChangePathTableandSinglevalue', 'True', 'FTableAndSinglevalue_Set'),
 ('', 'ShowExcelSelector', 'False', 'FTableAndSinglevalue_Set'),
 ('', 'SaveTableSetToJson', 'False', 'FTableAndSinglevalue_Set'),
-('Pelrevan.Word.FFormat_Set', 'SelectZongxiangPage', 'False', 'FFormat_Set'),
 ('', 'SelectZongxiangPage', 'False', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'SelectHengxiangPage', 'False', 'FFormat_Set'),
 ('', 'SelectHengxiangPage', 'False', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'SelectContainsFirstAndLast', 'False', 'FFormat_Set'),
 ('', 'SelectContainsFirstAndLast', 'False', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'ParaAdd00', 'False', 'FFormat_Set'),
 ('', 'ParaAdd00', 'False', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'TableAdd00', 'False', 'FFormat_Set'),
 ('', 'TableAdd00', 'False', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'ParaRound2', 'False', 'FFormat_Set'),
 ('', 'ParaRound2', 'False', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'TableRound2', 'False', 'FFormat_Set'),
 ('', 'TableRound2', 'False', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'AddThousandNoEndwith', '', 'FFormat_Set'),
 ('', 'AddThousandNoEndwith', '', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'SelectParStyle', '', 'FFormat_Set'),
 ('', 'SelectParStyle', '', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'SplitBasicRow', 'True', 'FFormat_Set'),
 ('', 'SplitBasicRow', 'True', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'MergeCellIsBlank', 'True', 'FFormat_Set'),
 ('', 'MergeCellIsBlank', 'True', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'BottomBorderDifCheckBox', 'False', 'FFormat_Set'),
 ('', 'BottomBorderDifCheckBox', 'False', 'FFormat_Set'),
-('Pelrevan.Word.FFormat_Set', 'LastRowFirstColTextBox', '', 'FFormat_Set'),
 ('', 'LastRowFirstColTextBox', '', 'FFormat_Set'),
 ('SqlConnString', '未定义的配置', 'Data Source = Db\CVSetting.db;', 'Form1'),
 ('PageBorderData', '上边框(底)', '', 'FFormat_TableBorderSet'),
