@@ -186,4 +186,13 @@ Partial Public Class ADXWordTaskPane_EWdiff
         Return (both, excelOnly, wordOnly)
     End Function
 
+    ' The pane's show and hide, through the helpers of ADXWordTaskPane_EWdiff.4.vb: it shows only while its setting says so.
+    Private Sub OnBeforeTaskPaneShow(sender As Object, e As AddinExpress.WD.ADXBeforeTaskPaneShowEventArgs) Handles Me.ADXBeforeTaskPaneShow
+        SetFormVisible(Me, IsTaskPaneShown(GetSettings()))
+    End Sub
+
+    Private Sub OnAfterTaskPaneHide(sender As Object, e As AddinExpress.WD.ADXAfterTaskPaneHideEventArgs) Handles Me.ADXAfterTaskPaneHide
+        SetPaneVisible("TaskPane_EWdiffShown", False)
+    End Sub
+
 End Class

@@ -26,12 +26,12 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         End If
     End Sub
 
-    Private Sub HandleBeforeTaskPaneShow(sender As Object, e As AddinExpress.WD.ADXBeforeTaskPaneShowEventArgs)
+    Private Sub HandleBeforeTaskPaneShow(sender As Object, e As AddinExpress.WD.ADXBeforeTaskPaneShowEventArgs) Handles Me.ADXBeforeTaskPaneShow
         ' Re-read before every show.
         SetFormVisible(Me, IsTaskPaneShown(GetAppSettings()))
     End Sub
 
-    Private Sub HandleAfterTaskPaneHide(sender As Object, e As AddinExpress.WD.ADXAfterTaskPaneHideEventArgs)
+    Private Sub HandleAfterTaskPaneHide(sender As Object, e As AddinExpress.WD.ADXAfterTaskPaneHideEventArgs) Handles Me.ADXAfterTaskPaneHide
         SetReportVisible("ExpandableSplitter1", False)
     End Sub
 

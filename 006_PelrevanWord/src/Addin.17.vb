@@ -12,7 +12,7 @@ Imports Pelrevan.Word.MainMenu
 Partial Public Class Addin
     Inherits ADXAddinModule
 
-    Private Async Sub OnUpdateDocVariablesClick(ByVal sender As Object, ByVal control As IRibbonControl, ByVal pressed As Boolean) Handles Updatedocvariable.Click
+    Private Async Sub OnUpdateDocVariablesClick(ByVal sender As Object, ByVal control As IRibbonControl, ByVal pressed As Boolean) Handles Updatedocvariable.Click, UpdateDanzhi_Field.Click
 
         Dim def = Await CDocVariableUtils_COM.UpdateDocVariableMain()
 
@@ -25,7 +25,7 @@ Partial Public Class Addin
     ''' Failures from the awaited table update are caught here and shown in a message box rather
     ''' than escaping the Async Sub.
     ''' </summary>
-    Private Async Sub OnUpdateSingleValueClick(ByVal sender As Object, ByVal control As IRibbonControl, ByVal pressed As Boolean) Handles UpdateCurrentTB.Click
+    Private Async Sub OnUpdateSingleValueClick(ByVal sender As Object, ByVal control As IRibbonControl, ByVal pressed As Boolean) Handles UpdateCurrentTB.Click, RefreshTable_Table.Click
 
         Try
             RemoveTableCalculateEvent()

@@ -6,7 +6,7 @@ Partial Public Class Addin
 
 
     ' Handles the click event, triggered by the user
-    Private Sub OnTableModifySetting(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles TableSetting.Click
+    Private Sub OnTableModifySetting(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles TableSetting.Click, TableSetMenu_Table.Click
         Dim dlg As FTableAndSingleValue_TableModifySetting = New FTableAndSingleValue_TableModifySetting
         ShowFormOwned(dlg, New CGetWinHandle(CToolUtils.GetActiveWindow))
     End Sub

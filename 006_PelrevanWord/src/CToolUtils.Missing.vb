@@ -328,12 +328,13 @@ Partial Public Class CToolUtils
         find.Format = value
     End Sub
 
+    ''' <summary>Word's own bindings of the keys are cleared (CreateAndDelShortKey calls CreateLRMShortKey, so calling it back would loop).</summary>
     Private Shared Sub ClearShortKeyBindings()
-        Addin.CurrentInstance.CreateAndDelShortKey(False)
+        ClearLRMShortKey()
     End Sub
 
+    ''' <summary>Nothing is bound in Word: the add-in's keys are its keyboard shortcuts, which CreateAndDelShortKey enables.</summary>
     Private Shared Sub CreateShortKeyBindings()
-        Addin.CurrentInstance.CreateAndDelShortKey(True)
     End Sub
 
     ''' <summary>

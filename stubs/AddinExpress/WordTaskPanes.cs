@@ -28,10 +28,11 @@ namespace AddinExpress.WD
     /// <summary>
     /// Showing raises BeforeTaskPaneShow (a handler that sets Visible = False keeps it hidden), then AfterTaskPaneShow;
     /// hiding raises AfterTaskPaneHide. The user's close button hides the pane instead of disposing it.
+    /// Load comes when the pane is first really shown, after BeforeTaskPaneShow let it show.
     /// </summary>
-    public class ADXWordTaskPane : Form
+    public class ADXWordTaskPane : AddinExpress.Extensions.ADXForm
     {
-        private bool _inBeforeShow, _showRequested;
+        private bool _inBeforeShow, _showRequested, _loadPending;
 
         public event ADXBeforeTaskPaneShow_EventHandler ADXBeforeTaskPaneShow;
         public event ADXBeforeTaskPaneShow_EventHandler BeforeTaskPaneShow;
@@ -48,18 +49,19 @@ namespace AddinExpress.WD
             if (_inBeforeShow) { _showRequested = value; return; }
             if (value && !Visible)
             {
-                // Shown first, so that a handler's Visible = False reaches here as a change and is kept.
-                base.SetVisibleCore(true);
-                var before = new ADXBeforeTaskPaneShowEventArgs();
+                // Shown first (Load held back), so that a handler's Visible = False reaches here as a change and is kept.
                 _inBeforeShow = true;
                 _showRequested = true;
+                var before = new ADXBeforeTaskPaneShowEventArgs();
                 try
                 {
+                    base.SetVisibleCore(true);
                     ADXBeforeTaskPaneShow?.Invoke(this, before);
                     BeforeTaskPaneShow?.Invoke(this, before);
                 }
                 finally { _inBeforeShow = false; }
                 if (!_showRequested) { base.SetVisibleCore(false); return; }
+                if (_loadPending) { _loadPending = false; base.OnLoad(EventArgs.Empty); }
                 var after = new ADXAfterTaskPaneShowEventArgs();
                 ADXAfterTaskPaneShow?.Invoke(this, after);
                 AfterTaskPaneShow?.Invoke(this, after);
@@ -72,6 +74,12 @@ namespace AddinExpress.WD
                 AfterTaskPaneHide?.Invoke(this, hidden);
             }
             else base.SetVisibleCore(value);
+        }
+
+        protected override void OnLoad(EventArgs e)
+        {
+            if (_inBeforeShow) _loadPending = true;
+            else base.OnLoad(e);
         }
 
         protected override void OnFormClosing(FormClosingEventArgs e)

@@ -40,7 +40,7 @@ namespace WordHost
             bar.Controls.AddRange(new Control[] { docs, save });
             var middle = new Panel { Dock = DockStyle.Fill };
             middle.Controls.AddRange(new Control[] { view, bar });
-            Controls.AddRange(new Control[] { middle, panes, ribbon, status });
+            Controls.AddRange(new Control[] { middle, ribbon, status });
             docs.SelectedIndexChanged += (s, e) => { if (!listing) Act(() => Activate(word.Documents.ToList()[docs.SelectedIndex])); };
             view.MouseUp += (s, e) => SelectInWord();
             view.ContextMenuStrip = new ContextMenuStrip();
@@ -230,7 +230,10 @@ namespace WordHost
             return (ToolStripItem)item;
         }).ToArray();
 
-        /// <summary>Creates each task pane as a Word window does and shows it; the pane's BeforeTaskPaneShow may keep it hidden.</summary>
+        /// <summary>
+        /// Creates each task pane as a Word window does and shows it; the pane's BeforeTaskPaneShow may keep it hidden.
+        /// The pane area joins the window after that, so a pane that stays hidden is never made on screen.
+        /// </summary>
         private void BuildPanes()
         {
             var items = module.FindComponents<ADXWordTaskPanesManager>().SelectMany(m => m.Items)
@@ -242,10 +245,11 @@ namespace WordHost
                     if (pane == null) return;
                     pane.TopLevel = false;
                     pane.Dock = DockStyle.Top;
-                    pane.VisibleChanged += (s, e) => LayoutPanes();
+                    pane.VisibleChanged += (s, e) => BeginInvoke((Action)LayoutPanes);
                     panes.Controls.Add(pane);
                     if (word.Documents.Count > 0) pane.Visible = true;
                 });
+            Controls.Add(panes);
             LayoutPanes();
         }
 

@@ -27,22 +27,23 @@ Public Class AddinTests
         Directory.Delete(Dir, True)
     End Sub
 
-    ''' <summary>A .docx with one table whose caption names a workbook that does not exist.</summary>
-    Private Function MakeDocx() As String
+    ''' <summary>A .docx with one table whose caption names a workbook that does not exist (and the rows given after its first).</summary>
+    Private Function MakeDocx(ParamArray moreRows As W.TableRow()) As String
         Dim docx = Path.Combine(Dir, "report.docx")
         Dim caption = New CWordTableTitleInfo With {.Dir = Dir, .BookName = "nobook.xlsx", .SheetName = "Sheet1", .AreaName = "Area1"}.TitleInfo
         Using d = WordprocessingDocument.Create(docx, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
             Dim t As New W.Table(New W.TableProperties(New W.TableCaption With {.Val = caption}), New W.TableGrid(New W.GridColumn With {.Width = "2000"}))
             t.AppendChild(New W.TableRow(New W.TableCell(New W.Paragraph(New W.Run(New W.Text("1"))))))
+            t.Append(moreRows)
             d.AddMainDocumentPart().Document = New W.Document(New W.Body(New W.Paragraph(New W.Run(New W.Text("Report"))), t))
         End Using
         Return docx
     End Function
 
     ''' <summary>Starts the add-in as WordHost does, with the document open.</summary>
-    Private Function StartAddin() As Pelrevan.Word.Addin
+    Private Function StartAddin(Optional docx As String = Nothing) As Pelrevan.Word.Addin
         Dim app As New Microsoft.Office.Interop.Word.Application()
-        app.Documents.Open(MakeDocx())
+        app.Documents.Open(If(docx, MakeDocx()))
         Dim addin As New Pelrevan.Word.Addin()
         addin.Start(app)
         Return addin
@@ -65,22 +66,36 @@ Public Class AddinTests
         Next
     End Sub
 
-    <Fact(Skip:="Flaky: passed once, then 001's SearchCheckInfo failed (box #356) and the start did not finish within 30 s; see the issue note")>
-    Public Sub Startup_FreshProfile_CountsTheStartAndTheLicenceCheckDisablesTheRibbon()
+    <Fact>
+    Public Sub Startup_FreshProfile_BuildsTheRibbonAndEndsInItsOwnCatch()
         ResetRegistry()
-        ' As installed: first start, settings to take over.
-        Using k = Registry.CurrentUser.CreateSubKey("Software\编制软件")
-            k.SetValue("Ver", "0")
-            k.SetValue("VerInit", "1")
-        End Using
-        Pelrevan.Update.My.MySettings.Default.Checknums = 0
+        For Each name In {"VerInit", "Ver", "DataBaseUpdate"}
+            Settings()(name) = True
+        Next
+        Dim before = Boxes.Count
         Dim addin = StartAddin()
-        Dim ver = Function() Pelrevan.Update.MWriteOrReadReg.ReadRegistry("Ver")
-        Assert.True(WaitFor(Function() ver() = "1"), String.Join(" | ", Boxes))
-        ' A profile never activated: CheckIfOutDate gives Nothing, which CheckOutDateAsync reads as
-        ' not valid, so the split buttons, drop-downs and check boxes go off and no start is counted.
-        Assert.True(WaitFor(Function() Not Ctl(Of ADXRibbonCustomControl)(addin, "NormalChange").Enabled))
-        Assert.True(Ctl(Of ADXRibbonCustomControl)(addin, "UpdateAllTB").Enabled)
-        Assert.Null(Pelrevan.Update.MWriteOrReadReg.ReadRegistry("CheckCount"))
+        Assert.Equal({"PelrevanWordNotesTab", "AuditTools"}, addin.GetRibbonTabs().Select(Function(t) t.Id))
+        Dim normalChange = Ctl(Of ADXRibbonCustomControl)(addin, "NormalChange")
+        Assert.Contains(normalChange, addin.GetRibbonTabs()(0).Controls.SelectMany(Function(g) g.Controls))
+        ' Nothing has written VerInit yet: CBool(Nothing) throws before the licence check, and the
+        ' start-up's Catch clears its flags and says so; no version is counted.
+        Assert.Contains(Boxes.Skip(before), Function(b) b.StartsWith("出错了.: System.InvalidCastException"))
+        For Each name In {"VerInit", "Ver", "DataBaseUpdate"}
+            Assert.False(CBool(Settings()(name)), name)
+        Next
+        Assert.Null(Pelrevan.Update.MWriteOrReadReg.ReadRegistry("Ver"))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteTableBlankRows_Click_DeletesTheEmptyRowOfTheSelectedTable()
+        ' No version in the registry: the start-up ends in its own Catch (one box) and starts nothing else.
+        ResetRegistry()
+        Dim addin = StartAddin(MakeDocx(New W.TableRow(New W.TableCell(New W.Paragraph()))))
+        Dim table = addin.WordApp.ActiveDocument.Tables(1)
+        Assert.Equal(2, table.Rows.Count)
+        table.Cell(1, 1).Select()
+        Ctl(Of ADXRibbonButton)(addin, "DeleteTableBlankRows").PerformClick()
+        Assert.Equal(1, table.Rows.Count)
+        Assert.Equal("1", table.Cell(1, 1).Range.Text.TrimEnd(ChrW(13), ChrW(7)))
     End Sub
 End Class

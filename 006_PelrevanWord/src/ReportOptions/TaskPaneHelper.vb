@@ -14,7 +14,7 @@ Module TaskPaneHelper
                 myADXTaskPane.Invoke(New RefreshCallback(
                 Sub()
                     Dim tree As System.Windows.Forms.TreeView
-                    tree = myADXTaskPane.Controls("tree_Result")
+                    tree = myADXTaskPane.Controls("TreeView1")
                     ' Only the children of the top-level category nodes are cleared. The
                     ' categories stay so ErrResultIndex can still address them by position.
                     For Each node As Windows.Forms.TreeNode In tree.Nodes
