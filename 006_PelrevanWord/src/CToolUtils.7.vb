@@ -31,13 +31,13 @@ Partial Public Class CToolUtils
                     If dic.ContainsKey(pInfo.Name) Then
                         sValue = dic(pInfo.Name)
                         Select Case pInfo.PropertyType.Name
-                            Case "Single"
+                            Case "Boolean"
                                 pInfo.SetValue(MyCTableFormatSet, Boolean.Parse(sValue), Nothing)
-                            Case "sbyte"
+                            Case "Single"
                                 pInfo.SetValue(MyCTableFormatSet, Single.Parse(sValue), Nothing)
-                            Case "long"
+                            Case "Int32"
                                 pInfo.SetValue(MyCTableFormatSet, Integer.Parse(sValue), Nothing)
-                            Case "integer"
+                            Case "Byte"
                                 pInfo.SetValue(MyCTableFormatSet, Byte.Parse(sValue), Nothing)
                             Case Else
                                 pInfo.SetValue(MyCTableFormatSet, sValue, Nothing)

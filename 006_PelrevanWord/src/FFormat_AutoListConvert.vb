@@ -43,8 +43,7 @@ Public Class FFormat_AutoListConvert
     End Sub
 
     Private Sub NumberAutoChange(Word As Microsoft.Office.Interop.Word.Application, ByVal AutoListStartNum As Integer)
-        Dim AutoSp = CReportFormat.CListNumber.CreateOneNumber(Nothing, AutoListStartNum),
-            ReStr = CReportFormat.CListNumber.WordNumSearchStr(Nothing)
+        Dim AutoSp = CReportFormat.CListNumber.CreateOneNumber(Nothing, AutoListStartNum)
 
         With Word.ActiveDocument.Bookmarks
             For Each Stylex In AutoSp
@@ -60,7 +59,7 @@ Public Class FFormat_AutoListConvert
                 With RG.Find
                     CType(.Replacement, Replacement).ClearFormatting()
                     .ClearFormatting()
-                    .Text = ReStr
+                    .Text = CReportFormat.CListNumber.WordNumSearchStr(Stylex)
                     .Forward = True
                     .MatchWildcards = True
                 End With

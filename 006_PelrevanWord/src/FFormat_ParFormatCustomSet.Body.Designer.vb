@@ -67,9 +67,9 @@ Partial Public Class FFormat_ParFormatCustomSet
         LabelX20 = NewLabel("LabelX20", "") : LabelX27 = NewLabel("LabelX27", "")
 
         TabControl1 = New Norneto.Windows.Forms.TabControl() With {.Name = "TabControl1", .Dock = DockStyle.Fill}
-        TabPage1 = New Norneto.Windows.Forms.TabPage() With {.Name = "TabPage1", .Text = "段落格式"}
-        TabPage2 = New Norneto.Windows.Forms.TabPage() With {.Name = "TabPage2", .Text = "页面设置"}
-        TabPage3 = New Norneto.Windows.Forms.TabPage() With {.Name = "TabPage3", .Text = "序号"}
+        TabPage1 = New Norneto.Windows.Forms.TabPage() With {.Name = "TabPage1", .Title = "段落格式"}
+        TabPage2 = New Norneto.Windows.Forms.TabPage() With {.Name = "TabPage2", .Title = "页面设置"}
+        TabPage3 = New Norneto.Windows.Forms.TabPage() With {.Name = "TabPage3", .Title = "序号"}
         TabPage1.Controls.Add(TableLayoutPanel1) : TabPage1.Controls.Add(TitleLevel)
         TabPage2.Controls.Add(TableLayoutPanel4)
         TabPage3.Controls.Add(ListNumReport) : TabPage3.Controls.Add(TableLayoutPanel2) : TabPage3.Controls.Add(TableLayoutPanel3)

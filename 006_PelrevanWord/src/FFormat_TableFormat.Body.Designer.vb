@@ -50,7 +50,7 @@ Partial Public Class FFormat_TableFormat
                 NewLabel("LabelX8", "行距"), LineSpacingRule, RuleValue, LineSpacingExatrly})
 
         ' 表格
-        TableWidthCheckBox = NewCheck("TableWidthCheckBox", "表格宽度(%)") : TableWidthComboBox = NewCombo("TableWidthComboBox", {"100", "90", "80"}, ComboBoxStyle.DropDown)
+        TableWidthCheckBox = NewCheck("TableWidthCheckBox", "表格宽度") : TableWidthComboBox = NewCombo("TableWidthComboBox", {"适应窗口", "根据内容", "固定宽度"})
         RowsHeightCheckBox = NewCheck("RowsHeightCheckBox", "行高(厘米)") : RowsHeight = NewInput("RowsHeight", 0.6)
         TableAliCheckBox = NewCheck("TableAliCheckBox", "表格对齐") : TableAliComboBox = NewCombo("TableAliComboBox", aligns)
         HeadTitleCenterCheckBox = NewCheck("HeadTitleCenterCheckBox", "标题行居中")
@@ -90,7 +90,7 @@ Partial Public Class FFormat_TableFormat
         Dim panels = {TableLayoutPanel1, TableLayoutPanel3, TableLayoutPanel4, TableLayoutPanel5}
         Dim titles = {"字体段落", "表格", "单元格对齐", "其他"}
         For i = 0 To 3
-            pages(i).Text = titles(i) : pages(i).Name = "TabPage" & (i + 1)
+            pages(i).Title = titles(i) : pages(i).Name = "TabPage" & (i + 1)
             pages(i).Controls.Add(panels(i))
         Next
         TabControl1.Dock = DockStyle.Fill
@@ -129,7 +129,8 @@ Partial Public Class FFormat_TableFormat
 
     Private Shared Function NewCombo(name As String, items As String(), Optional style As ComboBoxStyle = ComboBoxStyle.DropDownList) As ComboBox
         Dim c As New ComboBox() With {.Name = name, .DropDownStyle = style, .Width = 160}
-        If items IsNot Nothing Then c.Items.AddRange(items) : c.SelectedIndex = 0
+        ' The item's index is its value: SaveFrmSet keeps SelectedValue and InitionalFrm sets it back as a Double.
+        If items IsNot Nothing Then c.DisplayMember = "Value" : c.ValueMember = "Key" : c.DataSource = items.Select(Function(t, i) New KeyValuePair(Of Double, String)(i, t)).ToList()
         Return c
     End Function
 

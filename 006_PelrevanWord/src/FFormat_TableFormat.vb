@@ -28,7 +28,7 @@ Partial Public Class FFormat_TableFormat
                                                                  ' filter condition, so only properties that are
                                                                  ' switched on are counted. If none are on, the
                                                                  ' warning at 81 is shown instead of formatting.
-                                                                 Return x.GetValue(paras)
+                                                                 Return x.PropertyType Is GetType(Boolean) AndAlso x.GetValue(paras)
                                                              End Function).Select(Function(x)
                                                                                       Return x.Name
                                                                                   End Function).ToList

@@ -250,6 +250,9 @@ namespace Microsoft.Office.Interop.Word
     {
         readonly Document doc;
         internal Window(Document d) { doc = d; }
+        static int handles = 0x10000;
+        /// <summary>A number of its own per window, standing for the window handle.</summary>
+        public int Hwnd { get; } = System.Threading.Interlocked.Increment(ref handles);
         public View View { get; } = new View();
         public Selection Selection => doc.Sel;
         public Document Document => doc;

@@ -38,7 +38,7 @@ namespace Microsoft.Office.Interop.Word
 
     internal class WTable
     {
-        public List<WRow> Rows = new List<WRow>(); public string Title = "", Descr = "", StyleName; public int Start, End, GridCols;
+        public List<WRow> Rows = new List<WRow>(); public string Title = "", Descr = "", StyleName; public int Start, End, GridCols; public Borders Borders = new Borders();
         public int Columns => Math.Max(GridCols, Rows.Count == 0 ? 0 : Rows.Max(r => r.Cells.Sum(c => c.Span)));
         public WRow AddRow(int cols, int at = -1)
         {

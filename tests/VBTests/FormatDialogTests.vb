@@ -88,4 +88,135 @@ Public Class FormatDialogTests
         End Try
     End Sub
 
+    ''' <summary>Switches every table-format option off through the dialog's own "all" box, then on for the given ones.</summary>
+    Private Shared Sub ChooseTableOptions(f As Form, ParamArray names As String())
+        Dim all = DirectCast(Member(f, "CheckBox1"), CheckBox)
+        all.Checked = True : all.Checked = False
+        For Each n In names
+            DirectCast(Member(f, n), CheckBox).Checked = True
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TableFormatCentresTheTitleRowWithTheSavedOptions()
+        Dim app = StartWord(MakeDocx({}, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}))
+        Dim f As New Pelrevan.Word.FFormat_TableFormat()
+        Try
+            f.Show()
+            WaitFor(Function() False, 2) ' the four panels load on pool threads
+            ChooseTableOptions(f, "HeadTitleCenterCheckBox")
+            Dim seen = Boxes.Count
+            DirectCast(Member(f, "ApplyButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Dim table = app.ActiveDocument.Tables(1)
+            Assert.Empty(Boxes.Skip(seen))
+            Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphCenter, table.Cell(1, 1).Range.ParagraphFormat.Alignment)
+            Assert.NotEqual(Word.WdParagraphAlignment.wdAlignParagraphCenter, table.Cell(2, 1).Range.ParagraphFormat.Alignment)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TableFormatWithNoOptionOnLeavesTheTable()
+        Dim app = StartWord(MakeDocx({}, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}))
+        Dim f As New Pelrevan.Word.FFormat_TableFormat()
+        Try
+            f.Show()
+            WaitFor(Function() False, 2)
+            ChooseTableOptions(f)
+            Dim seen = Boxes.Count
+            DirectCast(Member(f, "ApplyButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Assert.Empty(Boxes.Skip(seen))
+            Assert.NotEqual(Word.WdParagraphAlignment.wdAlignParagraphCenter, app.ActiveDocument.Tables(1).Cell(1, 1).Range.ParagraphFormat.Alignment)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TableBorderSetColoursTheTickedEdgesOnly()
+        Dim app = StartWord(MakeDocx({}, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}))
+        Dim f As New Pelrevan.Word.FFormat_TableBorderSet()
+        Try
+            f.Show()
+            Dim all = DirectCast(Member(f, "CheckAll"), CheckBox)
+            all.Checked = True : all.Checked = False
+            Dim grid = DirectCast(Member(f, "DataGridView1"), DataGridView)
+            grid(3, 0).Value = True ' the title's top edge
+            Dim shading As Object = Member(f, "Report1")
+            For r = 1 To 3
+                shading(r, 2).Value = False
+            Next
+            Dim seen = Boxes.Count
+            DirectCast(Member(f, "BorderButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Dim borders = app.ActiveDocument.Tables(1).Borders
+            Assert.Empty(Boxes.Skip(seen))
+            Assert.Equal(CType(255, Word.WdColor), borders(Word.WdBorderType.wdBorderTop).Color)
+            Assert.Equal(Word.WdColor.wdColorAutomatic, borders(Word.WdBorderType.wdBorderBottom).Color)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AutoListConvertGoesThroughEachTickedNumberingStyle()
+        Dim app = StartWord(MakeDocx({}, {New String() {"1、Cash", "90"}}))
+        app.ActiveDocument.Bookmarks.Add("ALCList", app.ActiveDocument.Tables(1).Range)
+        Dim db = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB.GetConnection("")
+        db.Ado.ExecuteCommand("insert into ParApply_FromTextToStyle (TitleLevel, BeforeNum, Style, FengeFu, StyleName, SetCheck) values ('2', '', 'Heading 2 Number', '、', 'ALCList', 1)")
+        Dim f As New Pelrevan.Word.FFormat_AutoListConvert()
+        Try
+            f.Show()
+            DirectCast(Member(f, "NumericUpDown1"), NumericUpDown).Value = 3
+            Dim seen = Boxes.Count
+            DirectCast(Member(f, "StartExchangeButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Assert.Empty(Boxes.Skip(seen))
+            Assert.False(app.ActiveDocument.Bookmarks.Exists("ALCList"))
+            Assert.Equal(3, CInt(Settings()("AutoListStartNum")))
+        Finally
+            f.Close()
+            db.Ado.ExecuteCommand("delete from ParApply_FromTextToStyle where StyleName = 'ALCList'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FileNavListsTheOpenDocuments()
+        Dim app = StartWord(MakeDocx({("Body text", 0)}, Nothing))
+        Dim f As New Pelrevan.Word.FOther_FileNav()
+        Try
+            f.Show()
+            Dim tree = DirectCast(Member(f, "FileNavTree"), TreeView)
+            Dim names = Function() tree.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)().Append(n)).Select(Function(n) n.Text).ToList()
+            Assert.True(WaitFor(Function() names().Any(Function(t) t.Contains("report")), 10), String.Join(",", names()))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PageSetPutsThePageNumberInTheHeader()
+        Dim app = StartWord(MakeDocx({("Body text", 0)}, Nothing))
+        Dim f As New Pelrevan.Word.FFormat_PageSet()
+        Try
+            f.Show()
+            WaitFor(Function() False, 1)
+            DirectCast(Member(f, "PageStyle"), ComboBox).SelectedIndex = 2
+            DirectCast(Member(f, "NumStyle"), ComboBox).SelectedIndex = 0
+            DirectCast(Member(f, "PageLocation"), ComboBox).SelectedIndex = 1
+            DirectCast(Member(f, "FontSize"), ComboBox).SelectedIndex = 8
+            DirectCast(Member(f, "HeaderBorder"), ComboBox).SelectedIndex = 0
+            DirectCast(Member(f, "FooterBorder"), ComboBox).SelectedIndex = 0
+            DirectCast(Member(f, "StartPageNum"), DevComponents.Editors.IntegerInput).Value = 1
+            Dim seen = Boxes.Count
+            DirectCast(Member(f, "ButtonX1"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Dim header = Function() app.ActiveDocument.Sections(1).Headers(1).Range
+            WaitFor(Function() header().Fields.Count > 0, 10)
+            Assert.Empty(Boxes.Skip(seen))
+            Assert.Equal(Word.WdFieldType.wdFieldPage, header().Fields(1).Type)
+            Assert.StartsWith("第", header().Text)
+            Assert.Equal("Body text", app.ActiveDocument.Paragraphs(1).Range.Text.TrimEnd(ChrW(13)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class

@@ -82,6 +82,7 @@ namespace Reporting
         }
         public Font Font { get; set; }
         public StringAlignment Alignment { get; set; }
+        public StringAlignment LineAlignment { get; set; } = StringAlignment.Center;
         public Color BackColor { get; set; }
         public Color Color { get => BackColor; set => BackColor = value; }
         public Cell CellStyle => this;

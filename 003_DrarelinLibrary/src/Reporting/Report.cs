@@ -461,7 +461,7 @@ namespace Reporting
             if (cell.DrawMode == CellDrawMode.Button || cell.EditType == typeof(ButtonEditor))
                 Renderer.DrawRibbonButton(g, Rectangle.Inflate(r, -1, -1), 0);
             if (cell.Value is Image img) { g.DrawImage(img, FitImage(img, tr)); return; }
-            var sf = new StringFormat { LineAlignment = StringAlignment.Center, Trimming = StringTrimming.EllipsisCharacter };
+            var sf = new StringFormat { LineAlignment = cell.LineAlignment, Trimming = StringTrimming.EllipsisCharacter };
             sf.Alignment = cell.TextFormat == TextFormat.Number && cell.Alignment == StringAlignment.Near ? StringAlignment.Far : cell.Alignment;
             if (cell.TextFormat != TextFormat.WordWrap && cell.TextFormat != TextFormat.MultiLine) sf.FormatFlags |= StringFormatFlags.NoWrap;
             using (var fb = new SolidBrush(fore)) g.DrawString(text, cell.Font ?? Font, fb, tr, sf);

@@ -1831,7 +1831,7 @@ Friend Module DesignerAccessors
     End Sub
 
     Friend Sub SetReportAllowResizeColumns(a As Object, b As Object)
-        a.AllowResizeColumns = b
+        a.AllowColumnResize = b
     End Sub
 
     Friend Sub SetReportAllowResizeRows(a As Object, b As Object)
@@ -2110,7 +2110,8 @@ Friend Module DesignerAccessors
     End Sub
 
     Friend Sub SetTabPageSelected(a As Object, b As Object)
-        a.Selected = b
+        ' A Norneto page is selected through its tab control.
+        If b Then a.Parent.SelectedTab = a
     End Sub
 
     Friend Sub SetTabPageSize(a As Object, b As Object)
