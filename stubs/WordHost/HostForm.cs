@@ -153,8 +153,17 @@ namespace WordHost
                 foreach (var group in tab.Controls)
                 {
                     var box = new GroupBox { AutoSize = true, AutoSizeMode = AutoSizeMode.GrowAndShrink, Height = 125 };
-                    var flow = new FlowLayoutPanel { FlowDirection = FlowDirection.TopDown, AutoSize = true, Location = new Point(4, 16), MaximumSize = new Size(0, 100) };
-                    foreach (var c in group.Controls) AddWidget(flow, c);
+                    // Three controls a column, as a ribbon group shows them (a top-down flow does not widen under Mono).
+                    var flow = new FlowLayoutPanel { AutoSize = true, WrapContents = false, Location = new Point(4, 16) };
+                    var all = new Panel();
+                    foreach (var c in group.Controls) AddWidget(all, c);
+                    var widgets = all.Controls.Cast<Control>().ToArray();
+                    for (int i = 0; i < widgets.Length; i += 3)
+                    {
+                        var column = new FlowLayoutPanel { FlowDirection = FlowDirection.TopDown, WrapContents = false, AutoSize = true };
+                        column.Controls.AddRange(widgets.Skip(i).Take(3).ToArray());
+                        flow.Controls.Add(column);
+                    }
                     box.Controls.Add(flow);
                     strip.Controls.Add(box);
                     Track(group, box);
