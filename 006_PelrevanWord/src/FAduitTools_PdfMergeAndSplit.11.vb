@@ -7,7 +7,7 @@ Imports Pelrevan.Common
 Partial Public Class FAduitTools_PdfMergeAndSplit
     Inherits Office2007Form
 
-    Private Async Sub OnMergeButtonClick2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Async Sub OnMergeButtonClick2(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImageCompress.Click
 
         Dim exts() As String = {"*.jpg", "*.jpeg", "*.png", "*.bmp"}
         Dim fileList As List(Of String) = CollectFilePaths(exts)

@@ -139,7 +139,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 
 #Region "拆分-合并-导出文件到文件夹"
 
-    Private Sub OnMergeButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnMergeButtonClick(sender As Object, e As EventArgs) Handles SplitPDF.Click
         Dim existname As Boolean
         Try
             ' Needs more than one grid row; only the file in row 1, column 2 is split, and only if

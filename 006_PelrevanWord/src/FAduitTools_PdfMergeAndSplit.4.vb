@@ -106,7 +106,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 
     End Sub
 
-    Private Sub RunMergeInBackground(sender As Object, e As EventArgs)
+    Private Sub RunMergeInBackground(sender As Object, e As EventArgs) Handles Baidu_VatInvoice.Click
 
         ' A single row means only row 0 exists, so there is nothing to process.
         Dim bSingleRow As Boolean = GetRowCount(GetReport1(Me)) = 1

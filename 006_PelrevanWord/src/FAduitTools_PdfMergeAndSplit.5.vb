@@ -213,7 +213,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles BaiduApikey.TextChanged
         Dim setting = My.Settings
         ' Copies the text box value into user settings and persists it at once.
         setting.BaiduApiKey = Me.BaiduApikey.Text
@@ -227,7 +227,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     End Sub
 
 
-    Private Sub OnSettingsSaved(sender As Object, e As EventArgs)
+    Private Sub OnSettingsSaved(sender As Object, e As EventArgs) Handles CustomsAkey.TextChanged
         Dim setting = My.Settings
         ' Copies the customs key text into user settings and persists it at once.
         setting.ChinaCustomsAppKey = Me.CustomsAkey.Text

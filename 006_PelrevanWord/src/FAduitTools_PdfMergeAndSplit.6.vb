@@ -40,7 +40,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     ''' <param name="sender">触发对象</param>
     ''' <param name="e">事件信息</param>
     ''' <remarks></remarks>
-    Private Sub MergePdfFiles(sender As Object, e As EventArgs)
+    Private Sub MergePdfFiles(sender As Object, e As EventArgs) Handles ImageRotate.Click
         Dim extensions As String() = New String() {"", "", "", ""}
         Dim files As List(Of String) = CollectFilePaths(extensions)
         ' Both options are read once, so changing them during the loop has no effect on this
@@ -74,7 +74,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     ''' <param name="sender">触发对象</param>
     ''' <param name="e">事件信息</param>
     ''' <remarks></remarks>
-    Private Sub BrowseAndAddPdfs(sender As Object, e As EventArgs)
+    Private Sub BrowseAndAddPdfs(sender As Object, e As EventArgs) Handles SelectFiles.Click
         Try
             Dim paths = OpenPdfFiles()
             PopulateReport(paths)
@@ -119,15 +119,15 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     ''' <param name="sender">触发对象</param>
     ''' <param name="e">事件信息</param>
     ''' <remarks></remarks>
-    Private Sub OpenOutputFile(sender As Object, e As EventArgs)
+    Private Sub OpenOutputFile(sender As Object, e As EventArgs) Handles ButtonItem10.Click
         Process.Start(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "Word模板\PDF文件拆分操作说明.pdf"))
     End Sub
 
-    Private Sub EnableButtons(sender As Object, e As EventArgs)
+    Private Sub EnableButtons(sender As Object, e As EventArgs) Handles ItemMoveUp.Click
         MoveReportSelection(True, Report1)
     End Sub
 
-    Private Sub DisableButtons(sender As Object, e As EventArgs)
+    Private Sub DisableButtons(sender As Object, e As EventArgs) Handles ItemMoveDown.Click
         MoveReportSelection(False, Report1)
     End Sub
 
@@ -137,7 +137,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub RemoveSelectedItems(sender As Object, e As EventArgs)
+    Private Sub RemoveSelectedItems(sender As Object, e As EventArgs) Handles ReportClear.Click
         Dim current = CType(Report1, Reporting.Report)
         ' The file list, report rows and list box are all cleared so they stay in step.
         CollectedFiles.Clear()
@@ -154,7 +154,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     ''' <param name="sender">触发对象</param>
     ''' <param name="e">事件对象</param>
     ''' <remarks></remarks>
-    Private Sub UpdateButtonStates(sender As Object, e As EventArgs)
+    Private Sub UpdateButtonStates(sender As Object, e As EventArgs) Handles zidingyiPageSplit.CheckedChanged
         ' All custom-split controls follow the checkbox together.
         Dim isEnabled As Boolean = zidingyiPageSplit.Checked
         IntegerInput1.Enabled = isEnabled
@@ -173,7 +173,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     ''' <param name="sender">触发对象</param>
     ''' <param name="e">事件信息</param>
     ''' <remarks></remarks>
-    Private Sub AddPageRange(sender As Object, e As EventArgs)
+    Private Sub AddPageRange(sender As Object, e As EventArgs) Handles AddpageSpit.Click
         ' Both values must be at least 1. The range is stored as smaller then larger, so
         ' entering 9 and 3 gives the same range as 3 and 9.
         If IntegerInput1.Value >= 1 AndAlso IntegerInput2.Value >= 1 Then
@@ -185,12 +185,12 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
         End If
     End Sub
 
-    Private Sub ShowCurrentSettings(sender As Object, e As EventArgs)
+    Private Sub ShowCurrentSettings(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged
         ' An angle can be entered only when RadioButton4 is checked.
         RotaImageAngle.Enabled = RadioButton4.Checked
     End Sub
 
-    Private Sub SaveSettings(sender As Object, e As EventArgs)
+    Private Sub SaveSettings(sender As Object, e As EventArgs) Handles BaiduSecretKey.TextChanged
         Dim setting As My.MySettings
         setting = My.Settings
         ' Only the Baidu secret key is written here. Save persists it to user settings.
@@ -201,7 +201,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 #End Region '方法,文件数据源PDF文件列表
 
 #Region "点击输出路径,浏览选择,并更新缓存"
-    Private Sub LoadSettings(sender As Object, e As EventArgs)
+    Private Sub LoadSettings(sender As Object, e As EventArgs) Handles CustomsSkey.TextChanged
         Dim setting As My.MySettings
         setting = My.Settings
         ' Only the customs secret key is written here, and Save persists it.
@@ -212,7 +212,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 #End Region
 
 #Region "点击入口,响应调用PDF预览窗体"
-    Private Sub ShowSelectedItemText(sender As Object, e As MouseEventArgs)
+    Private Sub ShowSelectedItemText(sender As Object, e As MouseEventArgs) Handles ListBoxAdv3.MouseDoubleClick
         If ListBoxAdv3.SelectedItem IsNot Nothing Then
             ShowPdfByPath(ListBoxAdv3.SelectedItem.ToString())
         End If
@@ -224,14 +224,14 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     End Function
 
 #Region "PDF预览方法,滚轮移动切换,鼠标事件,失控"
-    Private Sub ShowPreviewOnMouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub ShowPreviewOnMouseDown(sender As Object, e As MouseEventArgs) Handles LeftXuanZhuan.MouseDown
         ' Rotation is skipped while no document is loaded.
         If PdfViewer.Document IsNot Nothing Then
             PdfViewer.Renderer.RotateLeft()
         End If
     End Sub
 
-    Private Sub HidePreviewOnMouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub HidePreviewOnMouseUp(sender As Object, e As MouseEventArgs) Handles RightXuanZhuan.MouseUp
         If PdfViewer.Document IsNot Nothing Then
             PdfViewer.Renderer.RotateRight()
         End If
@@ -281,7 +281,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     ''' <param name="sender">触发对象</param>
     ''' <param name="e">事件信息</param>
     ''' <remarks></remarks>
-    Private Sub BrowseOutputFolder(sender As Object, e As EventArgs)
+    Private Sub BrowseOutputFolder(sender As Object, e As EventArgs) Handles WaterMarkText.ButtonCustomClick
         Dim ptah As String = CToolUtils.OpenFileDialoge("请选择拆分文档保存路径", "请选择拆分文档预览路径", Nothing)
         ' A Nothing result leaves the current path text unchanged.
         If ptah IsNot Nothing Then
@@ -291,7 +291,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 #End Region
 
 #Region "其他按钮事件,文件选择,列表上下移动,右键菜单,PDF查看窗体,参数窗体,设置面板"
-    Private Sub RefreshPageCounters(sender As Object, e As EventArgs)
+    Private Sub RefreshPageCounters(sender As Object, e As EventArgs) Handles AddPageCheckBox.CheckedChanged
         ' The first-page value and page style are enabled only when page numbers are being
         ' added.
         FirstPageValue.Enabled = AddPageCheckBox.Checked
@@ -300,7 +300,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 #End Region
 
 #Region "其他按钮事件,文件选择,列表上下移动,右键菜单,PDF查看窗体,参数窗体,设置面板"
-    Private Sub UpdateSelectedCount(sender As Object, e As EventArgs)
+    Private Sub UpdateSelectedCount(sender As Object, e As EventArgs) Handles AddWaterMarkCheckbox.CheckedChanged
         WaterMarkText.Enabled = AddWaterMarkCheckBox.Checked
     End Sub
 

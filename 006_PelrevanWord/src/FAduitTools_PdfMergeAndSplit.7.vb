@@ -12,7 +12,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 
     Friend WithEvents IconImageList As System.Windows.Forms.ImageList
 
-    Private Sub ApplySettings(sender As Object, e As EventArgs)
+    Private Sub ApplySettings(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim c As My.MySettings = GetAppSettings()
         ' Each call copies one saved key from the settings into its text box, replacing whatever
         ' the box held.
@@ -32,7 +32,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
         Return AllowedExtensions.Contains(CStr(LowercaseText(GetFileExtension(x))))
     End Function
 
-    Private Sub ClearFileSelection()
+    Private Sub ClearFileSelection() Handles Baidu_OCRText.Click
         MergeAndSplitPdfs()
     End Sub
 
@@ -50,13 +50,13 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
         OpenResultFile(a)
     End Sub
 
-    Private Sub SetCustomSplitMode()
+    Private Sub SetCustomSplitMode() Handles HaiGuanBaoGuandan.Click
         ' This method passes 1 and SetEachPageSplitMode passes 2, so the two codes must stay
         ' distinct for ProcessDocuments to tell the modes apart.
         ProcessDocuments(1)
     End Sub
 
-    Private Sub SetEachPageSplitMode()
+    Private Sub SetEachPageSplitMode() Handles HaiGuanShuiDan.Click
         ProcessDocuments(2)
     End Sub
 

@@ -6,7 +6,7 @@ Imports DevComponents.DotNetBar
 Partial Public Class FAduitTools_PdfMergeAndSplit
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Async Sub HandleMergeClick(sender As Object, e As EventArgs)
+    Private Async Sub HandleMergeClick(sender As Object, e As EventArgs) Handles CovertToPdfbutton.Click
             If Report1.RowCount = 1 Then Exit Sub
 
             Dim files = CollectFilePaths(Nothing)

@@ -6,7 +6,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     Inherits DevComponents.DotNetBar.Office2007Form
 
 
-    Private Async Sub OnMergeClick(sender As Object, e As EventArgs)
+    Private Async Sub OnMergeClick(sender As Object, e As EventArgs) Handles PdfMerge.Click
         ' Runs only when Report1 has more than one row and the user confirms.
         If Me.Report1.RowCount > 1 AndAlso MessageBox.Show(Me, "Do you want to merge again?", "Prompt", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             Try

@@ -8,40 +8,146 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 
     Private Delegate Sub MergeWorker(invoiceType As Byte)
 
+    ''' <summary>The controls the code uses, in the plainest layout: the three tool bars on top, the
+    ''' file grid with the tip line, the options on the right and the preview beside them. Captions
+    ''' are the controls' names (the first commit keeps no caption text).</summary>
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
         Me.StyleManager1 = New DevComponents.DotNetBar.StyleManager(Me._components)
+        Me.IconImageList = New System.Windows.Forms.ImageList(Me._components)
+        Me.RibbonBar1 = New DevComponents.DotNetBar.RibbonBar()
+        Me.RibbonBar2 = New DevComponents.DotNetBar.RibbonBar()
+        Me.RibbonBar3 = New DevComponents.DotNetBar.RibbonBar()
+        Me.CovertToPdfbutton = New DevComponents.DotNetBar.ButtonItem("CovertToPdfbutton", "CovertToPdfbutton")
+        Me.PdfMerge = New DevComponents.DotNetBar.ButtonItem("PdfMerge", "PdfMerge")
+        Me.SplitPDF = New DevComponents.DotNetBar.ButtonItem("SplitPDF", "SplitPDF")
+        Me.ExtractImageFromPDF = New DevComponents.DotNetBar.ButtonItem("ExtractImageFromPDF", "ExtractImageFromPDF")
+        Me.ResizeImage = New DevComponents.DotNetBar.ButtonItem("ResizeImage", "ResizeImage")
+        Me.ImageCompress = New DevComponents.DotNetBar.ButtonItem("ImageCompress", "ImageCompress")
+        Me.ImageRotate = New DevComponents.DotNetBar.ButtonItem("ImageRotate", "ImageRotate")
+        Me.Baidu_OCRText = New DevComponents.DotNetBar.ButtonItem("Baidu_OCRText", "Baidu_OCRText")
+        Me.Baidu_Table = New DevComponents.DotNetBar.ButtonItem("Baidu_Table", "Baidu_Table")
+        Me.Baidu_VatInvoice = New DevComponents.DotNetBar.ButtonItem("Baidu_VatInvoice", "Baidu_VatInvoice")
+        Me.HaiGuanBaoGuandan = New DevComponents.DotNetBar.ButtonItem("HaiGuanBaoGuandan", "HaiGuanBaoGuandan")
+        Me.HaiGuanShuiDan = New DevComponents.DotNetBar.ButtonItem("HaiGuanShuiDan", "HaiGuanShuiDan")
+        Me.SelectFiles = New DevComponents.DotNetBar.ButtonItem("SelectFiles", "SelectFiles")
+        Me.ItemMoveUp = New DevComponents.DotNetBar.ButtonItem("ItemMoveUp", "ItemMoveUp")
+        Me.ItemMoveDown = New DevComponents.DotNetBar.ButtonItem("ItemMoveDown", "ItemMoveDown")
+        Me.ItemRemove = New DevComponents.DotNetBar.ButtonItem("ItemRemove", "ItemRemove")
+        Me.ReportClear = New DevComponents.DotNetBar.ButtonItem("ReportClear", "ReportClear")
+        Me.ButtonItem10 = New DevComponents.DotNetBar.ButtonItem("ButtonItem10", "ButtonItem10")
+        Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Report1 = New Reporting.Report()
         Me.Tip = New DevComponents.DotNetBar.LabelX()
-        Me.PdfViewer = New PdfiumViewer.PdfViewer()
-        Me.IconImageList = New System.Windows.Forms.ImageList(Me._components)
-        Me.ListBoxAdv1 = New DevComponents.DotNetBar.ListBoxAdv()
-        Me.ListBoxAdv3 = New DevComponents.DotNetBar.ListBoxAdv()
+        Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
+        Me.AddPageCheckBox = New Norneto.Windows.Forms.CheckBox()
+        Me.FirstPageValue = New DevComponents.Editors.IntegerInput()
         Me.PageStyle = New DevComponents.DotNetBar.ListBoxAdv()
+        Me.AddWaterMarkCheckbox = New Norneto.Windows.Forms.CheckBox()
+        Me.WaterMarkText = New DevComponents.DotNetBar.Controls.TextBoxX()
+        Me.GroupBox1 = New Norneto.Windows.Forms.GroupBox()
         Me.EachPageSplit = New Norneto.Windows.Forms.RadioButton()
         Me.zidingyiPageSplit = New Norneto.Windows.Forms.RadioButton()
-        Me.AutoRotate = New Norneto.Windows.Forms.RadioButton()
-        Me.RadioButton4 = New Norneto.Windows.Forms.RadioButton()
-        Me.AddPageCheckBox = New Norneto.Windows.Forms.CheckBox()
-        Me.AddWaterMarkCheckbox = New Norneto.Windows.Forms.CheckBox()
-        Me.OverOldFile = New Norneto.Windows.Forms.CheckBox()
         Me.IntegerInput1 = New DevComponents.Editors.IntegerInput()
         Me.IntegerInput2 = New DevComponents.Editors.IntegerInput()
-        Me.FirstPageValue = New DevComponents.Editors.IntegerInput()
-        Me.RotaImageAngle = New DevComponents.Editors.IntegerInput()
-        Me.CompressImageSize = New DevComponents.Editors.DoubleInput()
         Me.AddpageSpit = New DevComponents.DotNetBar.ButtonX()
         Me.DelpageSpit = New DevComponents.DotNetBar.ButtonX()
-        Me.WaterMarkText = New DevComponents.DotNetBar.Controls.TextBoxX()
+        Me.ListBoxAdv1 = New DevComponents.DotNetBar.ListBoxAdv()
+        Me.CompressImageSize = New DevComponents.Editors.DoubleInput()
+        Me.GroupBox2 = New Norneto.Windows.Forms.GroupBox()
+        Me.AutoRotate = New Norneto.Windows.Forms.RadioButton()
+        Me.RadioButton4 = New Norneto.Windows.Forms.RadioButton()
+        Me.RotaImageAngle = New DevComponents.Editors.IntegerInput()
+        Me.OverOldFile = New Norneto.Windows.Forms.CheckBox()
         Me.BaiduApikey = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.BaiduSecretKey = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.CustomsAkey = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.CustomsSkey = New DevComponents.DotNetBar.Controls.TextBoxX()
+        Me.ListBoxAdv3 = New DevComponents.DotNetBar.ListBoxAdv()
+        Me.Panel2 = New System.Windows.Forms.Panel()
+        Me.ToolBarN1 = New LiuZhenHong.Controls.WFNew.ToolBarN()
+        Me.LeftXuanZhuan = New LiuZhenHong.Controls.WFNew.BaseButtonItem() With {.Text = "LeftXuanZhuan"}
+        Me.RightXuanZhuan = New LiuZhenHong.Controls.WFNew.BaseButtonItem() With {.Text = "RightXuanZhuan"}
+        Me.PdfViewer = New PdfiumViewer.PdfViewer()
+        Me.SuspendLayout()
+        Me.RibbonBar1.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {CovertToPdfbutton, PdfMerge, SplitPDF, ExtractImageFromPDF})
+        Me.RibbonBar2.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {ResizeImage, ImageCompress, ImageRotate, Baidu_OCRText, Baidu_Table, Baidu_VatInvoice, HaiGuanBaoGuandan, HaiGuanShuiDan})
+        Me.RibbonBar3.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {SelectFiles, ItemMoveUp, ItemMoveDown, ItemRemove, ReportClear, ButtonItem10})
+        ' The file grid: 0 mark (row 0 marks all), 1 icon, 2 name, 3 path, 4 time, 5 result.
+        Dim header As New Reporting.Row(), detail As New Reporting.Row()
+        For c As Integer = 0 To 5
+            Me.Report1.Columns.Add(New Reporting.Column() With {.Width = If(c = 3, 360, If(c < 2, 30, 90))})
+            header.Cells.Add(New Reporting.Cell() With {.ReadOnly = c <> 0, .DrawMode = If(c = 0, Reporting.CellDrawMode.CheckBox, Reporting.CellDrawMode.Normal)})
+            detail.Cells.Add(New Reporting.Cell() With {.ReadOnly = c <> 0, .DrawMode = If(c = 0, Reporting.CellDrawMode.CheckBox, Reporting.CellDrawMode.Normal)})
+        Next
+        Me.Report1.HeaderRows.Add(header)
+        Me.Report1.DetailRows.Add(detail)
+        Me.Report1.ReadOnly = False
+        Me.Report1.AllowDrop = True
+        Me.Report1.Dock = DockStyle.Fill
+        Me.Report1.Name = "Report1"
+        Me.Tip.Dock = DockStyle.Bottom
+        Me.Tip.Name = "Tip"
+        Me.Panel1.Controls.Add(Me.Report1)
+        Me.Panel1.Controls.Add(Me.Tip)
+        Me.Panel1.Dock = DockStyle.Fill
+        ' The options, one a row.
+        Me.AddPageCheckBox.Text = "AddPageCheckBox" : Me.AddWaterMarkCheckbox.Text = "AddWaterMarkCheckbox" : Me.OverOldFile.Text = "OverOldFile"
+        Me.EachPageSplit.Text = "EachPageSplit" : Me.zidingyiPageSplit.Text = "zidingyiPageSplit" : Me.AutoRotate.Text = "AutoRotate" : Me.RadioButton4.Text = "RadioButton4"
+        Me.AddpageSpit.Text = "AddpageSpit" : Me.DelpageSpit.Text = "DelpageSpit"
+        Me.EachPageSplit.Checked = True : Me.AutoRotate.Checked = True
+        Me.FirstPageValue.Value = 1 : Me.IntegerInput1.Value = 1 : Me.IntegerInput2.Value = 1 : Me.CompressImageSize.Value = 800
+        For Each ctl As Control In {FirstPageValue, PageStyle, WaterMarkText, RotaImageAngle, IntegerInput1, IntegerInput2, AddpageSpit, DelpageSpit, ListBoxAdv1}
+            ctl.Enabled = False
+        Next
+        Me.WaterMarkText.ButtonCustom.Visible = True
+        Dim split As New FlowLayoutPanel() With {.Dock = DockStyle.Fill}
+        split.Controls.AddRange(New Control() {EachPageSplit, zidingyiPageSplit, IntegerInput1, IntegerInput2, AddpageSpit, DelpageSpit, ListBoxAdv1})
+        Me.GroupBox1.Controls.Add(split)
+        Me.GroupBox1.Height = 230
+        Dim rotate As New FlowLayoutPanel() With {.Dock = DockStyle.Fill}
+        rotate.Controls.AddRange(New Control() {AutoRotate, RadioButton4, RotaImageAngle})
+        Me.GroupBox2.Controls.Add(rotate)
+        Me.GroupBox2.Height = 90
+        Me.TableLayoutPanel2.ColumnCount = 1
+        Me.TableLayoutPanel2.AutoScroll = True
+        Me.TableLayoutPanel2.Dock = DockStyle.Right
+        Me.TableLayoutPanel2.Width = 270
+        For Each ctl As Control In {AddPageCheckBox, FirstPageValue, PageStyle, AddWaterMarkCheckbox, WaterMarkText, GroupBox1, CompressImageSize, GroupBox2, OverOldFile,
+                BaiduApikey, BaiduSecretKey, CustomsAkey, CustomsSkey, ListBoxAdv3}
+            If TypeOf ctl Is ListBox Then ctl.Height = 60
+            ctl.Dock = DockStyle.Fill
+            Me.TableLayoutPanel2.Controls.Add(ctl)
+        Next
+        ' The preview with its rotate buttons.
+        Me.ToolBarN1.Items.AddRange(New ToolStripItem() {LeftXuanZhuan, RightXuanZhuan})
+        Me.PdfViewer.Dock = DockStyle.Fill
+        Me.Panel2.Controls.Add(Me.PdfViewer)
+        Me.Panel2.Controls.Add(Me.ToolBarN1)
+        Me.Panel2.Dock = DockStyle.Right
+        Me.Panel2.Width = 320
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.TableLayoutPanel2)
+        Me.Controls.Add(Me.Panel2)
+        For Each bar In {RibbonBar3, RibbonBar2, RibbonBar1}
+            bar.Dock = DockStyle.Top
+            Me.Controls.Add(bar)
+        Next
+        Me.ClientSize = New Size(1200, 680)
         Me.Name = "FAduitTools_PdfMergeAndSplit"
+        Me.ResumeLayout(False)
     End Sub
 
 #Region "Form members"
+    Private Shared Function GetReport1(f As Object) As Object
+        Return DirectCast(f, FAduitTools_PdfMergeAndSplit).Report1
+    End Function
+
+    Private Shared Function GetTip(f As Object) As Object
+        Return DirectCast(f, FAduitTools_PdfMergeAndSplit).Tip
+    End Function
+
     Private Shared Function BuildPageIndex(f As Object) As Object
         Return DirectCast(f, FAduitTools_PdfMergeAndSplit).IconImageList
     End Function

@@ -13,7 +13,7 @@ Partial Public Class FMakeTemplate_Elrazo
     ''' <summary>
     ''' Runs on the UI thread. The step bars are reset first so each run starts from zero.
     ''' </summary>
-    Private Sub GenerateButton_Click(sender As Object, e As EventArgs)
+    Private Sub GenerateButton_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
         Dim excel As Excel.Workbook
         Dim countExcel As Excel.Workbook = Nothing
         StepItem1.Value = 0

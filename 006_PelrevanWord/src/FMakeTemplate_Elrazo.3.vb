@@ -79,7 +79,7 @@ Partial Public Class FMakeTemplate_Elrazo
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub OnFormShown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown, DantiChb.CheckedChanged
         ' The merged-report drop-down is usable only while the merge option is checked.
         hebingreport.Enabled = HeBingChb.Checked
         If DantiChb.Checked Then
@@ -97,7 +97,7 @@ Partial Public Class FMakeTemplate_Elrazo
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub BrowseForFile(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BrowseForFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxX1.ButtonCustomClick
         Dim path As String
         path = CToolUtils.OpenFileDialoge(LookupResource(111850), LookupResource(13026), Nothing)
         If path IsNot Nothing Then
@@ -113,7 +113,7 @@ Partial Public Class FMakeTemplate_Elrazo
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub OnTextBoxMouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub OnTextBoxMouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ListBoxAdv1.MouseUp
         If ListBoxAdv1.SelectedItem IsNot Nothing Then
             TextBoxX1.Text = ListBoxAdv1.SelectedItem.ToString()
         End If
@@ -129,7 +129,7 @@ Partial Public Class FMakeTemplate_Elrazo
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub LoadReportItems(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LoadReportItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxX1.TextChanged
         Dim files() As String
         Dim path As String
         Dim ch As Boolean

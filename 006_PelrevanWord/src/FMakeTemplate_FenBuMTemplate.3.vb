@@ -9,7 +9,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class FMakeTemplate_FenBuMTemplate
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Async Sub OnFormLoad2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Async Sub OnFormLoad2(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelPath.TextChanged
         If IO.File.Exists(Me.ExcelPath.Text) Then
 
             Dim SheetComboBox = DirectCast(Me.SheetName, ComboBox)

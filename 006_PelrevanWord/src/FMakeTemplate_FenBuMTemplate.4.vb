@@ -9,7 +9,7 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
     ''' Runs one of three steps, chosen by the name of the current step item; the Await calls let
     ''' the dialog stay responsive while a step runs.
     ''' </summary>
-    Private Async Sub OnMakeTemplateClick(sender As Object, e As EventArgs)
+    Private Async Sub OnMakeTemplateClick(sender As Object, e As EventArgs) Handles DomkStepItem.Click
         Dim ItemName As String = _currentStepItem.Name
         Select Case ItemName
             Case ""

@@ -6,7 +6,7 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
     Inherits DevComponents.DotNetBar.Office2007Form
 
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim set_FenBuTMP_fzg_setting As My.MySettings
 
         Me.ShowStepPanel(CType(Me.Panel1Frm, System.Windows.Forms.Panel), CType(Me.StepItem1, DevComponents.DotNetBar.StepItem))
@@ -21,7 +21,7 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
     End Sub
 
 
-    Private Sub RefreshStepStates(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshStepStates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StepItem1.Click, StepItem2.Click, StepItem3.Click
         Dim pl As System.Windows.Forms.Panel = Nothing
 
         Select Case CallByName(sender, "", CallType.Get)
@@ -77,7 +77,7 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
     End Sub
 
 
-    Private Sub SaveSettings(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveSettings(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         Dim set_FenBuTMP_fzg_setting As My.MySettings
         set_FenBuTMP_fzg_setting = My.Settings
         set_FenBuTMP_fzg_setting.MakeTpColor = Me.TitleBackColor.BackColor

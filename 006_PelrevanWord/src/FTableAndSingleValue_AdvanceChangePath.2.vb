@@ -93,12 +93,12 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
         End Try
     End Sub
 
-    Private Sub ChangDir_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChangDir_CheckedChanged(sender As Object, e As EventArgs) Handles StartDo.Click
         ' The mode byte is 0 for a folder change, 1 for a sheet change and 2 otherwise.
         StartPathChange(SetTable.Checked, CByte(If(ChangeDir.Checked, 0, If(ChangeSheet.Checked, 1, 2))))
     End Sub
     '选择文件
-    Private Sub OnSelectFileClick(sender As Object, e As EventArgs)
+    Private Sub OnSelectFileClick(sender As Object, e As EventArgs) Handles DirText.ButtonCustomClick
         '获取输出地址
         Dim dirname As String = CToolUtils.OpenFileDialoge("请选择要修改的路径信息表格", "要修改的路径信息表格|*.xlsx|所有表格|*", Nothing)
 
@@ -130,7 +130,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
         Return lists
     End Function
 
-    Private Sub RefreshBindings()
+    Private Sub RefreshBindings() Handles RefreshMore.Click
         StartChangePath(SetTable.Checked)
     End Sub
 

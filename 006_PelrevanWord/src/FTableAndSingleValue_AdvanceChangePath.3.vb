@@ -7,7 +7,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
     ''' <summary>
     ''' 选择新路径目录
     ''' </summary>
-    Private Async Sub OnBrowseSheetsClick(sender As Object, e As EventArgs)
+    Private Async Sub OnBrowseSheetsClick(sender As Object, e As EventArgs) Handles SelectOneFile.Click
         ' Errors from the awaited sheet read also land in this Catch, since an Async Sub has no
         ' caller to pass them to.
         Try

@@ -1,7 +1,7 @@
 Partial Public Class FTableAndSingleValue_AdvanceChangePath
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Async Sub RunChangePathAsync(sender As Object, e As EventArgs)
+    Private Async Sub RunChangePathAsync(sender As Object, e As EventArgs) Handles ChangeMore.CheckedChanged
 
         Dim temp As Boolean = Me.ChangeMore.Checked
 

@@ -17,7 +17,7 @@ Imports Pelrevan.Word.WordReportTemplateTable
 Partial Public Class FTableAndSingleValue_AdvanceChangePath
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Async Sub HandleCellEventAsync(sender As Object, e As Reporting.CellEventArgs)
+    Private Async Sub HandleCellEventAsync(sender As Object, e As Reporting.CellEventArgs) Handles Report1.CellClick
         ' Only detail rows hold path data; clicks on any other band leave the fields unchanged.
         If e.Cell.OwningRow.Band = Reporting.Band.Detail Then
             With Report1
@@ -35,7 +35,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
         End If
     End Sub
 
-    Private Async Sub OnFormLoadAsync(sender As Object, e As EventArgs)
+    Private Async Sub OnFormLoadAsync(sender As Object, e As EventArgs) Handles MyBase.Load
         ' RefreshDisplay runs on a thread-pool thread, so the form shows before the refresh
         ' finishes.
         Await Task.Run(New Action(AddressOf RefreshDisplay))

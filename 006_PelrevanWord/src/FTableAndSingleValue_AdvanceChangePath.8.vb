@@ -10,7 +10,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
     Inherits DevComponents.DotNetBar.Office2007Form
 
 
-    Private Async Sub BrowseButtonClickAsync(sender As Object, e As EventArgs)
+    Private Async Sub BrowseButtonClickAsync(sender As Object, e As EventArgs) Handles BookText.ButtonCustomClick
         Dim selPath As String = CToolUtils.OpenFileDialoge("请选择更换的Excel文件", "Excel文件(*.xlsx)|*.xlsx", Nothing)
         ' A Nothing result leaves every field and option unchanged.
         If selPath IsNot Nothing Then

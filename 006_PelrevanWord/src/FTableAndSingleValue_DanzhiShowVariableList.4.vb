@@ -6,7 +6,7 @@ Imports AddinExpress.WD
 Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Async Sub HandleLoadVariables(sender As Object, e As EventArgs)
+    Private Async Sub HandleLoadVariables(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Me.Text = "正在筛选和合并单值变量……"
 

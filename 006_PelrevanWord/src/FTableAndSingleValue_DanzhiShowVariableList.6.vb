@@ -16,7 +16,7 @@ Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
     ''' Async Sub returns at the Await, so form loading carries on before the bookmark cleanup
     ''' finishes.
     ''' </summary>
-    Private Async Sub OnFormLoadAsync2(sender As Object, e As EventArgs)
+    Private Async Sub OnFormLoadAsync2(sender As Object, e As EventArgs) Handles MyBase.Load
         ' ClearBookmark runs on a thread-pool thread; it must not touch form controls directly.
         Await Task.Run(AddressOf ClearBookmark)
     End Sub

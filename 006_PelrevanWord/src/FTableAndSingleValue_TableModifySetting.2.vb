@@ -6,7 +6,7 @@ Partial Class FTableAndSingleValue_TableModifySetting
     ''' report. Any failure, including a missing Word table, ends in the catch below and changes
     ''' nothing further.
     ''' </summary>
-    Private Sub CompareWorkbookWithTable(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CompareWorkbookWithTable(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelJdsButton.Click
         Dim app As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
             Dim sBookPath As String = System.IO.Path.Combine(Me.AfterDirBox.Text, Me.AfterBookBox.Text)
@@ -76,17 +76,17 @@ Partial Class FTableAndSingleValue_TableModifySetting
         End If
     End Sub
 
-    Private Sub SyncTextBoxEnabledState(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SyncTextBoxEnabledState(ByVal sender As Object, ByVal e As System.EventArgs) Handles AfterDirBox.ButtonCustomClick, AfterBookBox.ButtonCustomClick, AfterSheetBox.ButtonCustomClick, AfterJdsBox.ButtonCustomClick
         ' Flips the field's state. The late-bound sender.ButtonCustom relies on Option Strict
         ' being off.
         Me.SetTextBoxEnabled(CType(sender, DevComponents.DotNetBar.Controls.TextBoxX), Not CBool(sender.ButtonCustom.Image.Tag))
     End Sub
 
-    Private Sub AddReportRows(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AddReportRows(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddRowButton.Click
         CToolUtils.AddRows(Me.Report1, 25, -1, Nothing)
     End Sub
 
-    Private Sub LoadTextBoxValues(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LoadTextBoxValues(ByVal sender As Object, ByVal e As System.EventArgs) Handles WordTitleButton.Click
         Me.AfterDirBox.Text = Me.BeforeDirBox.Text
         Me.AfterBookBox.Text = Me.BeforeBookBox.Text
         Me.AfterSheetBox.Text = Me.BeforeSheetBox.Text
@@ -194,7 +194,7 @@ Partial Class FTableAndSingleValue_TableModifySetting
         oCopiedTableTitleInfo = Nothing
     End Sub
 
-    Private Sub HandleReportCellEvent(ByVal sender As Object, ByVal e As Reporting.CellEventArgs)
+    Private Sub HandleReportCellEvent(ByVal sender As Object, ByVal e As Reporting.CellEventArgs) Handles Report1.CellClick
         ' A click in column 2 of a Detail row deletes that row. Header and other bands are
         ' ignored.
         If e.Cell.ColumnIndex = 2 AndAlso e.Cell.OwningRow.Band = Reporting.Band.Detail Then
@@ -202,7 +202,7 @@ Partial Class FTableAndSingleValue_TableModifySetting
         End If
     End Sub
 
-    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.FormClosing
         ' Re-enables the ribbon split button when the dialog closes.
         SetRibbonSplitButtonEnabled(InvokeAddinOperation(GetCurrentAddin()), True)
     End Sub

@@ -4,13 +4,13 @@ Imports Pelrevan.Word.VBUtilities
 Partial Public Class FTableAndSingleValue_TableModifySetting
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub HandleTableAction(sender As Object, e As EventArgs)
+    Private Sub HandleTableAction(sender As Object, e As EventArgs) Handles MyBase.Load
         Report1.DetailRows(0).Cells(1).EditType = GetType(ComboBox)
         CToolUtils.ListHaveOpenFiles(ListBox1, "", ADXWordTaskPane_TableArgumentSet.CToolProperties.Read(""))
         LoadTableTitleInfo(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1))
     End Sub
 
-    Private Sub ExportWorkbookToSheet(sender As Object, e As EventArgs)
+    Private Sub ExportWorkbookToSheet(sender As Object, e As EventArgs) Handles ListBox1.DoubleClick
         Dim nFileName As String
         Dim excelWorkbook As Excel.Workbook
 
@@ -27,7 +27,7 @@ Partial Public Class FTableAndSingleValue_TableModifySetting
         ToolTip1.SetToolTip(ListBox1, nFileName)
     End Sub
 
-    Private Sub ShowOpenFilesWarning(sender As Object, e As EventArgs)
+    Private Sub ShowOpenFilesWarning(sender As Object, e As EventArgs) Handles RefreshTableButton.Click
         CToolUtils.ListHaveOpenFiles(ListBox1, "", ADXWordTaskPane_TableArgumentSet.CToolProperties.Read(""))
     End Sub
 

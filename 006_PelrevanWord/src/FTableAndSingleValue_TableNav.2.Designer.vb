@@ -69,6 +69,7 @@ Partial Class FTableAndSingleValue_TableNav
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(16, 16), 3).ToArray()) ' The images are not shipped: blank placeholders, one per key below.
         Me.ImageList1.Images.SetKeyName(0, "")
         Me.ImageList1.Images.SetKeyName(1, "")
         Me.ImageList1.Images.SetKeyName(2, "")

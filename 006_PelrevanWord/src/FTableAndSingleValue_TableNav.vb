@@ -31,7 +31,7 @@ Partial Public Class FTableAndSingleValue_TableNav
     End Sub
 
 
-    Private Sub OnFormLoad(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnFormLoad(ByVal a As Object, ByVal b As System.EventArgs) Handles MyBase.Load
         Try
             Dim set1 As My.MySettings
             set1 = My.MySettings.Default
@@ -89,7 +89,7 @@ Partial Public Class FTableAndSingleValue_TableNav
     ''' Persists the position that the next load reads back, and releases the ribbon toggle so it
     ''' matches the closed window.
     ''' </summary>
-    Private Sub SaveWindowLocation(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub SaveWindowLocation(ByVal a As Object, ByVal b As System.EventArgs) Handles MyBase.FormClosed
         Dim set1 As My.MySettings
         set1 = My.MySettings.Default
         set1.TableNavFormX = Me.Location.X

@@ -3,7 +3,7 @@ Imports Pelrevan.Tools
 Partial Public Class FTableAndSinglevalue_Set
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub SaveFormSettings(sender As Object, e As EventArgs)
+    Private Sub SaveFormSettings(sender As Object, e As EventArgs) Handles ButtonX1.Click
         With My.Settings
 
             .FTableAndSinglevalue_Set_OneValueChange = Me.OneValueChange.Checked
@@ -37,12 +37,12 @@ Partial Public Class FTableAndSinglevalue_Set
         Me.Dispose()
     End Sub
 
-    Private Sub RestoreFormLayouts(sender As Object, e As EventArgs)
+    Private Sub RestoreFormLayouts(sender As Object, e As EventArgs) Handles MyBase.Load
         Pelrevan.Tools.CToolUtils.InitionalFrm("", Me.TableLayoutPanel1)
         Pelrevan.Tools.CToolUtils.InitionalFrm("", Me.TableLayoutPanel2)
     End Sub
 
-    Private Sub UpdateWidthEnabled(sender As Object, e As EventArgs)
+    Private Sub UpdateWidthEnabled(sender As Object, e As EventArgs) Handles TableWidthStyle.SelectedIndexChanged
         ' The width field is enabled only for the style at index 2.
         Me.TableWidthcm.Enabled = (Me.TableWidthStyle.SelectedIndex = 2)
     End Sub

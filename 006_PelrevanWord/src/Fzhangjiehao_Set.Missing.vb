@@ -4,9 +4,11 @@ Imports WordFieldProcessing
 ' The members of Fzhangjiehao_Set its code calls and no file declares.
 Partial Public Class Fzhangjiehao_Set
 
-    ''' <summary>The Style under which this dialog's values and its join-character list are stored.</summary>
+    ''' <summary>The Style under which this dialog's values are stored (and, with an empty SetName, its
+    ''' join-character list: no such row is shipped, as InitionalFrm finds no control for it).</summary>
     Private Const CSetName As String = "Fzhangjiehao_Set"
-    Private Const CSetDbStyleName As String = CSetName
+    ''' <summary>The Style the join-character list is read from at load.</summary>
+    Private Const CSetDbStyleName As String = "Fzhangjiehao_Set.JoinCharIndex"
 
     ''' <summary>
     ''' Shows in the preview box how a reference to the heading above the Word cursor (with its

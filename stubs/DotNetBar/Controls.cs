@@ -125,10 +125,11 @@ namespace DevComponents.DotNetBar.Controls
 {
     public class TextBoxX : TextBox
     {
-        Button _b1;
+        Button _b1, _b2;
         public TextBoxX()
         {
             ButtonCustom.Changed = () => _b1 = SyncButton(_b1, ButtonCustom, (s, e) => ButtonCustomClick?.Invoke(this, e));
+            ButtonCustom2.Changed = () => _b2 = SyncButton(_b2, ButtonCustom2, (s, e) => ButtonCustom2Click?.Invoke(this, e));
         }
         public ElementStyle Border { get; } = new ElementStyle();
         public InputButtonSettings ButtonCustom { get; } = new InputButtonSettings();
@@ -140,6 +141,8 @@ namespace DevComponents.DotNetBar.Controls
 
         /// <summary>Raised by a click on the custom button shown at the right edge.</summary>
         public event EventHandler ButtonCustomClick;
+        /// <summary>Raised by a click on the second custom button.</summary>
+        public event EventHandler ButtonCustom2Click;
 
         Button SyncButton(Button b, InputButtonSettings s, EventHandler click)
         {
