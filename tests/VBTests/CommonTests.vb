@@ -17,6 +17,7 @@ Public Class CommonTests
 
     Public Sub New()
         Directory.CreateDirectory(Dir)
+        Application.DoEvents() ' what an earlier test left on the thread (see TestSupport.StartWord)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

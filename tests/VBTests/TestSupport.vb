@@ -35,6 +35,9 @@ Public Module TestSupport
 
     ''' <summary>Word (the stand-in) with the document open, as the add-in's host, and the add-in's database client.</summary>
     Public Function StartWord(docx As String) As Word.Application
+        ' First the messages an earlier test left on this thread: under Mono one left by a pane's job
+        ' makes the next modal box return Cancel at once.
+        Application.DoEvents()
         Dim word As New Word.Application()
         If docx IsNot Nothing Then word.Documents.Open(docx)
         Dim moduleType = GetType(AddinExpress.MSO.ADXAddinModule)
