@@ -25,7 +25,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
         Dim filePath As String = Me.ListBoxAdv1.SelectedItem.ToString()
         Me.AfterDir.Text = Path.GetDirectoryName(filePath)
         Me.AfterBook.Text = Path.GetFileName(filePath)
-        Dim workbook As Microsoft.Office.Interop.Excel.Workbook = GetVbObject(filePath, Nothing)
+        Dim workbook As Microsoft.Office.Interop.Excel.Workbook = GetObject(filePath)
         Me.AfterSheet.Text = CStr(workbook.ActiveSheet.Name)
         Me.ToolTip4.SetToolTip(Me.ListBoxAdv1, filePath)
     End Sub
@@ -127,7 +127,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
             Dim dt As New DataTable
             dt.Columns.Add("ColumnNames")
 
-            Dim workbook As Microsoft.Office.Interop.Excel.Workbook = GetVbObject(filePath, Nothing)
+            Dim workbook As Microsoft.Office.Interop.Excel.Workbook = GetObject(filePath)
             Dim tgtSheet As Object = workbook.Worksheets(sheetName)
             Dim tgtRng As Microsoft.Office.Interop.Excel.Range = tgtSheet.Range(rangeName)
             ' A range wider than 255 columns makes CByte throw, so Nothing is returned and the

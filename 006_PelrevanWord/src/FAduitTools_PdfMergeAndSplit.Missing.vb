@@ -140,14 +140,6 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     End Sub
 
 #Region "Form members"
-    Private Shared Function GetReport1(f As Object) As Object
-        Return DirectCast(f, FAduitTools_PdfMergeAndSplit).Report1
-    End Function
-
-    Private Shared Function GetTip(f As Object) As Object
-        Return DirectCast(f, FAduitTools_PdfMergeAndSplit).Tip
-    End Function
-
     Private Shared Function BuildPageIndex(f As Object) As Object
         Return DirectCast(f, FAduitTools_PdfMergeAndSplit).IconImageList
     End Function

@@ -586,6 +586,7 @@ Friend Module DesignerAccessors
 
     Friend Function GetReport1(a As Object) As Object
         If TypeOf a Is FFormat_PageSet Then Return DirectCast(a, FFormat_PageSet).Report1
+        If TypeOf a Is FAduitTools_PdfMergeAndSplit Then Return DirectCast(a, FAduitTools_PdfMergeAndSplit).Report1
         Throw New InvalidCastException()
     End Function
 
@@ -814,6 +815,7 @@ Friend Module DesignerAccessors
 
     Friend Function GetTip(a As Object) As Object
         If TypeOf a Is FFormat_PageSet Then Return DirectCast(a, FFormat_PageSet).Tip
+        If TypeOf a Is FAduitTools_PdfMergeAndSplit Then Return DirectCast(a, FAduitTools_PdfMergeAndSplit).Tip
         Throw New InvalidCastException()
     End Function
 
