@@ -42,6 +42,7 @@ Public Class AddinTests
 
     ''' <summary>Starts the add-in as WordHost does, with the document open.</summary>
     Private Function StartAddin(Optional docx As String = Nothing) As Pelrevan.Word.Addin
+        Application.DoEvents() ' what an earlier test left on this thread (see StartWord)
         Dim app As New Microsoft.Office.Interop.Word.Application()
         app.Documents.Open(If(docx, MakeDocx()))
         Dim addin As New Pelrevan.Word.Addin()

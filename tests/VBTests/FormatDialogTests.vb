@@ -54,8 +54,7 @@ Public Class FormatDialogTests
     Public Sub CurrencyChangeKeepsTheChosenUnits()
         StartWord(Nothing)
         Dim f As New Pelrevan.Word.FOther_CurrencyChange()
-        f.Show()
-        WaitFor(Function() False, 1) ' the settings load runs on a pool thread
+        ShowAndWaitForLoad(f)
         DirectCast(Member(f, "LastIsDanwei"), Norneto.Windows.Forms.CheckBox).Checked = True
         DirectCast(Member(f, "AddThousandNoEndwith"), Control).Text = "年"
         DirectCast(Member(f, "ButtonX1"), DevComponents.DotNetBar.ButtonX).PerformClick()
@@ -102,8 +101,7 @@ Public Class FormatDialogTests
         Dim app = StartWord(MakeDocx({}, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}))
         Dim f As New Pelrevan.Word.FFormat_TableFormat()
         Try
-            f.Show()
-            WaitFor(Function() False, 2) ' the four panels load on pool threads
+            ShowAndWaitForLoad(f)
             ChooseTableOptions(f, "HeadTitleCenterCheckBox")
             Dim seen = Boxes.Count
             DirectCast(Member(f, "ApplyButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
@@ -121,8 +119,7 @@ Public Class FormatDialogTests
         Dim app = StartWord(MakeDocx({}, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}))
         Dim f As New Pelrevan.Word.FFormat_TableFormat()
         Try
-            f.Show()
-            WaitFor(Function() False, 2)
+            ShowAndWaitForLoad(f)
             ChooseTableOptions(f)
             Dim seen = Boxes.Count
             DirectCast(Member(f, "ApplyButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
@@ -189,7 +186,8 @@ Public Class FormatDialogTests
             Dim names = Function() tree.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)().Append(n)).Select(Function(n) n.Text).ToList()
             Assert.True(WaitFor(Function() names().Any(Function(t) t.Contains("report")), 10), String.Join(",", names()))
         Finally
-            f.Close()
+            f.Close() ' its Closed handler throws (an emptied settings name); pump what that leaves
+            Application.DoEvents()
         End Try
     End Sub
 

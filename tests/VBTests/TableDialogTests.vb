@@ -87,8 +87,7 @@ Public Class TableDialogTests
         StartWord(Nothing)
         Dim f As New Pelrevan.Word.FMakeTemplate_Set()
         Try
-            f.Show()
-            WaitFor(Function() False, 1) ' the saved values load on a pool thread
+            ShowAndWaitForLoad(f)
             DirectCast(Member(f, "SetTitle"), CheckBox).Checked = False
             DirectCast(Member(f, "AddSumFormula"), CheckBox).Checked = True
             DirectCast(Member(f, "ZeroShowValue"), ComboBox).Text = "-"
@@ -107,8 +106,7 @@ Public Class TableDialogTests
         StartWord(MakeDocx())
         Dim f As New Pelrevan.Word.Fzhangjiehao_Set()
         Try
-            f.Show()
-            WaitFor(Function() False, 1) ' the saved values load on a pool thread
+            ShowAndWaitForLoad(f)
             DirectCast(Member(f, "ShowStyle"), ComboBox).SelectedIndex = 1
             DirectCast(Member(f, "TitleAddyinhao"), CheckBox).Checked = False
             DirectCast(Member(f, "YinyongStyle"), CheckBox).Checked = False

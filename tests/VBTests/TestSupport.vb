@@ -80,6 +80,26 @@ Public Module TestSupport
         Return cond()
     End Function
 
+    ''' <summary>
+    ''' Shows the form and waits (up to 10 s) until the pool work its Load started is done: a form's
+    ''' 005 InitionalFrm puts the saved values in on a pool thread, one panel after another.
+    ''' </summary>
+    Public Sub ShowAndWaitForLoad(f As Form)
+        Dim busy = Function()
+                       Dim max, maxIo, free, freeIo As Integer
+                       Threading.ThreadPool.GetMaxThreads(max, maxIo)
+                       Threading.ThreadPool.GetAvailableThreads(free, freeIo)
+                       Return max - free
+                   End Function
+        Dim before = busy()
+        f.Show()
+        Dim quiet = 0 ' checks in a row, with messages pumped between, that found no more busy workers
+        WaitFor(Function()
+                    quiet = If(busy() <= before, quiet + 1, 0)
+                    Return quiet >= 3
+                End Function, 10)
+    End Sub
+
     ''' <summary>An .xlsx at the path with rows on the named sheet (numbers as numbers) and names ("Name=Ref") scoped to it.</summary>
     Public Function MakeXlsx(path As String, sheetName As String, rows As String()(), ParamArray names As String()) As String
         Dim book As New XSSFWorkbook()
