@@ -177,6 +177,33 @@ Public Class FormatDialogTests
     End Sub
 
     <Fact>
+    Public Sub PageSetPutsThePageNumberInTheHeader()
+        Dim app = StartWord(MakeDocx({("Body text", 0)}, Nothing))
+        Dim f As New Pelrevan.Word.FFormat_PageSet()
+        Try
+            ShowAndWaitForLoad(f)
+            DirectCast(Member(f, "PageStyle"), ComboBox).SelectedIndex = 2
+            DirectCast(Member(f, "NumStyle"), ComboBox).SelectedIndex = 0
+            DirectCast(Member(f, "PageLocation"), ComboBox).SelectedIndex = 1
+            DirectCast(Member(f, "FontSize"), ComboBox).SelectedIndex = 8
+            DirectCast(Member(f, "HeaderBorder"), ComboBox).SelectedIndex = 0
+            DirectCast(Member(f, "FooterBorder"), ComboBox).SelectedIndex = 0
+            DirectCast(Member(f, "StartPageNum"), DevComponents.Editors.IntegerInput).Value = 1
+            Dim seen = Boxes.Count
+            DirectCast(Member(f, "ButtonX1"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Dim header = Function() app.ActiveDocument.Sections(1).Headers(1).Range
+            WaitFor(Function() header().Fields.Count > 0, 10)
+            Assert.Empty(Boxes.Skip(seen))
+            Assert.Equal(Word.WdFieldType.wdFieldPage, header().Fields(1).Type)
+            Assert.StartsWith("第", header().Text)
+            Assert.Equal("Body text", app.ActiveDocument.Paragraphs(1).Range.Text.TrimEnd(ChrW(13)))
+        Finally
+            f.Close()
+            Application.DoEvents()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FileNavListsTheOpenDocuments()
         Dim app = StartWord(MakeDocx({("Body text", 0)}, Nothing))
         Dim f As New Pelrevan.Word.FOther_FileNav()
