@@ -67,7 +67,7 @@ Public Class AddinTests
         Next
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub Startup_FreshProfile_BuildsTheRibbonAndEndsInItsOwnCatch()
         ResetRegistry()
         For Each name In {"VerInit", "Ver", "DataBaseUpdate"}
@@ -87,7 +87,7 @@ Public Class AddinTests
         Assert.Null(Pelrevan.Update.MWriteOrReadReg.ReadRegistry("Ver"))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub DeleteTableBlankRows_Click_DeletesTheEmptyRowOfTheSelectedTable()
         ' No version in the registry: the start-up ends in its own Catch (one box) and starts nothing else.
         ResetRegistry()

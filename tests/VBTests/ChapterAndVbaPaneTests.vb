@@ -43,10 +43,10 @@ Public Class ChapterAndVbaPaneTests
         DirectCast(Member(pane, name), ToolStripItem).PerformClick()
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub UpdateResultPaneListsTheTableTheUpdateCouldNotFill()
         StartWord(MakeDocx({("Notes", 0)}, "untitled"))
-        Dim errors = DirectCast(Run("WordTableUpdate.TableUpdater", "UpdateAllTablesAsync", False, True), Threading.Tasks.Task(Of List(Of Pelrevan.Common.CUpdateErrorResult))).Result
+        Dim errors = Pumped(DirectCast(Run("WordTableUpdate.TableUpdater", "UpdateAllTablesAsync", False, True), Threading.Tasks.Task(Of List(Of Pelrevan.Common.CUpdateErrorResult))))
         Settings()("TaskPane_UpdateResult") = True
         Dim pane As New Pelrevan.Word.ADXWordTaskPane_UpdateResult()
         Try
@@ -61,7 +61,7 @@ Public Class ChapterAndVbaPaneTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub ChapterReferenceInsertsARefFieldToTheHeadingAboveTheCursor()
         Dim word = StartWord(MakeDocx({("Assets", 1), ("Cash", 2), ("See the chapter", 0)}))
         Dim doc = word.ActiveDocument
@@ -88,7 +88,7 @@ Public Class ChapterAndVbaPaneTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub ChapterReferenceWithNoLevelChosenInsertsNothing()
         Dim word = StartWord(MakeDocx({("Assets", 1), ("See the chapter", 0)}))
         Settings()("TaskPane_ZhangjieYinyongShown") = True
@@ -104,7 +104,7 @@ Public Class ChapterAndVbaPaneTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub FavouritesSearchListsTheStoredLinksWhoseTextMatches()
         StartWord(MakeDocx({("Notes", 0)}))
         Dim key = "k" & Guid.NewGuid().ToString("N").Substring(0, 8)

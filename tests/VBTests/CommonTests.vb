@@ -89,26 +89,26 @@ Public Class CommonTests
     Private Shared ReadOnly WordFont As New CCFont With {.ChineseFontName = "宋体", .EnglishName = "Arial", .FontSize = "21"}
 #End Region
 
-    <Fact>
+    <UiFact>
     Public Sub UpdateWordTables_WritesTheExcelRangeIntoTheCaptionedTable()
         MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"}), ({"存款", "250.5"})}, "Area1=Sheet1!$A$1:$B$3")
         Dim docx = MakeDocx("rep.docx", Tbl(Caption("src.xlsx", "Sheet1", "Area1"), {"名称", "金额"}, {"现金", "1"}, {"存款", "2"}))
         Dim writer As New CWriteExcelToWord_xml(docx, WordFont, New CWordTableBorder_Xml)
-        Dim errors = CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 0).Result
+        Dim errors = Pumped(CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 0))
         Assert.Empty(errors)
         Assert.Equal({"名称|金额", "现金|100", "存款|250.5"}, Cells(docx))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub UpdateWordTables_RewritesATableWhoseRowsDiffer()
         MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"}), ({"存款", "250"}), ({"合计", "350"})}, "Area1=Sheet1!$A$1:$B$4")
         Dim docx = MakeDocx("rep.docx", Tbl(Caption("src.xlsx", "Sheet1", "Area1"), {"名称", "金额"}, {"现金", "1"}))
         Dim writer As New CWriteExcelToWord_xml(docx, WordFont, New CWordTableBorder_Xml)
-        Assert.Empty(CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 454).Result)
+        Assert.Empty(Pumped(CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 454)))
         Assert.Equal({"名称|金额", "现金|100", "存款|250", "合计|350"}, Cells(docx))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub UpdateWordTables_ReportsEachTableWhoseSourceIsMissing()
         MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$2")
         Dim docx = MakeDocx("rep.docx",
@@ -117,7 +117,7 @@ Public Class CommonTests
             Tbl(Caption("nobook.xlsx", "Sheet1", "Area1"), {"a", "b"}, {"1", "2"}),
             Tbl("a caption naming no source", {"a", "b"}, {"1", "2"}))
         Dim writer As New CWriteExcelToWord_xml(docx, WordFont, New CWordTableBorder_Xml)
-        Dim errors = CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 0).Result
+        Dim errors = Pumped(CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 0))
         ' 0: no sheet or no name, 1: no workbook, 3: the caption names no source.
         Assert.Equal(New Byte() {0, 0, 1, 3}, errors.Select(Function(e) e.ErrResultIndex))
         Using d = WordprocessingDocument.Open(docx, False)
@@ -125,7 +125,7 @@ Public Class CommonTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub UpdateDocVariable_FindsTheFieldButCannotReadItsSource()
         ' The pattern that splits a field code into folder, book, sheet and name is an emptied literal,
         ' so every DOCVARIABLE field names no workbook and is reported as "file not found".
@@ -142,18 +142,18 @@ Public Class CommonTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub ExcelToNewWord_MakesNoDocumentWithoutItsTemplate()
         ' The template's file name is an emptied literal, so there is nothing to copy from.
         Dim xlsx = MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$2")
         Dim shown = Boxes.Count
-        Dim made = CMakeTemplate_ExcelToNewWord.ExcelToNewWordMain(xlsx, New List(Of String) From {"Sheet1"}, False, (WordFont, New Dictionary(Of String, Byte), New CWordTableBorder_Xml, 0)).Result
+        Dim made = Pumped(CMakeTemplate_ExcelToNewWord.ExcelToNewWordMain(xlsx, New List(Of String) From {"Sheet1"}, False, (WordFont, New Dictionary(Of String, Byte), New CWordTableBorder_Xml, 0)))
         Assert.Null(made)
         Assert.True(Boxes.Count > shown) ' the error was shown
         Assert.Empty(Directory.GetFiles(Dir, "*.docx"))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub CellFormatAndBorders_AreWrittenIntoTheTable()
         Dim t = Tbl(Nothing, {"名称", "金额"}, {"现金", "100"}, {"", "200"})
         MakeDocx("fmt.docx", t)
@@ -170,7 +170,7 @@ Public Class CommonTests
         Assert.All(t.Elements(Of W.TableRow).First().Descendants(Of W.BottomBorder), Sub(b) Assert.Equal(W.BorderValues.Single, b.Val.Value))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TitleOutline_ListsHeadingsAndTheTablesUnderThem()
         Dim docx = MakeDocx("toc.docx", Par("第一章", 0), Par("正文"), Par("第一节", 1), Par("表前文字"), Tbl(Nothing, {"a", "b"}, {"1", "2"}))
         Using d = WordprocessingDocument.Open(docx, False)
@@ -180,13 +180,13 @@ Public Class CommonTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TableCaptions_AreSavedAndRestored()
         Dim cap = Caption("src.xlsx", "Sheet1", "Area1")
         Dim docx = MakeDocx("cap.docx", Tbl(cap, {"a", "b"}, {"1", "2"}), Par(""), Tbl(Nothing, {"c", "d"}, {"3", "4"}))
         Dim jsonDir = Path.Combine(Application.StartupPath, "Temp")
         Directory.CreateDirectory(jsonDir)
-        Assert.Equal(1, CSaveAndRecoveryTableSet.SaveTableSet(docx).Result)
+        Assert.Equal(1, Pumped(CSaveAndRecoveryTableSet.SaveTableSet(docx)))
         GC.Collect() : GC.WaitForPendingFinalizers() ' SaveTableSet leaves its file stream to the finalizer
         Dim json = New DirectoryInfo(jsonDir).GetFiles("cap*.json").OrderBy(Function(f) f.LastWriteTime).Last().FullName
 
@@ -199,7 +199,7 @@ Public Class CommonTests
         Assert.Equal(cap, New Microsoft.Office.Interop.Word.Application().Documents.Open(docx).Tables(1).Title)
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub NpoiReader_ReadsSheetsNamesAndCellText()
         Dim xlsx = MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "1234.5"})}, "bookmark_cash=Sheet1!$B$2", "Area1=Sheet1!$A$1:$B$2")
         Dim sheet = CNpoiExcelReaderHelper.GetISheet(xlsx, "Sheet1").Item2
@@ -210,7 +210,7 @@ Public Class CommonTests
         Assert.Equal("$B$2", CToolUtils.BackBookJds_Npoi(xlsx).Single().Address)
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub EpplusReader_ReadsCellsAndNamesButNotAnOpenedBook()
         Dim xlsx = MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$2")
         Dim book = CEpplusReader.GetESheetAndApp(xlsx, "Sheet1")
@@ -225,13 +225,13 @@ Public Class CommonTests
         Assert.False(CToolUtils.isOpened(xlsx))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub Pdf_MergeSplitAndPages()
         ' xunit runs a shadow copy of the assemblies, away from libpdfium.so: load it from the test folder first.
         dlopen(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libpdfium.so"), &H102)
         Dim a = MakePdf("a.pdf", "A1", "A2"), b = MakePdf("b.pdf", "B1")
         Dim merged = Path.Combine(Dir, "m.pdf")
-        CPdfMergeAndSplit.MergePDFFiles(New List(Of String) From {a, b}, merged, False, 1).Wait()
+        Pumped(CPdfMergeAndSplit.MergePDFFiles(New List(Of String) From {a, b}, merged, False, 1))
         Assert.Equal(3, PageCount(merged))
         CPdfMergeAndSplit.CustomPagepdfsplit(merged, Dir, New List(Of String) From {"2-3"}, New Label)
         Assert.Equal(2, PageCount(Path.Combine(Dir, "mf-2-3.pdf")))
@@ -242,14 +242,14 @@ Public Class CommonTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub Pdf_TextWatermarkNeedsItsFont()
         ' The watermark font's name is an emptied literal, so no font can be made.
         Dim a = MakePdf("a.pdf", "A1")
-        Assert.ThrowsAny(Of Exception)(Sub() CPdfMergeAndSplit.AddTextWaterMark(a, Path.Combine(Dir, "w.pdf"), "DRAFT").Wait())
+        Assert.ThrowsAny(Of Exception)(Sub() Pumped(CPdfMergeAndSplit.AddTextWaterMark(a, Path.Combine(Dir, "w.pdf"), "DRAFT")))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub CompressImage_WritesASmallerJpeg()
         Dim src = Path.Combine(Dir, "big.jpg"), dst = Path.Combine(Dir, "small.jpg")
         Using bmp As New Bitmap(400, 300)
@@ -258,14 +258,14 @@ Public Class CommonTests
             End Using
             bmp.Save(src, Imaging.ImageFormat.Jpeg)
         End Using
-        CImageResize.OnlyCompressImage(src, dst, 10, 100000).Wait()
+        Pumped(CImageResize.OnlyCompressImage(src, dst, 10, 100000))
         Assert.True(New FileInfo(dst).Length < New FileInfo(src).Length)
         Using img = Image.FromFile(dst)
             Assert.Equal(400, img.Width)
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub DataTableToExcel_WritesHeaderAndRows()
         Dim dt As New DataTable
         dt.Columns.Add("发票号") : dt.Columns.Add("金额", GetType(Double))

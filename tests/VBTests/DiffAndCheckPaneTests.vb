@@ -56,7 +56,7 @@ Public Class DiffAndCheckPaneTests
     End Function
 #End Region
 
-    <Fact>
+    <UiFact>
     Public Sub ExcelWordDifferenceListsTheDifferingCellAndDoubleClickSelectsIt()
         Dim xlsx = MakeXlsx(Path.Combine(Dir, "book.xlsx"), "Sheet1", {New String() {"Item", "Amount"}, New String() {"Cash", "100"}}, "Area1=Sheet1!$A$1:$B$2")
         Dim caption = String.Format("Table:""{0}!{1}:Sheet1"":Col:""Area1"",0,,,"""",0,0", Dir, "book.xlsx")
@@ -77,7 +77,7 @@ Public Class DiffAndCheckPaneTests
         pane.Close()
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub DetailEqualsTotalReportsTheTableWhoseDetailsDoNotAddUp()
         StartWord(MakeDocx(("", {New String() {"Item", "Amount"}, New String() {"A", "10"}, New String() {"B", "20"}, New String() {"Total", "40"}})))
         ' The differences the pane's check stores for the document (its SQL is a hidden text): table 1 sums 30, shows 40.
@@ -97,7 +97,7 @@ Public Class DiffAndCheckPaneTests
         pane.Close()
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub ValidationPaneListsTheSchemesOfTheCheckDatabaseAndRunsNoneUnchosen()
         StartWord(MakeDocx(("", {New String() {"x"}})))
         Dim scheme = "s" & Guid.NewGuid().ToString("N").Substring(0, 8)
@@ -120,7 +120,7 @@ Public Class DiffAndCheckPaneTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub ValidationRunStoresTheWorkbookItemsAndStopsAtTheHiddenWordItemColumns()
         Dim doc = Path.Combine(Dir, "v" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".docx")
         File.Move(MakeDocx(("", {New String() {"x"}})), doc)

@@ -50,7 +50,7 @@ Public Class FormatDialogTests
     End Function
 #End Region
 
-    <Fact>
+    <UiFact>
     Public Sub CurrencyChangeKeepsTheChosenUnits()
         StartWord(Nothing)
         Dim f As New Pelrevan.Word.FOther_CurrencyChange()
@@ -66,7 +66,7 @@ Public Class FormatDialogTests
         Assert.Equal("年", CStr(saved("AddThousandNoEndwith")))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub ParagraphPlanApplyGivesHeadingsTheirLevelStyle()
         Dim word = StartWord(MakeDocx({("Chapter one", 1), ("Body text", 0), ("Section one", 2)}, Nothing))
         Dim db = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB.GetConnection("")
@@ -96,7 +96,7 @@ Public Class FormatDialogTests
         Next
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TableFormatCentresTheTitleRowWithTheSavedOptions()
         Dim app = StartWord(MakeDocx({}, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}))
         Dim f As New Pelrevan.Word.FFormat_TableFormat()
@@ -114,7 +114,7 @@ Public Class FormatDialogTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TableFormatWithNoOptionOnLeavesTheTable()
         Dim app = StartWord(MakeDocx({}, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}))
         Dim f As New Pelrevan.Word.FFormat_TableFormat()
@@ -130,7 +130,7 @@ Public Class FormatDialogTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TableBorderSetColoursTheTickedEdgesOnly()
         Dim app = StartWord(MakeDocx({}, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}))
         Dim f As New Pelrevan.Word.FFormat_TableBorderSet()
@@ -155,7 +155,7 @@ Public Class FormatDialogTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub AutoListConvertGoesThroughEachTickedNumberingStyle()
         Dim app = StartWord(MakeDocx({}, {New String() {"1、Cash", "90"}}))
         app.ActiveDocument.Bookmarks.Add("ALCList", app.ActiveDocument.Tables(1).Range)
@@ -176,7 +176,7 @@ Public Class FormatDialogTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub PageSetPutsThePageNumberInTheHeader()
         Dim app = StartWord(MakeDocx({("Body text", 0)}, Nothing))
         Dim f As New Pelrevan.Word.FFormat_PageSet()
@@ -203,7 +203,7 @@ Public Class FormatDialogTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub FileNavListsTheOpenDocuments()
         Dim app = StartWord(MakeDocx({("Body text", 0)}, Nothing))
         Dim f As New Pelrevan.Word.FOther_FileNav()

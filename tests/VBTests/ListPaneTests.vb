@@ -47,7 +47,7 @@ Public Class ListPaneTests
         Return pane
     End Function
 
-    <Fact>
+    <UiFact>
     Public Sub NoSetTableFormatMarksTheSelectedTableAndDoubleClickSelectsIt()
         Dim word = StartWord(MakeDocx("x"))
         Dim pane = ShowPane(Of Pelrevan.Word.ADXWordTaskPane_NoSetTableFormat)("TaskPane_NoSetTableFormatShown")
@@ -74,7 +74,7 @@ Public Class ListPaneTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TableTitleInfoListsTablesByTheirTitle()
         Dim caption = String.Format("Table:""{0}!{1}:Sheet1"":Col:""Area1"",0,,,"""",0,0", Dir, "book.xlsx")
         StartWord(MakeDocx(caption))
@@ -90,7 +90,7 @@ Public Class ListPaneTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TableArgumentSetShowsTheTableTitleAndTakesTheExcelSelection()
         Dim xlsx = MakeXlsx(Path.Combine(Dir, "book.xlsx"), "Sheet1", {New String() {"Item", "Amount"}, New String() {"Cash", "100"}}, "Area1=Sheet1!$A$1:$B$2")
         Dim caption = String.Format("Table:""{0}!{1}:Sheet1"":Col:""Old"",0,,,"""",0,0", Dir, "book.xlsx")
@@ -115,7 +115,7 @@ Public Class ListPaneTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub AddNotesSchemeIsListedAndDeleted()
         StartWord(MakeDocx("x"))
         Dim db As Object = WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("SqlClient").GetValue(Nothing).GetConnection("SystemConfig")
@@ -138,7 +138,7 @@ Public Class ListPaneTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub DanZhiListFindsTheSingleValueFields()
         Dim word = StartWord(MakeDocx("x", """D:\a"" ""b.xlsx"" ""Sheet1"" ""V1"""))
         Dim pane = ShowPane(Of Pelrevan.Word.ADXWordTaskPane_DanZhiList)("TaskPane_DanZhiListShown")

@@ -7,20 +7,20 @@ Imports Pelrevan.Tools
 ''' </summary>
 Public Class PelrevanToolsTests
 
-    <Fact>
+    <UiFact>
     Public Sub SearchSetDbToDic_ReadsAGroupOfSettings()
         Dim dic = CDoSql.SearchSetDbToDic("SqlConnString")
         Assert.Equal("Data Source = Db\CVSetting.db;", dic("未定义的配置"))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub UpdateValueToSettingDB_ChangesTheValueOfAStyleAndName()
         CDoSql.SearchSetDbToDic("FShowView_Set")
         CDoSql.UpdateValueToSettingDB(New List(Of CSettings) From {New CSettings With {.Style = "FShowView_Set", .SetName = "ShowBookMark", .Value = "True"}})
         Assert.Equal("True", CDoSql.SearchSetDbToDic("FShowView_Set")("ShowBookMark"))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub UpdateValueToSettingDB_AddsNoMissingSetting()
         CDoSql.SearchSetDbToDic("FShowView_Set")
         CDoSql.UpdateValueToSettingDB(New List(Of CSettings) From {New CSettings With {.Style = "FShowView_Set", .SetName = "NoSuchControl", .Value = "x"}})
@@ -28,13 +28,13 @@ Public Class PelrevanToolsTests
         Assert.Throws(Of KeyNotFoundException)(Function() dic("NoSuchControl"))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub QueryDbToDT_ReadsATableWithACondition()
         Dim dt = CDoSql.QueryDbToDT("settings", "Style='SqlConnString'")
         Assert.Equal("未定义的配置", dt.Rows.Cast(Of DataRow).Single()("SetName"))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub BatchExeSqlListToDB_RunsTheStatementsInOrder()
         CDoSql.BatchExeSqlListToDB(New List(Of String) From {
             "delete from ParApplyTextList where Style = 'VBTests'",
@@ -44,10 +44,10 @@ Public Class PelrevanToolsTests
         Assert.Equal("second", dt.Rows.Cast(Of DataRow).Single()("Notes"))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub SaveFrmSet_ValuesSurviveAReload()
         Using f = CurrencyChangePanel()
-            Assert.True(Pump(CToolUtils.InitionalFrm("FOther_CurrencyChange", f)))
+            StartAndWaitForPool(Sub() CToolUtils.InitionalFrm("FOther_CurrencyChange", f))
             Assert.True(CType(f.Controls("Baoliu2shu"), CheckBox).Checked) ' the shipped value
             f.Controls("AddThousandNoEndwith").Text = "万元"
             CType(f.Controls("LastIsDanwei"), CheckBox).Checked = True
@@ -55,14 +55,14 @@ Public Class PelrevanToolsTests
             CToolUtils.SaveFrmSet("FOther_CurrencyChange", f, New List(Of String) From {"StartComboBox", "EndComboBox"})
         End Using
         Using g = CurrencyChangePanel()
-            Pump(CToolUtils.InitionalFrm("FOther_CurrencyChange", g))
+            StartAndWaitForPool(Sub() CToolUtils.InitionalFrm("FOther_CurrencyChange", g))
             Assert.Equal("万元", g.Controls("AddThousandNoEndwith").Text)
             Assert.True(CType(g.Controls("LastIsDanwei"), CheckBox).Checked)
             Assert.Equal("千元", g.Controls("StartComboBox").Text)
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub MyGrabSqlClient_ReachesTheDataServer()
         Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
         Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = "http://127.0.0.1:48080/api/loginuser.json"
@@ -70,15 +70,6 @@ Public Class PelrevanToolsTests
         Dim dt = CDoSql.QueryDbToDT("select count(*) as n from company", 0)
         Assert.Equal(1, dt.Rows.Count)
     End Sub
-
-    ''' <summary>Runs the form's message loop until the task ends, as the UI thread does for InitionalFrm.</summary>
-    Private Shared Function Pump(Of TResult)(running As Task(Of TResult)) As TResult
-        While Not running.IsCompleted
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-        Return running.Result
-    End Function
 
     ''' <summary>The controls of FOther_CurrencyChange's settings panel: combo boxes, check boxes, a text box.</summary>
     Private Shared Function CurrencyChangePanel() As Form

@@ -16,7 +16,7 @@ Public Class PublicDataTests
         Pelrevan.Common.My.MySettings.Default.CninfoUrl = Services
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub KeywordSearch_FindsTheCompanyOfTheDataFile()
         Dim found = New CCninfo.CdetailOfQuery("示例").keyBoardList
         Assert.Equal("000999", found.code)
@@ -24,7 +24,7 @@ Public Class PublicDataTests
         Assert.Null(New CCninfo.CdetailOfQuery("no such company").keyBoardList)
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub Announcements_AreListedForTheStockAndPeriod_NewestFirst()
         Dim page = New CCninfo.CclassifiedAnnouncements("000999", "2023-01-01~2023-12-31", 1, "").classifiedAnnouncementlist
         Assert.Equal({"2023年半年度报告", "2022年年度报告"}, page.announcements.Select(Function(a) a.announcementTitle).ToArray())
@@ -32,18 +32,23 @@ Public Class PublicDataTests
         Assert.Null(New CCninfo.CclassifiedAnnouncements("000999", "2023-01-01~2023-12-31", 2, "").classifiedAnnouncementlist.announcements)
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub Statement_IsLoadedFromMariaDB_ForTheCompany()
         Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
         Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
-        Dim db = New CSqlconfig.NetWorkSugarDb().DB
-        Dim company = db.Queryable(Of CHangyeData.CCompany)().Where(Function(c) c.serialNo = "000999").First()
-        Dim profit = db.Queryable(Of CHangyeData.Cprofit)().Where(Function(r) r.companyId = company.id AndAlso r.day = New Date(2023, 12, 31)).ToList()
-        Assert.Equal("示例科技", company.shortName)
-        Assert.Equal("5600000.00", profit.Single(Function(r) r.name = "营业收入").money)
+        StartWord(Nothing)
+        WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("ActiveSession").SetValue(Nothing, New CSqlconfig.NetWorkSugarDb().DB)
+        ' The pane's statement load: the companies by stock code, then one table per statement.
+        Dim load = WordAsm.GetType("CompanyFinance.ReportLoader").GetMethods().Single(Function(m) m.Name = "LoadReportsAsync" AndAlso m.GetParameters()(0).ParameterType Is GetType(List(Of String)))
+        Dim tables = DirectCast(load.Invoke(Nothing, {New List(Of String) From {"000999"}, New List(Of Date) From {New Date(2023, 12, 31)}, CByte(1)}), Task(Of Dictionary(Of Byte, DataTable)))
+        Assert.True(WaitFor(Function() tables.IsCompleted))
+        Dim profit = tables.Result(2)
+        ' One column per company and chosen year end, one row per item.
+        Assert.Equal({"name", "示例科技 2023-12-31"}, profit.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
+        Assert.Equal("5600000.00", profit.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("name")) = "营业收入")(1))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub Pane_OnLoad_OpensTheDataServerSession()
         Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
         Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
@@ -65,7 +70,7 @@ Public Class PublicDataTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub UnreachableServer_SearchFailsWithAWebError()
         Pelrevan.Common.My.MySettings.Default.CninfoUrl = "http://127.0.0.1:9"
         Assert.Throws(Of WebException)(Function() New CCninfo.CdetailOfQuery("示例"))

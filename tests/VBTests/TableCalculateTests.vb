@@ -34,7 +34,7 @@ Public Class TableCalculateTests
         Assert.True(WaitFor(Function() view.RangeSelection.CellCount = 9))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub WordTableGoesIntoTheSheet()
         Dim pane = ShownPane()
         Try
@@ -58,7 +58,7 @@ Public Class TableCalculateTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub SelectionSumSkipsTextCells()
         Dim pane = ShownPane()
         Try

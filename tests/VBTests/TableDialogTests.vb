@@ -45,7 +45,7 @@ Public Class TableDialogTests
         Return p
     End Function
 
-    <Fact>
+    <UiFact>
     Public Sub AdvancePathChange_RepointsTheTablesToTheNewFolder()
         Dim word = StartWord(MakeDocx())
         Dim newDir = Directory.CreateDirectory(Path.Combine(Dir, "new")).FullName
@@ -65,7 +65,7 @@ Public Class TableDialogTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub AdvancePathChange_WithNoTargetTicked_SaysSoAndChangesNothing()
         Dim word = StartWord(MakeDocx())
         Dim before = word.ActiveDocument.Tables(1).Title
@@ -82,7 +82,7 @@ Public Class TableDialogTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TemplateSettings_AreSavedWhenTheDialogCloses()
         StartWord(Nothing)
         Dim f As New Pelrevan.Word.FMakeTemplate_Set()
@@ -101,7 +101,7 @@ Public Class TableDialogTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub ChapterNumberSettings_AreSavedAndPreviewed()
         StartWord(MakeDocx())
         Dim f As New Pelrevan.Word.Fzhangjiehao_Set()
@@ -122,7 +122,7 @@ Public Class TableDialogTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub PdfMerge_JoinsTheListedFilesIntoOne()
         StartWord(Nothing)
         Dim a = MakePdf("a.pdf", "A1", "A2"), b = MakePdf("b.pdf", "B1")

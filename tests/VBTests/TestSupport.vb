@@ -80,11 +80,30 @@ Public Module TestSupport
         Return cond()
     End Function
 
+    ''' <summary>The task's result once it has ended, with messages pumped meanwhile: its Await continuations come to this (UI) thread.</summary>
+    Public Function Pumped(Of T)(running As Task(Of T)) As T
+        Pumped(DirectCast(running, Task))
+        Return running.Result
+    End Function
+
+    Public Sub Pumped(running As Task)
+        WaitFor(Function() running.IsCompleted, 120)
+        running.GetAwaiter().GetResult()
+    End Sub
+
     ''' <summary>
     ''' Shows the form and waits (up to 10 s) until the pool work its Load started is done: a form's
     ''' 005 InitionalFrm puts the saved values in on a pool thread, one panel after another.
     ''' </summary>
     Public Sub ShowAndWaitForLoad(f As Form)
+        StartAndWaitForPool(AddressOf f.Show)
+    End Sub
+
+    ''' <summary>
+    ''' Starts the job and waits (up to 10 s) until the pool work it started is done; its Await
+    ''' continuations run meanwhile, as messages are pumped.
+    ''' </summary>
+    Public Sub StartAndWaitForPool(start As Action)
         Dim busy = Function()
                        Dim max, maxIo, free, freeIo As Integer
                        Threading.ThreadPool.GetMaxThreads(max, maxIo)
@@ -92,7 +111,7 @@ Public Module TestSupport
                        Return max - free
                    End Function
         Dim before = busy()
-        f.Show()
+        start()
         Dim quiet = 0 ' checks in a row, with messages pumped between, that found no more busy workers
         WaitFor(Function()
                     quiet = If(busy() <= before, quiet + 1, 0)

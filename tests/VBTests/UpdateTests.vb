@@ -19,7 +19,7 @@ Public Class UpdateTests
         MPublic.SoftName = CToolUtils.BackSoftName()
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub UpdateForm_ShowsTheVersionAndSavesTheAutoCheckFlag()
         MWriteOrReadReg.WriteRegistry("AutoCheckUpdate", "False")
         MWriteOrReadReg.WriteRegistry("Version", "2.1.0")
@@ -34,13 +34,13 @@ Public Class UpdateTests
         Assert.Equal("True", MWriteOrReadReg.ReadRegistry("AutoCheckUpdate"))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub VersionCheck_FailsWhileTheVersionFileAddressIsHidden()
         ' CheckLastVersion compares the registry version with this file's; its address is a token.
         Assert.ThrowsAny(Of Exception)(Function() CToolUtils.SoftVersion())
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub Registration_RefusesAnEmptyFieldABadPhoneAndABadEmail()
         Using f As New FRegMain()
             Assert.False(CheckPage(f, 0)) ' the company name is empty
@@ -55,20 +55,20 @@ Public Class UpdateTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub Registration_IsRefusedByTheServer()
-        Dim reply = ApiClient.ItPMYQW3nv("ename=""Zhang San""" & vbCrLf & "softname=""WORD""").Result
+        Dim reply = Pumped(ApiClient.ItPMYQW3nv("ename=""Zhang San""" & vbCrLf & "softname=""WORD"""))
         Assert.False(reply.success)
         Assert.Contains("refused", reply.Message)
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub CheckIfOutDate_FreshProfile_GivesNothing()
         Settings.Checknums = 0
-        Assert.Null(MCheckOutDate.CheckIfOutDate("").Result)
+        Assert.Null(Pumped(MCheckOutDate.CheckIfOutDate("")))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub CheckIfOutDate_ExpiredProfile_GivesTheEmptiedMessage()
         For Each code In {"ChannelCode1", "ChannelCode5", "ChannelCode6", "ChannelCode7", "ChannelCode8"}
             MWriteOrReadReg.WriteRegistry(code, "x")
@@ -82,10 +82,10 @@ Public Class UpdateTests
         Settings.lastCheckDate = Today.AddDays(-2)
         Settings.outDate = Today.AddDays(-1)
         ' The expiry message is an emptied literal: String.Format("", outDate).
-        Assert.Equal("", MCheckOutDate.CheckIfOutDate("").Result)
+        Assert.Equal("", Pumped(MCheckOutDate.CheckIfOutDate("")))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub UserInfo_ShowsWhatTheRegistryHolds()
         MWriteOrReadReg.WriteRegistry("ename", "Zhang San")
         MWriteOrReadReg.WriteRegistry("fenLei", "Audit")
@@ -100,7 +100,7 @@ Public Class UpdateTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub UserInfo_NoLicenceDatesYet_ShowsTheRest()
         MWriteOrReadReg.WriteRegistry("fenLei", "Audit")
         Using key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\" & MPublic.SoftName)

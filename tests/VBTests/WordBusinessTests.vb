@@ -54,7 +54,7 @@ Public Class WordBusinessTests
     End Function
 #End Region
 
-    <Fact>
+    <UiFact>
     Public Sub NumberConversionScalesByUnitFactorsAndLeavesTheTableAlone()
         ' Units are hidden strings: the tokens of ids 112218..112250 carry the factors 100 .. 10^9.
         Dim factor = Function(id As Integer) CInt(Run("NumberConversion.WordNumberTools", "GetUnitMultiplier", "#" & id))
@@ -74,7 +74,7 @@ Public Class WordBusinessTests
         Assert.True(word.ScreenUpdating)
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TableTitlesPutEachTableUnderItsNearestHeading()
         Dim word = StartWord(MakeDocx((1, "Chapter A"), ("T1", {New String() {"a"}}), (2, "Section A.1"), ("T2", {New String() {"b"}}),
                                       (1, "Chapter B"), ("T3", {New String() {"c"}})))
@@ -95,7 +95,7 @@ Public Class WordBusinessTests
         Public Property Amount As Double
     End Class
 
-    <Fact>
+    <UiFact>
     Public Sub PivotTurnsRecordsIntoOneRowPerNameAndOneColumnPerYear()
         Dim records As New List(Of Money) From {
             New Money With {.Name = "Cash", .Year = "2023", .Amount = 1}, New Money With {.Name = "Debt", .Year = "2023", .Amount = 3},
@@ -108,13 +108,13 @@ Public Class WordBusinessTests
         Assert.Equal({"Cash|1|6", "Debt|3|0"}, table.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TableUpdateWritesTheExcelAreaIntoItsWordTable()
         Dim xlsx = MakeXlsx(Path.Combine(Dir, "book.xlsx"), "Sheet1", {New String() {"Item", "Amount"}, New String() {"Cash", "100"}, New String() {"Debt", "200"}}, "Area1=Sheet1!$A$1:$B$3")
         Dim caption = String.Format("Table:""{0}!{1}:Sheet1"":Col:""Area1"",0,,,"""",0,0", Dir, "book.xlsx")
         Dim word = StartWord(MakeDocx((caption, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}), ("untitled", {New String() {"x"}})))
         Dim task = DirectCast(Run("WordTableUpdate.TableUpdater", "UpdateAllTablesAsync", False, True), Threading.Tasks.Task(Of List(Of Pelrevan.Common.CUpdateErrorResult)))
-        Dim errors = task.Result
+        Dim errors = Pumped(task)
         Dim t = word.ActiveDocument.Tables(1)
         Dim cell = Function(r As Integer, c As Integer) t.Cell(r, c).Range.Text.TrimEnd(ChrW(13), ChrW(7))
         Assert.Equal(3, t.Rows.Count)
@@ -123,7 +123,7 @@ Public Class WordBusinessTests
         Assert.Equal({3}, errors.Select(Function(e) CInt(e.ErrResultIndex)).ToArray())
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub FormulaValidationFailsAnEqualityWhoseAmountsDiffer()
         StartWord(MakeDocx(("", {New String() {"x"}})))
         Dim plan = "p" & Guid.NewGuid().ToString("N"), saved = "s" & plan

@@ -22,7 +22,7 @@ Namespace Global.Pq8E0XGGov49QmYO0j
         ''' Must be set to a SqlSugarClient before any text-list query runs.
         ''' </summary>
         Public SqlClient As SqlSugar.SqlSugarClient = Nothing
-        Public ActiveSession As Object = Nothing
+        Public ActiveSession As SqlSugar.SqlSugarClient = Nothing
         Public CurrentDocument As Object = Nothing
         Public NavFiles As Dictionary(Of Integer, Pelrevan.Tools.CNavFile) = Nothing
 
