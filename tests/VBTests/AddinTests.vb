@@ -13,18 +13,13 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 ''' answered Yes by a watcher thread (as in CommonTests).
 ''' </summary>
 Public Class AddinTests
-    Implements IDisposable
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006" & Guid.NewGuid().ToString("N"))
+    Inherits TempFolderTests
 
-    Public Sub New()
-        Directory.CreateDirectory(Dir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
-        Directory.Delete(Dir, True)
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>A .docx with one table whose caption names a workbook that does not exist (and the rows given after its first).</summary>

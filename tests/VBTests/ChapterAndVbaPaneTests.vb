@@ -8,16 +8,10 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 ''' reads and saves through hidden texts (its SQL, grid layout and file names), so it has no test here.
 ''' </summary>
 Public Class ChapterAndVbaPaneTests
-    Implements IDisposable
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006c" & Guid.NewGuid().ToString("N"))
+    Inherits TempFolderTests
 
     Public Sub New()
-        Directory.CreateDirectory(Dir)
         Do While Boxes.TryDequeue(Nothing) : Loop
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Dir, True)
     End Sub
 
     ''' <summary>A .docx with paragraphs (outline level 1-9, 0 = body text) and, when a caption is given, a table with it.</summary>

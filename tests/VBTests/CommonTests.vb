@@ -12,16 +12,10 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 ''' state. Message boxes the jobs show are answered Yes by a watcher thread; their captions are kept.
 ''' </summary>
 Public Class CommonTests
-    Implements IDisposable
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p002" & Guid.NewGuid().ToString("N"))
+    Inherits TempFolderTests
 
     Public Sub New()
-        Directory.CreateDirectory(Dir)
         Application.DoEvents() ' what an earlier test left on the thread (see TestSupport.StartWord)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Dir, True)
     End Sub
 
 #Region "Files the tests make"

@@ -11,16 +11,10 @@ Imports Word = Microsoft.Office.Interop.Word
 ''' host. Message boxes are closed by a watcher thread and their texts kept.
 ''' </summary>
 Public Class DiffAndCheckPaneTests
-    Implements IDisposable
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006d" & Guid.NewGuid().ToString("N"))
+    Inherits TempFolderTests
 
     Public Sub New()
-        Directory.CreateDirectory(Dir)
         Do While Boxes.TryDequeue(Nothing) : Loop
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Dir, True)
     End Sub
 
 #Region "Host, files and pane members"

@@ -10,16 +10,7 @@ Imports Word = Microsoft.Office.Interop.Word
 ''' answered Yes by a watcher thread and their texts kept.
 ''' </summary>
 Public Class FormatDialogTests
-    Implements IDisposable
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006f" & Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(Dir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Dir, True)
-    End Sub
+    Inherits TempFolderTests
 
 #Region "Host, files and form members"
 

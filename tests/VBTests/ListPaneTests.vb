@@ -8,16 +8,10 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 ''' as the add-in's host. Message boxes are answered by the watcher of TestSupport.
 ''' </summary>
 Public Class ListPaneTests
-    Implements IDisposable
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006l" & Guid.NewGuid().ToString("N"))
+    Inherits TempFolderTests
 
     Public Sub New()
-        Directory.CreateDirectory(Dir)
         Do While Boxes.TryDequeue(Nothing) : Loop
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Dir, True)
     End Sub
 
     ''' <summary>A .docx with a paragraph (a DOCVARIABLE field in it when given) and a 2x2 table with that caption.</summary>

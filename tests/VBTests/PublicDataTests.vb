@@ -41,8 +41,7 @@ Public Class PublicDataTests
         ' The pane's statement load: the companies by stock code, then one table per statement.
         Dim load = WordAsm.GetType("CompanyFinance.ReportLoader").GetMethods().Single(Function(m) m.Name = "LoadReportsAsync" AndAlso m.GetParameters()(0).ParameterType Is GetType(List(Of String)))
         Dim tables = DirectCast(load.Invoke(Nothing, {New List(Of String) From {"000999"}, New List(Of Date) From {New Date(2023, 12, 31)}, CByte(1)}), Task(Of Dictionary(Of Byte, DataTable)))
-        Assert.True(WaitFor(Function() tables.IsCompleted))
-        Dim profit = tables.Result(2)
+        Dim profit = Pumped(tables)(2)
         ' One column per company and chosen year end, one row per item.
         Assert.Equal({"name", "示例科技 2023-12-31"}, profit.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
         Assert.Equal("5600000.00", profit.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("name")) = "营业收入")(1))

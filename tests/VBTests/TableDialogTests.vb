@@ -9,16 +9,7 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 ''' Yes by the one watcher of TestSupport.
 ''' </summary>
 Public Class TableDialogTests
-    Implements IDisposable
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006t" & Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(Dir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Dir, True)
-    End Sub
+    Inherits TempFolderTests
 
     ''' <summary>A .docx with a heading and one table whose caption links it to old\b.xlsx, sheet S1.</summary>
     Private Function MakeDocx() As String

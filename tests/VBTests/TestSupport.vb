@@ -87,7 +87,7 @@ Public Module TestSupport
     End Function
 
     Public Sub Pumped(running As Task)
-        WaitFor(Function() running.IsCompleted, 120)
+        Assert.True(WaitFor(Function() running.IsCompleted, 120), "the task did not end")
         running.GetAwaiter().GetResult()
     End Sub
 
@@ -137,3 +137,17 @@ Public Module TestSupport
         Return path
     End Function
 End Module
+
+''' <summary>A test class whose tests each get a new temporary folder, Dir, deleted after the test.</summary>
+Public MustInherit Class TempFolderTests
+    Implements IDisposable
+    Protected ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p" & Guid.NewGuid().ToString("N"))
+
+    Protected Sub New()
+        Directory.CreateDirectory(Dir)
+    End Sub
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Dir, True)
+    End Sub
+End Class

@@ -15,16 +15,7 @@ Imports Word = Microsoft.Office.Interop.Word
 ''' Message boxes are answered Yes by a watcher thread and their texts kept.
 ''' </summary>
 Public Class WordBusinessTests
-    Implements IDisposable
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "p006b" & Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(Dir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Dir, True)
-    End Sub
+    Inherits TempFolderTests
 
 #Region "Host, files and module calls"
 
