@@ -83,6 +83,7 @@ Partial Public Class Addin
 
     ' Handles the click event, triggered by the user
     Private Sub OnPageBackground(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles PageBackground.Click
+        My.Settings.HuyanPageBackground = pressed
         ApplyHighlightColor()
     End Sub
 

@@ -267,6 +267,7 @@ Partial Public Class Addin
         TableNav.ToggleButton = True
         AllTablesInfos.ToggleButton = True
         TableCalculate.ToggleButton = True
+        PageBackground.ToggleButton = True
         ' OnBreakPageButtonClick (Addin.16.vb) tells these buttons apart by their captions.
         SearchBreakTable.Caption = "开"
         PrevBreakTable.Caption = "分解全文"

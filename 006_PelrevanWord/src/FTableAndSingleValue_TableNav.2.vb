@@ -4,6 +4,20 @@ Partial Class FTableAndSingleValue_TableNav
     Inherits DevComponents.DotNetBar.Office2007Form
 
     ''' <summary>
+    ''' On load and on the SearchTable / SearchDanzhi choice: reads the active document's linked
+    ''' tables (titles from their captions) or its DocVariable fields, and lists them in the tree.
+    ''' </summary>
+    Private Async Sub OnSearchChoice(ByVal a As Object, ByVal b As System.EventArgs) Handles MyBase.Load, SearchTable.CheckedChanged
+        Me._isLoaded = SearchTable.Checked
+        If Me._isLoaded Then
+            FTableAndSingleValue.WordTableTitleInfos = (Await CBackOpenWordObjects.BackTablesInfo(False)).Item1
+        Else
+            FTableAndSingleValue.Variables = (Await CDocVariableUtils_COM.GetDocVariablesWithValue(True)).Item1
+        End If
+        UpdateTreeView()
+    End Sub
+
+    ''' <summary>
     ''' Rebuilds the tree from the shared lists on FTableAndSingleValue; _isLoaded chooses tables or
     ''' document variables, never both.
     ''' </summary>

@@ -41,6 +41,8 @@ Public Class AddinTests
         Dim app As New Microsoft.Office.Interop.Word.Application()
         app.Documents.Open(If(docx, MakeDocx()))
         Dim addin As New Pelrevan.Word.Addin()
+        ' AppGlobals takes Word from the first add-in of the process: point it at this one's, as it would be.
+        WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("WordApp").SetValue(Nothing, app)
         addin.Start(app)
         Return addin
     End Function
@@ -93,5 +95,36 @@ Public Class AddinTests
         Ctl(Of ADXRibbonButton)(addin, "DeleteTableBlankRows").PerformClick()
         Assert.Equal(1, table.Rows.Count)
         Assert.Equal("1", table.Cell(1, 1).Range.Text.TrimEnd(ChrW(13), ChrW(7)))
+    End Sub
+
+    <UiFact>
+    Public Sub TableNav_Click_ListsTheLinkedTablesOrTheDocVariableFields()
+        ResetRegistry()
+        Dim addin = StartAddin(MakeDocx(New W.TableRow(New W.TableCell(New W.Paragraph()))))
+        Dim doc = addin.WordApp.ActiveDocument
+        doc.Fields.Add(doc.Range(0, 0), Microsoft.Office.Interop.Word.WdFieldType.wdFieldDocVariable, "Cash")
+        Dim nav = Ctl(Of ADXRibbonButton)(addin, "TableNav")
+        nav.PerformClick()
+        Dim form = DirectCast(WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("PendingState").GetValue(Nothing), Form)
+        Dim tags = Function() DirectCast(Member(form, "TreeView1"), TreeView).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Tag).ToList()
+        Assert.True(WaitFor(Function() tags().Count = 1), "no table listed")
+        Assert.Equal("nobook.xlsx", DirectCast(tags()(0), CWordTableTitleInfo).BookName)
+        DirectCast(Member(form, "SearchDanzhi"), RadioButton).Checked = True
+        Assert.True(WaitFor(Function() TypeOf tags().FirstOrDefault() Is CDocVariable), "no field listed")
+        Assert.Contains("Cash", DirectCast(tags().Single(), CDocVariable).Field.Code.Text)
+        nav.PerformClick()
+        Assert.True(form.IsDisposed)
+    End Sub
+
+    <UiFact>
+    Public Sub PageBackground_Click_TurnsThePageGreenThenWhiteAgain()
+        ResetRegistry()
+        Dim addin = StartAddin()
+        Dim button = Ctl(Of ADXRibbonButton)(addin, "PageBackground")
+        Dim color = addin.WordApp.ActiveDocument.Background.Fill.ForeColor
+        button.PerformClick()
+        Assert.Equal(RGB(204, 237, 199), color.RGB)
+        button.PerformClick()
+        Assert.Equal(RGB(255, 255, 255), color.RGB)
     End Sub
 End Class
