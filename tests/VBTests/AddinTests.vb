@@ -127,4 +127,22 @@ Public Class AddinTests
         button.PerformClick()
         Assert.Equal(RGB(255, 255, 255), color.RGB)
     End Sub
+
+    <UiFact>
+    Public Sub SaveTableSet_Click_SavesTheTableTitlesIntoTheShippedTempFolder()
+        ResetRegistry()
+        Dim addin = StartAddin()
+        ' The build ships Temp beside the program (here the test host); the test does not make it.
+        Dim temp = Path.Combine(Application.StartupPath, "Temp")
+        Dim before = Directory.GetFiles(temp)
+        Ctl(Of ADXRibbonButton)(addin, "SaveTableSet").PerformClick()
+        Dim saved = Function() Directory.GetFiles(temp, "report*.json").Except(before).ToList()
+        Assert.True(WaitFor(Function() saved().Any()), "no table settings saved")
+        Dim table = addin.WordApp.ActiveDocument.Tables(1)
+        Dim title = table.Title
+        table.Title = ""
+        CSaveAndRecoveryTableSet.RecoveryTableSet(saved().Single(), addin.WordApp.ActiveDocument)
+        File.Delete(saved().Single())
+        Assert.Equal(title, table.Title)
+    End Sub
 End Class

@@ -175,25 +175,6 @@ Public Class CommonTests
     End Sub
 
     <UiFact>
-    Public Sub TableCaptions_AreSavedAndRestored()
-        Dim cap = Caption("src.xlsx", "Sheet1", "Area1")
-        Dim docx = MakeDocx("cap.docx", Tbl(cap, {"a", "b"}, {"1", "2"}), Par(""), Tbl(Nothing, {"c", "d"}, {"3", "4"}))
-        Dim jsonDir = Path.Combine(Application.StartupPath, "Temp")
-        Directory.CreateDirectory(jsonDir)
-        Assert.Equal(1, Pumped(CSaveAndRecoveryTableSet.SaveTableSet(docx)))
-        GC.Collect() : GC.WaitForPendingFinalizers() ' SaveTableSet leaves its file stream to the finalizer
-        Dim json = New DirectoryInfo(jsonDir).GetFiles("cap*.json").OrderBy(Function(f) f.LastWriteTime).Last().FullName
-
-        Dim app As New Microsoft.Office.Interop.Word.Application
-        Dim doc = app.Documents.Open(docx)
-        doc.Tables(1).Title = ""
-        CSaveAndRecoveryTableSet.RecoveryTableSet(json, doc)
-        doc.Save() : doc.Close()
-        File.Delete(json)
-        Assert.Equal(cap, New Microsoft.Office.Interop.Word.Application().Documents.Open(docx).Tables(1).Title)
-    End Sub
-
-    <UiFact>
     Public Sub NpoiReader_ReadsSheetsNamesAndCellText()
         Dim xlsx = MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "1234.5"})}, "bookmark_cash=Sheet1!$B$2", "Area1=Sheet1!$A$1:$B$2")
         Dim sheet = CNpoiExcelReaderHelper.GetISheet(xlsx, "Sheet1").Item2
