@@ -12,7 +12,7 @@ Partial Public Class CToolUtils
     '''MyTable:　选定的表格　　as Msoffice.Interop.Word.Table
     Public Shared Function WordSelCellsToDataTable(ByVal SelCells As Cells, Optional MyTable As Table = Nothing) As CDataTable
         Try
-            Dim ZymbRegexp As New System.Text.RegularExpressions.Regex("(·.*)|[*](.*)|[^0-9.※mM㎡码台份份次处点艘公里/-\(\)]")
+            Dim ZymbRegexp As New System.Text.RegularExpressions.Regex("(·.*)|[*](.*)|[^0-9.※mM㎡码台份份次处点艘公里/\-\(\)]")
             Dim ColCount As Byte
             Dim Mydr As DataRow
             Dim MyCell As String

@@ -168,7 +168,8 @@ Partial Public Class CToolUtils
         End If
         Return Nothing
     End Function
-    Private Shared NumberPattern As Regex
+    ''' <summary>The decimal digits of a number (Calculatedecimalnumber counts them: "0.7539" gives 4).</summary>
+    Private Shared NumberPattern As New Regex("(?<=\.)\d+")
     Private Shared _secondaryPattern As Regex
     ''' <summary>
     ''' 最后一行第一列文字

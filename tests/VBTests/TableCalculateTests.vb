@@ -59,6 +59,33 @@ Public Class TableCalculateTests
     End Sub
 
     <UiFact>
+    Public Sub NumbersRouteTakesTheSelectedNumberCellsIntoTheSheet()
+        For Each name In {"TableCalculate_LastRowIsTotal", "TableCalculate_BottomShowTotal", "TableCalculate_RightShowTotal", "TableCalculate_RightShowPercent"}
+            Settings()(name) = False
+        Next
+        ' The first two rows selected: the text cell is left out of the data and of the sum.
+        Dim t = NumberTable()
+        t.Range.Document.Range(t.Cell(1, 1).Range.Start, t.Cell(2, 3).Range.End).Select()
+        Dim data = CToolUtils.WordSelCellsToDataTable(t.Application.Selection.Cells)
+        Assert.Equal(16.0, data.MySum)
+        Dim pane = ShownPane()
+        Try
+            Dim view = pane.Controls.OfType(Of WorkbookView)().Single()
+            CTableCalculate_SpreadSheet.LoadNumberDataToSpreadsheet(view, data)
+            Assert.True(WaitFor(Function() view.RangeSelection.CellCount = 8))
+            view.ActiveWorkbookSet.GetLock()
+            Try
+                Dim cells = view.ActiveWorksheet.Cells
+                Assert.Equal({"1", "2", "3", "4", Nothing, "6"}, {cells(0, 1), cells(0, 2), cells(0, 3), cells(1, 1), cells(1, 2), cells(1, 3)}.Select(Function(c) CStr(c.Value)).ToArray())
+            Finally
+                view.ActiveWorkbookSet.ReleaseLock()
+            End Try
+        Finally
+            pane.Dispose()
+        End Try
+    End Sub
+
+    <UiFact>
     Public Sub SelectionSumSkipsTextCells()
         Dim pane = ShownPane()
         Try
