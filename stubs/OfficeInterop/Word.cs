@@ -670,10 +670,10 @@ namespace Microsoft.Office.Interop.Word
         public bool AllowAutoFit { get; set; }
         public float PreferredWidth { get; set; }
         public WdPreferredWidthType PreferredWidthType { get; set; }
-        public float TopPadding { get; set; }
-        public float BottomPadding { get; set; }
-        public float LeftPadding { get; set; }
-        public float RightPadding { get; set; }
+        public float TopPadding { get => T.TopPadding; set => T.TopPadding = value; }
+        public float BottomPadding { get => T.BottomPadding; set => T.BottomPadding = value; }
+        public float LeftPadding { get => T.LeftPadding; set => T.LeftPadding = value; }
+        public float RightPadding { get => T.RightPadding; set => T.RightPadding = value; }
         public void AutoFitBehavior(WdAutoFitBehavior Behavior) { }
         public void Select() => Range.Select();
         public void Delete() { doc.M.Blocks.Remove(T); doc.Changed(); }
@@ -697,8 +697,8 @@ namespace Microsoft.Office.Interop.Word
         }
         public int HeadingFormat { get => this.All(r => r.R.Heading) ? -1 : 0; set { foreach (var r in this) r.R.Heading = value != 0; doc.Changed(); } }
         public WdRowAlignment Alignment { get; set; }
-        public float Height { get; set; }
-        public WdRowHeightRule HeightRule { get; set; }
+        public float Height { get => First?.Height ?? 0; set { foreach (var r in this) r.Height = value; } }
+        public WdRowHeightRule HeightRule { get => First?.HeightRule ?? 0; set { foreach (var r in this) r.HeightRule = value; } }
         public bool AllowBreakAcrossPages { get; set; } = true;
         public float LeftIndent { get; set; }
         public int WrapAroundText { get; set; }
@@ -718,7 +718,7 @@ namespace Microsoft.Office.Interop.Word
         public bool IsLast => Index == R.Table.Rows.Count;
         public int HeadingFormat { get => R.Heading ? -1 : 0; set { R.Heading = value != 0; doc.Changed(); } }
         public float Height { get => R.Height; set => R.Height = value; }
-        public WdRowHeightRule HeightRule { get; set; }
+        public WdRowHeightRule HeightRule { get => (WdRowHeightRule)R.HeightRule; set => R.HeightRule = (int)value; }
         public bool AllowBreakAcrossPages { get; set; } = true;
         public Shading Shading { get; } = new Shading();
         public Borders Borders { get; } = new Borders();
@@ -791,10 +791,10 @@ namespace Microsoft.Office.Interop.Word
         public WdPreferredWidthType PreferredWidthType { get; set; } = WdPreferredWidthType.wdPreferredWidthPoints;
         public Shading Shading { get; } = new Shading();
         public Borders Borders { get; } = new Borders();
-        public WdCellVerticalAlignment VerticalAlignment { get; set; }
+        public WdCellVerticalAlignment VerticalAlignment { get => (WdCellVerticalAlignment)C.VerticalAlignment; set => C.VerticalAlignment = (int)value; }
         public float Width { get => C.Width; set => C.Width = value; }
-        public float Height { get; set; }
-        public WdRowHeightRule HeightRule { get; set; }
+        public float Height { get => C.Row.Height; set => C.Row.Height = value; }
+        public WdRowHeightRule HeightRule { get => (WdRowHeightRule)C.Row.HeightRule; set => C.Row.HeightRule = (int)value; }
         public Cell Next { get { var l = C.Row.Table.Rows.SelectMany(r => r.Cells).ToList(); int i = l.IndexOf(C) + 1; return i < l.Count ? new Cell(doc, l[i]) : null; } }
         public Cell Previous { get { var l = C.Row.Table.Rows.SelectMany(r => r.Cells).ToList(); int i = l.IndexOf(C) - 1; return i >= 0 ? new Cell(doc, l[i]) : null; } }
         public void Select() => Range.Select();

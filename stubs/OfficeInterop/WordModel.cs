@@ -31,14 +31,16 @@ namespace Microsoft.Office.Interop.Word
         public List<WPara> Paras = new List<WPara>();
         public WRow Row; public int Start, End;
         public bool Continue; public int RowSpan = 1, Span = 1; public float Width; // Continue: lower part of a vertical merge (not a cell of its own)
+        public int VerticalAlignment;
         public WCell(WRow row) { Row = row; Paras.Add(new WPara { Cell = this }); }
     }
 
-    internal class WRow { public List<WCell> Cells = new List<WCell>(); public WTable Table; public int Start, End; public bool Heading; public float Height; }
+    internal class WRow { public List<WCell> Cells = new List<WCell>(); public WTable Table; public int Start, End; public bool Heading; public float Height; public int HeightRule; }
 
     internal class WTable
     {
         public List<WRow> Rows = new List<WRow>(); public string Title = "", Descr = "", StyleName; public int Start, End, GridCols; public Borders Borders = new Borders();
+        public float TopPadding, BottomPadding, LeftPadding, RightPadding;
         public int Columns => Math.Max(GridCols, Rows.Count == 0 ? 0 : Rows.Max(r => r.Cells.Sum(c => c.Span)));
         public WRow AddRow(int cols, int at = -1)
         {

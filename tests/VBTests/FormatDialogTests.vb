@@ -88,18 +88,21 @@ Public Class FormatDialogTests
     End Sub
 
     <UiFact>
-    Public Sub TableFormatCentresTheTitleRowWithTheSavedOptions()
+    Public Sub TableFormatCentresTheCellsAndSetsTheRowHeightRuleWithTheSavedOptions()
         Dim app = StartWord(MakeDocx({}, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}))
         Dim f As New Pelrevan.Word.FFormat_TableFormat()
         Try
             ShowAndWaitForLoad(f)
-            ChooseTableOptions(f, "HeadTitleCenterCheckBox")
+            ChooseTableOptions(f, "HeadTitleCenterCheckBox", "TableCellVerCheckBox", "RowsHeightCheckBox")
             Dim seen = Boxes.Count
             DirectCast(Member(f, "ApplyButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
             Dim table = app.ActiveDocument.Tables(1)
             Assert.Empty(Boxes.Skip(seen))
             Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphCenter, table.Cell(1, 1).Range.ParagraphFormat.Alignment)
             Assert.NotEqual(Word.WdParagraphAlignment.wdAlignParagraphCenter, table.Cell(2, 1).Range.ParagraphFormat.Alignment)
+            Assert.Equal(Word.WdCellVerticalAlignment.wdCellAlignVerticalCenter, table.Cell(2, 2).VerticalAlignment)
+            ' The height itself is 0: the dialog's number boxes are not among what 005 SaveFrmSet stores.
+            Assert.Equal(Word.WdRowHeightRule.wdRowHeightAtLeast, table.Rows(2).HeightRule)
         Finally
             f.Close()
         End Try
