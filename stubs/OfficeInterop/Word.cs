@@ -370,7 +370,8 @@ namespace Microsoft.Office.Interop.Word
         public Font Font { get => font ?? (font = new Font()); set => font = value; }
         public WdColorIndex HighlightColorIndex { get; set; }
         public Shading Shading { get; } = new Shading();
-        public Borders Borders { get; } = new Borders();
+        Borders borders; // of the cells in the range, when there are any
+        public Borders Borders { get { var cs = M.CellsIn(Start, End); return cs.Count > 0 ? new Borders(cs) : borders ?? (borders = new Borders()); } }
         public object Style
         {
             get { var p = M.ParasIn(Start, End).FirstOrDefault(); return p == null ? null : new Style(Doc, M.StyleName(p.StyleId)); }
@@ -577,18 +578,24 @@ namespace Microsoft.Office.Interop.Word
         public WdTextureIndex Texture { get; set; }
     }
 
+    /// <summary>A border. One taken from a range of table cells stands for that edge of those cells (Parts): what is set on it is set on them.</summary>
     public class Border
     {
-        public WdLineStyle LineStyle { get; set; }
-        public WdLineWidth LineWidth { get; set; } = WdLineWidth.wdLineWidth050pt;
-        public WdColor Color { get; set; } = WdColor.wdColorAutomatic;
+        internal List<Border> Parts = new List<Border>(); WdLineStyle style; WdLineWidth width = WdLineWidth.wdLineWidth050pt; WdColor color = WdColor.wdColorAutomatic;
+        public WdLineStyle LineStyle { get => style; set { style = value; Parts.ForEach(p => p.LineStyle = value); } }
+        public WdLineWidth LineWidth { get => width; set { width = value; Parts.ForEach(p => p.LineWidth = value); } }
+        public WdColor Color { get => color; set { color = value; Parts.ForEach(p => p.Color = value); } }
         public bool Visible { get => LineStyle != WdLineStyle.wdLineStyleNone; set => LineStyle = value ? WdLineStyle.wdLineStyleSingle : WdLineStyle.wdLineStyleNone; }
     }
 
     public class Borders : IEnumerable<Border>
     {
-        readonly Dictionary<WdBorderType, Border> all = new Dictionary<WdBorderType, Border>();
-        public Border this[WdBorderType index] => all.TryGetValue(index, out var b) ? b : all[index] = new Border();
+        readonly Dictionary<WdBorderType, Border> all = new Dictionary<WdBorderType, Border>(); readonly List<WCell> cells = new List<WCell>();
+        public Borders() { }
+        internal Borders(List<WCell> cells) { this.cells = cells; }
+        public Border this[WdBorderType index] => all.TryGetValue(index, out var b) ? b : all[index] = new Border { Parts = cells.Where(c => OnEdge(c, index)).Select(c => c.Borders[index]).ToList() };
+        bool OnEdge(WCell c, WdBorderType t) => t == WdBorderType.wdBorderTop ? c.Row == cells[0].Row : t == WdBorderType.wdBorderBottom ? c.Row == cells.Last().Row
+            : t == WdBorderType.wdBorderLeft ? cells.First(x => x.Row == c.Row) == c : t != WdBorderType.wdBorderRight || cells.Last(x => x.Row == c.Row) == c;
         public int Count => 6;
         public IEnumerator<Border> GetEnumerator() => all.Values.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
@@ -790,7 +797,7 @@ namespace Microsoft.Office.Interop.Word
         public float PreferredWidth { get => C.Width; set => C.Width = value; }
         public WdPreferredWidthType PreferredWidthType { get; set; } = WdPreferredWidthType.wdPreferredWidthPoints;
         public Shading Shading { get; } = new Shading();
-        public Borders Borders { get; } = new Borders();
+        public Borders Borders => C.Borders;
         public WdCellVerticalAlignment VerticalAlignment { get => (WdCellVerticalAlignment)C.VerticalAlignment; set => C.VerticalAlignment = (int)value; }
         public float Width { get => C.Width; set => C.Width = value; }
         public float Height { get => C.Row.Height; set => C.Row.Height = value; }

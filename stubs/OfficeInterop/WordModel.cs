@@ -31,7 +31,7 @@ namespace Microsoft.Office.Interop.Word
         public List<WPara> Paras = new List<WPara>();
         public WRow Row; public int Start, End;
         public bool Continue; public int RowSpan = 1, Span = 1; public float Width; // Continue: lower part of a vertical merge (not a cell of its own)
-        public int VerticalAlignment;
+        public int VerticalAlignment; public Borders Borders = new Borders();
         public WCell(WRow row) { Row = row; Paras.Add(new WPara { Cell = this }); }
     }
 

@@ -134,6 +134,7 @@ Public Class FormatDialogTests
             all.Checked = True : all.Checked = False
             Dim grid = DirectCast(Member(f, "DataGridView1"), DataGridView)
             grid(3, 0).Value = True ' the title's top edge
+            grid(3, 1).Value = True ' the title's bottom edge
             Dim shading As Object = Member(f, "Report1")
             For r = 1 To 3
                 shading(r, 2).Value = False
@@ -142,8 +143,10 @@ Public Class FormatDialogTests
             DirectCast(Member(f, "BorderButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
             Dim borders = app.ActiveDocument.Tables(1).Borders
             Assert.Empty(Boxes.Skip(seen))
+            Dim cellBottom = Function(r As Integer) app.ActiveDocument.Tables(1).Cell(r, 2).Borders(Word.WdBorderType.wdBorderBottom).Color
             Assert.Equal(CType(255, Word.WdColor), borders(Word.WdBorderType.wdBorderTop).Color)
             Assert.Equal(Word.WdColor.wdColorAutomatic, borders(Word.WdBorderType.wdBorderBottom).Color)
+            Assert.Equal({CType(255, Word.WdColor), Word.WdColor.wdColorAutomatic}, {cellBottom(1), cellBottom(2)})
         Finally
             f.Close()
         End Try
