@@ -327,7 +327,12 @@ namespace Microsoft.Office.Interop.Word
             if (Direction != null && Convert.ToInt32(Direction) == (int)WdCollapseDirection.wdCollapseEnd) SetRange(End, End); else SetRange(Start, Start);
         }
         public void Select() { if (Doc.Main != null) { Doc.Main.StorySel = Doc.Sel; Doc.Sel.SetRange(Start, End); return; } Doc.Activate(); Doc.StorySel = null; Doc.Sel.SetRange(Start, End); }
-        public void InsertAfter(string Text) { int s = Start, e = End; M.Replace(e, e, Text); Doc.Changed(); SetRange(s, e + Text.Length); }
+        /// <summary>Adds the text after the range; a range that ends with a cell's end mark gets it at the end of the cell's text.</summary>
+        public void InsertAfter(string Text)
+        {
+            int s = Start, e = End, at = M.CellsIn(e - 1, e - 1).FirstOrDefault(c => c.End == e)?.Paras.Last().End ?? e;
+            M.Replace(at, at, Text); Doc.Changed(); SetRange(s, e + Text.Length);
+        }
         public object Delete(object Unit = null, object Count = null) { Text = ""; return 1; }
         public int Move(object Unit = null, object Count = null)
         {

@@ -41,6 +41,8 @@ Public Class AddinTests
         Dim app As New Microsoft.Office.Interop.Word.Application()
         app.Documents.Open(If(docx, MakeDocx()))
         Dim addin As New Pelrevan.Word.Addin()
+        ' AppGlobals takes the add-in's Word once per process: this test's Word, as in a new process.
+        WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("WordApp").SetValue(Nothing, app)
         addin.Start(app)
         Return addin
     End Function
@@ -93,5 +95,19 @@ Public Class AddinTests
         Ctl(Of ADXRibbonButton)(addin, "DeleteTableBlankRows").PerformClick()
         Assert.Equal(1, table.Rows.Count)
         Assert.Equal("1", table.Cell(1, 1).Range.Text.TrimEnd(ChrW(13), ChrW(7)))
+    End Sub
+
+    Private Shared Function Row(text As String) As W.TableRow
+        Return New W.TableRow(New W.TableCell(New W.Paragraph(New W.Run(New W.Text(text)))))
+    End Function
+
+    <UiFact>
+    Public Sub AddBaifenhao_Click_EndsEachSelectedNumberCellWithTheSign()
+        ResetRegistry()
+        Dim addin = StartAddin(MakeDocx(Row("2.5")))
+        Dim table = addin.WordApp.ActiveDocument.Tables(1)
+        table.Select()
+        Ctl(Of ADXRibbonSplitButton)(addin, "AddBaifenhao").PerformClick()
+        Assert.Equal({"1‰", "2.5‰"}, {table.Cell(1, 1), table.Cell(2, 1)}.Select(Function(c) c.Range.Text.TrimEnd(ChrW(13), ChrW(7))))
     End Sub
 End Class
