@@ -1000,6 +1000,7 @@ namespace Microsoft.Office.Interop.Word
                     doc.M.Replace(m.Index, m.Index + m.Length, rep); doc.Changed();
                     pos = m.Index + rep.Length; stop += rep.Length - m.Length; n++;
                 }
+                if (!whole) r.End = stop; // the range now ends where its changed text ends
                 Found = n > 0; return Found;
             }
             var text = doc.M.Text.Substring(0, e);

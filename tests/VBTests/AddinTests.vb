@@ -110,4 +110,16 @@ Public Class AddinTests
         Ctl(Of ADXRibbonSplitButton)(addin, "AddBaifenhao").PerformClick()
         Assert.Equal({"1‰", "2.5‰"}, {table.Cell(1, 1), table.Cell(2, 1)}.Select(Function(c) c.Range.Text.TrimEnd(ChrW(13), ChrW(7))))
     End Sub
+
+    <UiFact>
+    Public Sub ClearBlankChrAndFangkuang_Click_WithTheCaretInTheBody_CleansTheWholeDocument()
+        ResetRegistry()
+        Dim addin = StartAddin()
+        Dim doc = addin.WordApp.ActiveDocument
+        ' The three texts it deletes are hidden strings: their tokens stand in the document.
+        doc.Range(0, 0).Text = "#13402Re#13410port#13418"
+        doc.Range(0, 0).Select()
+        Ctl(Of ADXRibbonButton)(addin, "ClearBlankChrAndFangkuang").PerformClick()
+        Assert.Equal("ReportReport", doc.Paragraphs(1).Range.Text.TrimEnd(ChrW(13)))
+    End Sub
 End Class
