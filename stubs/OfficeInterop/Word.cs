@@ -807,8 +807,8 @@ namespace Microsoft.Office.Interop.Word
         public float Width { get => C.Width; set => C.Width = value; }
         public float Height { get => C.Row.Height; set => C.Row.Height = value; }
         public WdRowHeightRule HeightRule { get => (WdRowHeightRule)C.Row.HeightRule; set => C.Row.HeightRule = (int)value; }
-        public Cell Next { get { var l = C.Row.Table.Rows.SelectMany(r => r.Cells).ToList(); int i = l.IndexOf(C) + 1; return i < l.Count ? new Cell(doc, l[i]) : null; } }
-        public Cell Previous { get { var l = C.Row.Table.Rows.SelectMany(r => r.Cells).ToList(); int i = l.IndexOf(C) - 1; return i >= 0 ? new Cell(doc, l[i]) : null; } }
+        public Cell Next { get { var l = C.Row.Table.Rows.SelectMany(r => r.Cells).Where(c => !c.Continue).ToList(); int i = l.IndexOf(C) + 1; return i < l.Count ? new Cell(doc, l[i]) : null; } }
+        public Cell Previous { get { var l = C.Row.Table.Rows.SelectMany(r => r.Cells).Where(c => !c.Continue).ToList(); int i = l.IndexOf(C) - 1; return i >= 0 ? new Cell(doc, l[i]) : null; } }
         public void Select() => Range.Select();
         public void Delete(object ShiftCells = null) { C.Row.Cells.Remove(C); doc.Changed(); }
         /// <summary>Joins the cells of one row from this to MergeTo; their text goes into this cell.</summary>
@@ -819,11 +819,12 @@ namespace Microsoft.Office.Interop.Word
             foreach (var x in r.Cells.Skip(a + 1).Take(b - a).ToList()) { C.Paras.AddRange(x.Paras.Where(p => p.Text.Length > 0)); r.Cells.Remove(x); }
             doc.Changed();
         }
+        /// <summary>Splits into NumColumns cells; NumRows parts of a vertical merge become cells of their own, each split likewise.</summary>
         public void Split(object NumRows = null, object NumColumns = null)
         {
-            int n = NumColumns == null ? 1 : Convert.ToInt32(NumColumns); int at = C.Row.Cells.IndexOf(C);
-            for (int i = 1; i < n; i++) C.Row.Cells.Insert(at + i, new WCell(C.Row));
-            doc.Changed();
+            int n = NumColumns == null ? 1 : Convert.ToInt32(NumColumns), at = C.Row.Cells.IndexOf(C), rows = Math.Max(1, Math.Min(C.RowSpan, NumRows == null ? 1 : Convert.ToInt32(NumRows)));
+            foreach (var r in C.Row.Table.Rows.Skip(RowIndex - 1).Take(rows)) { r.Cells[at].Continue = false; for (int i = 1; i < n; i++) r.Cells.Insert(at + i, new WCell(r)); }
+            C.RowSpan -= rows - 1; doc.Changed();
         }
         public void SetWidth(float ColumnWidth, object RulerStyle = null) => Width = ColumnWidth;
     }

@@ -122,4 +122,20 @@ Public Class AddinTests
         Ctl(Of ADXRibbonButton)(addin, "ClearBlankChrAndFangkuang").PerformClick()
         Assert.Equal("ReportReport", doc.Paragraphs(1).Range.Text.TrimEnd(ChrW(13)))
     End Sub
+
+    <UiFact>
+    Public Sub AutoSplitCell_Click_OnTheWholeTable_SplitsTheVerticallyMergedCell()
+        ResetRegistry()
+        Dim merged = Row("a"), covered = Row("")
+        merged.GetFirstChild(Of W.TableCell)().PrependChild(New W.TableCellProperties(New W.VerticalMerge With {.Val = W.MergedCellValues.Restart}))
+        covered.GetFirstChild(Of W.TableCell)().PrependChild(New W.TableCellProperties(New W.VerticalMerge()))
+        Dim addin = StartAddin(MakeDocx(merged, covered))
+        Dim table = addin.WordApp.ActiveDocument.Tables(1)
+        table.Select()
+        Dim seen = Boxes.Count
+        Ctl(Of ADXRibbonButton)(addin, "AutoSplitCell").PerformClick()
+        Assert.Empty(Boxes.Skip(seen))
+        Assert.Equal(3, table.Range.Cells.Count)
+        Assert.Equal({"a", ""}, {table.Cell(2, 1), table.Cell(3, 1)}.Select(Function(c) c.Range.Text.TrimEnd(ChrW(13), ChrW(7))))
+    End Sub
 End Class
