@@ -382,10 +382,16 @@ namespace Microsoft.Office.Interop.Word
             get { var p = M.ParasIn(Start, End).FirstOrDefault(); return p == null ? null : new Style(Doc, M.StyleName(p.StyleId)); }
             set { var name = value is Style s ? s.NameLocal : Convert.ToString(value); foreach (var p in M.ParasIn(Start, End)) p.StyleId = M.StyleId(name); Doc.Changed(); }
         }
+        /// <summary>A bookmark's range, or the start of the first, last, next, previous or Count-th table or field (a plain document is one section and one page).</summary>
         public Range GoTo(object What = null, object Which = null, object Count = null, object Name = null)
         {
-            if (What != null && Convert.ToInt32(What) == (int)WdGoToItem.wdGoToBookmark && Name != null) return Doc.Bookmarks[Convert.ToString(Name)].Range;
-            return new Range(Doc, 0, 0);
+            var what = What == null ? WdGoToItem.wdGoToPage : (WdGoToItem)Convert.ToInt32(What); var _ = M.Text;
+            if (what == WdGoToItem.wdGoToBookmark && Name != null) return Doc.Bookmarks[Convert.ToString(Name)].Range;
+            var at = (what == WdGoToItem.wdGoToTable ? M.Tables.Select(t => t.Start) : what == WdGoToItem.wdGoToField ? M.Fields.Select(f => f.Pos) : new[] { 0 }).Cast<int?>().ToList();
+            int n = Count == null ? 1 : Convert.ToInt32(Count); var which = Which == null ? WdGoToDirection.wdGoToAbsolute : (WdGoToDirection)Convert.ToInt32(Which);
+            var pos = which == WdGoToDirection.wdGoToLast ? at.LastOrDefault() : which == WdGoToDirection.wdGoToNext ? at.Where(p => p > Start).ElementAtOrDefault(n - 1)
+                : which == WdGoToDirection.wdGoToPrevious ? at.Where(p => p < Start).Reverse().ElementAtOrDefault(n - 1) : at.ElementAtOrDefault(n - 1);
+            return new Range(Doc, pos ?? Start, pos ?? Start);
         }
         public Range Next(object Unit = null, object Count = null) => Step(Unit, Count == null ? 1 : Convert.ToInt32(Count));
         public Range Previous(object Unit = null, object Count = null) => Step(Unit, -(Count == null ? 1 : Convert.ToInt32(Count)));

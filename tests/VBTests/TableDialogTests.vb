@@ -74,6 +74,22 @@ Public Class TableDialogTests
     End Sub
 
     <UiFact>
+    Public Sub TableNav_NextTable_SelectsTheSecondTable()
+        Dim word = StartWord(MakeDocx())
+        Dim doc = word.ActiveDocument
+        doc.Tables.Add(doc.Range(doc.Content.End - 1, doc.Content.End - 1), 1, 1)
+        doc.Tables(1).Cell(1, 2).Select()
+        Dim f As New Pelrevan.Word.FTableAndSingleValue_TableNav()
+        Try
+            f.Show()
+            DirectCast(Member(Member(f, "UC_Navigation2"), "NextButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Assert.Equal(doc.Tables(2), word.Selection.Tables(1))
+        Finally
+            f.Dispose() ' its FormClosed handler releases the add-in's ribbon button, which this test has not made
+        End Try
+    End Sub
+
+    <UiFact>
     Public Sub TemplateSettings_AreSavedWhenTheDialogCloses()
         StartWord(Nothing)
         Dim f As New Pelrevan.Word.FMakeTemplate_Set()
