@@ -86,7 +86,8 @@ namespace DevComponents.DotNetBar
             Invalidate();
         }
 
-        public List<object> CheckedItems => Items.Cast<object>().Where(i => StateOf(i) == CheckState.Checked).ToList();
+        /// <summary>The checked entries as ListBoxItems; an entry added as plain text comes as an item of that text.</summary>
+        public List<ListBoxItem> CheckedItems => Items.Cast<object>().Where(i => StateOf(i) == CheckState.Checked).Select(i => i as ListBoxItem ?? new ListBoxItem { Text = GetItemText(i), CheckState = CheckState.Checked }).ToList();
 
         protected override void OnDrawItem(DrawItemEventArgs e)
         {

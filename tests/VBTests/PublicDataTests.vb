@@ -70,6 +70,26 @@ Public Class PublicDataTests
     End Sub
 
     <UiFact>
+    Public Sub Pane_AccountSearch_ReadsTheCustomDatesBackFromTheirCheckedEntries()
+        Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
+        Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
+        StartWord(Nothing)
+        Settings()("TaskPane_PelrevanPublicDataShown") = True
+        Settings()("PublicData_DateStyle") = CByte(2)
+        Settings()("PublicData_DateList") = "2022-12-31|2023-06-30"
+        Dim pane As New Pelrevan.Word.ADXWordTaskPane_PelrevanPublicData()
+        Try
+            pane.Show() ' its load checks the saved custom dates in their list and opens the data server's session
+            Assert.True(WaitFor(Function() WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("ActiveSession").GetValue(Nothing) IsNot Nothing))
+            DirectCast(Member(pane, "SearchAccountRadio"), Norneto.Windows.Forms.RadioButton).Checked = True
+            DirectCast(Member(pane, "SearchInfo"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Assert.Equal(New Date(2022, 12, 31).ToString() & "|" & New Date(2023, 6, 30).ToString(), Settings()("PublicData_DateList"))
+        Finally
+            pane.Dispose()
+        End Try
+    End Sub
+
+    <UiFact>
     Public Sub UnreachableServer_SearchFailsWithAWebError()
         Pelrevan.Common.My.MySettings.Default.CninfoUrl = "http://127.0.0.1:9"
         Assert.Throws(Of WebException)(Function() New CCninfo.CdetailOfQuery("示例"))
