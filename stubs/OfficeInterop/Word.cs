@@ -327,7 +327,12 @@ namespace Microsoft.Office.Interop.Word
             if (Direction != null && Convert.ToInt32(Direction) == (int)WdCollapseDirection.wdCollapseEnd) SetRange(End, End); else SetRange(Start, Start);
         }
         public void Select() { if (Doc.Main != null) { Doc.Main.StorySel = Doc.Sel; Doc.Sel.SetRange(Start, End); return; } Doc.Activate(); Doc.StorySel = null; Doc.Sel.SetRange(Start, End); }
-        public void InsertAfter(string Text) { int s = Start, e = End; M.Replace(e, e, Text); Doc.Changed(); SetRange(s, e + Text.Length); }
+        /// <summary>Adds the text after the range; a range that ends with a cell's end mark gets it at the end of the cell's text.</summary>
+        public void InsertAfter(string Text)
+        {
+            int s = Start, e = End, at = M.CellsIn(e - 1, e - 1).FirstOrDefault(c => c.End == e)?.Paras.Last().End ?? e;
+            M.Replace(at, at, Text); Doc.Changed(); SetRange(s, e + Text.Length);
+        }
         public object Delete(object Unit = null, object Count = null) { Text = ""; return 1; }
         public int Move(object Unit = null, object Count = null)
         {
@@ -370,16 +375,23 @@ namespace Microsoft.Office.Interop.Word
         public Font Font { get => font ?? (font = new Font()); set => font = value; }
         public WdColorIndex HighlightColorIndex { get; set; }
         public Shading Shading { get; } = new Shading();
-        public Borders Borders { get; } = new Borders();
+        Borders borders; // of the cells in the range, when there are any
+        public Borders Borders { get { var cs = M.CellsIn(Start, End); return cs.Count > 0 ? new Borders(cs) : borders ?? (borders = new Borders()); } }
         public object Style
         {
             get { var p = M.ParasIn(Start, End).FirstOrDefault(); return p == null ? null : new Style(Doc, M.StyleName(p.StyleId)); }
             set { var name = value is Style s ? s.NameLocal : Convert.ToString(value); foreach (var p in M.ParasIn(Start, End)) p.StyleId = M.StyleId(name); Doc.Changed(); }
         }
+        /// <summary>A bookmark's range, or the start of the first, last, next, previous or Count-th table or field (a plain document is one section and one page).</summary>
         public Range GoTo(object What = null, object Which = null, object Count = null, object Name = null)
         {
-            if (What != null && Convert.ToInt32(What) == (int)WdGoToItem.wdGoToBookmark && Name != null) return Doc.Bookmarks[Convert.ToString(Name)].Range;
-            return new Range(Doc, 0, 0);
+            var what = What == null ? WdGoToItem.wdGoToPage : (WdGoToItem)Convert.ToInt32(What); var _ = M.Text;
+            if (what == WdGoToItem.wdGoToBookmark && Name != null) return Doc.Bookmarks[Convert.ToString(Name)].Range;
+            var at = (what == WdGoToItem.wdGoToTable ? M.Tables.Select(t => t.Start) : what == WdGoToItem.wdGoToField ? M.Fields.Select(f => f.Pos) : new[] { 0 }).Cast<int?>().ToList();
+            int n = Count == null ? 1 : Convert.ToInt32(Count); var which = Which == null ? WdGoToDirection.wdGoToAbsolute : (WdGoToDirection)Convert.ToInt32(Which);
+            var pos = which == WdGoToDirection.wdGoToLast ? at.LastOrDefault() : which == WdGoToDirection.wdGoToNext ? at.Where(p => p > Start).ElementAtOrDefault(n - 1)
+                : which == WdGoToDirection.wdGoToPrevious ? at.Where(p => p < Start).Reverse().ElementAtOrDefault(n - 1) : at.ElementAtOrDefault(n - 1);
+            return new Range(Doc, pos ?? Start, pos ?? Start);
         }
         public Range Next(object Unit = null, object Count = null) => Step(Unit, Count == null ? 1 : Convert.ToInt32(Count));
         public Range Previous(object Unit = null, object Count = null) => Step(Unit, -(Count == null ? 1 : Convert.ToInt32(Count)));
@@ -577,18 +589,24 @@ namespace Microsoft.Office.Interop.Word
         public WdTextureIndex Texture { get; set; }
     }
 
+    /// <summary>A border. One taken from a range of table cells stands for that edge of those cells (Parts): what is set on it is set on them.</summary>
     public class Border
     {
-        public WdLineStyle LineStyle { get; set; }
-        public WdLineWidth LineWidth { get; set; } = WdLineWidth.wdLineWidth050pt;
-        public WdColor Color { get; set; } = WdColor.wdColorAutomatic;
+        internal List<Border> Parts = new List<Border>(); WdLineStyle style; WdLineWidth width = WdLineWidth.wdLineWidth050pt; WdColor color = WdColor.wdColorAutomatic;
+        public WdLineStyle LineStyle { get => style; set { style = value; Parts.ForEach(p => p.LineStyle = value); } }
+        public WdLineWidth LineWidth { get => width; set { width = value; Parts.ForEach(p => p.LineWidth = value); } }
+        public WdColor Color { get => color; set { color = value; Parts.ForEach(p => p.Color = value); } }
         public bool Visible { get => LineStyle != WdLineStyle.wdLineStyleNone; set => LineStyle = value ? WdLineStyle.wdLineStyleSingle : WdLineStyle.wdLineStyleNone; }
     }
 
     public class Borders : IEnumerable<Border>
     {
-        readonly Dictionary<WdBorderType, Border> all = new Dictionary<WdBorderType, Border>();
-        public Border this[WdBorderType index] => all.TryGetValue(index, out var b) ? b : all[index] = new Border();
+        readonly Dictionary<WdBorderType, Border> all = new Dictionary<WdBorderType, Border>(); readonly List<WCell> cells = new List<WCell>();
+        public Borders() { }
+        internal Borders(List<WCell> cells) { this.cells = cells; }
+        public Border this[WdBorderType index] => all.TryGetValue(index, out var b) ? b : all[index] = new Border { Parts = cells.Where(c => OnEdge(c, index)).Select(c => c.Borders[index]).ToList() };
+        bool OnEdge(WCell c, WdBorderType t) => t == WdBorderType.wdBorderTop ? c.Row == cells[0].Row : t == WdBorderType.wdBorderBottom ? c.Row == cells.Last().Row
+            : t == WdBorderType.wdBorderLeft ? cells.First(x => x.Row == c.Row) == c : t != WdBorderType.wdBorderRight || cells.Last(x => x.Row == c.Row) == c;
         public int Count => 6;
         public IEnumerator<Border> GetEnumerator() => all.Values.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
@@ -670,10 +688,10 @@ namespace Microsoft.Office.Interop.Word
         public bool AllowAutoFit { get; set; }
         public float PreferredWidth { get; set; }
         public WdPreferredWidthType PreferredWidthType { get; set; }
-        public float TopPadding { get; set; }
-        public float BottomPadding { get; set; }
-        public float LeftPadding { get; set; }
-        public float RightPadding { get; set; }
+        public float TopPadding { get => T.TopPadding; set => T.TopPadding = value; }
+        public float BottomPadding { get => T.BottomPadding; set => T.BottomPadding = value; }
+        public float LeftPadding { get => T.LeftPadding; set => T.LeftPadding = value; }
+        public float RightPadding { get => T.RightPadding; set => T.RightPadding = value; }
         public void AutoFitBehavior(WdAutoFitBehavior Behavior) { }
         public void Select() => Range.Select();
         public void Delete() { doc.M.Blocks.Remove(T); doc.Changed(); }
@@ -697,8 +715,8 @@ namespace Microsoft.Office.Interop.Word
         }
         public int HeadingFormat { get => this.All(r => r.R.Heading) ? -1 : 0; set { foreach (var r in this) r.R.Heading = value != 0; doc.Changed(); } }
         public WdRowAlignment Alignment { get; set; }
-        public float Height { get; set; }
-        public WdRowHeightRule HeightRule { get; set; }
+        public float Height { get => First?.Height ?? 0; set { foreach (var r in this) r.Height = value; } }
+        public WdRowHeightRule HeightRule { get => First?.HeightRule ?? 0; set { foreach (var r in this) r.HeightRule = value; } }
         public bool AllowBreakAcrossPages { get; set; } = true;
         public float LeftIndent { get; set; }
         public int WrapAroundText { get; set; }
@@ -718,7 +736,7 @@ namespace Microsoft.Office.Interop.Word
         public bool IsLast => Index == R.Table.Rows.Count;
         public int HeadingFormat { get => R.Heading ? -1 : 0; set { R.Heading = value != 0; doc.Changed(); } }
         public float Height { get => R.Height; set => R.Height = value; }
-        public WdRowHeightRule HeightRule { get; set; }
+        public WdRowHeightRule HeightRule { get => (WdRowHeightRule)R.HeightRule; set => R.HeightRule = (int)value; }
         public bool AllowBreakAcrossPages { get; set; } = true;
         public Shading Shading { get; } = new Shading();
         public Borders Borders { get; } = new Borders();
@@ -790,13 +808,13 @@ namespace Microsoft.Office.Interop.Word
         public float PreferredWidth { get => C.Width; set => C.Width = value; }
         public WdPreferredWidthType PreferredWidthType { get; set; } = WdPreferredWidthType.wdPreferredWidthPoints;
         public Shading Shading { get; } = new Shading();
-        public Borders Borders { get; } = new Borders();
-        public WdCellVerticalAlignment VerticalAlignment { get; set; }
+        public Borders Borders => C.Borders;
+        public WdCellVerticalAlignment VerticalAlignment { get => (WdCellVerticalAlignment)C.VerticalAlignment; set => C.VerticalAlignment = (int)value; }
         public float Width { get => C.Width; set => C.Width = value; }
-        public float Height { get; set; }
-        public WdRowHeightRule HeightRule { get; set; }
-        public Cell Next { get { var l = C.Row.Table.Rows.SelectMany(r => r.Cells).ToList(); int i = l.IndexOf(C) + 1; return i < l.Count ? new Cell(doc, l[i]) : null; } }
-        public Cell Previous { get { var l = C.Row.Table.Rows.SelectMany(r => r.Cells).ToList(); int i = l.IndexOf(C) - 1; return i >= 0 ? new Cell(doc, l[i]) : null; } }
+        public float Height { get => C.Row.Height; set => C.Row.Height = value; }
+        public WdRowHeightRule HeightRule { get => (WdRowHeightRule)C.Row.HeightRule; set => C.Row.HeightRule = (int)value; }
+        public Cell Next { get { var l = C.Row.Table.Rows.SelectMany(r => r.Cells).Where(c => !c.Continue).ToList(); int i = l.IndexOf(C) + 1; return i < l.Count ? new Cell(doc, l[i]) : null; } }
+        public Cell Previous { get { var l = C.Row.Table.Rows.SelectMany(r => r.Cells).Where(c => !c.Continue).ToList(); int i = l.IndexOf(C) - 1; return i >= 0 ? new Cell(doc, l[i]) : null; } }
         public void Select() => Range.Select();
         public void Delete(object ShiftCells = null) { C.Row.Cells.Remove(C); doc.Changed(); }
         /// <summary>Joins the cells of one row from this to MergeTo; their text goes into this cell.</summary>
@@ -807,11 +825,12 @@ namespace Microsoft.Office.Interop.Word
             foreach (var x in r.Cells.Skip(a + 1).Take(b - a).ToList()) { C.Paras.AddRange(x.Paras.Where(p => p.Text.Length > 0)); r.Cells.Remove(x); }
             doc.Changed();
         }
+        /// <summary>Splits into NumColumns cells; NumRows parts of a vertical merge become cells of their own, each split likewise.</summary>
         public void Split(object NumRows = null, object NumColumns = null)
         {
-            int n = NumColumns == null ? 1 : Convert.ToInt32(NumColumns); int at = C.Row.Cells.IndexOf(C);
-            for (int i = 1; i < n; i++) C.Row.Cells.Insert(at + i, new WCell(C.Row));
-            doc.Changed();
+            int n = NumColumns == null ? 1 : Convert.ToInt32(NumColumns), at = C.Row.Cells.IndexOf(C), rows = Math.Max(1, Math.Min(C.RowSpan, NumRows == null ? 1 : Convert.ToInt32(NumRows)));
+            foreach (var r in C.Row.Table.Rows.Skip(RowIndex - 1).Take(rows)) { r.Cells[at].Continue = false; for (int i = 1; i < n; i++) r.Cells.Insert(at + i, new WCell(r)); }
+            C.RowSpan -= rows - 1; doc.Changed();
         }
         public void SetWidth(float ColumnWidth, object RulerStyle = null) => Width = ColumnWidth;
     }
@@ -988,6 +1007,7 @@ namespace Microsoft.Office.Interop.Word
                     doc.M.Replace(m.Index, m.Index + m.Length, rep); doc.Changed();
                     pos = m.Index + rep.Length; stop += rep.Length - m.Length; n++;
                 }
+                if (!whole) r.End = stop; // the range now ends where its changed text ends
                 Found = n > 0; return Found;
             }
             var text = doc.M.Text.Substring(0, e);

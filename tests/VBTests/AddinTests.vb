@@ -145,4 +145,46 @@ Public Class AddinTests
         File.Delete(saved().Single())
         Assert.Equal(title, table.Title)
     End Sub
+
+    Private Shared Function Row(text As String) As W.TableRow
+        Return New W.TableRow(New W.TableCell(New W.Paragraph(New W.Run(New W.Text(text)))))
+    End Function
+
+    <UiFact>
+    Public Sub AddBaifenhao_Click_EndsEachSelectedNumberCellWithTheSign()
+        ResetRegistry()
+        Dim addin = StartAddin(MakeDocx(Row("2.5")))
+        Dim table = addin.WordApp.ActiveDocument.Tables(1)
+        table.Select()
+        Ctl(Of ADXRibbonSplitButton)(addin, "AddBaifenhao").PerformClick()
+        Assert.Equal({"1‰", "2.5‰"}, {table.Cell(1, 1), table.Cell(2, 1)}.Select(Function(c) c.Range.Text.TrimEnd(ChrW(13), ChrW(7))))
+    End Sub
+
+    <UiFact>
+    Public Sub ClearBlankChrAndFangkuang_Click_WithTheCaretInTheBody_CleansTheWholeDocument()
+        ResetRegistry()
+        Dim addin = StartAddin()
+        Dim doc = addin.WordApp.ActiveDocument
+        ' The three texts it deletes are hidden strings: their tokens stand in the document.
+        doc.Range(0, 0).Text = "#13402Re#13410port#13418"
+        doc.Range(0, 0).Select()
+        Ctl(Of ADXRibbonButton)(addin, "ClearBlankChrAndFangkuang").PerformClick()
+        Assert.Equal("ReportReport", doc.Paragraphs(1).Range.Text.TrimEnd(ChrW(13)))
+    End Sub
+
+    <UiFact>
+    Public Sub AutoSplitCell_Click_OnTheWholeTable_SplitsTheVerticallyMergedCell()
+        ResetRegistry()
+        Dim merged = Row("a"), covered = Row("")
+        merged.GetFirstChild(Of W.TableCell)().PrependChild(New W.TableCellProperties(New W.VerticalMerge With {.Val = W.MergedCellValues.Restart}))
+        covered.GetFirstChild(Of W.TableCell)().PrependChild(New W.TableCellProperties(New W.VerticalMerge()))
+        Dim addin = StartAddin(MakeDocx(merged, covered))
+        Dim table = addin.WordApp.ActiveDocument.Tables(1)
+        table.Select()
+        Dim seen = Boxes.Count
+        Ctl(Of ADXRibbonButton)(addin, "AutoSplitCell").PerformClick()
+        Assert.Empty(Boxes.Skip(seen))
+        Assert.Equal(3, table.Range.Cells.Count)
+        Assert.Equal({"a", ""}, {table.Cell(2, 1), table.Cell(3, 1)}.Select(Function(c) c.Range.Text.TrimEnd(ChrW(13), ChrW(7))))
+    End Sub
 End Class

@@ -88,18 +88,21 @@ Public Class FormatDialogTests
     End Sub
 
     <UiFact>
-    Public Sub TableFormatCentresTheTitleRowWithTheSavedOptions()
+    Public Sub TableFormatCentresTheCellsAndSetsTheRowHeightRuleWithTheSavedOptions()
         Dim app = StartWord(MakeDocx({}, {New String() {"Item", "Amount"}, New String() {"Cash", "90"}}))
         Dim f As New Pelrevan.Word.FFormat_TableFormat()
         Try
             ShowAndWaitForLoad(f)
-            ChooseTableOptions(f, "HeadTitleCenterCheckBox")
+            ChooseTableOptions(f, "HeadTitleCenterCheckBox", "TableCellVerCheckBox", "RowsHeightCheckBox")
             Dim seen = Boxes.Count
             DirectCast(Member(f, "ApplyButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
             Dim table = app.ActiveDocument.Tables(1)
             Assert.Empty(Boxes.Skip(seen))
             Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphCenter, table.Cell(1, 1).Range.ParagraphFormat.Alignment)
             Assert.NotEqual(Word.WdParagraphAlignment.wdAlignParagraphCenter, table.Cell(2, 1).Range.ParagraphFormat.Alignment)
+            Assert.Equal(Word.WdCellVerticalAlignment.wdCellAlignVerticalCenter, table.Cell(2, 2).VerticalAlignment)
+            ' The height itself is 0: the dialog's number boxes are not among what 005 SaveFrmSet stores.
+            Assert.Equal(Word.WdRowHeightRule.wdRowHeightAtLeast, table.Rows(2).HeightRule)
         Finally
             f.Close()
         End Try
@@ -131,6 +134,7 @@ Public Class FormatDialogTests
             all.Checked = True : all.Checked = False
             Dim grid = DirectCast(Member(f, "DataGridView1"), DataGridView)
             grid(3, 0).Value = True ' the title's top edge
+            grid(3, 1).Value = True ' the title's bottom edge
             Dim shading As Object = Member(f, "Report1")
             For r = 1 To 3
                 shading(r, 2).Value = False
@@ -139,8 +143,10 @@ Public Class FormatDialogTests
             DirectCast(Member(f, "BorderButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
             Dim borders = app.ActiveDocument.Tables(1).Borders
             Assert.Empty(Boxes.Skip(seen))
+            Dim cellBottom = Function(r As Integer) app.ActiveDocument.Tables(1).Cell(r, 2).Borders(Word.WdBorderType.wdBorderBottom).Color
             Assert.Equal(CType(255, Word.WdColor), borders(Word.WdBorderType.wdBorderTop).Color)
             Assert.Equal(Word.WdColor.wdColorAutomatic, borders(Word.WdBorderType.wdBorderBottom).Color)
+            Assert.Equal({CType(255, Word.WdColor), Word.WdColor.wdColorAutomatic}, {cellBottom(1), cellBottom(2)})
         Finally
             f.Close()
         End Try
