@@ -34,25 +34,31 @@ Public Class TableCalculateTests
         Assert.True(WaitFor(Function() view.RangeSelection.CellCount = 9))
     End Sub
 
+    ' Checks the sheet's cells under the workbook set's lock, as the pane's code reads them.
+    Private Shared Sub InSheet(view As WorkbookView, check As Action(Of IRange))
+        view.ActiveWorkbookSet.GetLock()
+        Try
+            check(view.ActiveWorksheet.Cells)
+        Finally
+            view.ActiveWorkbookSet.ReleaseLock()
+        End Try
+    End Sub
+
     <UiFact>
     Public Sub WordTableGoesIntoTheSheet()
         Dim pane = ShownPane()
         Try
             Dim view = pane.Controls.OfType(Of WorkbookView)().Single()
             LoadTable(view)
-            view.ActiveWorkbookSet.GetLock()
-            Try
-                Dim cells = view.ActiveWorksheet.Cells
-                Assert.Equal("A1:C3", view.RangeSelection.GetAddress(False, False, ReferenceStyle.A1, False, Nothing))
-                Assert.Equal(1.0, cells(0, 0).Value)
-                Assert.Equal(9.0, cells(2, 2).Value)
-                ' Numbers are aligned right, the text cell left.
-                Assert.Equal(HAlign.Right, cells(1, 2).HorizontalAlignment)
-                Assert.Equal("none", cells(1, 1).Value)
-                Assert.Equal(HAlign.Left, cells(1, 1).HorizontalAlignment)
-            Finally
-                view.ActiveWorkbookSet.ReleaseLock()
-            End Try
+            InSheet(view, Sub(cells)
+                              Assert.Equal("A1:C3", view.RangeSelection.GetAddress(False, False, ReferenceStyle.A1, False, Nothing))
+                              Assert.Equal(1.0, cells(0, 0).Value)
+                              Assert.Equal(9.0, cells(2, 2).Value)
+                              ' Numbers are aligned right, the text cell left.
+                              Assert.Equal(HAlign.Right, cells(1, 2).HorizontalAlignment)
+                              Assert.Equal("none", cells(1, 1).Value)
+                              Assert.Equal(HAlign.Left, cells(1, 1).HorizontalAlignment)
+                          End Sub)
         Finally
             pane.Dispose()
         End Try
@@ -73,13 +79,7 @@ Public Class TableCalculateTests
             Dim view = pane.Controls.OfType(Of WorkbookView)().Single()
             CTableCalculate_SpreadSheet.LoadNumberDataToSpreadsheet(view, data)
             Assert.True(WaitFor(Function() view.RangeSelection.CellCount = 8))
-            view.ActiveWorkbookSet.GetLock()
-            Try
-                Dim cells = view.ActiveWorksheet.Cells
-                Assert.Equal({"1", "2", "3", "4", Nothing, "6"}, {cells(0, 1), cells(0, 2), cells(0, 3), cells(1, 1), cells(1, 2), cells(1, 3)}.Select(Function(c) CStr(c.Value)).ToArray())
-            Finally
-                view.ActiveWorkbookSet.ReleaseLock()
-            End Try
+            InSheet(view, Sub(cells) Assert.Equal({"1", "2", "3", "4", Nothing, "6"}, {cells(0, 1), cells(0, 2), cells(0, 3), cells(1, 1), cells(1, 2), cells(1, 3)}.Select(Function(c) CStr(c.Value)).ToArray()))
         Finally
             pane.Dispose()
         End Try
