@@ -6,9 +6,10 @@ Partial Class FTableAndSingleValue_TableNav
     ''' <summary>
     ''' On load and on the SearchTable / SearchDanzhi choice: reads the active document's linked
     ''' tables (titles from their captions) or its DocVariable fields, and lists them in the tree.
+    ''' SearchDanzhi changes with every choice of the two, and not while the designer checks SearchTable.
     ''' </summary>
-    Private Async Sub OnSearchChoice(ByVal a As Object, ByVal b As System.EventArgs) Handles MyBase.Load, SearchTable.CheckedChanged
-        Me._isLoaded = SearchTable.Checked
+    Private Async Sub OnSearchChoice(ByVal a As Object, ByVal b As System.EventArgs) Handles MyBase.Load, SearchDanzhi.CheckedChanged
+        Me._isLoaded = Not SearchDanzhi.Checked
         If Me._isLoaded Then
             FTableAndSingleValue.WordTableTitleInfos = (Await CBackOpenWordObjects.BackTablesInfo(False)).Item1
         Else
