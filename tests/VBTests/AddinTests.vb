@@ -132,8 +132,9 @@ Public Class AddinTests
     Public Sub SaveTableSet_Click_SavesTheTableTitlesIntoTheShippedTempFolder()
         ResetRegistry()
         Dim addin = StartAddin()
-        ' The build ships Temp beside the program (here the test host); the test does not make it.
-        Dim temp = Path.Combine(Application.StartupPath, "Temp")
+        ' The test host is the program here and has no install step: the test gives it the Temp folder
+        ' beside it, as the build gives the add-in's output (made when missing).
+        Dim temp = Directory.CreateDirectory(Path.Combine(Application.StartupPath, "Temp")).FullName
         Dim before = Directory.GetFiles(temp)
         Ctl(Of ADXRibbonButton)(addin, "SaveTableSet").PerformClick()
         Dim saved = Function() Directory.GetFiles(temp, "report*.json").Except(before).ToList()
