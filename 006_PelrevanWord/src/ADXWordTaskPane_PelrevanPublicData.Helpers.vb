@@ -70,9 +70,12 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         Return Pelrevan.Tools.CSqlconfig.Sqlite_SettingConnstr
     End Function
 
-    ''' <summary>Binds report to table updateTable of the SQLite database connectionString, ordered by orderField.</summary>
+    ''' <summary>
+    ''' Binds report to table updateTable of the SQLite database connectionString, ordered by orderField,
+    ''' as CToolUtils.BindObjtoReport binds: Tag keeps the connection string that SaveSqlitToDatabase reads.
+    ''' </summary>
     Friend Shared Sub BindReportData(ByVal report As Object, ByVal connectionString As Object, ByVal updateTable As Object, ByVal orderField As Object)
-        DirectCast(report, Report).LoadReport(CStr(connectionString), String.Format("SELECT * FROM [{0}] ORDER BY [{1}]", updateTable, orderField), CStr(updateTable))
+        CToolUtils.BindObjtoReport(DirectCast(report, Report), CStr(connectionString), String.Format("SELECT * FROM [{0}] ORDER BY [{1}]", updateTable, orderField), CStr(updateTable))
     End Sub
 
     Friend Shared Function GetDbConnection(ByVal client As Object, ByVal configId As Object) As Object

@@ -82,8 +82,11 @@ Public Class PublicDataTests
             pane.Show() ' its load checks the saved custom dates in their list and opens the data server's session
             Assert.True(WaitFor(Function() WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("ActiveSession").GetValue(Nothing) IsNot Nothing))
             DirectCast(Member(pane, "SearchAccountRadio"), Norneto.Windows.Forms.RadioButton).Checked = True
+            Dim seen = Boxes.Count
             DirectCast(Member(pane, "SearchInfo"), DevComponents.DotNetBar.ButtonX).PerformClick()
             Assert.Equal(New Date(2022, 12, 31).ToString() & "|" & New Date(2023, 6, 30).ToString(), Settings()("PublicData_DateList"))
+            ' The account grid is saved to the settings database it was bound from, with no error box.
+            Assert.Empty(Boxes.Skip(seen))
         Finally
             pane.Dispose()
         End Try
