@@ -54,7 +54,7 @@ Partial Public Class Addin
         ShowFormDialog(f)
     End Sub
 
-    Private Sub ShowOtherTemplate(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean)
+    Private Sub ShowOtherTemplate(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles AdxRibbonButton16.Click
         Dim f = New FMakeTemplate_Other
         ShowControl(f)
     End Sub

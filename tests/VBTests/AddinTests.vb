@@ -188,4 +188,31 @@ Public Class AddinTests
         Assert.Equal(3, table.Range.Cells.Count)
         Assert.Equal({"a", ""}, {table.Cell(2, 1), table.Cell(3, 1)}.Select(Function(c) c.Range.Text.TrimEnd(ChrW(13), ChrW(7))))
     End Sub
+
+    <UiFact>
+    Public Sub OtherTemplate_Click_ShowsTheTilesWhoseExcelToWordTileListsTheSheetsOfAWorkbook()
+        ResetRegistry()
+        Dim addin = StartAddin()
+        Ctl(Of ADXRibbonButton)(addin, "AdxRibbonButton16").PerformClick()
+        Dim tiles = Application.OpenForms.OfType(Of Pelrevan.Word.FMakeTemplate_Other)().Single()
+        Dim book = MakeXlsx(Path.Combine(Dir, "book.xlsx"), "Cash", {({"Item"})})
+        Dim sheets As String() = Nothing
+        ' The tile shows the Excel-to-Word dialog modally: a timer works it from inside its loop.
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick,
+                Sub()
+                    Dim f = Application.OpenForms.OfType(Of Pelrevan.Word.FMakeTemplate_ExcelCreateWord)().FirstOrDefault()
+                    If f Is Nothing Then Return
+                    timer.Stop()
+                    DirectCast(Member(f, "ExcelFileText"), Control).Text = book
+                    Dim list = DirectCast(Member(f, "SheetnameText"), CheckedListBox)
+                    WaitFor(Function() list.Items.Count > 0, 10)
+                    sheets = list.Items.Cast(Of String)().ToArray()
+                    f.Close()
+                End Sub
+            timer.Start()
+            DirectCast(Member(tiles, "CreateWordFromExcel"), ToolStripItem).PerformClick()
+        End Using
+        Assert.Equal({"Cash"}, sheets)
+    End Sub
 End Class
