@@ -61,6 +61,23 @@ public class NornetoControlTests : IDisposable
     }
 
     [Fact]
+    public void SwitchButtonClickAndSpaceEachToggleOnce()
+    {
+        var button = new N.SwitchButton { Size = new Size(80, 30) };
+        form.Controls.Add(button);
+        ShowForm();
+        MethodInfo wndProc = typeof(Control).GetMethod("WndProc", BindingFlags.NonPublic | BindingFlags.Instance);
+        Action<int> send = msg =>
+            wndProc.Invoke(button, new object[] { Message.Create(button.Handle, msg, (IntPtr)Keys.Space, IntPtr.Zero) });
+
+        Click(button);
+        Assert.True(button.SwitchStatus);
+        send(0x100);   // WM_KEYDOWN, WM_KEYUP of Space
+        send(0x101);
+        Assert.False(button.SwitchStatus);
+    }
+
+    [Fact]
     public void RadioButtonsInGroupBoxKeepOneChecked()
     {
         var group = new N.GroupBox { Text = "Range", Size = new Size(200, 120) };
