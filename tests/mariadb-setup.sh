@@ -52,7 +52,7 @@ ALTER TABLE cash ADD COLUMN IF NOT EXISTS ForecastDate DATE, ADD COLUMN IF NOT E
 ALTER TABLE liability ADD COLUMN IF NOT EXISTS ForecastDate DATE, ADD COLUMN IF NOT EXISTS StandardBalanceSheet INT, ADD COLUMN IF NOT EXISTS StandardNewBalanceSheet INT;
 ALTER TABLE profit ADD COLUMN IF NOT EXISTS ForecastDate DATE, ADD COLUMN IF NOT EXISTS StandardBalanceSheet INT, ADD COLUMN IF NOT EXISTS StandardNewBalanceSheet INT;
 ALTER TABLE financial_index ADD COLUMN IF NOT EXISTS ForecastDate DATE, ADD COLUMN IF NOT EXISTS StandardBalanceSheet INT, ADD COLUMN IF NOT EXISTS StandardNewBalanceSheet INT;
--- A few made-up rows (issue 16): one industry, a company that is also in stubs/LocalServices/data/cninfo.json,
+-- A few made-up rows: one industry, a company that is also in stubs/LocalServices/data/cninfo.json,
 -- and its statements for two year ends; each block inserts only while its rows are missing.
 INSERT INTO Data_SECClassfiy (Orderid, MenLeiIndex, DaLeiIndex, DaLeiName, ZhongLeiName, Notes)
   SELECT '1', 'C', 'C39', '制造业', '计算机、通信和其他电子设备制造业', '' FROM DUAL

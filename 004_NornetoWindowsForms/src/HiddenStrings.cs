@@ -1,5 +1,5 @@
 // The part's own string tables are gone. Each lookup the files call returns the token "#" + id
-// (see PLAN.md, hidden strings); no text is decoded or put back.
+// and no text is decoded or put back.
 namespace frblUhOClY78B8N077
 {
     internal static class tXRO532ohCAJ29VbKe

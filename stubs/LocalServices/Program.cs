@@ -9,7 +9,7 @@ namespace LocalServices
 {
     internal static class Program
     {
-        // Path -> answer. Later issues add their paths here.
+        // Path -> answer.
         private static readonly Dictionary<string, Func<HttpListenerRequest, string>> Routes =
             new Dictionary<string, Func<HttpListenerRequest, string>>(StringComparer.OrdinalIgnoreCase);
 

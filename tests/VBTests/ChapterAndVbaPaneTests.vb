@@ -3,7 +3,7 @@ Imports DocumentFormat.OpenXml.Packaging
 Imports W = DocumentFormat.OpenXml.Wordprocessing
 
 ''' <summary>
-''' 006 task panes of issue 14 (update result, chapter references, favourites), each driven through its own
+''' 006 task panes (update result, chapter references, favourites), each driven through its own
 ''' buttons on a document made here, with the Word stand-in as the add-in's host. The VBA macro list of the ShareVBA pane
 ''' reads and saves through hidden texts (its SQL, grid layout and file names), so it has no test here.
 ''' </summary>

@@ -6,7 +6,7 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 Imports Word = Microsoft.Office.Interop.Word
 
 ''' <summary>
-''' 006 task panes of issue 14 (Excel-vs-Word difference, detail equals total, validation results), each driven
+''' 006 task panes (Excel-vs-Word difference, detail equals total, validation results), each driven
 ''' through its own buttons and grids on a document and workbook made here, with the Word stand-in as the add-in's
 ''' host. Message boxes are closed by a watcher thread and their texts kept.
 ''' </summary>

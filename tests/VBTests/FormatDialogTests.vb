@@ -5,7 +5,7 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 Imports Word = Microsoft.Office.Interop.Word
 
 ''' <summary>
-''' 006 format dialogs of issue 13, each shown (not ShowDialog), its fields set and its main button pressed,
+''' 006 format dialogs, each shown (not ShowDialog), its fields set and its main button pressed,
 ''' against a .docx made here and opened in the Word stand-in as the add-in's host. Message boxes are
 ''' answered Yes by a watcher thread and their texts kept.
 ''' </summary>

@@ -3,7 +3,7 @@ Imports DocumentFormat.OpenXml.Packaging
 Imports W = DocumentFormat.OpenXml.Wordprocessing
 
 ''' <summary>
-''' 006 task panes of issue 14 (notes numbers, single-values list, unformatted tables, table title info, table
+''' 006 task panes (notes numbers, single-values list, unformatted tables, table title info, table
 ''' argument set), each driven through its own buttons and grids on a document made here, with the Word stand-in
 ''' as the add-in's host. Message boxes are answered by the watcher of TestSupport.
 ''' </summary>

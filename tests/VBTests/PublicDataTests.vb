@@ -3,7 +3,7 @@ Imports Pelrevan.Common
 Imports Pelrevan.Tools
 
 ''' <summary>
-''' Public data (issue 16): the stock-information server's keyword search and announcement query
+''' Public data: the stock-information server's keyword search and announcement query
 ''' (002 CCninfo, as 006 CompanyFinance.ReportLoader calls it) against stubs/LocalServices on
 ''' 127.0.0.1:48080, and the listed-company statements in MariaDB on 127.0.0.1:43306 (the company
 ''' 000999 of stubs/LocalServices/data/cninfo.json and tests/mariadb-setup.sh). Needs

@@ -4,7 +4,7 @@ Imports Pelrevan.Common
 Imports W = DocumentFormat.OpenXml.Wordprocessing
 
 ''' <summary>
-''' 006 table, template, PDF and chapter dialogs of issue 13, each shown (not ShowDialog), its
+''' 006 table, template, PDF and chapter dialogs, each shown (not ShowDialog), its
 ''' fields set and its main button pressed, against files made here; message boxes are answered
 ''' Yes by the one watcher of TestSupport.
 ''' </summary>
