@@ -11,8 +11,8 @@ Partial Public Class CWriteExcelToWord_xml
     ''' <param name="CellAli">Excel单元格设置开关</param>
     ''' <param name="RowHeight">设置单元格高度：自动调整为0，固定高度为1</param>
     Public Shared Async Function UpdateWordTables_WordXML(ByVal CellAli As Dictionary(Of String, Byte), ByVal RowHeight As Integer) As Task(Of List(Of CUpdateErrorResult))
-        Dim Updater = New bh(Nothing) With {.ly = CellAli, .lz = RowHeight}
-        Updater.ma = New List(Of CUpdateErrorResult)
+        Dim Updater = New TableUpdater(Nothing) With {.CellAli = CellAli, .RowHeight = RowHeight}
+        Updater.Results = New List(Of CUpdateErrorResult)
         ' Clearing the workbook cache makes each refresh read the workbooks from disk again. The
         ' merge-cell cache htw_ExcelMergeCells is not cleared here.
         htw_OneWordTableInfo_NPOI.Clear()
@@ -23,7 +23,7 @@ Partial Public Class CWriteExcelToWord_xml
             '但表格中引用插入了图片的单元格，刷新单元格后，如果目标单元格插入的有图片，那么就会变形：只会出现一部分图片，可能原因这跟Cell有关的图片有关），
             '这样刷新word中的表格，效果会更好一点
 
-            Await Task.Run(New Action(AddressOf Updater.mb))
+            Await Task.Run(New Action(AddressOf Updater.UpdateTables))
 
             ' Workbooks opened during the run are closed only here, after every table is done. If
             ' UpdateTables throws, this loop is skipped and the function ends without a return
@@ -32,7 +32,7 @@ Partial Public Class CWriteExcelToWord_xml
                 t.Close()
             Next
 
-            Return Updater.ma
+            Return Updater.Results
         Catch ex As Exception
             MessageBox.Show(ex.ToString, CLanguageRes.Instance.Msg3558, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -87,7 +87,7 @@ Partial Public Class CWriteExcelToWord_xml
                 ' A missing file gives error code 1 before the cache is touched, so a path that
                 ' does not exist never enters the cache.
                 If IO.File.Exists(ExcelPath) = False Then
-                    ErrorResult = New CUpdateErrorResult(1, aTitleInfo.ErrorStr, String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.UpdateErrorTag), True)
+                    ErrorResult = New CUpdateErrorResult(1, aTitleInfo.ErrorStr, String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.g_CurTableCount), True)
                     Exit Sub
                 End If
 
@@ -109,14 +109,14 @@ Partial Public Class CWriteExcelToWord_xml
                 End If
 
                 If TargetSheet Is Nothing Then
-                    ErrorResult = New CUpdateErrorResult(0, aTitleInfo.ErrorStr, String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.UpdateErrorTag), True)
+                    ErrorResult = New CUpdateErrorResult(0, aTitleInfo.ErrorStr, String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.g_CurTableCount), True)
                     Exit Sub
                 Else
                     Dim nmx As IName = CNpoiExcelReaderHelper.GetIName(TargetSheet, AreaName)
                     ' A missing named range, or one whose formula contains this marker, gives the
                     ' same code 0 as a missing sheet.
                     If nmx Is Nothing OrElse nmx.RefersToFormula.Contains(CRegDiyString.b9UtZnWDOZ) = True Then
-                        ErrorResult = New CUpdateErrorResult(0, aTitleInfo.ErrorStr, String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.UpdateErrorTag), True)
+                        ErrorResult = New CUpdateErrorResult(0, aTitleInfo.ErrorStr, String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.g_CurTableCount), True)
                         Exit Sub
                     End If
 
@@ -155,12 +155,12 @@ Partial Public Class CWriteExcelToWord_xml
                 If ErrorResult IsNot Nothing Then
                     Select Case ErrorResult.ErrResultIndex
                         Case 2
-                            ErrorResult.Tag = String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.UpdateErrorTag)
+                            ErrorResult.Tag = String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.g_CurTableCount)
 
                             CWriteExcelToWord_xml.MarkErrorTable(WordTable)
 
                         Case 4
-                            ErrorResult.Tag = String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.UpdateErrorTag)
+                            ErrorResult.Tag = String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.g_CurTableCount)
 
                     End Select
                     Exit Sub
@@ -184,7 +184,7 @@ Partial Public Class CWriteExcelToWord_xml
 
                     ' Code 4 is recorded even though the table has already been filled.
                     If tpl_.RowCountEquel = True Then
-                        ErrorResult = New CUpdateErrorResult(4, aTitleInfo.ErrorStr, String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.UpdateErrorTag), True)
+                        ErrorResult = New CUpdateErrorResult(4, aTitleInfo.ErrorStr, String.Format(CLanguageRes.Instance.Msg7062, CWriteExcelToWord_xml.g_CurTableCount), True)
                     End If
 
                 End If

@@ -32,7 +32,7 @@ Partial Public Class CWriteExcelToWord_xml
                        End Sub).ConfigureAwait(False)
 
         If Result IsNot Nothing Then
-            CToolUtils.AddUpdateXMLError(True, Table, WskxFGRS5N, False)
+            CToolUtils.AddUpdateXMLError(True, Table, g_CurTableCount, False)
         End If
         Return Result
     End Function

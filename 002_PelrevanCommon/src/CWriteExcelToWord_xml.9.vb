@@ -4,40 +4,13 @@ Imports DocumentFormat.OpenXml.Wordprocessing
 ' Members the other pieces of CWriteExcelToWord_xml call but no piece defined, written from their callers.
 Partial Public Class CWriteExcelToWord_xml
 
-    ''' <summary>
-    ''' 当前更新的表格序号（bh.mb 计数，出错时 .3 用它标记）
-    ''' </summary>
-    Friend Shared Property WskxFGRS5N As Integer
-        Get
-            Return g_CurTableCount
-        End Get
-        Set(value As Integer)
-            g_CurTableCount = value
-        End Set
-    End Property
-
-    Friend Shared ReadOnly Property UpdateErrorTag As Integer
-        Get
-            Return WskxFGRS5N
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' 被更新的 word 文档主体
-    ''' </summary>
-    Private Shared ReadOnly Property G6cx4Hf5Rm As Body
-        Get
-            Return myBody
-        End Get
-    End Property
-
     Friend Shared ReadOnly Property DefaultDiyProperty As String = String.Format(LocalRes.PDFTableDescr, 0, 0)
 
     ''' <summary>
     ''' 在表格第一格加错误书签
     ''' </summary>
     Friend Shared Sub MarkErrorTable(ByVal Table As Table)
-        CToolUtils.AddUpdateXMLError(True, Table, WskxFGRS5N, False)
+        CToolUtils.AddUpdateXMLError(True, Table, g_CurTableCount, False)
     End Sub
 
     ''' <summary>
@@ -109,56 +82,56 @@ Partial Public Class CWriteExcelToWord_xml
         Next
     End Sub
 
-    ' The helpers bh.mb calls: progress form, counters and the saving of the document at the end.
-    Partial Friend NotInheritable Class bh
-        Private Shared Sub A9XA4c2XEYKr0gE6dmu()
+    ' The helpers TableUpdater.UpdateTables calls: progress form, counters and the saving of the document at the end.
+    Partial Friend NotInheritable Class TableUpdater
+        Private Shared Sub DoEvents()
             Application.DoEvents()
         End Sub
 
-        Private Shared Sub tIUnaM21GMgL5YLFP7g(ByVal bar As ProgressBar, ByVal value As Integer)
+        Private Shared Sub SetProgressValue(ByVal bar As ProgressBar, ByVal value As Integer)
             bar.Value = value
         End Sub
 
-        Private Shared Sub Y1Vhdn2tC7CscHsXQ54(ByVal form As Form, ByVal text As String)
+        Private Shared Sub SetFormText(ByVal form As Form, ByVal text As String)
             form.Text = text
         End Sub
 
-        Private Shared Function nn7GyE23k39LwxTmf86(ByVal format As String, ByVal arg0 As Object, ByVal arg1 As Object) As String
+        Private Shared Function FormatText(ByVal format As String, ByVal arg0 As Object, ByVal arg1 As Object) As String
             Return String.Format(format, arg0, arg1)
         End Function
 
-        Private Shared Function FKOmFt22jJBgpR2lPFo(ByVal format As String, ByVal arg0 As Object) As String
+        Private Shared Function FormatText(ByVal format As String, ByVal arg0 As Object) As String
             Return String.Format(format, arg0)
         End Function
 
         ''' <summary>
         ''' 嵌套在其他表格单元格中的表格不单独更新
         ''' </summary>
-        Private Shared Function k5AABx2bUmAO7Pu0Eia(ByVal table As Table) As Boolean
+        Private Shared Function IsNestedTable(ByVal table As Table) As Boolean
             Return table.Ancestors(Of Table).Any()
         End Function
 
-        Private Shared Sub s8Nvd52lbs55a2Afu0s(ByVal result As CUpdateErrorResult, ByVal tag As String)
+        Private Shared Sub SetResultTag(ByVal result As CUpdateErrorResult, ByVal tag As String)
             result.Tag = tag
         End Sub
 
-        Private Shared Function IDBCsN24hY2IFopycTD(ByVal result As CUpdateErrorResult) As Integer
+        Private Shared Function GetErrResultIndex(ByVal result As CUpdateErrorResult) As Integer
             Return result.ErrResultIndex
         End Function
 
-        Private Shared Sub AIQdjt2MQ8rWNfmWwLH(ByVal result As CUpdateErrorResult, ByVal text As String)
+        Private Shared Sub SetUpdateString(ByVal result As CUpdateErrorResult, ByVal text As String)
             result.UpdateString = text
         End Sub
 
         ''' <summary>
         ''' 保存更新后的文档并关闭文件
         ''' </summary>
-        Private Shared Sub fCq9Qr29FgLdFFkRad6()
+        Private Shared Sub SaveAndCloseDocument()
             myexCuk.docApp.Close()
             myFs1.Close()
         End Sub
 
-        Private Shared Sub qgVnXO2jvFRKv53rAiQ(ByVal form As Form)
+        Private Shared Sub CloseForm(ByVal form As Form)
             form.Close()
         End Sub
     End Class

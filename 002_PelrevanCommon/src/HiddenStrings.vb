@@ -69,7 +69,7 @@ Namespace My.Resources
 End Namespace
 
 Partial Public Class CWriteExcelToWord_xml
-    Partial Friend NotInheritable Class bh
+    Partial Friend NotInheritable Class TableUpdater
         Private Shared Function m8LbY32JHXEPdvKO12b(ByVal id As Integer) As String
             Return "#" & id
         End Function
