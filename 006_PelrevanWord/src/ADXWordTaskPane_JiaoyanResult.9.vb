@@ -19,7 +19,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             Exit Sub
         End If
         ' Items are read from a copy of the file, leaving the open document itself untouched.
-        Dim tem = Await CToolUtils.CopyFile(Pq8E0XGGov49QmYO0j.AppGlobals.msg1.ActiveDocument.FullName, "")
+        Dim tem = Await CToolUtils.CopyFile(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument.FullName, "")
         Dim tableNames = FormulaReportService.ReadWordItems(tem, GetNotesDates(itemTxt), GetRowItems(itemTxt), itemTxt)
         Dim db = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
         ' Removing this scheme's rows first makes a repeated import replace its items instead of

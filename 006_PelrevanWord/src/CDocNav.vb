@@ -131,9 +131,9 @@ Public Class CDocNav
         Sub()
             Dim win As Object
             ' Below version 15 the list stays empty; for example "16.0" gives 16 and is listed.
-            If CDbl(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK.Version) >= 15 Then
+            If CDbl(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Version) >= 15 Then
 
-                For Each doc As Microsoft.Office.Interop.Word.Document In Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK.Documents
+                For Each doc As Microsoft.Office.Interop.Word.Document In Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Documents
                     win = doc.ActiveWindow
                     ' Entries are keyed by window handle; a repeated handle makes Add throw.
                     tree2.Add(CInt(win.Hwnd), New CNavFile(doc.FullName, CType(CInt(win.Hwnd), IntPtr)))

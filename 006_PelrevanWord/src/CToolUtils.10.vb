@@ -27,7 +27,7 @@ Partial Public Class CToolUtils
             Dim sType As String = _documentName.ToUpper()
 
             If sType = "" Then
-                Dim oApp As MsWord.Application = CType(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, MsWord.Application)
+                Dim oApp As MsWord.Application = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, MsWord.Application)
                 ' Alerts stay off only while saving, so Word shows no prompt.
                 oApp.DisplayAlerts = MsWord.WdAlertLevel.wdAlertsNone
                 Dim oDoc As MsWord.Document = oApp.ActiveDocument

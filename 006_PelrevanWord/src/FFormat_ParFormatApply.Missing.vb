@@ -64,7 +64,7 @@ Partial Public Class FFormat_ParFormatApply
             CToolUtils.NotisFyShow(Nothing, Cap_Tip, ToolTipIcon.Warning, 200)
             Return
         End If
-        Dim app As MSWord.Application = Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK
+        Dim app As MSWord.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
         Dim rng As MSWord.Range = If(app.Selection.Type = MSWord.WdSelectionType.wdSelectionIP, app.ActiveDocument.Content, app.Selection.Range)
         app.UndoRecord.StartCustomRecord(Cap_Tip)
         Try

@@ -31,16 +31,16 @@ Partial Public Class FFormat_ParFormatCustomSet
         Dim vPS As PageSetup
         Dim crPS As CReportFormat.CPageSetup
 
-        vSection = GetSectionAt(GetDocumentSections(GetActiveDocument(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK)), ConvertToInteger(GetSelectionInformation(GetApplicationSelection(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK), WdInformation.wdActiveEndSectionNumber)))
+        vSection = GetSectionAt(GetDocumentSections(GetActiveDocument(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)), ConvertToInteger(GetSelectionInformation(GetApplicationSelection(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication), WdInformation.wdActiveEndSectionNumber)))
         crPS = New CReportFormat.CPageSetup
 
         vPS = GetSectionPageSetup(vSection)
-        SetReportPageSetupTopMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetPageSetupTopMargin(vPS)))
-        SetReportPageSetupBottomMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetPageSetupBottomMargin(vPS)))
-        SetReportPageSetupLeftMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetPageSetupLeftMargin(vPS)))
-        SetReportPageSetupRightMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetPageSetupRightMargin(vPS)))
-        SetReportFooterDistance(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetWordFooterDistance(vPS)))
-        SetReportHeaderDistance(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK, GetWordHeaderDistance(vPS)))
+        SetReportPageSetupTopMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetPageSetupTopMargin(vPS)))
+        SetReportPageSetupBottomMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetPageSetupBottomMargin(vPS)))
+        SetReportPageSetupLeftMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetPageSetupLeftMargin(vPS)))
+        SetReportPageSetupRightMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetPageSetupRightMargin(vPS)))
+        SetReportFooterDistance(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetWordFooterDistance(vPS)))
+        SetReportHeaderDistance(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetWordHeaderDistance(vPS)))
         vPS = Nothing
 
         BuildPageSetup = crPS

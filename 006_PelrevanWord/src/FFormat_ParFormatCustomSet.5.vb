@@ -203,7 +203,7 @@ Partial Public Class FFormat_ParFormatCustomSet
         ' suffix. A missing file only raises a warning notice.
         Dim tmpFile As String = CStr(CombinePathParts(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(81946), ConcatStrings(pathfile, GetResourceString(103424))))
         If FileExists(tmpFile) Then
-            CType(GetWordDocuments(Pq8E0XGGov49QmYO0j.AppGlobals.msg1AiGPyK), Microsoft.Office.Interop.Word.Documents).Open(tmpFile)
+            CType(GetWordDocuments(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication), Microsoft.Office.Interop.Word.Documents).Open(tmpFile)
         Else
             CToolUtils.NotisFyShow(CType(GetDefaultFormatValue(Me), NotifyIcon), CStr(FormatTextWithValue(GetResourceString(103438), pathfile)), ToolTipIcon.Warning, 200)
         End If

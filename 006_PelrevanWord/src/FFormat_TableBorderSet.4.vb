@@ -35,7 +35,7 @@ Partial Public Class FFormat_TableBorderSet
             Next
 
 
-            Dim FApplication As Microsoft.Office.Interop.Word.Application = CType(msg1AiGPyK, Microsoft.Office.Interop.Word.Application)
+            Dim FApplication As Microsoft.Office.Interop.Word.Application = CType(WordApplication, Microsoft.Office.Interop.Word.Application)
 
             If isok AndAlso FApplication.ActiveDocument.Tables.Count > 0 Then
                 Tables = CBackOpenWordObjects.BackTables(FApplication.ActiveDocument, FApplication.Selection).Item2
@@ -75,7 +75,7 @@ Partial Public Class FFormat_TableBorderSet
             TipLabel.Text = ""
 
             CBackOpenWordObjects.DeletePelrevanOldSelectBM()
-            CToolUtils.AppUpdateAndDisplayAlerts(True, msg1AiGPyK)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordApplication)
         End Try
 
     End Sub

@@ -23,7 +23,7 @@ Partial Public Class FFormat_TableFormat
                     Exit Sub
                 End If
 
-                Dim app As Microsoft.Office.Interop.Word.Application = Pq8E0XGGov49QmYO0j.AppGlobals.msg1
+                Dim app As Microsoft.Office.Interop.Word.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
                 ReportOptions.TaskPaneHelper.StoreTaskPaneVisibility("", False)
 
                 Dim doc As Microsoft.Office.Interop.Word.Document = app.ActiveDocument

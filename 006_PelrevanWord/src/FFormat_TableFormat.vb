@@ -34,7 +34,7 @@ Partial Public Class FFormat_TableFormat
                                                                                   End Function).ToList
             Dim openCount As Byte = ptyNames.Count
 
-            Dim tTup = CBackOpenWordObjects.BackTables(msg1.ActiveDocument, msg1.Selection)
+            Dim tTup = CBackOpenWordObjects.BackTables(WordApplication.ActiveDocument, WordApplication.Selection)
             Dim tables As Tables = tTup.Item2
             ' A missing table collection ends the run quietly, with no warning.
             If tables Is Nothing Then Exit Sub
@@ -50,11 +50,11 @@ Partial Public Class FFormat_TableFormat
                         Exit Sub
                     End If
                 End If
-                UpdateAppAndDisplayAlerts(False, msg1)
+                UpdateAppAndDisplayAlerts(False, WordApplication)
                 Dim cst As New CSetTableFormat
                 cst.MyCTableFormatProperty = paras
                 ' Groups every change in the loop into one undo step.
-                msg1.UndoRecord.StartCustomRecord("表格格式化")
+                WordApplication.UndoRecord.StartCustomRecord("表格格式化")
                 ' Paired with DeleteOldSelectBookmarks after the loop.
                 CBackOpenWordObjects.AddPelrevanOldSelectBM()
                 Dim i As Integer
@@ -62,7 +62,7 @@ Partial Public Class FFormat_TableFormat
                     i = i + 1
                     ' Lets the status bar progress text repaint between tables.
                     System.Windows.Forms.Application.DoEvents()
-                    msg1.StatusBar = String.Format("正在处理表格{0}/{1}", i, count)
+                    WordApplication.StatusBar = String.Format("正在处理表格{0}/{1}", i, count)
                     ' Tables for which IsTableFormatSet(1, yy) returns True are skipped.
                     If Not CWordTableUtils.IsSetTableFormat(1, yy) Then
                         cst.WordTable = yy
@@ -70,7 +70,7 @@ Partial Public Class FFormat_TableFormat
                     End If
                 Next
                 CBackOpenWordObjects.DeletePelrevanOldSelectBM()
-                msg1.UndoRecord.EndCustomRecord()
+                WordApplication.UndoRecord.EndCustomRecord()
 
                 ' The completion notice is shown only for multi-table runs.
                 If count > 1 Then
@@ -79,15 +79,15 @@ Partial Public Class FFormat_TableFormat
             Else
                 CToolUtils.NotisFyShow(Nothing, "未选择指定内容不执行，请开启表格格式设置项目", ToolTipIcon.Warning, 200)
             End If
-            UpdateAppAndDisplayAlerts(True, msg1)
+            UpdateAppAndDisplayAlerts(True, WordApplication)
         Catch ex As Exception
-            UpdateAppAndDisplayAlerts(True, msg1)
+            UpdateAppAndDisplayAlerts(True, WordApplication)
             DevComponents.DotNetBar.MessageBoxEx.Show(ex.Message, "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' This Finally block also runs on the Exit Sub paths at 49 and 56, so screen updating,
             ' alerts and the status bar are restored on every path, including after an error.
-            UpdateAppAndDisplayAlerts(True, msg1)
-            msg1.StatusBar = ""
+            UpdateAppAndDisplayAlerts(True, WordApplication)
+            WordApplication.StatusBar = ""
         End Try
     End Sub
 

@@ -83,7 +83,7 @@ Public Class FZhangjiehao_UpdateQuoteListResult
                 TipLabel.Text = "共找到" & CStr(mBookMarkCount) & "处引用"
                 PrevButton.Enabled = True
                 NextButton.Enabled = True
-                Dim wordApp As Microsoft.Office.Interop.Word.Application = AppGlobals.msg1
+                Dim wordApp As Microsoft.Office.Interop.Word.Application = AppGlobals.WordApplication
                 wordApp.Selection.SetRange(CInt(Split(mBookMark(0), ",")(0)), CInt(Split(mBookMark(0), ",")(1)))
                 ' Collapses the range to its start, so the cursor lands on the reference without
                 ' leaving its text highlighted.
@@ -110,7 +110,7 @@ Public Class FZhangjiehao_UpdateQuoteListResult
 
     Private Async Function RefreshBookmarksAsync() As Task(Of Boolean)
         Await Task.Run(Sub()
-                           Dim wordApp As Microsoft.Office.Interop.Word.Application = AppGlobals.msg1
+                           Dim wordApp As Microsoft.Office.Interop.Word.Application = AppGlobals.WordApplication
                            Dim bookMarks As List(Of BookmarkUpdate) = WordFieldHelpers.GetZhangJieHaoBookmarks().Item2
                            ' An empty list leaves the previous grid content in place.
                            If bookMarks.Count > 0 Then
@@ -139,7 +139,7 @@ Public Class FZhangjiehao_UpdateQuoteListResult
             Else
                 mNowSelectIndex = mNowSelectIndex - 1
             End If
-            Dim wordApp As Microsoft.Office.Interop.Word.Application = AppGlobals.msg1
+            Dim wordApp As Microsoft.Office.Interop.Word.Application = AppGlobals.WordApplication
             wordApp.Selection.SetRange(CInt(Split(mBookMark(mNowSelectIndex), ",")(0)), CInt(Split(mBookMark(mNowSelectIndex), ",")(1)))
             wordApp.Selection.MoveLeft()
             wordApp.Selection.Select()

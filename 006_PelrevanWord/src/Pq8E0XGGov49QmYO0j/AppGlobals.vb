@@ -32,16 +32,6 @@ Namespace Global.Pq8E0XGGov49QmYO0j
                 Return CType(WordApp, Microsoft.Office.Interop.Word.Application)
             End Get
         End Property
-        Public ReadOnly Property msg1AiGPyK As Microsoft.Office.Interop.Word.Application
-            Get
-                Return WordApplication
-            End Get
-        End Property
-        Public ReadOnly Property msg1 As Microsoft.Office.Interop.Word.Application
-            Get
-                Return WordApplication
-            End Get
-        End Property
         Public ReadOnly Property RegainThisApp As Microsoft.Office.Interop.Word.Application
             Get
                 Return WordApplication
