@@ -146,10 +146,10 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
         ' Stays Nothing if anything fails, because the Catch block shows the error and the
         ' function then ends without a Return.
         Dim ListItem As List(Of CTitleOutLinelevel.CXmlDocMapTree) = Nothing
-        Dim _wordhandle As Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+        Dim _wordhandle As Application = WordAddin.AppGlobals.WordApp
         Try
             Dim Query As New Regex(findstr)
-            CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApp)
 
             Dim DC As Document = _wordhandle.ActiveDocument
             Dim SrNg As Microsoft.Office.Interop.Word.Range = _wordhandle.Selection.Range
@@ -212,12 +212,12 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
 
             _wordhandle.ActiveDocument.ActiveWindow.ToggleRibbon()
             SrNg.Select()
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
             Return ListItem
         Catch ex As Exception
             _wordhandle.ActiveWindow.ActivePane.View.Type = WdViewType.wdPrintView
             _wordhandle.ActiveDocument.ActiveWindow.ToggleRibbon()
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
             _wordhandle.StatusBar = ""
             MessageBox.Show(ex.ToString, "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -230,7 +230,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     Private Sub LoadSpecialItemNames()
         Dim haveArr As Boolean
         ' Distinct scheme names. Items are appended to FangAn without clearing it first.
-        Dim queryItem = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("SystemConfig").Queryable(Of CSystem_Table.CAddNoteSpecialItemRelation).Select("FangAn").Distinct
+        Dim queryItem = WordAddin.AppGlobals.SqlClient.GetConnection("SystemConfig").Queryable(Of CSystem_Table.CAddNoteSpecialItemRelation).Select("FangAn").Distinct
         Dim itemNames As String() = queryItem.Select(Function(n) n.FangAn).ToArray
         haveArr = itemNames.Length > 0
         If haveArr Then
@@ -248,7 +248,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
         If Not Result Then Exit Sub
 
         ' Removes every relation row that belongs to this scheme, not just one row.
-        Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("SystemConfig").Deleteable(Of CSystem_Table.CAddNoteSpecialItemRelation) _
+        WordAddin.AppGlobals.SqlClient.GetConnection("SystemConfig").Deleteable(Of CSystem_Table.CAddNoteSpecialItemRelation) _
         .Where(Function(oo) oo.FangAn.Equals(fangAn)).ExecuteCommand()
         Me.FangAn.Items.Remove(fangAn)
         ' Selects the first remaining scheme, if there is one.

@@ -5,7 +5,7 @@ Imports Pelrevan.Common.CTitleOutLinelevel
 Imports Microsoft.CSharp
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Excel
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     Inherits AddinExpress.WD.ADXWordTaskPane

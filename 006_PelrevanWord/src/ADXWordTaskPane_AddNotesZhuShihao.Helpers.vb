@@ -46,7 +46,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
         ''' relation with a row.
         ''' </summary>
         Public Shared Function gxbh(ByVal t As String) As String
-            Return Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("SystemConfig").Queryable(Of CSystem_Table.CAddNoteSpecialItemRelation)().
+            Return WordAddin.AppGlobals.SqlClient.GetConnection("SystemConfig").Queryable(Of CSystem_Table.CAddNoteSpecialItemRelation)().
                 Where(Function(x) x.NotesItem = t AndAlso x.ReportRowID IsNot Nothing).ToList().Select(Function(x) x.ReportRowID).FirstOrDefault()
         End Function
     End Class

@@ -32,8 +32,8 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
     End Sub
 
     Private Sub OnPaneLoaded(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        Me.Report1.OpenFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ""))
-        Me.Report2.OpenFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ""))
+        Me.Report1.OpenFile(Path.Combine(WordAddin.AppGlobals.TargetPath, ""))
+        Me.Report2.OpenFile(Path.Combine(WordAddin.AppGlobals.TargetPath, ""))
         LoadSpecialItemNames()
         LoadNotesAsync()
     End Sub

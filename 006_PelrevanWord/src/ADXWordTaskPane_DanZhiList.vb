@@ -71,7 +71,7 @@ Public Class ADXWordTaskPane_DanZhiList
             MessageBox.Show(ex.ToString, "错误", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         Finally
             ' The status bar is cleared whether or not the search succeeded.
-            Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
+            WordAddin.AppGlobals.WordApp.StatusBar = ""
             Me.Text = "固定项列表"
         End Try
     End Sub

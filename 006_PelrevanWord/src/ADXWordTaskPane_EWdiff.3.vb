@@ -15,13 +15,13 @@ Partial Public Class ADXWordTaskPane_EWdiff
                 ' CInt throws if the remaining text is not a whole number.
                 nockIndex = CInt(nockMsg.Replace(CStr(GetStringById(55846)), ""))
                 ''定位激活文档到需要的位置
-                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables(nockIndex).Range.Select()
+                WordAddin.AppGlobals.WordApp.ActiveDocument.Tables(nockIndex).Range.Select()
             ElseIf nockMsg.Contains(":") Then
                 ' The text after the last colon is the field number, so "a:b:7" goes to field 7;
                 ' CInt throws if it is not numeric.
                 nockIndex = CInt(Split(nockMsg, ":")(Split(nockMsg, ":").Length - 1))
                 ''定位激活文档到需要的位置
-                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.GoTo(Microsoft.Office.Interop.Word.WdGoToItem.wdGoToField, Microsoft.Office.Interop.Word.WdGoToDirection.wdGoToAbsolute, nockIndex).Select()
+                WordAddin.AppGlobals.WordApp.ActiveDocument.GoTo(Microsoft.Office.Interop.Word.WdGoToItem.wdGoToField, Microsoft.Office.Interop.Word.WdGoToDirection.wdGoToAbsolute, nockIndex).Select()
             End If
         End If
         curReport = Nothing

@@ -14,11 +14,11 @@ Partial Public Class ADXWordTaskPane_EWdiff
 
     Private Async Sub RefreshTableReport(Sender As Object, EventArgs As System.EventArgs) Handles CheckDiff.Click
         ' With no tables in the active document the refresh does nothing and shows no message.
-        If Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables.Count > 0 Then
+        If WordAddin.AppGlobals.WordApp.ActiveDocument.Tables.Count > 0 Then
             Try
                 Dim Context As New TableRefreshContext()
                 Context.Pane = Me
-                Context.Document = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+                Context.Document = WordAddin.AppGlobals.WordApp.ActiveDocument
                 If Me.NavigationPane1.SelectedPanel.Equals(Me.NavigationPanePanel1) Then
                     Dim Batch As New ExceptTableBatch()
                     Batch.PaneState = Context
@@ -27,7 +27,7 @@ Partial Public Class ADXWordTaskPane_EWdiff
                     ' await returns.
                     Await System.Threading.Tasks.Task.Run(AddressOf Batch.ProcessTables)
 
-                    Dim Provider As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("ConfigId")
+                    Dim Provider As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("ConfigId")
                     ' All stored ExceptTable rows are deleted before the insert, so the table then
                     ' holds only this batch.
                     Provider.Deleteable(Of CSystem_Table.ExceptTable)().ExecuteCommand()

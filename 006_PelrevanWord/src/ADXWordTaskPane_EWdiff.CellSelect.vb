@@ -9,7 +9,7 @@ Partial Public Class ADXWordTaskPane_EWdiff
         If e.Cell.OwningRow.Band <> Band.Detail OrElse rows Is Nothing Then Return
         ' The grid's fields are hidden names, so the record is found by the row's place among the detail rows.
         Dim record As DataRow = rows.Rows(Enumerable.Range(0, e.Cell.RowIndex).Count(Function(i) Report1.Rows(i).Band = Band.Detail))
-        Dim table As Microsoft.Office.Interop.Word.Table = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables(CInt(record("TableIndex")))
+        Dim table As Microsoft.Office.Interop.Word.Table = WordAddin.AppGlobals.WordApp.ActiveDocument.Tables(CInt(record("TableIndex")))
         Dim rowIndex As Integer = CInt(record("RowIndex")), colIndex As Integer = CInt(record("ColIndex"))
         If CStr(record("Source")) = "2" Then
             Dim title As New CWordTableTitleInfo With {.TitleInfo = table.Title}

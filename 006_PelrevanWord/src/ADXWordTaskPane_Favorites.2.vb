@@ -14,7 +14,7 @@ Partial Public Class ADXWordTaskPane_Favorites
     If Not e.Node.HasChildNodes Then
       Process.Start(e.Node.Tag)
       Dim nodeText As String = e.Node.Text
-      Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Collection")
+      Dim db As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("Collection")
       ' Visits are matched by display text, not by URI. The first visit inserts a row with Sort =
       ' 1; later visits only increase Count.
       If db.Queryable(Of CWebCollectionCommon)().Where(Function(x) x.WebText.Equals(nodeText)).First() Is Nothing Then
@@ -39,7 +39,7 @@ Partial Public Class ADXWordTaskPane_Favorites
     Process.Start(Commonreport.Cells(e.Cell.RowIndex, 1).Value)
     ' The URL comes from column 1, but the row is matched on the clicked cell's value. If no row
     ' matches, nothing is recorded.
-    Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Collection").Updateable(Of CWebCollectionCommon)().Where(Function(x) x.WebText.Equals(e.Cell.Value)).SetColumns(Function(x) x.Count = x.Count + 1).ExecuteCommand()
+    WordAddin.AppGlobals.SqlClient.GetConnection("Collection").Updateable(Of CWebCollectionCommon)().Where(Function(x) x.WebText.Equals(e.Cell.Value)).SetColumns(Function(x) x.Count = x.Count + 1).ExecuteCommand()
   End Sub
 
   Private Sub OnPaneLoad(sender As Object, e As EventArgs) Handles Me.Activated

@@ -13,7 +13,7 @@ Imports Drarelin.Report
 Imports Drarelin.Library
 Imports Pelrevan.Common.Filters
 Imports Pelrevan.Common.Models
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Partial Public Class ADXWordTaskPane_Favorites
     Inherits AddinExpress.WD.ADXWordTaskPane

@@ -1,6 +1,6 @@
 Imports AddinExpress.WD
 Imports Pelrevan.Common
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports SqlSugar
 
 Partial Public Class ADXWordTaskPane_Favorites

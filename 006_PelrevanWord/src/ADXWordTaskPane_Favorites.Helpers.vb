@@ -72,7 +72,7 @@ Partial Public Class ADXWordTaskPane_Favorites
         Dim state As New ScrapeState With {.PageUrl = url, .XPathSelector = "//*"}
         state.ScrapeFavorites()
         If state.Results IsNot Nothing AndAlso state.Results.Count > 0 Then
-            Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("CONFIG_ID").Insertable(state.Results).ExecuteCommand()
+            WordAddin.AppGlobals.SqlClient.GetConnection("CONFIG_ID").Insertable(state.Results).ExecuteCommand()
         End If
         LoadFavorites(searchText)
     End Sub

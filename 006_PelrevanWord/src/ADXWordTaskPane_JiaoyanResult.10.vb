@@ -16,7 +16,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             runner.FangAnName = FangAnNameSelect.Text '方案名
             '获取当前选择的excel表格项目
             runner.SelectedItem = CType(ExcelListBox.SelectedItem, DevComponents.DotNetBar.ListBoxItem)
-            runner.DocumentPath = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.FullName
+            runner.DocumentPath = WordAddin.AppGlobals.WordApp.ActiveDocument.FullName
             ' File.Exists is tested on the selected list item's text, so that text must be a
             ' full file path.
             If String.IsNullOrWhiteSpace(runner.FangAnName) OrElse runner.SelectedItem Is Nothing OrElse Not File.Exists(runner.SelectedItem.ToString()) Then
@@ -25,7 +25,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             End If
             ' The stored data is keyed by the document's file name without extension, e.g.
             ' "Report.docx" gives "Report".
-            runner.SaveDataName2 = Path.GetFileNameWithoutExtension(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.FullName)
+            runner.SaveDataName2 = Path.GetFileNameWithoutExtension(WordAddin.AppGlobals.WordApp.ActiveDocument.FullName)
             Me.Text = "校验界面-"
             Await Task.Run(AddressOf runner.StartTasks)
             '等待载入完毕
@@ -61,7 +61,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Friend Sub SaveWordItems()
             Dim copiedPath As String = CToolUtils.CopyFile(DocumentPath, "").Result
             Dim items As List(Of CSystem_Table.CJiaoyanWordItem) = ReportValidation.FormulaReportService.ReadWordItems(copiedPath, Owner.GetNotesDates(FangAnName), Owner.GetRowItems(FangAnName), SaveDataName2)
-            Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
+            Dim db As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("Jiaoyan")
             db.Deleteable(Of CSystem_Table.CJiaoyanWordItems_Data)().Where(String.Format("", SaveDataName2), Nothing).ExecuteCommand()
             db.Insertable(Of CSystem_Table.CJiaoyanWordItem)(items).AS("").ExecuteCommand()
             db = Nothing
@@ -72,7 +72,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         ''' </summary>
         Friend Sub SaveResults()
             Dim results As List(Of CSystem_Table.CJiaoyanResult) = ReportValidation.FormulaReportService.EvaluateFormulas(FangAnName, SaveDataName2)
-            Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
+            Dim db As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("Jiaoyan")
             db.Deleteable(Of CSystem_Table.CJiaoyanResult)().Where(String.Format("", SaveDataName2), Nothing).ExecuteCommand()
             db.Insertable(Of CSystem_Table.CJiaoyanResult)(results).ExecuteCommand()
             db.Close()

@@ -21,7 +21,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Me.AddRow.Visible = False
         Me.DeleteRow.Visible = False
 
-        Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("JiaoyanDb")
+        Dim db As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("JiaoyanDb")
         ' Distinct on the selected column gives each scheme name once, even when many rows share
         ' it.
         Dim statuships As Array = db.Queryable(Of CJiaoyanbasicSet)().Distinct().Select("FangAnName").Select(Function(x) x.FangAnName).ToArray()

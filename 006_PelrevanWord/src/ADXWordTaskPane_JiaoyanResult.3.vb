@@ -63,8 +63,8 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
 
             ' Word collections are 1-based, so Tables(1) is the first table in the selection. This
             ' only runs when the special-item grid is active.
-            If _activeReport.Equals(Me.SpecialItemReport) AndAlso Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables.Count > 0 Then
-                Dim tablePath As String = CToolUtils.GetTableFullPath(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1))
+            If _activeReport.Equals(Me.SpecialItemReport) AndAlso WordAddin.AppGlobals.WordApp.Selection.Tables.Count > 0 Then
+                Dim tablePath As String = CToolUtils.GetTableFullPath(WordAddin.AppGlobals.WordApp.Selection.Tables(1))
                 Me.SpecialItemReport.Cells(rowIndex, 3).Value = tablePath
 
                 ' A table path containing 校验 marks the row with 0 in column 1; any other path
@@ -103,7 +103,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         If hasSets Then
             Dim excelItems As List(Of CSystem_Table.CJiaoyanExcelItem) = ReportValidation.FormulaReportService.ReadExcelItems(selectedItem.ToString(), reportSets, fangAnName)
 
-            Dim db2 As SqlSugar.SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("main")
+            Dim db2 As SqlSugar.SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("main")
             ' Doubling single quotes keeps a scheme name containing ' inside the SQL literal, e.g.
             ' a'b becomes 'a''b'. All items of the scheme are deleted before the insert, so
             ' importing again replaces them rather than adding duplicates.

@@ -12,7 +12,7 @@ Imports System.Runtime.InteropServices
 Imports Pelrevan.Tools
 Imports SqlSugar
 Imports Newtonsoft.Json
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports ResourceLookup
 Partial Public Class ADXWordTaskPane_JiaoyanResult
     Inherits AddinExpress.WD.ADXWordTaskPane

@@ -31,7 +31,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Else
             list = FormulaReportService.LoadWordItemsForPlan(Adata, Apro, ty2)
         End If
-        ExplainFormulaOrArgumentReport.OpenGyrFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, "ExplainFormula.gyr"))
+        ExplainFormulaOrArgumentReport.OpenGyrFile(Path.Combine(WordAddin.AppGlobals.TargetPath, "ExplainFormula.gyr"))
         If list.Count > 0 Then
             ExplainFormulaOrArgumentReport.DataBind(list)
         Else
@@ -111,7 +111,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
                 ' The value is passed to Word's Tables collection, which counts from 1.
                 tableIndex = CInt(.Cells(.CurrentCell.RowIndex + offset, tableColumn).Value)
                 position = CStr(.Cells(.CurrentCell.RowIndex + offset, positionColumn).Value)
-                With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+                With WordAddin.AppGlobals.WordApp.ActiveDocument
                     Dim table As Microsoft.Office.Interop.Word.Table = .Tables.Item(tableIndex)
                     If table IsNot Nothing Then
                         If offset = 0 Then
@@ -145,11 +145,11 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Dim beginString, endString As String
         Dim similarList As List(Of CSystem_Table.CJiaoyanWordItem)
         Dim beginValue, sql As String
-        With Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("JiaoyanRecord")
+        With WordAddin.AppGlobals.SqlClient.GetConnection("JiaoyanRecord")
             beginString = FangAnNameSelect.Text
             endString = SaveDataName.Text
             If Len(beginString) > 0 AndAlso Len(endString) > 0 Then
-                ExplainFormulaOrArgumentReport.OpenGyrFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, "ExplainFormula.gyr"))
+                ExplainFormulaOrArgumentReport.OpenGyrFile(Path.Combine(WordAddin.AppGlobals.TargetPath, "ExplainFormula.gyr"))
                 similarList = New List(Of CSystem_Table.CJiaoyanWordItem)
                 ' Single quotes are doubled so a name stays inside its SQL literal, e.g. A'B
                 ' becomes A''B.
@@ -198,7 +198,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             report.Add(FormulaReport)
             fileName = "公式.xlsx"
         End If
-        fileName = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "Export", fileName)
+        fileName = Path.Combine(WordAddin.AppGlobals.ProcessedPath, "Export", fileName)
         ' Each report is exported in Append mode, so an old file is removed first to keep sheets
         ' from an earlier export out of the workbook.
         If File.Exists(fileName) Then

@@ -121,7 +121,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
     End Sub
 
     Private Sub OnBrowseFileClick(sender As Object, e As EventArgs)
-        Dim FileName As String = CToolUtils.OpenFileDialoge("", ".doc", Path.GetDirectoryName(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.FullName))
+        Dim FileName As String = CToolUtils.OpenFileDialoge("", ".doc", Path.GetDirectoryName(WordAddin.AppGlobals.WordApp.ActiveDocument.FullName))
         If FileName IsNot Nothing Then
             ' The chosen path is written to a property of the sender by late binding. A Nothing
             ' result leaves the sender unchanged.
@@ -148,7 +148,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Dim IsNew As Boolean
         Dim ComboboxSelectItem As ComboBox
 
-        SqlSugarClient = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
+        SqlSugarClient = WordAddin.AppGlobals.SqlClient.GetConnection("Jiaoyan")
         FangAnNames = SqlSugarClient.Queryable(Of CJiaoyanbasicSet)().Distinct().Select("").Select(Of String)(Function(item) item.FangAnName).ToList()
 
         FangAnName = FangAnNameSelect.Text
@@ -199,7 +199,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             Exit Sub
         End If
 
-        SqlSugarClient = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
+        SqlSugarClient = WordAddin.AppGlobals.SqlClient.GetConnection("Jiaoyan")
         ' Single quotes are doubled because the name goes into SQL text, e.g. a'b becomes a''b.
         Dim SafeId As String = jiaoyanresultId.Replace("'", "''")
 

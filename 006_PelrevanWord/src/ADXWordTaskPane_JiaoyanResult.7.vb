@@ -22,7 +22,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         Result = ShowMessageBox(FormatStringPair(GetIndexedResource(76544), FangAn), GetIndexedResource(12134), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes
 
         If Result = True Then
-            Db = GetSqlSugarConnection(Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient, GetIndexedResource(49894))
+            Db = GetSqlSugarConnection(WordAddin.AppGlobals.SqlClient, GetIndexedResource(49894))
             DeleteExcelItems(Db.Deleteable(Of CSystem_Table.CJiaoyanExcelItems_Data)().Where(CStr(FormatStringPair(GetIndexedResource(71360), FangAn))))
             DeleteWordItems(Db.Deleteable(Of CSystem_Table.CJiaoyanWordItems_Data)().Where(CStr(FormatStringPair(GetIndexedResource(71360), FangAn))))
             DeleteResult(Db.Deleteable(Of CSystem_Table.CJiaoyanResult)().Where(CStr(FormatStringPair(GetIndexedResource(71360), FangAn))))
@@ -65,7 +65,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
     Private Function QueryWordItemErrors(Name As String) As List(Of CSystem_Table.CWordItemError)
         Dim Value As List(Of CSystem_Table.CWordItemError)
         Value = Nothing
-        Value = CType(Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient, SqlSugar.SqlSugarClient).GetConnection(ResourceLookup.ResourceStrings.BoxInt(49894)).Ado.SqlQuery(Of CSystem_Table.CWordItemError)(String.Format(ResourceLookup.ResourceStrings.BoxInt(76624), Name))
+        Value = CType(WordAddin.AppGlobals.SqlClient, SqlSugar.SqlSugarClient).GetConnection(ResourceLookup.ResourceStrings.BoxInt(49894)).Ado.SqlQuery(Of CSystem_Table.CWordItemError)(String.Format(ResourceLookup.ResourceStrings.BoxInt(76624), Name))
         Return Value
     End Function
 
@@ -92,9 +92,9 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         text = ReplaceStringText(ReplaceString(ConvertToString(GetCellValue(GetReportCellValue(report, rowIndex, 6))), GetIndexedResource(72110), "", 1, -1, CompareMethod.Binary), GetIndexedResource(72116), "")
         rowNumber = ParseStringToInt(CType(SplitText(text, GetIndexedResource(55840), -1, CompareMethod.Binary), Object())(0))
         columnNumber = ParseStringToInt(CType(SplitText(text, GetIndexedResource(55840), -1, CompareMethod.Binary), Object())(1))
-        tableFound = GetTableAt(GetDocumentTables(GetWordActiveDocument(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)), tableIndex) IsNot Nothing
+        tableFound = GetTableAt(GetDocumentTables(GetWordActiveDocument(WordAddin.AppGlobals.WordApp)), tableIndex) IsNot Nothing
         If tableFound Then
-            SelectRange(GetWordCellRange(GetTableCell(GetTableAt(GetDocumentTables(GetWordActiveDocument(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)), tableIndex), rowNumber, columnNumber)))
+            SelectRange(GetWordCellRange(GetTableCell(GetTableAt(GetDocumentTables(GetWordActiveDocument(WordAddin.AppGlobals.WordApp)), tableIndex), rowNumber, columnNumber)))
             SetTextBoxText(GetSearchFormulaStr(Me), FormatStringTriple(GetIndexedResource(57540), GetCellValue(GetReportCellValue(report, rowIndex, 0)), GetCellValue(GetReportCellValue(report, rowIndex, 1))))
         End If
         report = Nothing
@@ -110,7 +110,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             Exit Sub
         End If
         Report = GetExplainFormulaOrArgumentReport(Me)
-        OpenGyrFile2(Report, CombinePaths(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, GetIndexedResource(77090)))
+        OpenGyrFile2(Report, CombinePaths(WordAddin.AppGlobals.TargetPath, GetIndexedResource(77090)))
         Result_Items = Nothing
         Result_Items = QueryWordItemErrors(GetComboBoxText(GetFangAnNameSelect(Me)))
         j = GetWordItemErrorCount(Result_Items) > 0

@@ -4,7 +4,7 @@ Imports Pelrevan.Common.Jiaoyan
 Imports SqlSugar
 Imports Pelrevan.Tools
 Imports Pelrevan.Common
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports ReportValidation
 
 Partial Public Class ADXWordTaskPane_JiaoyanResult
@@ -19,9 +19,9 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             Exit Sub
         End If
         ' Items are read from a copy of the file, leaving the open document itself untouched.
-        Dim tem = Await CToolUtils.CopyFile(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument.FullName, "")
+        Dim tem = Await CToolUtils.CopyFile(WordAddin.AppGlobals.WordApplication.ActiveDocument.FullName, "")
         Dim tableNames = FormulaReportService.ReadWordItems(tem, GetNotesDates(itemTxt), GetRowItems(itemTxt), itemTxt)
-        Dim db = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Jiaoyan")
+        Dim db = WordAddin.AppGlobals.SqlClient.GetConnection("Jiaoyan")
         ' Removing this scheme's rows first makes a repeated import replace its items instead of
         ' adding duplicates.
         db.Deleteable(Of CSystem_Table.CJiaoyanWordItem)().Where("FangAnName=@FangAnName", New With {.FangAnName = itemTxt}).ExecuteCommand()

@@ -47,7 +47,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
             Dim sets As List(Of CExcelBaobiaoSet) = Owner.BuildReportSets(FangAnName)
             If sets Is Nothing Then Return
             Dim items As List(Of CSystem_Table.CJiaoyanExcelItem) = ReportValidation.FormulaReportService.ReadExcelItems(SelectedItem.ToString(), sets, SaveDataName2)
-            Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection(ConfigDbUse)
+            Dim db As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection(ConfigDbUse)
             db.Deleteable(Of CSystem_Table.CJiaoyanExcelItems_Data)().Where("FangAnName=@FangAnName", New With {.FangAnName = SaveDataName2}).ExecuteCommand()
             db.Insertable(Of CSystem_Table.CJiaoyanExcelItem)(items).AS("JiaoyanExcelItems_Data").ExecuteCommand()
             db = Nothing

@@ -2,7 +2,7 @@ Imports Microsoft.Office.Interop.Word
 Imports System.Threading.Tasks
 Imports Pelrevan.Common
 Imports Reporting
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Imports System.IO
 
@@ -82,11 +82,11 @@ Public Class ADXWordTaskPane_NoSetTableFormat
     ''' </summary>
     Private Async Sub RefreshSet_Click(sender As Object, e As EventArgs) Handles RefreshSet.Click
 
-        Dim IsTable As Boolean = CBool(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Information(WdInformation.wdWithInTable))
+        Dim IsTable As Boolean = CBool(WordAddin.AppGlobals.WordApp.Selection.Information(WdInformation.wdWithInTable))
         If IsTable Then
             Dim CurrentTable As Table
             Dim s1 As String
-            CurrentTable = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1)
+            CurrentTable = WordAddin.AppGlobals.WordApp.Selection.Tables(1)
             ' The ParaID of the first paragraph in cell (1,1) identifies the table. It has to
             ' match the value stored in column 3.
             s1 = CStr(CurrentTable.Cell(1, 1).Range.Paragraphs(1).ParaID)
@@ -94,7 +94,7 @@ Public Class ADXWordTaskPane_NoSetTableFormat
             Row = GetReportUsedRow(s1)
             If Row Is Nothing Then
                 ' Only the selection's tables are searched here, not the whole document.
-                Dim DescrList = Await SearchTable(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables)
+                Dim DescrList = Await SearchTable(WordAddin.AppGlobals.WordApp.Selection.Tables)
                 If DescrList.Count = 0 Then
                     CToolUtils.NotisFyShow(Nothing, "当前表没有异常", ToolTipIcon.Info, 200)
                 Else
@@ -133,9 +133,9 @@ Public Class ADXWordTaskPane_NoSetTableFormat
     End Sub
 
     Private Sub SetTableDescript_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetTableDescript.Click
-        Dim IsTable As Boolean = CBool(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Information(WdInformation.wdWithInTable))
+        Dim IsTable As Boolean = CBool(WordAddin.AppGlobals.WordApp.Selection.Information(WdInformation.wdWithInTable))
         If IsTable Then
-            Dim Table0 As Table = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1)
+            Dim Table0 As Table = WordAddin.AppGlobals.WordApp.Selection.Tables(1)
             Dim s1 As String = CStr(Table0.Cell(1, 1).Range.Paragraphs(1).ParaID)
             Dim RowTable As Reporting.Row = GetReportUsedRow(s1)
             Dim NotExistRow As Boolean = RowTable Is Nothing
@@ -207,7 +207,7 @@ Public Class ADXWordTaskPane_NoSetTableFormat
         Me.Text = ""
         ' Item2 of the tuple holds the tables. When it is Nothing, no search runs and only the
         ' title is restored.
-        Dim Tables As Tables = CBackOpenWordObjects.BackTables(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection).Item2
+        Dim Tables As Tables = CBackOpenWordObjects.BackTables(WordAddin.AppGlobals.WordApp.ActiveDocument, WordAddin.AppGlobals.WordApp.Selection).Item2
         If Tables IsNot Nothing Then
             Dim DescrList = Await SearchTable(Tables)
             If DescrList.Count > 0 Then
@@ -224,7 +224,7 @@ Public Class ADXWordTaskPane_NoSetTableFormat
                 CToolUtils.NotisFyShow(Nothing, $"搜索到{DescrList.Count}个表格", ToolTipIcon.Info, 200)
             Else
                 ' When no problem tables are found, the template file is opened in the grid.
-                Me.Report1.OpenGyrFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, "CN_3050_无格式表格编辑"))
+                Me.Report1.OpenGyrFile(Path.Combine(WordAddin.AppGlobals.TargetPath, "CN_3050_无格式表格编辑"))
                 CToolUtils.NotisFyShow(Nothing, "未搜索到需要打印的表格", ToolTipIcon.Info, 200)
             End If
         End If

@@ -7,7 +7,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
     Inherits AddinExpress.WD.ADXWordTaskPane
 
     Private Async Sub OnSearchClickAsync(sender As Object, e As EventArgs) Handles SearchInfo.Click
-        If Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession Is Nothing Then
+        If WordAddin.AppGlobals.ActiveSession Is Nothing Then
             CToolUtils.NotisFyShow(Nothing, "当前没有可用的数据连接!", System.Windows.Forms.ToolTipIcon.Error, 200)
             Return
         End If
@@ -42,7 +42,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
                 ' non-empty Accounts.
                 CToolUtils.SaveSqlitToDatabase(AccountSearchReport)
                 allHangyeDate = BuildPublicDateList()
-                allAccountHangyeDate = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("CONFIG_ID").Queryable(Of CAccountSearch)().Where(Function(it) it.Selectitem.Equals(1) AndAlso Not SqlFunc.IsNullOrEmpty(it.Accounts)).ToList()
+                allAccountHangyeDate = WordAddin.AppGlobals.SqlClient.GetConnection("CONFIG_ID").Queryable(Of CAccountSearch)().Where(Function(it) it.Selectitem.Equals(1) AndAlso Not SqlFunc.IsNullOrEmpty(it.Accounts)).ToList()
                 If allHangyeDate Is Nothing OrElse allAccountHangyeDate.Count = 0 Then
                     CToolUtils.NotisFyShow(Nothing, "查询数据不存在或者不完整!", System.Windows.Forms.ToolTipIcon.Error, 200)
                     Return

@@ -19,9 +19,9 @@ Inherits AddinExpress.WD.ADXWordTaskPane
                                               ' Several stocks use one template; one stock, or an
                                               ' empty list, uses the single-stock template.
                                               If stock.Count > 1 Then
-                                                  report.OpenGyrFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, PublicFunc.bulidString(14, 151688)))
+                                                  report.OpenGyrFile(Path.Combine(WordAddin.AppGlobals.TargetPath, PublicFunc.bulidString(14, 151688)))
                                               Else
-                                                  report.OpenGyrFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, PublicFunc.bulidString(14, 151752)))
+                                                  report.OpenGyrFile(Path.Combine(WordAddin.AppGlobals.TargetPath, PublicFunc.bulidString(14, 151752)))
                                               End If
                                               report.DataBind(_datalist)
                                               report.ExpandedGroup(0, False)

@@ -33,11 +33,11 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         LoadCellDataSources()
         ConfigureGridBindings()
         SearchStyle.SelectedIndex = 1
-        ' With no network, no session is created and Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession keeps
+        ' With no network, no session is created and WordAddin.AppGlobals.ActiveSession keeps
         ' whatever value it already had.
         Dim flag As Boolean = My.Computer.Network.IsAvailable
         If flag = False Then Exit Sub
-        Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession = New CSqlconfig.NetWorkSugarDb().DB
+        WordAddin.AppGlobals.ActiveSession = New CSqlconfig.NetWorkSugarDb().DB
     End Sub
 
     Private Sub OnNodeCellValueChanged(sender As Object, e As AdvTreeCellEventArgs)
@@ -115,17 +115,17 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
                 ' to column 4.
                 If reportType < 4 Then
                     If groupCount > 1 Then
-                        .Open(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ""))
+                        .Open(Path.Combine(WordAddin.AppGlobals.TargetPath, ""))
                     Else
-                        .Open(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ""))
+                        .Open(Path.Combine(WordAddin.AppGlobals.TargetPath, ""))
                     End If
                     startColumn = 1
                     .FixedColumns = 2
                 Else
                     If groupCount > 1 Then
-                        .Open(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ""))
+                        .Open(Path.Combine(WordAddin.AppGlobals.TargetPath, ""))
                     Else
-                        .Open(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ""))
+                        .Open(Path.Combine(WordAddin.AppGlobals.TargetPath, ""))
                     End If
                     startColumn = 3
                     .FixedColumns = 4

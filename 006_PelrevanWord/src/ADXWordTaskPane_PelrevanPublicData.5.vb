@@ -159,7 +159,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         BindReportData(AccountSearchReport, GetSqliteConnectionString(), "HeadName", "单位名称")
     End Sub
     Private Sub LoadCellDataSources()
-        Dim styleTable As DataTable = DirectCast(GetDbConnection(Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient, "Config"), SqlSugar.SqlSugarProvider).Queryable(Of CHangyeData.CReportStyle)().Select("StyleName").ToDataTable()
+        Dim styleTable As DataTable = DirectCast(GetDbConnection(WordAddin.AppGlobals.SqlClient, "Config"), SqlSugar.SqlSugarProvider).Queryable(Of CHangyeData.CReportStyle)().Select("StyleName").ToDataTable()
         DirectCast(GetReportCellDataSource(AccountSearchReport), Collection(Of CellDataSource)).Add(New CellDataSource("报表样式", styleTable, Nothing, "StyleName", "StyleName"))
         Dim ss() As String = New String() {"bl", "df", "dfp", "ds", "dcx", "dh"}
         Dim tbl As New DataTable

@@ -25,7 +25,7 @@ Inherits AddinExpress.WD.ADXWordTaskPane
             Dim searchStocks As List(Of CSearchStock)
             ' The query runs on a pool thread to keep the task pane responsive.
             Await Task.Run(Sub()
-                               searchStocks = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("").Queryable(Of CTradeType)().Select(Of CSearchStock)("").ToList()
+                               searchStocks = WordAddin.AppGlobals.SqlClient.GetConnection("").Queryable(Of CTradeType)().Select(Of CSearchStock)("").ToList()
                            End Sub)
             Return searchStocks
         Catch ex As Exception

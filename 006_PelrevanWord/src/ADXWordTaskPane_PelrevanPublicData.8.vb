@@ -37,7 +37,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
 
     Private Async Sub HandleNodeClick(ByVal sender As Object, ByVal args As DevComponents.AdvTree.TreeNodeMouseEventArgs) Handles SECFenLeiTree.NodeClick
         ' Without an active session nothing loads; an error notice shows instead.
-        If Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession Is Nothing Then
+        If WordAddin.AppGlobals.ActiveSession Is Nothing Then
             CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
             Return
         End If

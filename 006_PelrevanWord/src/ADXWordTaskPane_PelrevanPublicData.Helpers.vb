@@ -163,7 +163,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
 
         Friend Sub LoadCompanies()
             Dim tradeType As String = CStr(Holder.CurrentNode.Tag)
-            Companies = DirectCast(Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession, SqlSugar.SqlSugarClient).Queryable(Of CHangyeData.CCompany)().Where(Function(c) c.tradeType = tradeType).ToList()
+            Companies = DirectCast(WordAddin.AppGlobals.ActiveSession, SqlSugar.SqlSugarClient).Queryable(Of CHangyeData.CCompany)().Where(Function(c) c.tradeType = tradeType).ToList()
         End Sub
     End Class
 

@@ -14,7 +14,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
             ' Eleven or more companies show and select the dock panel. Ten or fewer open the
             ' other template and hide it.
             If hyCompanyList.Count > 10 Then
-                ReportF.OpenGyrFile(IO.Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ApplicationPath.Grfs.行业指标))
+                ReportF.OpenGyrFile(IO.Path.Combine(WordAddin.AppGlobals.TargetPath, ApplicationPath.Grfs.行业指标))
                 ' Invoke runs the panel changes on the thread that owns the panel.
                 stocksCompanyPanel.Invoke(New RefreshCallback(Sub()
                                                                   With stocksCompanyPanel
@@ -25,7 +25,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
                                                                   End With
                                                               End Sub))
             Else
-                ReportF.OpenGyrFile(IO.Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, ApplicationPath.Grfs.行业指标_企业多时))
+                ReportF.OpenGyrFile(IO.Path.Combine(WordAddin.AppGlobals.TargetPath, ApplicationPath.Grfs.行业指标_企业多时))
                 stocksCompanyPanel.Invoke(New RefreshCallback(Sub()
                                                                   stocksCompanyPanel.DockContainerItem1.Visible = False
                                                               End Sub))

@@ -30,7 +30,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
                 If _paneState = 0 Then
                     Dim reportName As String = CStr(GetCellValue(GetCellAt(activeReport, row, 1)))
                     Dim macroName As String = CStr(GetCellValue(GetCellAt(activeReport, row, 3)))
-                    Dim filePath As String = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, CStr(GetResourceObject(63452)), String.Format(CStr(GetResourceObject(63462)), reportName, macroName))
+                    Dim filePath As String = Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(GetResourceObject(63452)), String.Format(CStr(GetResourceObject(63462)), reportName, macroName))
                     If File.Exists(filePath) Then
                         RichTextBox1.Text = File.ReadAllText(filePath, Encoding.UTF8)
                     Else
@@ -39,7 +39,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
                     ' Clicking column 0 also saves the report to SQLite on top of loading the
                     ' preview.
                     If GetCellColumnIndex(GetEventCell(e)) = 0 Then
-                        SaveReportToSqlite(Report1, GetResourceObject(63514), GetResourceObject(63532), Pq8E0XGGov49QmYO0j.AppGlobals.FormattedMessage)
+                        SaveReportToSqlite(Report1, GetResourceObject(63514), GetResourceObject(63532), WordAddin.AppGlobals.FormattedMessage)
                         HandleError(GetAddinHost(GetCurrentAddin()))
                     End If
                 Else
@@ -73,7 +73,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
                 ' The database batch runs before the local file write; if it throws, no file is
                 ' written, but a failed file write leaves the database change in place.
                 CDoSql.BatchExeSqlListToDB(sqlList, 1)
-                File.WriteAllText(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, CStr(GetResourceObject(63452)), String.Format(CStr(GetResourceObject(63462)), GetCellValue(GetCellAt(activeReport, row, 0)), templateFile)), RichTextBox1.Text)
+                File.WriteAllText(Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(GetResourceObject(63452)), String.Format(CStr(GetResourceObject(63462)), GetCellValue(GetCellAt(activeReport, row, 0)), templateFile)), RichTextBox1.Text)
                 activeReport = Nothing
                 CToolUtils.NotisFyShow(Nothing, CStr(GetResourceObject(63844)), ToolTipIcon.Info, 200)
             End If

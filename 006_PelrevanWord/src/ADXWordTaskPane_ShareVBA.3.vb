@@ -8,7 +8,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
     Private Sub LoadReportData(ByVal skipPrompt As Boolean)
         Dim report As Reporting.Report = Report1
         If skipPrompt Then
-            report.OpenGyrFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, ""))
+            report.OpenGyrFile(Path.Combine(WordAddin.AppGlobals.ProcessedPath, ""))
             If Not Pelrevan.Common.CToolUtils.CheckNetwork.IsNetworkConnected Then
                 CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Info, 200)
                 ' Offline, the template stays open but unbound, and the previous _dataTable and
@@ -17,7 +17,7 @@ Partial Public Class ADXWordTaskPane_ShareVBA
             End If
             report.DataSource = CDoSql.QueryDbToDT("", 0)
         Else
-            report.OpenGyrFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, ""))
+            report.OpenGyrFile(Path.Combine(WordAddin.AppGlobals.ProcessedPath, ""))
             report.DataSource = CDoSql.QueryDbToDT("", 1)
         End If
         ' The field holds the same table the report binds to below.

@@ -77,7 +77,7 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
                     ' The Word column count comes from the first table in the current Word
                     ' selection. If the selection holds no table, the lookup raises an error,
                     ' which the Catch shows as a message.
-                    Dim wordColCount As Byte = CByte(GetColumnsCount(GetTableColumns(GetTableItem(GetSelectionTables(GetWordSelection(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)), 1))))
+                    Dim wordColCount As Byte = CByte(GetColumnsCount(GetTableColumns(GetTableItem(GetSelectionTables(GetWordSelection(WordAddin.AppGlobals.WordApp)), 1))))
                     ' CByte throws an OverflowException for a count above 255. That also lands in
                     ' the Catch, after the data source has already been added.
                     Dim ColCount As Byte = CByte(GetVisibleColumnCount(selRange))

@@ -14,9 +14,9 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
         CToolUtils.ListHaveOpenFiles(Me.ListBoxAdv1, "TableStandard", CToolProperties.Read("GetFromExcel"))
         ' Title settings load only when the selection is inside a table, and only from its first
         ' table.
-        Dim hasTable As Boolean = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables.Count > 0
+        Dim hasTable As Boolean = WordAddin.AppGlobals.WordApp.Selection.Tables.Count > 0
         If hasTable Then
-            LoadTableTitleInfo(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1))
+            LoadTableTitleInfo(WordAddin.AppGlobals.WordApp.Selection.Tables(1))
         End If
     End Sub
 

@@ -5,7 +5,7 @@ Partial Class ADXWordTaskPane_TableDetailEqualsTotal
     ''' VB runs this initializer after MyBase.New and before InitializeTableDetailLayout, so the
     ''' text exists before any control is built.
     ''' </summary>
-    Private _cachedText As String = DirectCast(FormatText(GetResourceObject(59306), ConcatText(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceObject(59340))), String)
+    Private _cachedText As String = DirectCast(FormatText(GetResourceObject(59306), ConcatText(WordAddin.AppGlobals.ProcessedPath, GetResourceObject(59340))), String)
     Private _isReady As Boolean = True
 
     Public Sub New()

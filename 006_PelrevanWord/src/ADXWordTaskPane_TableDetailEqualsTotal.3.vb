@@ -1,4 +1,4 @@
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports Reporting
 Imports SqlSugar
 Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal

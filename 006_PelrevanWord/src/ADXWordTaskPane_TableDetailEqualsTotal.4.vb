@@ -14,7 +14,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
 
     Private Sub RefreshSpecialItemList(sender As Object, e As EventArgs) Handles Me.Load
         If Me.ProjectSelect.Items.Count > 0 Then Me.ProjectSelect.SelectedIndex = 0
-        Dim list As List(Of String) = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("").Queryable(Of CTableCellsInfo_Specialitem)().Select("").Where(Function(x As CTableCellsInfo_Specialitem) Not SqlFunc.IsNullOrEmpty(x.FangAnName)).Distinct().ToList(Function(x As CTableCellsInfo_Specialitem) x.FangAnName)
+        Dim list As List(Of String) = WordAddin.AppGlobals.SqlClient.GetConnection("").Queryable(Of CTableCellsInfo_Specialitem)().Select("").Where(Function(x As CTableCellsInfo_Specialitem) Not SqlFunc.IsNullOrEmpty(x.FangAnName)).Distinct().ToList(Function(x As CTableCellsInfo_Specialitem) x.FangAnName)
         ' Same guard: with no stored schemes the list stays as it is.
         If list.Count > 0 Then
             Me.FangAnName.Items.AddRange(list.ToArray())
@@ -34,7 +34,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
             CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
             Return
         End If
-        Dim wordSelection As Selection = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection
+        Dim wordSelection As Selection = WordAddin.AppGlobals.WordApp.Selection
         If CBool(wordSelection.Information(WdInformation.wdWithInTable)) Then
             ' A scheme name typed but not yet listed is added, and the grid is rebound for it
             ' before the table is recorded, so the new row lands under that scheme.
@@ -77,7 +77,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
             If report.CurrentCell IsNot Nothing AndAlso report.CurrentCell.OwningRow.Band = Band.Detail AndAlso Not String.IsNullOrEmpty(CStr(report.Cells(rowIndex, 0).Value)) Then
                 ' Column 0 is used as an index into the document's Tables collection, which in
                 ' Word starts at 1.
-                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables(CInt(report.Cells(rowIndex, 0).Value)).Range.Select()
+                WordAddin.AppGlobals.WordApp.ActiveDocument.Tables(CInt(report.Cells(rowIndex, 0).Value)).Range.Select()
             Else
                 CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
             End If
@@ -91,7 +91,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
         Dim itemName As String = Me.FangAnName.Text
         ' An empty scheme name skips the prompt, so nothing is deleted.
         If Len(itemName) > 0 AndAlso MessageBox.Show(Me, String.Format("", itemName), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("")
+            Dim db As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("")
             ' All three stores are cleared by scheme name; rows under other names are
             ' untouched.
             db.Deleteable(Of CTableCellsInfo_Specialitem)().Where(Function(x As CTableCellsInfo_Specialitem) x.FangAnName.Equals(itemName)).ExecuteCommand()
@@ -125,7 +125,7 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
     End Sub
 
     Private Sub LoadProjectNames()
-        Dim list As List(Of String) = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("").Queryable(Of CDetailAndTotalDif)().Select("").Distinct().ToList(Function(x As CDetailAndTotalDif) x.ProjectName)
+        Dim list As List(Of String) = WordAddin.AppGlobals.SqlClient.GetConnection("").Queryable(Of CDetailAndTotalDif)().Select("").Distinct().ToList(Function(x As CDetailAndTotalDif) x.ProjectName)
         If list.Count > 0 Then
             Me.ProjectSelect.Items.AddRange(list.ToArray())
         End If

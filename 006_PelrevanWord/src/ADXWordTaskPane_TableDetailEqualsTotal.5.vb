@@ -5,7 +5,7 @@ Imports Pelrevan.Common
 Imports Pelrevan.Tools
 Imports DevComponents.DotNetBar
 Imports OfficeOpenXml
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports TableExport
 
 Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal

@@ -7,12 +7,12 @@ Partial Public Class ADXWordTaskPane_TableDetailEqualsTotal
     Private Async Sub SaveReportClick(sender As Object, e As EventArgs) Handles DoCheck.Click
         Try
             Dim ReportName As String = FangAnName.Text
-            If Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables.Count <= 0 OrElse Len(ReportName) <= 0 Then Exit Sub
+            If WordAddin.AppGlobals.WordApp.ActiveDocument.Tables.Count <= 0 OrElse Len(ReportName) <= 0 Then Exit Sub
             CToolUtils.SaveSqlitToDatabase(Report2) '没有要求保存默认保存
             Me.Text = GetResString(RM_str.Str(134776))
-            Dim Exists As Boolean = Await TableExport.DocumentTableHelper.ExportCellsAsync(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.FullName, ReportName)
+            Dim Exists As Boolean = Await TableExport.DocumentTableHelper.ExportCellsAsync(WordAddin.AppGlobals.WordApp.ActiveDocument.FullName, ReportName)
             If Exists = True Then
-                Dim BaseName As String = IO.Path.GetFileNameWithoutExtension(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.FullName)
+                Dim BaseName As String = IO.Path.GetFileNameWithoutExtension(WordAddin.AppGlobals.WordApp.ActiveDocument.FullName)
                 Dim Saved As Boolean = Await TableExport.DocumentTableHelper.SyncDetailAsync(ReportName, BaseName)
                 If Saved = True Then
                     With ProjectSelect

@@ -20,9 +20,9 @@ Public Class ADXWordTaskPane_UpdateResult
         ' Node text must hold at least three ";"-separated parts, e.g. "a;b;c" gives info(0) =
         ' "a"; fewer parts throw.
         Dim info As String() = Split(TreeView1.SelectedNode.Text, ";")
-        Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = String.Format("正在定位：{0}", info(0))
+        WordAddin.AppGlobals.WordApp.StatusBar = String.Format("正在定位：{0}", info(0))
         Call CToolUtils.FindTableInExcelPostion(info(0), info(1), info(2))  '传入点击的位置，传入套表的名字  '当套表中有些表不存在的时候，会出现异常，找不到对象
-        Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
+        WordAddin.AppGlobals.WordApp.StatusBar = ""
     End Sub
 
     Private Sub ContextMenuStrip1_Opening(sender As Object, e As CancelEventArgs) Handles ContextMenuStrip1.Opening

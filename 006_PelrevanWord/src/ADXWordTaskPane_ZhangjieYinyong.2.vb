@@ -51,7 +51,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
 
             Const bookmark As String = "zhangjieyinyong"
             If GetSelectedIndex(GetCurrentZhangjieList(Me)) > -1 Then
-                Dim app As Microsoft.Office.Interop.Word.Application = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, Microsoft.Office.Interop.Word.Application)
+                Dim app As Microsoft.Office.Interop.Word.Application = CType(WordAddin.AppGlobals.WordApplication, Microsoft.Office.Interop.Word.Application)
                 ' Every edit up to EndCustomRecord is grouped into one undo step.
                 app.UndoRecord.StartCustomRecord("")
                 Dim name As String
@@ -98,7 +98,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
 
         GetAdvTree(Me).Nodes.Clear()
         GetTipLabel(Me).Text = ""
-        docmaptree = TableTitles.TableTitleBuilder.BuildDocMap(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument, True)
+        docmaptree = TableTitles.TableTitleBuilder.BuildDocMap(WordAddin.AppGlobals.WordApplication.ActiveDocument, True)
         GetTipLabel(Me).Text = ""
         CBindTree.BindTree(CType(GetAdvTree(Me), Norneto.Windows.Forms.TreeView), docmaptree, Nothing, "")
         Me.ProcessTreeNodes()
@@ -132,7 +132,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
 
         hasNode = GetAdvTree(Me).SelectedNode IsNot Nothing
         If hasNode Then
-            seList = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Selection, Selection)
+            seList = CType(WordAddin.AppGlobals.WordApplication.Selection, Selection)
             ' The cursor position is bookmarked before the jump so that the Back button can return
             ' to it.
             seList.Bookmarks.Add("", seList.Range)
@@ -140,7 +140,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
             seList.MoveLeft(Unit:=WdUnits.wdCharacter, Count:=1)
             seList = Nothing
 
-            exists = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument.Bookmarks.Exists("")
+            exists = WordAddin.AppGlobals.WordApplication.ActiveDocument.Bookmarks.Exists("")
             ' Back is enabled only if that return bookmark exists.
             If exists Then
                 GetBackSelectionButton(Me).Enabled = True

@@ -4,7 +4,7 @@ Imports Pelrevan.Common
 Imports Pelrevan.Tools
 Imports Reporting
 Imports WordFieldProcessing
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports WordInterop = Microsoft.Office.Interop.Word
 
 Partial Public Class ADXWordTaskPane_ZhangjieYinyong
@@ -31,7 +31,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
               Key5 = a.Title, Key6 = a.IsSameName Into g = Group
                                  Select Key0, Key, Key2, Key3, Key5, Key4, Key6, GroupCount = g.Count()).ToList
                 Dim rptA As Report = YGReport1
-                rptA.OpenFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, ""))
+                rptA.OpenFile(Path.Combine(WordAddin.AppGlobals.ProcessedPath, ""))
                 rptA.DataSource = templists
                 rptA = Nothing
                 AfterUpdateTextBox.Visible = True
@@ -66,7 +66,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
                 CurrentIndex = 0
                 ItemCount = mxb.Count
                 SecondTipLabel.Text = String.Format("", ItemCount)
-                Dim context As WordInterop.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+                Dim context As WordInterop.Application = WordAddin.AppGlobals.WordApp
                 ' Each mxb entry holds a start and an end position. They are parsed as two
                 ' integers and passed to SetRange as (start, end).
                 context.Selection.SetRange(CInt(Split(mxb(0), "")(0)), CInt(Split(mxb(0), "")(1)))
@@ -135,7 +135,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
     End Sub
 
     Private Sub NavigateTo(ByVal index As Integer)
-        Dim context As WordInterop.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+        Dim context As WordInterop.Application = WordAddin.AppGlobals.WordApp
         ' Expects mxb to hold at least index + 1 entries. The step handlers keep index within 0 to
         ' ItemCount - 1.
         context.Selection.SetRange(CInt(Split(mxb(index), "")(0)), CInt(Split(mxb(index), "")(1)))
@@ -169,7 +169,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
         Dim IsHaveItems As Boolean
         Dim templists As IEnumerable(Of Object)
         Dim rptA As Report
-        Dim context As WordInterop.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+        Dim context As WordInterop.Application = WordAddin.AppGlobals.WordApp
         lsts = WordFieldHelpers.GetReferenceList().Item2
         IsHaveItems = lsts.Count > 0
         If IsHaveItems Then
@@ -177,7 +177,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
               Key0 = a.RuleName, Key = a.Fname, Key2 = a.Title, Key3 = a.Tiaojian Into g = Group
                                  Select Key0, Key, Key2, Key3, GroupCount = g.Count()).ToList
             rptA = YGReport1
-            rptA.OpenFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, ""))
+            rptA.OpenFile(Path.Combine(WordAddin.AppGlobals.ProcessedPath, ""))
             rptA.DataSource = templists
             rptA = Nothing
         End If

@@ -91,7 +91,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
     ''' the nearest heading's range with its start, which numbers the chapter bookmark.
     ''' </summary>
     Private Sub RefreshCurrentChapter(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshCurrentChapterButton.Click
-        Dim sel As Selection = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection
+        Dim sel As Selection = WordAddin.AppGlobals.WordApp.Selection
         Dim p As Paragraph = sel.Range.Paragraphs(1)
         While p IsNot Nothing AndAlso p.OutlineLevel = WdOutlineLevel.wdOutlineLevelBodyText
             p = p.Previous()

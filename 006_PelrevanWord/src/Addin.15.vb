@@ -6,7 +6,7 @@ Imports Pelrevan.Common
 Imports Pelrevan.Tools
 Imports Microsoft.Office.Interop.Excel
 Imports DevComponents.DotNetBar
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 ' ReSharper disable once InconsistentNaming
 Partial Public Class Addin

@@ -1,5 +1,5 @@
 Imports AddinExpress.MSO
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Partial Public Class Addin
     Inherits AddinExpress.MSO.ADXAddinModule

@@ -13,7 +13,7 @@ Partial Public Class Addin
             ' below.
             Dim VerInit As Boolean = CBool(Pelrevan.Update.MWriteOrReadReg.ReadRegistry("VerInit"))
             ' SqlClient must be assigned before anything reads it, including ReplaceSettings.
-            Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB
+            WordAddin.AppGlobals.SqlClient = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB
             If VerInit Then
                 StartBackgroundInit()
             End If
@@ -36,8 +36,8 @@ Partial Public Class Addin
     End Sub
 
     Private Sub ReplaceSettings()
-        Dim SetlistDef As List(Of CSettings) = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("DefaultConfigId").Queryable(Of CSettings)().Where(Function(x) x.UpdateNewSet.Equals(1)).ToList()
-        Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("LocalConfigId")
+        Dim SetlistDef As List(Of CSettings) = WordAddin.AppGlobals.SqlClient.GetConnection("DefaultConfigId").Queryable(Of CSettings)().Where(Function(x) x.UpdateNewSet.Equals(1)).ToList()
+        Dim db As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("LocalConfigId")
         For Each rx As CSettings In SetlistDef
             ' Rows matching Style and SetName are removed first so each default replaces its local
             ' row rather than duplicating it.

@@ -77,7 +77,7 @@ Partial Public Class Addin
     End Sub
 
     Private Sub OpenHelpTopic(sender As Object, control As IRibbonControl)
-        StartProcess(CombinePaths(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetLocalizedText(12516)))
+        StartProcess(CombinePaths(WordAddin.AppGlobals.ProcessedPath, GetLocalizedText(12516)))
     End Sub
 
     Private Sub RefreshDocumentState(sender As Object, control As IRibbonControl)
@@ -118,13 +118,13 @@ Partial Public Class Addin
             Case GetLocalizedText(12570)
                 iSelValue = 2
         End Select
-        Pq8E0XGGov49QmYO0j.AppGlobals.BreakPageTables = CBackOpenWordObjects.SelectTable_BreakPageMain(iSelValue)
+        WordAddin.AppGlobals.BreakPageTables = CBackOpenWordObjects.SelectTable_BreakPageMain(iSelValue)
         ' A new table list always starts from its first entry.
-        Pq8E0XGGov49QmYO0j.AppGlobals.Counter = 0
+        WordAddin.AppGlobals.Counter = 0
         ' The three navigation buttons are enabled only when a table list was returned.
-        SetRibbonButtonEnabled(GetAddinValueA(Me), Pq8E0XGGov49QmYO0j.AppGlobals.BreakPageTables IsNot Nothing)
-        SetRibbonButtonEnabled(GetAddinValueB(Me), Pq8E0XGGov49QmYO0j.AppGlobals.BreakPageTables IsNot Nothing)
-        SetRibbonButtonEnabled(GetAddinValueC(Me), Pq8E0XGGov49QmYO0j.AppGlobals.BreakPageTables IsNot Nothing)
+        SetRibbonButtonEnabled(GetAddinValueA(Me), WordAddin.AppGlobals.BreakPageTables IsNot Nothing)
+        SetRibbonButtonEnabled(GetAddinValueB(Me), WordAddin.AppGlobals.BreakPageTables IsNot Nothing)
+        SetRibbonButtonEnabled(GetAddinValueC(Me), WordAddin.AppGlobals.BreakPageTables IsNot Nothing)
         SetStatusBarText(WordApp, "")
     End Sub
 
@@ -134,25 +134,25 @@ Partial Public Class Addin
     ''' </summary>
     Private Sub NavigateBreakPage(pByte As Byte)
         Try
-            If Pq8E0XGGov49QmYO0j.AppGlobals.BreakPageTables IsNot Nothing Then
+            If WordAddin.AppGlobals.BreakPageTables IsNot Nothing Then
                 Select Case pByte
                     Case 0
                         ' Stops at the first table, so Counter never goes below 0.
-                        If Pq8E0XGGov49QmYO0j.AppGlobals.Counter > 0 Then
-                            Pq8E0XGGov49QmYO0j.AppGlobals.Counter = Pq8E0XGGov49QmYO0j.AppGlobals.Counter - 1
-                            SelectTable(GetBreakPageTableWordTable(Pq8E0XGGov49QmYO0j.AppGlobals.BreakPageTables(Pq8E0XGGov49QmYO0j.AppGlobals.Counter)))
+                        If WordAddin.AppGlobals.Counter > 0 Then
+                            WordAddin.AppGlobals.Counter = WordAddin.AppGlobals.Counter - 1
+                            SelectTable(GetBreakPageTableWordTable(WordAddin.AppGlobals.BreakPageTables(WordAddin.AppGlobals.Counter)))
                         End If
                     Case 1 '下一页
                         ' Stops at the last index. With 3 tables, Counter 2 does not move forward.
-                        If Pq8E0XGGov49QmYO0j.AppGlobals.Counter < GetBreakPageTableCount(Pq8E0XGGov49QmYO0j.AppGlobals.BreakPageTables) - 1 Then
-                            Pq8E0XGGov49QmYO0j.AppGlobals.Counter = Pq8E0XGGov49QmYO0j.AppGlobals.Counter + 1
-                            SelectTable(GetBreakPageTableWordTable(Pq8E0XGGov49QmYO0j.AppGlobals.BreakPageTables(Pq8E0XGGov49QmYO0j.AppGlobals.Counter)))
+                        If WordAddin.AppGlobals.Counter < GetBreakPageTableCount(WordAddin.AppGlobals.BreakPageTables) - 1 Then
+                            WordAddin.AppGlobals.Counter = WordAddin.AppGlobals.Counter + 1
+                            SelectTable(GetBreakPageTableWordTable(WordAddin.AppGlobals.BreakPageTables(WordAddin.AppGlobals.Counter)))
                         End If
                     Case 2
-                        SelectTable(GetBreakPageTableWordTable(Pq8E0XGGov49QmYO0j.AppGlobals.BreakPageTables.Last()))
+                        SelectTable(GetBreakPageTableWordTable(WordAddin.AppGlobals.BreakPageTables.Last()))
                         ' Counter is synced to the last index so a later "previous" steps back
                         ' from the end.
-                        Pq8E0XGGov49QmYO0j.AppGlobals.Counter = GetBreakPageTableCount(Pq8E0XGGov49QmYO0j.AppGlobals.BreakPageTables) - 1
+                        WordAddin.AppGlobals.Counter = GetBreakPageTableCount(WordAddin.AppGlobals.BreakPageTables) - 1
                 End Select
             End If
         Catch ex As Exception

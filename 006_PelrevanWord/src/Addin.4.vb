@@ -10,7 +10,7 @@ Partial Public Class Addin
     Inherits AddinExpress.MSO.ADXAddinModule
 
     Private Sub OpenHelp(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles HelpDoc.Click
-        Process.Start(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetLocalizedText(13426)))
+        Process.Start(Path.Combine(WordAddin.AppGlobals.ProcessedPath, GetLocalizedText(13426)))
     End Sub
 
     Private Sub UnmergeCells(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As System.Boolean) Handles AutoSplitCell.Click
@@ -73,7 +73,7 @@ Partial Public Class Addin
                 InvokeCreateLrmShortKey()
             End If
             ''创建导航
-            If GetFileNavShownSetting(sets) AndAlso Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument IsNot Nothing Then
+            If GetFileNavShownSetting(sets) AndAlso WordAddin.AppGlobals.CurrentDocument IsNot Nothing Then
                 Dim text As String = CStr(arg1.Text)
                 ' Only Word version 15 or later gets a navigation entry. Lower versions skip the
                 ' whole block.
@@ -82,18 +82,18 @@ Partial Public Class Addin
                     Dim filekey As Integer = CInt(CallByName(arg2, GetLocalizedText(13476), CallType.Get))
                     ' The dictionary is created on first use, so the check below never sees
                     ' Nothing.
-                    If Pq8E0XGGov49QmYO0j.AppGlobals.NavFiles Is Nothing Then
-                        Pq8E0XGGov49QmYO0j.AppGlobals.NavFiles = New Generic.Dictionary(Of Integer, CNavFile)
+                    If WordAddin.AppGlobals.NavFiles Is Nothing Then
+                        WordAddin.AppGlobals.NavFiles = New Generic.Dictionary(Of Integer, CNavFile)
                     End If
                     ProcessPendingEvents()
                     ' A known key only reselects the existing tree node. This also keeps
                     ' Dictionary.Add from throwing on a duplicate key.
-                    If Pq8E0XGGov49QmYO0j.AppGlobals.NavFiles.ContainsKey(filekey) Then
+                    If WordAddin.AppGlobals.NavFiles.ContainsKey(filekey) Then
                         Dim tn As TreeNode = CType(FindActiveDocNode(text), TreeNode)
-                        If Not tn Is Nothing Then : SetTreeViewSelectedNode(GetFileNavTree(Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument), tn) : End If
+                        If Not tn Is Nothing Then : SetTreeViewSelectedNode(GetFileNavTree(WordAddin.AppGlobals.CurrentDocument), tn) : End If
                     Else
-                        Pq8E0XGGov49QmYO0j.AppGlobals.NavFiles.Add(filekey, New CNavFile(text, ToIntPtr(filekey)))
-                        CDocNav.LoadOneDocToAdvTree(Pq8E0XGGov49QmYO0j.AppGlobals.NavFiles(filekey), CType(GetFileNavTree(Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument), TreeView), text)
+                        WordAddin.AppGlobals.NavFiles.Add(filekey, New CNavFile(text, ToIntPtr(filekey)))
+                        CDocNav.LoadOneDocToAdvTree(WordAddin.AppGlobals.NavFiles(filekey), CType(GetFileNavTree(WordAddin.AppGlobals.CurrentDocument), TreeView), text)
                     End If
                     AdxCEMenTest_Click(sender, arg1, arg2)
                 End If

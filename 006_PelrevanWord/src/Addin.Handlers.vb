@@ -63,11 +63,11 @@ Partial Public Class Addin
     Private Sub OnDocsNavChanged(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles DocsNav.Click
         ' As OnTableNavChanged: AppGlobals.CurrentDocument holds the file navigation form, which
         ' clears it (and releases the check box) when it closes.
-        If pressed And Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument Is Nothing Then
-            Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument = New FOther_FileNav()
-            ShowControl(Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument)
-        ElseIf Not pressed And Not Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument Is Nothing Then
-            CType(Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument, Form).Close()
+        If pressed And WordAddin.AppGlobals.CurrentDocument Is Nothing Then
+            WordAddin.AppGlobals.CurrentDocument = New FOther_FileNav()
+            ShowControl(WordAddin.AppGlobals.CurrentDocument)
+        ElseIf Not pressed And Not WordAddin.AppGlobals.CurrentDocument Is Nothing Then
+            CType(WordAddin.AppGlobals.CurrentDocument, Form).Close()
         End If
     End Sub
 
@@ -99,7 +99,7 @@ Partial Public Class Addin
 
     ' Handles the DocumentChange event: a closed document leaves the file navigation
     Private Sub OnDocumentChange(ByVal sender As Object, ByVal e As EventArgs) Handles AdxWordAppEvents1.DocumentChange
-        If Pq8E0XGGov49QmYO0j.AppGlobals.NavFiles IsNot Nothing Then
+        If WordAddin.AppGlobals.NavFiles IsNot Nothing Then
             RemoveStaleDocumentEntries()
         End If
     End Sub

@@ -163,7 +163,7 @@ Partial Public Class Addin
     Private Sub AdxCEMenTest_Click(ByVal sender As Object, ByVal arg1 As Object, ByVal arg2 As Object)
         Dim node As TreeNode = CType(FindActiveDocNode(CStr(arg1.Text)), TreeNode)
         If node IsNot Nothing Then
-            SetTreeViewSelectedNode(GetFileNavTree(Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument), node)
+            SetTreeViewSelectedNode(GetFileNavTree(WordAddin.AppGlobals.CurrentDocument), node)
         End If
     End Sub
 #End Region

@@ -338,18 +338,18 @@ Partial Public Class Addin
 
     ' Handles the click event, triggered by the user
     Private Sub OnTableNavChanged(ByVal sender As System.[Object], ByVal ribbon As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles TableNav.Click
-        ' The Pq8E0XGGov49QmYO0j.AppGlobals.PendingState field is the only record of the
+        ' The WordAddin.AppGlobals.PendingState field is the only record of the
         ' navigation form. A press creates and shows a form only when none exists. Any other
         ' call, including a press while a form already exists, disposes the current form and
         ' clears the field.
-        If pressed And Pq8E0XGGov49QmYO0j.AppGlobals.PendingState Is Nothing Then
-            Pq8E0XGGov49QmYO0j.AppGlobals.PendingState = New FTableAndSingleValue_TableNav()
-            ShowControl(Pq8E0XGGov49QmYO0j.AppGlobals.PendingState)
-        ElseIf Not Pq8E0XGGov49QmYO0j.AppGlobals.PendingState Is Nothing Then
-            DisposeComponent(Pq8E0XGGov49QmYO0j.AppGlobals.PendingState)
+        If pressed And WordAddin.AppGlobals.PendingState Is Nothing Then
+            WordAddin.AppGlobals.PendingState = New FTableAndSingleValue_TableNav()
+            ShowControl(WordAddin.AppGlobals.PendingState)
+        ElseIf Not WordAddin.AppGlobals.PendingState Is Nothing Then
+            DisposeComponent(WordAddin.AppGlobals.PendingState)
             ' The field has to be cleared after disposal, because the next press only creates
             ' a new form when the field is Nothing.
-            Pq8E0XGGov49QmYO0j.AppGlobals.PendingState = Nothing
+            WordAddin.AppGlobals.PendingState = Nothing
         End If
     End Sub
 

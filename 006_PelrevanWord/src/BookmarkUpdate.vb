@@ -1,5 +1,5 @@
 Imports Microsoft.Office.Interop.Word
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Partial Public Class BookmarkUpdate
     ''' <summary>
     ''' 变量名称
@@ -36,7 +36,7 @@ Partial Public Class BookmarkUpdate
     Public ReadOnly Property BookMarkExist As Boolean
         Get
             ' Checked live against whichever document is active.
-            Return Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Bookmarks.Exists(BookmarkName)
+            Return WordAddin.AppGlobals.WordApp.ActiveDocument.Bookmarks.Exists(BookmarkName)
         End Get
     End Property
     ''' <summary>

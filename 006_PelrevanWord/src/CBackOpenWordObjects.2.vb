@@ -1,7 +1,7 @@
 Imports Pelrevan.Common
 Imports Pelrevan.Tools
 Imports Microsoft.Office.Interop.Word
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Partial Public Class CBackOpenWordObjects
     ''' <summary>
@@ -11,10 +11,10 @@ Partial Public Class CBackOpenWordObjects
         Dim lstBreakPage As List(Of BreakPageTable) = BackBreakPageTables().Result
         ' Returns Nothing, not an empty list, when no table crosses a page.
         If lstBreakPage.Count = 0 Then Return Nothing
-        Dim aplMain As Microsoft.Office.Interop.Word.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+        Dim aplMain As Microsoft.Office.Interop.Word.Application = WordAddin.AppGlobals.WordApp
         ' Everything until EndCustomRecord undoes as one step.
         aplMain.UndoRecord.StartCustomRecord(ResourceLookup.ResourceStrings.BoxInt(&H13202))
-        CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+        CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApp)
         Dim ll错误数 As Integer = lstBreakPage.Count
         aplMain.StatusBar = String.Format(ResourceLookup.ResourceStrings.BoxInt(&H1320E), ll错误数)
         ' Any other Style edits nothing but still records the undo step and reports the count.
@@ -47,7 +47,7 @@ Partial Public Class CBackOpenWordObjects
         End Select
         System.Windows.Forms.Application.DoEvents()
         aplMain.StatusBar = ResourceLookup.ResourceStrings.BoxInt(&H13230)
-        CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+        CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
         ToggleEditableRangesAsync()
         aplMain.UndoRecord.EndCustomRecord()
         aplMain.StatusBar = String.Format(ResourceLookup.ResourceStrings.BoxInt(&H13246), ll错误数)
@@ -71,9 +71,9 @@ Partial Public Class CBackOpenWordObjects
                     ' page than the last readable row.
                     If curPage > prevPage Then
                         Cel.Select()
-                        Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.SelectRow()
+                        WordAddin.AppGlobals.WordApp.Selection.SelectRow()
                         Dim lstCells As New CBreakPageCell With {.NextCell = Cel,
-                            .NextCellRowEnd = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.End - 1,
+                            .NextCellRowEnd = WordAddin.AppGlobals.WordApp.Selection.End - 1,
                             .PreCell = Celp,
                             .PreCellRowEnd = Cel.Range.Start - 1}
                         lstCell.Add(lstCells)

@@ -25,7 +25,7 @@ Partial Public Class CBackOpenWordObjects
             Try
                 Dim tables As Microsoft.Office.Interop.Word.Tables
                 Dim titles As New List(Of CWordTableTitleInfo)
-                Dim result As (Boolean, Microsoft.Office.Interop.Word.Tables) = CBackOpenWordObjects.BackTables(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection)
+                Dim result As (Boolean, Microsoft.Office.Interop.Word.Tables) = CBackOpenWordObjects.BackTables(WordAddin.AppGlobals.WordApp.ActiveDocument, WordAddin.AppGlobals.WordApp.Selection)
                 Dim found As Boolean = result.Item1
                 tables = result.Item2
                 ' With no tables, the result is (Nothing, False) and the status bar is left
@@ -40,7 +40,7 @@ Partial Public Class CBackOpenWordObjects
                     ' tableIndex is 1-based and counts every table in the collection, so the
                     ' index stored with a title is the table's position among all tables.
                     tableIndex += 1
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = String.Format("", tableIndex, tableCount)
+                    WordAddin.AppGlobals.WordApp.StatusBar = String.Format("", tableIndex, tableCount)
                     ' Single-cell tables are skipped even when KeepExistingTitles is set, but
                     ' they still advance tableIndex.
                     If tbl.Range.Cells.Count > 1 Then
@@ -55,7 +55,7 @@ Partial Public Class CBackOpenWordObjects
                         End If
                     End If
                 Next
-                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
+                WordAddin.AppGlobals.WordApp.StatusBar = ""
                 TitleResult = (titles, found)
             Catch ex As Exception
                 MessageBox.Show(ex.ToString(), "", MessageBoxButtons.OK, MessageBoxIcon.Hand)

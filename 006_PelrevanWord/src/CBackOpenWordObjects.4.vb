@@ -1,4 +1,4 @@
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports Microsoft.Office.Core
 Imports Microsoft.Office.Interop.Word
 Imports Pelrevan.Tools

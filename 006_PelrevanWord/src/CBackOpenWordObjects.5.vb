@@ -22,7 +22,7 @@ Partial Public Class CBackOpenWordObjects
         Dim R7 As Range
 
         Try
-            Word = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, Microsoft.Office.Interop.Word.Application)
+            Word = CType(WordAddin.AppGlobals.WordApplication, Microsoft.Office.Interop.Word.Application)
 
             ' Tables(1) and Tables(RowMaxCount) below need at least one table.
             If CToolUtils.WordDocIsProtect() Or Word.ActiveDocument.Tables.Count = 0 Then Exit Sub

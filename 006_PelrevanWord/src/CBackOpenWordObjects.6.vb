@@ -7,12 +7,12 @@ Imports Microsoft.Office.Interop.Word
 Partial Public Class CBackOpenWordObjects
     Public Shared Async Sub SelectPar_NextAndPreTable(NextOrPre As Boolean)
         Try
-            Dim App = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp, Application)
+            Dim App = CType(WordAddin.AppGlobals.WordApp, Application)
             ' A protected document that has tables is left unchanged.
             If (CToolUtils.WordDocIsProtect() AndAlso App.ActiveDocument.Tables.Count > 0) Then
                 Return
             End If
-            CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApp)
             Dim doc As Document = App.ActiveDocument
             ' Clear every range editable by everyone first, so only paragraphs marked in this run
             ' stay editable.
@@ -45,7 +45,7 @@ Partial Public Class CBackOpenWordObjects
             Windows.Forms.MessageBox.Show(New CGetWinHandle(CToolUtils.GetActiveWindow()), ex.ToString(), GetResString(ResS.AppName), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
         Finally
             ' Runs even after an error, so screen updating and alerts are always turned back on.
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
         End Try
     End Sub
 

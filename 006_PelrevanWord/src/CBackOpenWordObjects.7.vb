@@ -9,7 +9,7 @@ Imports ExcelColumn.Excel
 Imports Pelrevan.Tools
 Imports Microsoft.Office.Interop.Word
 Imports Pelrevan.Office
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 #Region "对象声明"
 

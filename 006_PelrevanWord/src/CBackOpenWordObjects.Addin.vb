@@ -9,7 +9,7 @@ Partial Public Class CBackOpenWordObjects
     ''' through everyone-editable ranges.
     ''' </summary>
     Public Shared Sub SelectWordTableRng(ByVal Style As Byte, ByVal onlySelection As Boolean)
-        Dim app As Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        Dim app As Application = WordAddin.AppGlobals.WordApplication
         Dim doc As Document = app.ActiveDocument
         Dim tables As Tables = BackTables(doc, If(onlySelection, app.Selection, Nothing)).Item2
         If tables Is Nothing Then Exit Sub
@@ -30,7 +30,7 @@ Partial Public Class CBackOpenWordObjects
     ''' last row, and the last row leaves out the first and last columns, unless withFirstAndLast.
     ''' </summary>
     Public Shared Sub SelectTableContent(ByVal part As Byte, ByVal withFirstAndLast As Boolean)
-        Dim app As Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        Dim app As Application = WordAddin.AppGlobals.WordApplication
         If app.Selection.Tables.Count = 0 Then Exit Sub
         Dim table As Table = app.Selection.Tables(1)
         Dim rowCount As Integer = table.Rows.Count

@@ -3,12 +3,12 @@ Partial Public Class CBackOpenWordObjects
 
     ''' <summary>Marks the current selection with a bookmark, so it can be selected again after a job.</summary>
     Public Shared Sub AddPelrevanOldSelectBM()
-        CToolUtils.AddBookMark(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Selection.Range, PelrevanOldSelectBM)
+        CToolUtils.AddBookMark(WordAddin.AppGlobals.WordApplication.Selection.Range, PelrevanOldSelectBM)
     End Sub
 
     ''' <summary>Selects the marked range again (when the mark exists) and removes the mark.</summary>
     Public Shared Sub DeletePelrevanOldSelectBM()
-        Dim doc As Microsoft.Office.Interop.Word.Document = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument
+        Dim doc As Microsoft.Office.Interop.Word.Document = WordAddin.AppGlobals.WordApplication.ActiveDocument
         If doc.Bookmarks.Exists(PelrevanOldSelectBM) Then doc.Bookmarks(PelrevanOldSelectBM).Range.Select()
         CToolUtils.DeleteBookMark(PelrevanOldSelectBM)
     End Sub

@@ -7,13 +7,13 @@ Partial Public Class CBackOpenWordObjects
     ''' <summary>The Word application under the names the pieces use.</summary>
     Private Shared ReadOnly Property wdapp As Application
         Get
-            Return Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+            Return WordAddin.AppGlobals.WordApplication
         End Get
     End Property
 
     Private Shared ReadOnly Property cpWordApp As Application
         Get
-            Return Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+            Return WordAddin.AppGlobals.WordApplication
         End Get
     End Property
 

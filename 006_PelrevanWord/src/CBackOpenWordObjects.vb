@@ -3,7 +3,7 @@ Imports System.Runtime.InteropServices.Marshal
 Imports Pelrevan.Common
 Imports Microsoft.Office.Interop
 Imports Pelrevan.Tools
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Partial Public Class CBackOpenWordObjects
     ''' <summary>
     ''' Returns (True, Doc.Tables) when the whole document's tables are used, (False,

@@ -3,7 +3,7 @@ Partial Public Class CChangePath
     Private NotInheritable Class WordMain
         Friend Shared ReadOnly Property msg As Microsoft.Office.Interop.Word.Application
             Get
-                Return Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+                Return WordAddin.AppGlobals.WordApplication
             End Get
         End Property
     End Class

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports Pelrevan.Common
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Public Class CChangePath
 

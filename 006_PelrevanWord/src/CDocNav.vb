@@ -119,7 +119,7 @@ Public Class CDocNav
     Public Shared Function FindActiveNode(ActiveFullName As String) As TreeNode
         ' Matching is exact and case-sensitive on the full path; when no open document matches,
         ' Nothing is returned.
-        Dim navFile As CNavFile = Pq8E0XGGov49QmYO0j.AppGlobals.NavFiles.Values.FirstOrDefault(Function(x) x.Path.Equals(ActiveFullName))
+        Dim navFile As CNavFile = WordAddin.AppGlobals.NavFiles.Values.FirstOrDefault(Function(x) x.Path.Equals(ActiveFullName))
         If navFile Is Nothing Then Return Nothing
         Return navFile.node
     End Function
@@ -131,9 +131,9 @@ Public Class CDocNav
         Sub()
             Dim win As Object
             ' Below version 15 the list stays empty; for example "16.0" gives 16 and is listed.
-            If CDbl(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Version) >= 15 Then
+            If CDbl(WordAddin.AppGlobals.WordApplication.Version) >= 15 Then
 
-                For Each doc As Microsoft.Office.Interop.Word.Document In Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Documents
+                For Each doc As Microsoft.Office.Interop.Word.Document In WordAddin.AppGlobals.WordApplication.Documents
                     win = doc.ActiveWindow
                     ' Entries are keyed by window handle; a repeated handle makes Add throw.
                     tree2.Add(CInt(win.Hwnd), New CNavFile(doc.FullName, CType(CInt(win.Hwnd), IntPtr)))

@@ -16,7 +16,7 @@ Partial Public Class CDocVariableUtils_COM
         Dim cell As Excel.Range = CType(selected.Cells(1, 1), Excel.Range)
         Dim name As String = String.Join("|", IO.Path.GetDirectoryName(excelPath), IO.Path.GetFileName(excelPath), CType(cell.Worksheet, Excel.Worksheet).Name, cell.Address(False, False))
         Dim text As String = CStr(cell.Text)
-        Dim app As MSWord.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        Dim app As MSWord.Application = WordAddin.AppGlobals.WordApplication
         Dim doc As MSWord.Document = app.ActiveDocument
         If doc.Variables.Cast(Of MSWord.Variable)().Any(Function(v) v.Name = name) Then
             doc.Variables(name).Value = text

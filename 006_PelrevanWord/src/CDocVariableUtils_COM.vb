@@ -1,6 +1,6 @@
 Imports Pelrevan.Common
 Imports Pelrevan.Tools
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports MSWord = Microsoft.Office.Interop.Word
 
 Partial Public Class CDocVariableUtils_COM
@@ -13,7 +13,7 @@ Partial Public Class CDocVariableUtils_COM
     Public Shared Function GetAllDocVariablesHaveValue(Optional ByVal FindText As String = Nothing) As List(Of CDocVariable)
         Dim RList = New List(Of CDocVariable)
         Dim doc As MSWord.Document
-        doc = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+        doc = WordAddin.AppGlobals.WordApp.ActiveDocument
         ' Only the first range of each story type is visited, because NextStoryRange is not
         ' followed.
         For Each myRange As MSWord.Range In doc.StoryRanges
@@ -98,7 +98,7 @@ Partial Public Class CDocVariableUtils_COM
                     I = I + 1
                     ' The total shrinks as non-matching fields are skipped: with 10 fields and 3
                     ' skipped so far, the fifth match shows "5/7".
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = String.Format("正在获取第{0}/{1}个文档变量......", I, N - nonCount)
+                    WordAddin.AppGlobals.WordApp.StatusBar = String.Format("正在获取第{0}/{1}个文档变量......", I, N - nonCount)
                     If CDocVariable.MyTextReg.IsMatch(VarField.Code.Text) Then
                         DocVar = New CDocVariable
                         With DocVar
@@ -140,13 +140,13 @@ Partial Public Class CDocVariableUtils_COM
             SelectionDocVariableTolist = Nothing
         Finally
             ' Runs on success and on failure, so the progress text never stays in the status bar.
-            Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
+            WordAddin.AppGlobals.WordApp.StatusBar = ""
         End Try
     End Function
 
     Public Shared Async Function UpdateDocVariableMain() As Task(Of List(Of CUpdateErrorResult))
         Dim ErrorMessageList As New List(Of CUpdateErrorResult)
-        Dim Woapp As MSWord.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+        Dim Woapp As MSWord.Application = WordAddin.AppGlobals.WordApp
         Try
             ' The counter is shared, so it is cleared here so the notice counts only this run.
             UpdatedCount = 0 '清零 
@@ -170,7 +170,7 @@ Partial Public Class CDocVariableUtils_COM
                 Dim Message As String = "是否更新所有文档变量值？"
                 Dim Reply = MessageBox.Show(Message, "错误", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If Reply = Windows.Forms.DialogResult.Yes Then
-                    CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+                    CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApp)
                     '是所有，获取目录中有值的文档变量信息
                     Dim UpdateInfo = Await GetDocVariablesWithValue(True)
                     MyList = UpdateInfo.Item1
@@ -182,7 +182,7 @@ Partial Public Class CDocVariableUtils_COM
                     Exit Try
                 End If
             Else '是所选范围
-                CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+                CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApp)
                 Dim UpdateInfo = Await GetDocVariablesWithValue(False)
 
                 MyList = UpdateInfo.Item1
@@ -200,7 +200,7 @@ Partial Public Class CDocVariableUtils_COM
         End Try
         ' This sits outside Finally, so it runs after a caught error too, but not after the early
         ' Return.
-        CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+        CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
         ' Nothing means cancelled or failed, while an empty list means every update succeeded.
         Return ErrorMessageList
     End Function

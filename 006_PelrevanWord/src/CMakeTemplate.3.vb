@@ -49,7 +49,7 @@ Partial Public Class CMakeTemplate
                    ' table is numbered and the result is False.
                    Dim HasTitle As Boolean = CWordTableUtils.IsTableTitieExist(Doc.Tables(1))
                    If HasTitle Then
-                       Dim WordApp As MsWord.Application = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, MsWord.Application)
+                       Dim WordApp As MsWord.Application = CType(WordAddin.AppGlobals.WordApplication, MsWord.Application)
                        ' All caption changes are grouped into one undo step.
                        WordApp.UndoRecord.StartCustomRecord("")
                        Dim r As Boolean = SetAllTableTitleInfo_Com(Doc.Tables, TitlePrefix, TitleSuffix, Nothing).Result

@@ -79,7 +79,7 @@ Partial Public Class CMakeTemplate
                         ' Lets the host process messages so the status bar text repaints during a
                         ' long export.
                         System.Windows.Forms.Application.DoEvents()
-                        Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = $"导出Excel中，当前：表格序号{ .TableIndex}，当前{TableCount}"
+                        WordAddin.AppGlobals.WordApp.StatusBar = $"导出Excel中，当前：表格序号{ .TableIndex}，当前{TableCount}"
                         ' Dim without an initializer inside a loop keeps its value between
                         ' iterations, so each table starts three rows below the row the previous
                         ' write returned.
@@ -92,7 +92,7 @@ Partial Public Class CMakeTemplate
                 Next
                 .SaveAs(New IO.FileInfo(SaveExcelFilePath))
                 .Dispose()
-                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
+                WordAddin.AppGlobals.WordApp.StatusBar = ""
                 Return Results
             End With
         Catch Exception As Exception

@@ -10,7 +10,7 @@ Imports Drarelin.Report
 Imports Pelrevan.Common
 Imports SpreadsheetGear
 Imports Drarelin.Library.Common
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Partial Public Class CMakeTemplate
 
 

@@ -128,7 +128,7 @@ Partial Public Class CMakeTemplate
     Private NotInheritable Class mdlWordTables
         Friend Shared ReadOnly Property oWordApp As Microsoft.Office.Interop.Word.Application
             Get
-                Return Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+                Return WordAddin.AppGlobals.WordApplication
             End Get
         End Property
     End Class
@@ -136,7 +136,7 @@ Partial Public Class CMakeTemplate
     Private NotInheritable Class Instance
         Friend Shared ReadOnly Property App As Microsoft.Office.Interop.Word.Application
             Get
-                Return Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+                Return WordAddin.AppGlobals.WordApplication
             End Get
         End Property
     End Class

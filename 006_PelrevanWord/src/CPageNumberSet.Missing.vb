@@ -7,7 +7,7 @@ Partial Public Class CPageNumberSet
     ''' StartingNumber - 1, as text. SectionIndex is the section whose header or footer is edited.
     ''' </summary>
     Private Shared Sub UpdateTotalPage(ByVal StartingNumber As Integer, ByVal SectionIndex As Integer)
-        Dim app As Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        Dim app As Application = WordAddin.AppGlobals.WordApplication
         If StartingNumber = 1 Then
             app.Selection.Fields.Add(app.Selection.Range, WdFieldType.wdFieldNumPages, , True)
         Else

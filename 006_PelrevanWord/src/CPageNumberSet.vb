@@ -61,12 +61,12 @@ Partial Public Class CPageNumberSet
 			' Word gives page setup values in points. They are kept in centimetres rounded to
 			' two places, for example 72 pt becomes 2.54 cm. SetSectionPageSetup converts them
 			' back.
-			.TopMargin = CSng(Math.Round(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.TopMargin), 2))
-			.BottomMargin = CSng(Math.Round(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.BottomMargin), 2))
-			.LeftMargin = CSng(Math.Round(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.LeftMargin), 2))
-			.RightMargin = CSng(Math.Round(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.RightMargin), 2))
-			.HeaderDistance = CSng(Math.Round(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.HeaderDistance), 2))
-			.FooterDistance = CSng(Math.Round(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.FooterDistance), 2))
+			.TopMargin = CSng(Math.Round(WordAddin.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.TopMargin), 2))
+			.BottomMargin = CSng(Math.Round(WordAddin.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.BottomMargin), 2))
+			.LeftMargin = CSng(Math.Round(WordAddin.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.LeftMargin), 2))
+			.RightMargin = CSng(Math.Round(WordAddin.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.RightMargin), 2))
+			.HeaderDistance = CSng(Math.Round(WordAddin.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.HeaderDistance), 2))
+			.FooterDistance = CSng(Math.Round(WordAddin.AppGlobals.WordApp.PointsToCentimeters(MySection.PageSetup.FooterDistance), 2))
 		End With
 		MySection = Nothing
 		Return MyCSectionPageInfo
@@ -80,22 +80,22 @@ Partial Public Class CPageNumberSet
 	Public Shared Sub SetSectionPageSetup(ByVal MyPageSetup As CSectionPageInfo)
 		Try
 			Dim MySection As Microsoft.Office.Interop.Word.Section
-			MySection = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Sections(MyPageSetup.SectionIndex)
+			MySection = WordAddin.AppGlobals.WordApp.ActiveDocument.Sections(MyPageSetup.SectionIndex)
 			With MySection.PageSetup
 				.Orientation = MyPageSetup.Orientation
 				' If the requested orientation did not take effect, the stored margins are
 				' applied turned a quarter: bottom goes to left, top to right, left to top,
 				' right to bottom.
 				If MySection.PageSetup.Orientation = MyPageSetup.Orientation Then
-					.LeftMargin = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.LeftMargin)
-					.RightMargin = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.RightMargin)
-					.TopMargin = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.TopMargin)
-					.BottomMargin = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.BottomMargin)
+					.LeftMargin = WordAddin.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.LeftMargin)
+					.RightMargin = WordAddin.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.RightMargin)
+					.TopMargin = WordAddin.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.TopMargin)
+					.BottomMargin = WordAddin.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.BottomMargin)
 				Else
-					.LeftMargin = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.BottomMargin)
-					.RightMargin = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.TopMargin)
-					.TopMargin = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.LeftMargin)
-					.BottomMargin = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.RightMargin)
+					.LeftMargin = WordAddin.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.BottomMargin)
+					.RightMargin = WordAddin.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.TopMargin)
+					.TopMargin = WordAddin.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.LeftMargin)
+					.BottomMargin = WordAddin.AppGlobals.WordApp.CentimetersToPoints(MyPageSetup.RightMargin)
 				End If
 
 			End With
@@ -118,7 +118,7 @@ Partial Public Class CPageNumberSet
 		Dim MySection As Microsoft.Office.Interop.Word.Section
 		Dim MyHeaderFooter As HeaderFooter
 		Dim LinkedToPrevious As Boolean
-		MySection = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Sections(MyCSectionPageInfo.SectionIndex)
+		MySection = WordAddin.AppGlobals.WordApp.ActiveDocument.Sections(MyCSectionPageInfo.SectionIndex)
 		With MySection
 			MyHeaderFooter = .Headers(1)
 			' If the primary header already holds a PAGE, SECTIONPAGES or NUMPAGES field, the
@@ -213,7 +213,7 @@ Partial Public Class CPageNumberSet
 							   ArrayNum = 0
 							   ' Screen updating and alerts are turned off for the whole loop
 							   ' and turned back on at the end of the block.
-							   CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+							   CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApp)
 							   With MyCPageNumberSet
 
 								   Select Case .PageStyle
@@ -250,7 +250,7 @@ Partial Public Class CPageNumberSet
 									   Dim RemainSpaceLeft As Single
 									   Dim RemainSpaceRight As Single
 									   Dim PageWidth As Single
-									   MySection = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Sections(i)
+									   MySection = WordAddin.AppGlobals.WordApp.ActiveDocument.Sections(i)
 									   If .AddSpace Then
 										   RemainSpaceLeft = MySection.PageSetup.LeftMargin
 										   RemainSpaceRight = MySection.PageSetup.RightMargin
@@ -267,11 +267,11 @@ Partial Public Class CPageNumberSet
 									   End If
 									   MySection = Nothing
 									   If .HeaderOrFooter = "页眉" Then
-										   MyHeader = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Sections(i).Footers
-										   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.ActiveWindow.View.SeekView = WdSeekView.wdSeekCurrentPageFooter
+										   MyHeader = WordAddin.AppGlobals.WordApp.ActiveDocument.Sections(i).Footers
+										   WordAddin.AppGlobals.WordApp.ActiveDocument.ActiveWindow.View.SeekView = WdSeekView.wdSeekCurrentPageFooter
 									   Else
-										   MyHeader = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Sections(i).Headers
-										   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.ActiveWindow.View.SeekView = WdSeekView.wdSeekCurrentPageHeader
+										   MyHeader = WordAddin.AppGlobals.WordApp.ActiveDocument.Sections(i).Headers
+										   WordAddin.AppGlobals.WordApp.ActiveDocument.ActiveWindow.View.SeekView = WdSeekView.wdSeekCurrentPageHeader
 									   End If
 									   ' Index 1 is the primary header or footer. First-page
 									   ' and even-page variants are left unchanged.
@@ -307,57 +307,57 @@ Partial Public Class CPageNumberSet
 									   ' MoveRight collapses the selection to its end.
 									   ' Everything after this is inserted at that caret.
 									   MyHeaderFooter.Range.Select()
-									   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveRight()
+									   WordAddin.AppGlobals.WordApp.Selection.MoveRight()
 
 									   Select Case .PageStyle
 										   Case 0
-											   MyField = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Fields.Add(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Range, Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage, , True)
+											   MyField = WordAddin.AppGlobals.WordApp.Selection.Fields.Add(WordAddin.AppGlobals.WordApp.Selection.Range, Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage, , True)
 										   Case 1
 
-											   MyField = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Fields.Add(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Range, Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage, , True)
+											   MyField = WordAddin.AppGlobals.WordApp.Selection.Fields.Add(WordAddin.AppGlobals.WordApp.Selection.Range, Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage, , True)
 											   ' MoveUntil stops before the paragraph mark, so each
 											   ' following piece of text lands after what was just
 											   ' inserted. The order of these calls is the order
 											   ' the text appears in.
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = String.Format("{0}{1}", .SplitChar, If(.NumStyle = 1, "共", ""))
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   WordAddin.AppGlobals.WordApp.Selection.Text = String.Format("{0}{1}", .SplitChar, If(.NumStyle = 1, "共", ""))
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
 											   CPageNumberSet.UpdateTotalPage(.StartingNumber, i)
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = If(.NumStyle = 1, CStr("页"), "")
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   WordAddin.AppGlobals.WordApp.Selection.Text = If(.NumStyle = 1, CStr("页"), "")
 										   Case 2
 
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = "第"
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-											   MyField = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Fields.Add(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Range, Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage, , True)
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = CStr("页")
+											   WordAddin.AppGlobals.WordApp.Selection.Text = "第"
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   MyField = WordAddin.AppGlobals.WordApp.Selection.Fields.Add(WordAddin.AppGlobals.WordApp.Selection.Range, Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage, , True)
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   WordAddin.AppGlobals.WordApp.Selection.Text = CStr("页")
 										   Case 3
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = CStr("第")
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-											   MyField = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Fields.Add(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Range, Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage, , True)
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = String.Format("{0}{1}", .SplitChar, If(.NumStyle = 1, CStr("共"), ""))
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   WordAddin.AppGlobals.WordApp.Selection.Text = CStr("第")
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   MyField = WordAddin.AppGlobals.WordApp.Selection.Fields.Add(WordAddin.AppGlobals.WordApp.Selection.Range, Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage, , True)
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   WordAddin.AppGlobals.WordApp.Selection.Text = String.Format("{0}{1}", .SplitChar, If(.NumStyle = 1, CStr("共"), ""))
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
 											   CPageNumberSet.UpdateTotalPage(.StartingNumber, i)
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = String.Format("{0}", If(.NumStyle = 1, CStr("页"), ""))
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   WordAddin.AppGlobals.WordApp.Selection.Text = String.Format("{0}", If(.NumStyle = 1, CStr("页"), ""))
 										   Case 4
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = String.Format("总共{0}", If(.NumStyle = 1, CStr("共"), ""))
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   WordAddin.AppGlobals.WordApp.Selection.Text = String.Format("总共{0}", If(.NumStyle = 1, CStr("共"), ""))
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
 											   CPageNumberSet.UpdateTotalPage(.StartingNumber, i)
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = String.Format("第{0}{1}", If(.NumStyle = 1, CStr("页"), ""), .SplitChar)
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-											   MyField = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Fields.Add(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Range, Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage, , True)
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-											   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = CStr("页")
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   WordAddin.AppGlobals.WordApp.Selection.Text = String.Format("第{0}{1}", If(.NumStyle = 1, CStr("页"), ""), .SplitChar)
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   MyField = WordAddin.AppGlobals.WordApp.Selection.Fields.Add(WordAddin.AppGlobals.WordApp.Selection.Range, Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage, , True)
+											   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+											   WordAddin.AppGlobals.WordApp.Selection.Text = CStr("页")
 									   End Select
 									   ' Refreshes the PAGE field added in the branch above so
 									   ' it shows the current number.
 									   MyField.Update()
-									   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
-									   If .TextAfter.Length > 0 Then Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Text = String.Format("{0}{1}", New String(" "c, CInt(RightSpace * 2)), .TextAfter)
+									   WordAddin.AppGlobals.WordApp.Selection.MoveUntil(Chr(13))
+									   If .TextAfter.Length > 0 Then WordAddin.AppGlobals.WordApp.Selection.Text = String.Format("{0}{1}", New String(" "c, CInt(RightSpace * 2)), .TextAfter)
 									   ' The fonts are applied to the whole range last, so the
 									   ' before text, the fields and the after text all get
 									   ' the same formatting.
@@ -369,14 +369,14 @@ Partial Public Class CPageNumberSet
 									   End With
 								   Next
 							   End With
-							   Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.EscapeKey()            '关闭页眉和页脚
+							   WordAddin.AppGlobals.WordApp.Selection.EscapeKey()            '关闭页眉和页脚
 							   ' Switching to normal view and back means the add-in always
 							   ' ends in print layout view, whatever view was active before.
-							   With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.ActiveWindow.ActivePane.View
+							   With WordAddin.AppGlobals.WordApp.ActiveDocument.ActiveWindow.ActivePane.View
 								   .Type = WdViewType.wdNormalView '视图-普通
 								   .Type = WdViewType.wdPrintView '视图-页面
 							   End With
-							   CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)   '重新打开屏幕更新和alert警告
+							   CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)   '重新打开屏幕更新和alert警告
 						   Catch ex As Exception
 							   MessageBox.Show(ex.ToString, Pelrevan.Language.Language.GetMsgByNumber(12134), MessageBoxButtons.OK, MessageBoxIcon.Error)
 						   Finally

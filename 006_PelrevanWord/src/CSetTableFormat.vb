@@ -186,7 +186,7 @@ Partial Public Class CSetTableFormat
             myTable.AutoFitBehavior(MsWord.WdAutoFitBehavior.wdAutoFitWindow)
         ElseIf tableWidth = 2 Then
             myTable.PreferredWidthType = MsWord.WdPreferredWidthType.wdPreferredWidthPoints
-            myTable.PreferredWidth = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(MyCTableFormatProperty.TableWidthCm) '厘米与点转换
+            myTable.PreferredWidth = WordAddin.AppGlobals.WordApp.CentimetersToPoints(MyCTableFormatProperty.TableWidthCm) '厘米与点转换
         End If
         myTable = Nothing
     End Sub

@@ -175,7 +175,7 @@ Public Class CTableCalculate_SpreadSheet
 
                     ' Screen updating and alerts are turned back on after the Select, in Catch
                     ' and in Finally, so they are restored on every path.
-                    CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+                    CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApplication)
 
                     ' Setting 0 loads only the numbers and copies their sum. Setting 1 loads
                     ' the whole table. Any other value loads nothing.
@@ -197,7 +197,7 @@ Public Class CTableCalculate_SpreadSheet
                             ' The title is the paragraph just before the first table of the
                             ' selection. Previous returns Nothing when there is no such
                             ' paragraph, hence the check.
-                            Dim rg As Microsoft.Office.Interop.Word.Range = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Selection.Tables(1).Range.Previous(Microsoft.Office.Interop.Word.WdUnits.wdParagraph, 1)
+                            Dim rg As Microsoft.Office.Interop.Word.Range = WordAddin.AppGlobals.WordApplication.Selection.Tables(1).Range.Previous(Microsoft.Office.Interop.Word.WdUnits.wdParagraph, 1)
 
                             If rg IsNot Nothing Then
                                 ' List numbering is prepended, resource string 49882 is
@@ -209,7 +209,7 @@ Public Class CTableCalculate_SpreadSheet
 
                     End Select
 
-                    CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+                    CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
 
                     AddHandler CalcWorkbookView.RangeSelectionChanged, AddressOf CalcWorkbookView_RangeSelectionChanged
 
@@ -221,7 +221,7 @@ Public Class CTableCalculate_SpreadSheet
 
                     System.Windows.Forms.Clipboard.SetDataObject(Msg)
 
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.StatusBar = Msg
+                    WordAddin.AppGlobals.WordApplication.StatusBar = Msg
 
                     CToolUtils.NotisFyShow(Nothing, Msg, ToolTipIcon.Info, 100)
 
@@ -231,13 +231,13 @@ Public Class CTableCalculate_SpreadSheet
 
         Catch ex As Exception
 
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
 
             MessageBox.Show(ex.ToString, CStr(LookupString(12134)), MessageBoxButtons.OK, MessageBoxIcon.Hand)
 
         Finally
 
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
 
             ' This runs on every path, including early exit when the selection is not in a
             ' table. The caller must not use the passed Selection after this returns.

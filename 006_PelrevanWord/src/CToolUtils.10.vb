@@ -27,7 +27,7 @@ Partial Public Class CToolUtils
             Dim sType As String = _documentName.ToUpper()
 
             If sType = "" Then
-                Dim oApp As MsWord.Application = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, MsWord.Application)
+                Dim oApp As MsWord.Application = CType(WordAddin.AppGlobals.WordApplication, MsWord.Application)
                 ' Alerts stay off only while saving, so Word shows no prompt.
                 oApp.DisplayAlerts = MsWord.WdAlertLevel.wdAlertsNone
                 Dim oDoc As MsWord.Document = oApp.ActiveDocument
@@ -56,7 +56,7 @@ Partial Public Class CToolUtils
                 End If
             End If
 
-            _targetPath = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "", Path.GetFileName(_filePath))
+            _targetPath = Path.Combine(WordAddin.AppGlobals.ProcessedPath, "", Path.GetFileName(_filePath))
             ' Overwrite is on, so an earlier copy in the processed folder is replaced.
             File.Copy(_filePath, _targetPath, True)
         End Sub

@@ -89,7 +89,7 @@ Partial Public Class CToolUtils
                                End If
                                ' Restores screen updating and alerts whether or not an icon was
                                ' passed in.
-                               CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+                               CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
                            Catch ex As Exception
                                ' An Async Sub gives the caller no task to observe, so errors are
                                ' shown here instead.

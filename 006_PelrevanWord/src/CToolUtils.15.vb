@@ -16,9 +16,9 @@ Partial Public Class CToolUtils
         ' every control, not only those touched by the lookups run through Task.Run below.
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
         Try
-            Dim wrtInfo = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Information(Microsoft.Office.Interop.Word.WdInformation.wdWithInTable)
+            Dim wrtInfo = WordAddin.AppGlobals.WordApp.Selection.Information(Microsoft.Office.Interop.Word.WdInformation.wdWithInTable)
             If CBool(wrtInfo) Then
-                Dim strTitle As String = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1).Title
+                Dim strTitle As String = WordAddin.AppGlobals.WordApp.Selection.Tables(1).Title
                 If Len(strTitle) > 0 Then
                     If CWordTableTitleInfo.TableTitleReg.IsMatch(strTitle) Then
                         Dim tableTitleInfo = New CWordTableTitleInfo()
@@ -36,7 +36,7 @@ Partial Public Class CToolUtils
                 End If
             Else
                 '可以是引用，动态文本，锚点里面的信息，变量
-                Dim strCurrtext As String = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Fields(1).Code.Text
+                Dim strCurrtext As String = WordAddin.AppGlobals.WordApp.Selection.Fields(1).Code.Text
                 ' Word collections are 1-based. Fields(1) raises an error when the selection
                 ' holds no field, and that error lands in the Catch.
                 If CDocVariable.MyTextReg.IsMatch(strCurrtext) Then
@@ -88,7 +88,7 @@ Partial Public Class CToolUtils
                     Return
                 End If
                 ' True overwrites any existing workbook at ExcelPath.
-                IO.File.Copy(IO.Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, ""), _paths.ExcelPath, True)
+                IO.File.Copy(IO.Path.Combine(WordAddin.AppGlobals.ProcessedPath, ""), _paths.ExcelPath, True)
                 Dim eSheetAndBook = CEpplusReader.GetESheetAndApp(_paths.ExcelPath, "")
                 Dim worksheet = eSheetAndBook.Item2
                 If worksheet Is Nothing Then
@@ -100,11 +100,11 @@ Partial Public Class CToolUtils
 
                 Dim wordReadHelper As New CWordReadHelper(fileName)
                 Dim body = wordReadHelper.Body
-                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
+                WordAddin.AppGlobals.WordApp.StatusBar = ""
                 Dim dicP = TableExport.DocumentTableHelper.BuildTableTitlePaths(body)
                 Dim lstTitles As New List(Of String)
                 Dim lstExpTables = New List(Of CWordTableInfo_ExplainTable)
-                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
+                WordAddin.AppGlobals.WordApp.StatusBar = ""
 
                 Dim nIndex As Integer = 0
                 ' nIndex counts every table in document order, bookmarked or not, so it stays
@@ -126,13 +126,13 @@ Partial Public Class CToolUtils
                     nIndex += 1
                 Next
 
-                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
+                WordAddin.AppGlobals.WordApp.StatusBar = ""
                 CToolUtils.OutCellsValuesToExcel(lstExpTables, lstTitles, eSheetAndBook.Item2, True)
                 ' Save must come before Dispose, or the written cells are lost.
                 package.Save()
                 package.Dispose()
                 wordReadHelper.docApp.Dispose() : wordReadHelper.fs.Close()
-                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
+                WordAddin.AppGlobals.WordApp.StatusBar = ""
                 _isExporting = True
             End If
         End Sub

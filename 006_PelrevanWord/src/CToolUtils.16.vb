@@ -41,7 +41,7 @@ Partial Public Class CToolUtils
             job._isReady = False
             ' Bookmarks are read on the calling thread, before Task.Run; with no bookmarks
             ' _isReady stays False.
-            For Each bm As Microsoft.Office.Interop.Word.Bookmark In Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Bookmarks
+            For Each bm As Microsoft.Office.Interop.Word.Bookmark In WordAddin.AppGlobals.WordApp.ActiveDocument.Bookmarks
                 If bm.Name.ToLower.Contains("") Then
                     job._isReady = True
                     Exit For

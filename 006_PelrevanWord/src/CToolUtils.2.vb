@@ -203,7 +203,7 @@ Partial Public Class CToolUtils
         Dim MyWordApplication As Microsoft.Office.Interop.Word.Application
         Dim MyBookMark As Microsoft.Office.Interop.Word.Bookmark
 
-        MyWordApplication = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        MyWordApplication = WordAddin.AppGlobals.WordApplication
 
         ' All deletions form one undo step.
         MyWordApplication.UndoRecord.StartCustomRecord("删除书签")
@@ -229,7 +229,7 @@ Partial Public Class CToolUtils
     Public Shared Function WordDocIsProtect() As Boolean
         Dim MyWordDocument As Microsoft.Office.Interop.Word.Document
 
-        MyWordDocument = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument
+        MyWordDocument = WordAddin.AppGlobals.WordApplication.ActiveDocument
 
         ' Only form-field protection counts; other protection types return False.
         If MyWordDocument.ProtectionType = Microsoft.Office.Interop.Word.WdProtectionType.wdAllowOnlyFormFields Then

@@ -242,9 +242,9 @@ Partial Public Class CToolUtils
     Public Shared Sub DeletBlankPar()
         Try
             ' Documents with a single paragraph are left untouched.
-            If Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp.ActiveDocument.Paragraphs.Count > 1 Then
-                AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp)
-                Dim Mywdapp = CType(Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp, Microsoft.Office.Interop.Word.Application)
+            If WordAddin.AppGlobals.RegainThisApp.ActiveDocument.Paragraphs.Count > 1 Then
+                AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.RegainThisApp)
+                Dim Mywdapp = CType(WordAddin.AppGlobals.RegainThisApp, Microsoft.Office.Interop.Word.Application)
                 ' All replacements are grouped into one undo step.
                 Mywdapp.UndoRecord.StartCustomRecord("")
                 Dim OneSelectedSelection As Microsoft.Office.Interop.Word.Range = CBackOpenWordObjects.BackSelectionRng().Item1
@@ -254,14 +254,14 @@ Partial Public Class CToolUtils
                 Mywdapp.UndoRecord.EndCustomRecord()
                 NotisFyShow(Nothing, msg4084, ToolTipIcon.Info, 200)
                 Mywdapp = Nothing
-                AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp)
+                AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.RegainThisApp)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.ToString, NoticeNameStrSys, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' This also runs after an error, so screen updating and alerts are always turned back
             ' on.
-            AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.RegainThisApp)
+            AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.RegainThisApp)
         End Try
     End Sub
 

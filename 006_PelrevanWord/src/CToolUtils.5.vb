@@ -1,4 +1,4 @@
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports System.Runtime.CompilerServices
 Imports System.Windows.Forms
 Imports Microsoft.Office.Core

@@ -58,7 +58,7 @@ Partial Public Class CToolUtils
         Dim NewCell As Cell
 
         For Each ca In CellsPoint
-            Dim tab As Table = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument.Tables(ca.Item1)
+            Dim tab As Table = WordAddin.AppGlobals.WordApplication.ActiveDocument.Tables(ca.Item1)
             If Not tab Is Nothing Then
                 NewCell = tab.Cell(ca.Item2.X, ca.Item2.Y)
                 With NewCell
@@ -81,14 +81,14 @@ Partial Public Class CToolUtils
         Dim WordApp As Microsoft.Office.Interop.Word.Application
         Dim myFind As Find
 
-        MultiParaStatus = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument.Paragraphs.Count > 1
+        MultiParaStatus = WordAddin.AppGlobals.WordApplication.ActiveDocument.Paragraphs.Count > 1
 
         ' Returns before the undo record opens, so single-paragraph documents get no undo entry or
         ' notice.
         If Not MultiParaStatus Then Return
 
         ARange = CBackOpenWordObjects.BackSelectionRng().Item1
-        WordApp = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        WordApp = WordAddin.AppGlobals.WordApplication
 
         ' Everything up to EndCustomRecord undoes as one step.
         WordApp.UndoRecord.StartCustomRecord(GetResourceString(81064))
@@ -115,7 +115,7 @@ Partial Public Class CToolUtils
         WordApp.UndoRecord.EndCustomRecord()
         WordApp = Nothing
 
-        AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+        AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
 
         NotisFyShow(Nothing, GetResourceString(81090), ToolTipIcon.Info, 200)
 
@@ -129,7 +129,7 @@ Partial Public Class CToolUtils
 
         ARange = CBackOpenWordObjects.BackSelectionRng().Item1
 
-        WordApp = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        WordApp = WordAddin.AppGlobals.WordApplication
 
         WordApp.UndoRecord.StartCustomRecord(GetResourceString(40732))
 
@@ -175,7 +175,7 @@ Partial Public Class CToolUtils
         Dim WordApp As Microsoft.Office.Interop.Word.Application
         Dim i As Byte
         Try
-            WordApp = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+            WordApp = WordAddin.AppGlobals.WordApplication
             ' The loop counter is a Byte, so an empty or more than 256-entry table makes CByte
             ' overflow; the Catch reports that in a message box.
             For i = 0 To CByte(_lookupBytes.Length - 1)
@@ -203,7 +203,7 @@ Partial Public Class CToolUtils
 
         Dim SemiRng As Selection
 
-        SemiRng = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Selection
+        SemiRng = WordAddin.AppGlobals.WordApplication.Selection
         Dim PDocStatus, IsInTable As Boolean
 
         PDocStatus = Len(SemiRng.Range.Text) > 0

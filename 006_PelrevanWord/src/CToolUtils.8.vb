@@ -190,7 +190,7 @@ Partial Public Class CToolUtils
         Dim MyApplication As MsWord.Options
         Dim MySettings As My.MySettings
 
-        MyApplication = CType(GetWordOptions(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication), MsWord.Options)
+        MyApplication = CType(GetWordOptions(WordAddin.AppGlobals.WordApplication), MsWord.Options)
         SetUpdateFieldsAtPrint(MyApplication, False)
         SetUpdateLinksAtPrint(MyApplication, False)
         MyApplication = Nothing
@@ -240,6 +240,6 @@ Partial Public Class CToolUtils
     End Function
 
     Public Shared Function BackTableSelHeading(ByVal Table As MsWord.Table) As String
-        WordFieldProcessing.WordFieldHelpers.GetOutlineTitles(GetSelection(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication), 1, 0, GetResourceString(55860), False, True, True)
+        WordFieldProcessing.WordFieldHelpers.GetOutlineTitles(GetSelection(WordAddin.AppGlobals.WordApplication), 1, 0, GetResourceString(55860), False, True, True)
     End Function
 End Class

@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
 Imports Pelrevan.Common
 Imports OfficeOpenXml
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports WordFieldProcessing
 Imports Table = Microsoft.Office.Interop.Word.Table
 

@@ -85,11 +85,11 @@ Partial Public Class CToolUtils
         Try
             ' Alerts are off so that Close and Open show no prompts. The Finally turns them
             ' back on, even after an error.
-            Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.DisplayAlerts = WdAlertLevel.wdAlertsNone
+            WordAddin.AppGlobals.WordApp.DisplayAlerts = WdAlertLevel.wdAlertsNone
             ' Closing with save first writes pending edits to dpath and releases Word's hold
             ' on the file, so the backup copy and the delete below can proceed.
             ActiveDoc.Close(SaveChanges:=True)
-            Dim str As String = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "[folder]",
+            Dim str As String = Path.Combine(WordAddin.AppGlobals.ProcessedPath, "[folder]",
                                     String.Format("[file name format]", Path.GetFileNameWithoutExtension(dpath), Now.ToString("yyyy/MM/dd HH:mm:ss"), Path.GetExtension(dpath)))
             ' The current dpath is kept under ProcessedPath before it is deleted and replaced
             ' with the copy of spath.
@@ -101,11 +101,11 @@ Partial Public Class CToolUtils
             While Not File.Exists(dpath)
                 File.Copy(spath, dpath, True)
             End While
-            Call Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Documents.Open(dpath)
+            Call WordAddin.AppGlobals.WordApp.Documents.Open(dpath)
         Catch ex As Exception
             MessageBox.Show(ex.ToString, "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
         End Try
     End Sub
 
@@ -137,7 +137,7 @@ Partial Public Class CToolUtils
         ofd.Multiselect = False
         ofd.Filter = Filter
         If InitialDirectory Is Nothing Then
-            ofd.InitialDirectory = Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath
+            ofd.InitialDirectory = WordAddin.AppGlobals.ProcessedPath
         Else
             ofd.InitialDirectory = InitialDirectory
         End If
@@ -158,7 +158,7 @@ Partial Public Class CToolUtils
         ' Lets the user type a file name that does not exist yet.
         ofd.CheckFileExists = False
         If InitialDirectory Is Nothing Then
-            ofd.InitialDirectory = Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath
+            ofd.InitialDirectory = WordAddin.AppGlobals.ProcessedPath
         Else
             ofd.InitialDirectory = InitialDirectory
 

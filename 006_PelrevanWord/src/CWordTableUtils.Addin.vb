@@ -10,7 +10,7 @@ Partial Public Class CWordTableUtils
     Public Shared Sub SetParaghOutlineLevel(ByVal sender As Object, ByVal e As AddinExpress.MSO.ADXKeyDownEventArgs)
         If Not e.Ctrl OrElse e.Alt OrElse e.KeyValue < Keys.D0 OrElse e.KeyValue > Keys.D9 Then Return
         Dim level As Integer = e.KeyValue - Keys.D0
-        Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Selection.Range.ParagraphFormat.OutlineLevel =
+        WordAddin.AppGlobals.WordApplication.Selection.Range.ParagraphFormat.OutlineLevel =
             If(level = 0, WdOutlineLevel.wdOutlineLevelBodyText, CType(level, WdOutlineLevel))
         e.Handled = True
     End Sub

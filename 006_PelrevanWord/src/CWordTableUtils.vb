@@ -32,7 +32,7 @@ Partial Public Class CWordTableUtils
                         .Select()
                         Dim aCR As Integer = .RowIndex
                         Dim aCC As Byte = .ColumnIndex
-                        With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection
+                        With WordAddin.AppGlobals.WordApp.Selection
                             Dim EndRow As Integer = .Information(WdInformation.wdEndOfRangeRowNumber)
                             Dim EndCol As Byte = .Information(WdInformation.wdEndOfRangeColumnNumber)
                             ' A merged cell's selection ends on a later row or column than it
@@ -55,8 +55,8 @@ Partial Public Class CWordTableUtils
                 For i = RowStart To RowCount
                     Dim CCount As Byte = 0
                     .Cell(i, 1).Select()
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.SelectRow()
-                    Dim aCell1 As Cells = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Cells
+                    WordAddin.AppGlobals.WordApp.Selection.SelectRow()
+                    Dim aCell1 As Cells = WordAddin.AppGlobals.WordApp.Selection.Cells
                     CCount = aCell1.Count
                     ' A row with fewer cells than ColStart still has a horizontal merge.
                     If CCount < ColStart Then
@@ -82,7 +82,7 @@ Partial Public Class CWordTableUtils
                     Dim ParentDoc As Document = .Parent
                     For i As Byte = 1 To ColStart
                         .Cell(1, i).Select()
-                        With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+                        With WordAddin.AppGlobals.WordApp
                             .Selection.SelectColumn()
                             ' The two conversions cancel out, so the stored point width is applied
                             ' to each column.
@@ -123,9 +123,9 @@ Partial Public Class CWordTableUtils
                 ColIndex = Cell.ColumnIndex
                 If Not ColWidth.ContainsKey(ColIndex) Then
                     ' Converting points to centimetres and back leaves the value in points.
-                    ColWidth.Add(ColIndex, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.PointsToCentimeters(Cell.PreferredWidth)))
+                    ColWidth.Add(ColIndex, WordAddin.AppGlobals.WordApp.CentimetersToPoints(WordAddin.AppGlobals.WordApp.PointsToCentimeters(Cell.PreferredWidth)))
                 Else
-                    ColWidth(ColIndex) = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.CentimetersToPoints(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.PointsToCentimeters(Cell.PreferredWidth))
+                    ColWidth(ColIndex) = WordAddin.AppGlobals.WordApp.CentimetersToPoints(WordAddin.AppGlobals.WordApp.PointsToCentimeters(Cell.PreferredWidth))
                 End If
                 If ColWidth.Count = TotalCols Then Exit For
             Next
@@ -165,7 +165,7 @@ Partial Public Class CWordTableUtils
                     For i = 1 To .Columns.Count
                         .Cell(1, i).Select()
 
-                        With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+                        With WordAddin.AppGlobals.WordApp
                             .Selection.SelectColumn()
                             .Selection.Columns.Width = .PointsToCentimeters(.CentimetersToPoints(ColWidth(CByte(i))))
                         End With
@@ -181,7 +181,7 @@ Partial Public Class CWordTableUtils
     ''' 获取相邻行单元格的边框样式，以及该行在当前列中的单元格宽度
     ''' </summary>
     Private Shared Function GetAdjacentRowBorderInfo(aCell As Cell, TotalRows As Integer, StartRow As Integer, EndRow As Integer, IsStart As Boolean) As (List(Of Single), Integer, Single, WdColor)
-        Dim app = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+        Dim app = WordAddin.AppGlobals.WordApp
         Dim NearRange As Range
         Dim IsPrevious As Boolean = False
         aCell.Select()
@@ -243,7 +243,7 @@ Partial Public Class CWordTableUtils
         Dim RowList As List(Of Integer)
         Dim ColIdx As Integer
         Try
-            With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+            With WordAddin.AppGlobals.WordApp
                 RowList = New List(Of Integer)
                 ' ColIdx restarts at 0 on the first cell of each row, so ColWidths(n) goes to the
                 ' n-th cell of every row. Two rows of three cells with widths {a, b, c} each get
@@ -277,7 +277,7 @@ Partial Public Class CWordTableUtils
                     Case Is > 0
                         ' The loop counter is a Byte, so an AddCount above 255 overflows.
                         For i As Byte = 1 To AddCount
-                            With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection
+                            With WordAddin.AppGlobals.WordApp.Selection
                                 .InsertColumnsRight()
                                 .Cells.VerticalAlignment = WdCellVerticalAlignment.wdCellAlignVerticalCenter
                             End With
@@ -286,7 +286,7 @@ Partial Public Class CWordTableUtils
                         ' Deletion starts at the column of the cell after (1,1).
                         .Cell(1, 1).Next.Select()
                         For i As Byte = 1 To 0 - AddCount
-                            Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Columns.Delete()
+                            WordAddin.AppGlobals.WordApp.Selection.Columns.Delete()
                         Next
 
                 End Select
@@ -315,8 +315,8 @@ Partial Public Class CWordTableUtils
                         '插入的时候，选择对应的单元格行数
                         InitinalCellRow = Math.Min(InitinalCellRow, TotalRows)
                         .Cell(InitinalCellRow, 1).Select()
-                        Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.SelectRow()
-                        With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection
+                        WordAddin.AppGlobals.WordApp.Selection.SelectRow()
+                        With WordAddin.AppGlobals.WordApp.Selection
                             .InsertRowsBelow(AddCount)
                             .Cells.VerticalAlignment = WdCellVerticalAlignment.wdCellAlignVerticalCenter
                             .Range.Revisions.AcceptAll()
@@ -355,10 +355,10 @@ Partial Public Class CWordTableUtils
 #Region "复制Excel数据到Word选中的单元格"
     Public Shared Function CopyDataFromExcel() As Pelrevan.Common.CExcelTable
         Try
-            With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+            With WordAddin.AppGlobals.WordApp
                 If .Selection.Information(WdInformation.wdWithInTable) = True Then
-                    Dim aCell As Cell = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Cells(1)
-                    Dim Tbl As Table = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1)
+                    Dim aCell As Cell = WordAddin.AppGlobals.WordApp.Selection.Cells(1)
+                    Dim Tbl As Table = WordAddin.AppGlobals.WordApp.Selection.Tables(1)
 
                     ' GetObject with no path attaches to an already running instance. If none is
                     ' running it throws and the catch shows the error.
@@ -371,7 +371,7 @@ Partial Public Class CWordTableUtils
                     If arange.Count > 100 Then
                         If MessageBox.Show(String.Format(CStr(ResourceLookup.ResourceStrings.BoxInt(82870)), arange.Count), CStr(ResourceLookup.ResourceStrings.BoxInt(12134)), MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Return Nothing
                     End If
-                    CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp) '关闭屏幕更新提升速度
+                    CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApp) '关闭屏幕更新提升速度
                     ' The custom undo record groups the whole paste into one undo step.
                     .UndoRecord.StartCustomRecord(CStr(ResourceLookup.ResourceStrings.BoxInt(82944)))
                     Dim TitileInfo As New Pelrevan.Common.CWordTableTitleInfo()
@@ -393,8 +393,8 @@ Partial Public Class CWordTableUtils
                     If WordRowsCount - RowIndex + 1 < ExcelRowsCount Then
                         '复制的单元格的行数大于word单元格的行数
                         aCell.Select()
-                        Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.SelectRow()
-                        With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection
+                        WordAddin.AppGlobals.WordApp.Selection.SelectRow()
+                        With WordAddin.AppGlobals.WordApp.Selection
                             .InsertRowsBelow(ExcelRowsCount - WordRowsCount + RowIndex - 1)
                             .Cells.VerticalAlignment = WdCellVerticalAlignment.wdCellAlignVerticalCenter
                         End With
@@ -428,7 +428,7 @@ Partial Public Class CWordTableUtils
                                 Dim tableCell As Cell = Tbl.Cell(.RowIndex + VMergeCount - 1, .ColumnIndex + GridspanCount - 1)
                                 ' The merge block is cleared first because Word's Merge joins the
                                 ' text of all merged cells.
-                                Dim aCellRange As Range = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Range(.Range.Start, tableCell.Range.End)
+                                Dim aCellRange As Range = WordAddin.AppGlobals.WordApp.ActiveDocument.Range(.Range.Start, tableCell.Range.End)
                                 aCellRange.Text = ""
                                 .Merge(tableCell)
                             End If
@@ -442,7 +442,7 @@ Partial Public Class CWordTableUtils
 
                     Next
                     .UndoRecord.EndCustomRecord()
-                    CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp) '打开屏幕更新
+                    CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp) '打开屏幕更新
                 Else
                     CToolUtils.NotisFyShow(Nothing, CStr(ResourceLookup.ResourceStrings.BoxInt(82954)), ToolTipIcon.Error, 200)
                 End If
@@ -452,7 +452,7 @@ Partial Public Class CWordTableUtils
             MessageBox.Show(ex.ToString(), CStr(ResourceLookup.ResourceStrings.BoxInt(12134)), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' This runs on every path, including the early Return Nothing and errors.
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp) '打开屏幕更新
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp) '打开屏幕更新
         End Try
     End Function
 #End Region
@@ -497,7 +497,7 @@ Partial Public Class CWordTableUtils
     ''' 将空白方框替换为空
     ''' </summary>
     Public Shared Sub DeleteTableCellBlankfangkuang()
-        Dim aw As Selection = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection
+        Dim aw As Selection = WordAddin.AppGlobals.WordApp.Selection
         Dim isInTable As Boolean = aw.Information(WdInformation.wdWithInTable)
         ' Outside a table nothing happens and no notice is shown.
         If isInTable Then
@@ -519,7 +519,7 @@ Partial Public Class CWordTableUtils
                            Dim TableIndex As Integer
                            Dim TableCount As Integer
                            Dim NestCount As Integer
-                           With Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+                           With WordAddin.AppGlobals.WordApp.ActiveDocument
                                TableCount = .Tables.Count
                                For Each aTable As Table In .Tables
                                    TableIndex += 1
@@ -542,7 +542,7 @@ Partial Public Class CWordTableUtils
         If NestInfo.Length = 0 Then
             CToolUtils.NotisFyShow(Nothing, CStr(ResourceLookup.ResourceStrings.BoxInt(138946)), ToolTipIcon.Info, 200)
         Else
-            Dim FilePath As String = Path.Combine(Pq8E0XGGov49QmYO0j.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(138972)))
+            Dim FilePath As String = Path.Combine(WordAddin.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(138972)))
             ' The report overwrites any earlier file at that path and is then opened with its
             ' default program.
             File.WriteAllText(FilePath, NestInfo.ToString())

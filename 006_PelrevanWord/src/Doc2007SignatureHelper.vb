@@ -2,7 +2,7 @@
 Friend NotInheritable Class Doc2007SignatureHelper
     Friend Shared ReadOnly Property GetActiveWordApp As Microsoft.Office.Interop.Word.Application
         Get
-            Return Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+            Return WordAddin.AppGlobals.WordApplication
         End Get
     End Property
 End Class

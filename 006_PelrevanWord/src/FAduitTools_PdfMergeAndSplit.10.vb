@@ -9,7 +9,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     ''' </summary>
     Private Async Function ConvertToPdfAsync(ByVal inputFiles As List(Of String), ByVal appendMode As Boolean) As Task(Of List(Of String))
         Dim baseFolder As String = Nothing
-        If appendMode Then baseFolder = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "PdfConvert")
+        If appendMode Then baseFolder = Path.Combine(WordAddin.AppGlobals.ProcessedPath, "PdfConvert")
         Dim outputPath As String = Nothing
 
         Dim results = New List(Of String)

@@ -18,7 +18,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                 Tip.Text = String.Format("正在压缩：{0}", img)
                 ' A fresh GUID name keeps same-named sources from overwriting each other, and the
                 ' source extension is kept.
-                Dim saveName As String = System.IO.Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "CompressImage", Guid.NewGuid.ToString + Path.GetExtension(img))
+                Dim saveName As String = System.IO.Path.Combine(WordAddin.AppGlobals.ProcessedPath, "CompressImage", Guid.NewGuid.ToString + Path.GetExtension(img))
 
                 ' Files are awaited one at a time, so Tip names the file in progress.
                 Await CImageResize.OnlyCompressImage(img, saveName, 90, CInt(CompressImageSize.Value))

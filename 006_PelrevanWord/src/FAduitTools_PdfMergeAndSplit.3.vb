@@ -148,7 +148,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                 If ShowMessageDialog(Me, GetResourceString(86442), GetResourceString(56568), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     SetLabelXText(GetTip(Me), GetResourceString(86460))
                     Dim pathfrom As String = CStr(ConvertToText(GetCellValue(GetReportCell(GetReport1(Me), 1, 2))))
-                    Dim pathto As String = CStr(CombinePath(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(86476)))
+                    Dim pathto As String = CStr(CombinePath(WordAddin.AppGlobals.ProcessedPath, GetResourceString(86476)))
 
                     If IsRadioChecked(GetEachPageSplit(Me)) Then
                         SplitPdfEachPage(pathfrom, pathto, GetTip(Me))
@@ -180,7 +180,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
         ' exception.
         existname = ShowMessageDialog(Me, GetResourceString(86560), GetResourceString(56568), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes
         If existname = True Then
-            StartProcess(CombinePath(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(86476)))
+            StartProcess(CombinePath(WordAddin.AppGlobals.ProcessedPath, GetResourceString(86476)))
             SetRibbonWindowState(Me, FormWindowState.Minimized)
         End If
     End Sub

@@ -32,7 +32,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
             End If
 
             ' PDF page images and the final text file are both written under this folder.
-            Dim processedDir As String = CombinePath(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(74916))
+            Dim processedDir As String = CombinePath(WordAddin.AppGlobals.ProcessedPath, GetResourceString(74916))
 
             Dim sb As New System.Text.StringBuilder
             Dim apiKey As String = GetBaiduApiKey2(GetAppSettings())

@@ -36,7 +36,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                     End If
 
                 End If
-                Dim temfolder As String = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "AppDirectory")
+                Dim temfolder As String = Path.Combine(WordAddin.AppGlobals.ProcessedPath, "AppDirectory")
                 Dim apiKey As String = My.Settings.BaiduApiKey
                 Dim secretKey As String = My.Settings.BaiduSecretKey
                 Dim templist As New List(Of String)

@@ -53,7 +53,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                 Tip.Text = String.Format("", filePath)
                 ' A new GUID file name keeps outputs from overwriting each other when several
                 ' sources share a name. Only the original extension is kept.
-                Dim targetPath As String = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "", Guid.NewGuid().ToString() & Path.GetExtension(filePath))
+                Dim targetPath As String = Path.Combine(WordAddin.AppGlobals.ProcessedPath, "", Guid.NewGuid().ToString() & Path.GetExtension(filePath))
                 ' A fixed angle from RotaImageAngle is used unless auto-rotate is checked.
                 ' Auto-rotate uses the photo's EXIF orientation instead.
                 If Not autoRotateChecked Then
@@ -120,7 +120,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     ''' <param name="e">事件信息</param>
     ''' <remarks></remarks>
     Private Sub OpenOutputFile(sender As Object, e As EventArgs) Handles ButtonItem10.Click
-        Process.Start(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "Word模板\PDF文件拆分操作说明.pdf"))
+        Process.Start(Path.Combine(WordAddin.AppGlobals.ProcessedPath, "Word模板\PDF文件拆分操作说明.pdf"))
     End Sub
 
     Private Sub EnableButtons(sender As Object, e As EventArgs) Handles ItemMoveUp.Click

@@ -38,7 +38,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 
     Private Sub ShowOutputPrompt()
         ' The path is worked out once so that the linked file and the opened file are the same.
-        Dim a As String = CStr(CombinePath(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "", ""))
+        Dim a As String = CStr(CombinePath(WordAddin.AppGlobals.ProcessedPath, "", ""))
         ' Any answer other than Yes, including closing the dialog, leaves b False and skips
         ' linking.
         Dim b As Boolean = ShowMessageDialog(Me, "", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes

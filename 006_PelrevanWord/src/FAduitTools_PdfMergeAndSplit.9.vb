@@ -1,6 +1,6 @@
 Imports System.IO
 Imports Pelrevan.Common
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Partial Public Class FAduitTools_PdfMergeAndSplit
     Inherits DevComponents.DotNetBar.Office2007Form

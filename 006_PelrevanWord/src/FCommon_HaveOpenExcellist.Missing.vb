@@ -16,7 +16,7 @@ Partial Public Class FCommon_HaveOpenExcellist
         Dim book As Excel.Workbook = CType(GetObject(excelPath), Excel.Workbook)
         Dim rng As Excel.Range = TryCast(book.Application.Selection, Excel.Range)
         If rng Is Nothing Then Return False
-        Dim app As MSWord.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        Dim app As MSWord.Application = WordAddin.AppGlobals.WordApplication
         Dim rows As Integer = rng.Rows.Count, cols As Integer = rng.Columns.Count
         Dim table As MSWord.Table = app.ActiveDocument.Tables.Add(app.Selection.Range, rows, cols)
         For r As Integer = 1 To rows

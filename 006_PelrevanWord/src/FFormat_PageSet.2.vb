@@ -8,13 +8,13 @@ Partial Public Class FFormat_PageSet
         Dim nSection As Integer
         ' a is a WdGoToItem and b a WdGoToDirection. Count is fixed at 1, so relative directions
         ' move one section at a time.
-        Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.GoTo(a, b, 1, Reflection.Missing.Value)
+        WordAddin.AppGlobals.WordApp.Selection.GoTo(a, b, 1, Reflection.Missing.Value)
         ' Read back from the selection, so the display shows where GoTo actually landed.
-        nSection = CInt(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Information(MsWord.WdInformation.wdActiveEndSectionNumber))
+        nSection = CInt(WordAddin.AppGlobals.WordApp.Selection.Information(MsWord.WdInformation.wdActiveEndSectionNumber))
         Me.StartSection.Value = nSection
         ' Arguments are the section count, then the current section number; resource 93024 must
         ' use them in that order.
-        Me.Tip.Text = String.Format(CStr(GetResourceString(93024)), Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Sections.Count, nSection)
+        Me.Tip.Text = String.Format(CStr(GetResourceString(93024)), WordAddin.AppGlobals.WordApp.ActiveDocument.Sections.Count, nSection)
     End Sub
 
     Private Sub SaveSettingsOnClose(ByVal a As Object, ByVal b As EventArgs) Handles Me.FormClosing
@@ -48,8 +48,8 @@ Partial Public Class FFormat_PageSet
             ' Column 1 of a header-band row holds the section number; CInt throws if it is not
             ' numeric.
             nSectionIndex = CInt(Me.Report1.Cells(nRowIndex, 1).Value)
-            Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.GoTo(MsWord.WdGoToItem.wdGoToSection, MsWord.WdGoToDirection.wdGoToAbsolute, nSectionIndex, Reflection.Missing.Value)
-            Me.Tip.Text = String.Format(CStr(GetResourceString(93024)), Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Sections.Count, nSectionIndex)
+            WordAddin.AppGlobals.WordApp.Selection.GoTo(MsWord.WdGoToItem.wdGoToSection, MsWord.WdGoToDirection.wdGoToAbsolute, nSectionIndex, Reflection.Missing.Value)
+            Me.Tip.Text = String.Format(CStr(GetResourceString(93024)), WordAddin.AppGlobals.WordApp.ActiveDocument.Sections.Count, nSectionIndex)
         End If
     End Sub
 
@@ -72,7 +72,7 @@ Partial Public Class FFormat_PageSet
                 nRowIndex = e.Cell.RowIndex
                 nSectionIndex = CInt(Me.Report1.Cells(nRowIndex, 1).Value)
                 ' Word's Sections collection is 1-based, so the stored number is used unchanged.
-                tempSection = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Sections(nSectionIndex)
+                tempSection = WordAddin.AppGlobals.WordApp.ActiveDocument.Sections(nSectionIndex)
                 With Me.Report2
                     ' Only the primary header and footer are previewed, not first-page or
                     ' even-page ones.

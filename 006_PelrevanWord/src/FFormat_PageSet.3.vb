@@ -20,9 +20,9 @@ Partial Public Class FFormat_PageSet
         Dim sectionCount As Integer
         Dim currentPage As Integer
         Try
-            sectionCount = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Sections.Count
+            sectionCount = WordAddin.AppGlobals.WordApp.ActiveDocument.Sections.Count
             ' The section number at the active end of the selection, converted with CInt.
-            currentPage = CInt(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Information(MSWord.WdInformation.wdActiveEndSectionNumber))
+            currentPage = CInt(WordAddin.AppGlobals.WordApp.Selection.Information(MSWord.WdInformation.wdActiveEndSectionNumber))
             ' Tip.Text is used as a format string: {0} gets the section count and {1} the current
             ' section.
             Me.Tip.Text = String.Format(Me.Tip.Text, sectionCount, currentPage)

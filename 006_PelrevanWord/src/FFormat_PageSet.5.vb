@@ -35,7 +35,7 @@ Partial Public Class FFormat_PageSet
 
         ' The list is filled on a worker thread and only returned after the await completes.
         Await Task.Run(Sub()
-                           Dim doc As Microsoft.Office.Interop.Word.Document = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+                           Dim doc As Microsoft.Office.Interop.Word.Document = WordAddin.AppGlobals.WordApp.ActiveDocument
                            For Each section As Microsoft.Office.Interop.Word.Section In doc.Sections
                                sectionPages.Add(CPageNumberSet.LoadSectionInfo(section))
                            Next

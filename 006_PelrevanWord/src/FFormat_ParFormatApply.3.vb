@@ -13,12 +13,12 @@ Partial Class FFormat_ParFormatApply
         Try
             ' The grid is saved first so the query below reads the edits just made.
             SaveReportToSqlite(Report2)
-            Dim query As SqlSugar.ISugarQueryable(Of CSystem_Table.CParApply_FromTextToStyle) = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("").Queryable(Of CSystem_Table.CParApply_FromTextToStyle)()
+            Dim query As SqlSugar.ISugarQueryable(Of CSystem_Table.CParApply_FromTextToStyle) = WordAddin.AppGlobals.SqlClient.GetConnection("").Queryable(Of CSystem_Table.CParApply_FromTextToStyle)()
             Dim rules As List(Of CSystem_Table.CParApply_FromTextToStyle)
             rules = query.Where(Function(x) x.SetCheck > 0 AndAlso Not x.TitleLevel.Equals("")).ToList()
             If rules IsNot Nothing Then
                 Dim watch As Stopwatch = Stopwatch.StartNew()
-                With CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp, Microsoft.Office.Interop.Word.Application)
+                With CType(WordAddin.AppGlobals.WordApp, Microsoft.Office.Interop.Word.Application)
                     ' Every change until EndCustomRecord undoes as one step.
                     .UndoRecord.StartCustomRecord("")
                     Dim rng As Microsoft.Office.Interop.Word.Range
@@ -35,7 +35,7 @@ Partial Class FFormat_ParFormatApply
                             rng = .Range
                         End If
                     End With
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ScreenUpdating = False
+                    WordAddin.AppGlobals.WordApp.ScreenUpdating = False
                     If Not NumisAutoList.Checked Then
                         ApplyStylesByText(rules, rng)
                     Else
@@ -51,7 +51,7 @@ Partial Class FFormat_ParFormatApply
             MessageBox.Show(ex.ToString(), "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         Finally
             ' Screen updating comes back on even after an exception.
-            Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ScreenUpdating = True
+            WordAddin.AppGlobals.WordApp.ScreenUpdating = True
         End Try
     End Sub
 

@@ -57,14 +57,14 @@ Partial Public Class FFormat_ParFormatApply
     ''' </summary>
     Private Sub ApplyTitleFormat()
         Dim cache As New PredicateCache()
-        Dim rules = CType(Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient, SqlSugarClient).GetConnection("").Queryable(Of CSystem_Table.ParApply_FromTitleApplyStyle)().ToList().
+        Dim rules = CType(WordAddin.AppGlobals.SqlClient, SqlSugarClient).GetConnection("").Queryable(Of CSystem_Table.ParApply_FromTitleApplyStyle)().ToList().
             Where(Function(x) cache.IsNumericLevelUpToNine(x) AndAlso IsTicked(x.SetCheck) AndAlso Not String.IsNullOrEmpty(x.StyleName)).
             ToDictionary(Function(x) CInt(cache.GetTitleLevelText(x)), Function(x) x.StyleName)
         If rules.Count = 0 Then
             CToolUtils.NotisFyShow(Nothing, Cap_Tip, ToolTipIcon.Warning, 200)
             Return
         End If
-        Dim app As MSWord.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        Dim app As MSWord.Application = WordAddin.AppGlobals.WordApplication
         Dim rng As MSWord.Range = If(app.Selection.Type = MSWord.WdSelectionType.wdSelectionIP, app.ActiveDocument.Content, app.Selection.Range)
         app.UndoRecord.StartCustomRecord(Cap_Tip)
         Try

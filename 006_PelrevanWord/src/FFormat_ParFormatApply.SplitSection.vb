@@ -76,7 +76,7 @@ Partial Public Class FFormat_ParFormatApply
         Friend Sub ApplyParagraphFormat()
             If Not _skipApply Then
                 Dim aGrid As Reporting.Report = _parentForm.Report1
-                aGrid.OpenGyrFile(System.IO.Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "STRING_140332"))
+                aGrid.OpenGyrFile(System.IO.Path.Combine(WordAddin.AppGlobals.ProcessedPath, "STRING_140332"))
                 aGrid.DataSource = CDoSql.QueryDbToDT("STRING_140390", 1)
                 aGrid.DataBind()
                 aGrid = Nothing
@@ -89,7 +89,7 @@ Partial Public Class FFormat_ParFormatApply
                 ' The layout is opened only when rows exist, so an empty list leaves the report's
                 ' current contents in place.
                 If aApplyStyleList.Count > 0 Then
-                    aGrid.OpenGyrFile(System.IO.Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "STRING_140332"))
+                    aGrid.OpenGyrFile(System.IO.Path.Combine(WordAddin.AppGlobals.ProcessedPath, "STRING_140332"))
                     aGrid.DataBind(aApplyStyleList)
                 Else
                     CToolUtils.NotisFyShow(Nothing, "STRING_140520", ToolTipIcon.Error, 200)

@@ -31,16 +31,16 @@ Partial Public Class FFormat_ParFormatCustomSet
         Dim vPS As PageSetup
         Dim crPS As CReportFormat.CPageSetup
 
-        vSection = GetSectionAt(GetDocumentSections(GetActiveDocument(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)), ConvertToInteger(GetSelectionInformation(GetApplicationSelection(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication), WdInformation.wdActiveEndSectionNumber)))
+        vSection = GetSectionAt(GetDocumentSections(GetActiveDocument(WordAddin.AppGlobals.WordApplication)), ConvertToInteger(GetSelectionInformation(GetApplicationSelection(WordAddin.AppGlobals.WordApplication), WdInformation.wdActiveEndSectionNumber)))
         crPS = New CReportFormat.CPageSetup
 
         vPS = GetSectionPageSetup(vSection)
-        SetReportPageSetupTopMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetPageSetupTopMargin(vPS)))
-        SetReportPageSetupBottomMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetPageSetupBottomMargin(vPS)))
-        SetReportPageSetupLeftMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetPageSetupLeftMargin(vPS)))
-        SetReportPageSetupRightMargin(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetPageSetupRightMargin(vPS)))
-        SetReportFooterDistance(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetWordFooterDistance(vPS)))
-        SetReportHeaderDistance(crPS, ConvertPointsToCentimeters(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, GetWordHeaderDistance(vPS)))
+        SetReportPageSetupTopMargin(crPS, ConvertPointsToCentimeters(WordAddin.AppGlobals.WordApplication, GetPageSetupTopMargin(vPS)))
+        SetReportPageSetupBottomMargin(crPS, ConvertPointsToCentimeters(WordAddin.AppGlobals.WordApplication, GetPageSetupBottomMargin(vPS)))
+        SetReportPageSetupLeftMargin(crPS, ConvertPointsToCentimeters(WordAddin.AppGlobals.WordApplication, GetPageSetupLeftMargin(vPS)))
+        SetReportPageSetupRightMargin(crPS, ConvertPointsToCentimeters(WordAddin.AppGlobals.WordApplication, GetPageSetupRightMargin(vPS)))
+        SetReportFooterDistance(crPS, ConvertPointsToCentimeters(WordAddin.AppGlobals.WordApplication, GetWordFooterDistance(vPS)))
+        SetReportHeaderDistance(crPS, ConvertPointsToCentimeters(WordAddin.AppGlobals.WordApplication, GetWordHeaderDistance(vPS)))
         vPS = Nothing
 
         BuildPageSetup = crPS
@@ -94,7 +94,7 @@ Partial Public Class FFormat_ParFormatCustomSet
                 SetDoubleInputText(ReadHeaderDistance(Me), GetDataRowValue(drObject, GetResourceString(92656)).ToString())
                 SetDoubleInputText(ReadFooterDistance(Me), GetDataRowValue(drObject, GetResourceString(92688)).ToString())
                 SetToolStripItemTag(ReadPicPath(Me), GetDataRowValue(drObject, GetResourceString(102638)).ToString())
-                WriteToolStripItemToolTipText(ReadPicPath(Me), CombinePathParts(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(102638), GetDataRowValue(drObject, GetResourceString(102638)).ToString()))
+                WriteToolStripItemToolTipText(ReadPicPath(Me), CombinePathParts(WordAddin.AppGlobals.ProcessedPath, GetResourceString(102638), GetDataRowValue(drObject, GetResourceString(102638)).ToString()))
             End If
 
             drObject = Nothing

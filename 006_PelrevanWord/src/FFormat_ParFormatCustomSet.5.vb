@@ -201,16 +201,16 @@ Partial Public Class FFormat_ParFormatCustomSet
     Private Sub OpenWordDocument(ByVal pathfile As String)
         ' The path is the processed folder, a fixed subfolder, then the style name with a fixed
         ' suffix. A missing file only raises a warning notice.
-        Dim tmpFile As String = CStr(CombinePathParts(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(81946), ConcatStrings(pathfile, GetResourceString(103424))))
+        Dim tmpFile As String = CStr(CombinePathParts(WordAddin.AppGlobals.ProcessedPath, GetResourceString(81946), ConcatStrings(pathfile, GetResourceString(103424))))
         If FileExists(tmpFile) Then
-            CType(GetWordDocuments(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication), Microsoft.Office.Interop.Word.Documents).Open(tmpFile)
+            CType(GetWordDocuments(WordAddin.AppGlobals.WordApplication), Microsoft.Office.Interop.Word.Documents).Open(tmpFile)
         Else
             CToolUtils.NotisFyShow(CType(GetDefaultFormatValue(Me), NotifyIcon), CStr(FormatTextWithValue(GetResourceString(103438), pathfile)), ToolTipIcon.Warning, 200)
         End If
     End Sub
 
     Private Sub OnOpenDocumentClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenNormalFolder.Click
-        StartProcess(CombinePathPair(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(103478)))
+        StartProcess(CombinePathPair(WordAddin.AppGlobals.ProcessedPath, GetResourceString(103478)))
     End Sub
 
     ''' <summary>
@@ -236,7 +236,7 @@ Partial Public Class FFormat_ParFormatCustomSet
 
     Private Sub OnOpenWorkbookClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteExcelTemplate.Click
         Try
-            Dim tmpFile As String = CStr(CombinePathPair(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(103540)))
+            Dim tmpFile As String = CStr(CombinePathPair(WordAddin.AppGlobals.ProcessedPath, GetResourceString(103540)))
             ' An open workbook is activated through its running instance rather than started a
             ' second time.
             If IsFileOpened(tmpFile) Then

@@ -10,7 +10,7 @@ Partial Public Class FFormat_ParFormatCustomSet
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub ImportExcelListTemplates(sender As Object, e As EventArgs) Handles LoadFromExcel.Click
-        Dim path As String = CType(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath + "\Template\序号样式模板.xls", String)
+        Dim path As String = CType(WordAddin.AppGlobals.ProcessedPath + "\Template\序号样式模板.xls", String)
 
         Dim flage As Boolean = IsFileOpened(path)
         If flage Then
@@ -266,7 +266,7 @@ Partial Public Class FFormat_ParFormatCustomSet
         If Not flage Then Return
 
         ' All levels stored under the selected plan name are removed together.
-        Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("Template").Deleteable(Of CSystem_Table.CListTemplate)().Where(Function(x) x.ListPlanName.Equals(Me.ListNumberStyle.Text)).ExecuteCommand()
+        WordAddin.AppGlobals.SqlClient.GetConnection("Template").Deleteable(Of CSystem_Table.CListTemplate)().Where(Function(x) x.ListPlanName.Equals(Me.ListNumberStyle.Text)).ExecuteCommand()
 
         ListNumberStyle.Items.Remove(ListNumberStyle.Text)
 

@@ -19,9 +19,9 @@ Partial Public Class FFormat_ParFormatCustomSet
     Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles NewWordFile.Click
         Dim sTemplatePath As String
         Me.Hide()
-        sTemplatePath = Path.Combine(CStr(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath), CStr(GetResourceString(81946)), String.Format(CStr(GetResourceString(104830)), Me.StyleName.Text))
+        sTemplatePath = Path.Combine(CStr(WordAddin.AppGlobals.ProcessedPath), CStr(GetResourceString(81946)), String.Format(CStr(GetResourceString(104830)), Me.StyleName.Text))
         If File.Exists(sTemplatePath) Then
-            Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Documents.Add(sTemplatePath, False, Missing.Value, True)
+            WordAddin.AppGlobals.WordApp.Documents.Add(sTemplatePath, False, Missing.Value, True)
         End If
         Me.Close()
     End Sub

@@ -578,7 +578,7 @@ Partial Public Class FFormat_ParFormatCustomSet
 
     ''' <summary>Redraws Word after the style document has been opened.</summary>
     Private Sub RefreshReportState()
-        Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ScreenRefresh()
+        WordAddin.AppGlobals.WordApplication.ScreenRefresh()
     End Sub
 
     ''' <summary>
@@ -590,8 +590,8 @@ Partial Public Class FFormat_ParFormatCustomSet
         Dim rows As List(Of CParStyle) = Await Task.Run(Function() SettingsDb().Queryable(Of CParStyle)().Where("StyleName=@StyleName", New With {.StyleName = name}).ToList())
         rows = rows.Where(Function(r) levels.Contains(r.TitleLevel)).OrderBy(Function(r) r.OrderIndex).ToList()
         If rows.Count = 0 Then Return False
-        Dim file As String = CStr(CombinePathParts(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, GetResourceString(81946), ConcatStrings(name, GetResourceString(103424))))
-        Dim app As MSWord.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        Dim file As String = CStr(CombinePathParts(WordAddin.AppGlobals.ProcessedPath, GetResourceString(81946), ConcatStrings(name, GetResourceString(103424))))
+        Dim app As MSWord.Application = WordAddin.AppGlobals.WordApplication
         Dim doc As MSWord.Document = If(IO.File.Exists(file), app.Documents.Open(file, Visible:=openAfter), app.Documents.Add(Visible:=openAfter))
         Dim first As CParStyle = rows(0)
         With doc.PageSetup

@@ -28,10 +28,10 @@ Partial Public Class FFormat_Set
     End Function
 
     Private Shared Function GetSharedObject() As Object
-        Return Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession
+        Return WordAddin.AppGlobals.ActiveSession
     End Function
 
     Private Shared Function GetSharedState() As Object
-        Return Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument
+        Return WordAddin.AppGlobals.CurrentDocument
     End Function
 End Class

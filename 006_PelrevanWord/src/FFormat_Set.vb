@@ -39,7 +39,7 @@ Partial Public Class FFormat_Set
     ''' Field initializers run before the constructor body, so this lookup happens before
     ''' InitializeComponent; an exception here stops the form from being created.
     ''' </summary>
-    Private _localizedText As String = veri.GetValue(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, 105002)
+    Private _localizedText As String = veri.GetValue(WordAddin.AppGlobals.ProcessedPath, 105002)
 
     ''' <summary>
     ''' Controls exist only after InitializeComponent, so any setup that touches them must follow

@@ -12,8 +12,8 @@ Partial Public Class FFormat_TableBorderSet
         Dim oBorder As CWordTableBorder
         Dim oShading As CTableShading
 
-        CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
-        Dim vba11 = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.UndoRecord
+        CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApplication)
+        Dim vba11 = WordAddin.AppGlobals.WordApplication.UndoRecord
         ' Start the custom undo record before any table changes, so that every change up to
         ' EndCustomRecord undoes as one step.
         vba11.StartCustomRecord(CStr(ResourceLookup.ResourceStrings.BoxInt(141594)))

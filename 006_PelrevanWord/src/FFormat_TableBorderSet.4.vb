@@ -1,4 +1,4 @@
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports DevComponents.DotNetBar
 Imports Newtonsoft.Json
 Imports Microsoft.Office.Interop.Word

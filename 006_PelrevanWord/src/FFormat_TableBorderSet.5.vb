@@ -16,7 +16,7 @@ Partial Public Class FFormat_TableBorderSet
 	''' <remarks></remarks>
 	Private Async Sub OnBorderSetClick(sender As Object, e As EventArgs) Handles FastSetBorder.Click
 		Me.Close()
-		Dim wordApp As Microsoft.Office.Interop.Word.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+		Dim wordApp As Microsoft.Office.Interop.Word.Application = WordAddin.AppGlobals.WordApp
 		Dim wordappini_File As String = Nothing
 		ReportOptions.TaskPaneHelper.StoreTaskPaneVisibility("", False)
 		Dim wordDoc As Microsoft.Office.Interop.Word.Document = wordApp.ActiveDocument

@@ -8,7 +8,7 @@ Partial Public Class FFormat_TableBorderSet
     ''' <summary>The tables of the selection, or of the document when none is selected.</summary>
     Private ReadOnly Property Tables As Tables
         Get
-            Dim app As Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+            Dim app As Application = WordAddin.AppGlobals.WordApplication
             Return CBackOpenWordObjects.BackTables(app.ActiveDocument, app.Selection).Item2
         End Get
     End Property

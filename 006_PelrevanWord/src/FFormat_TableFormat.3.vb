@@ -23,7 +23,7 @@ Partial Public Class FFormat_TableFormat
                     Exit Sub
                 End If
 
-                Dim app As Microsoft.Office.Interop.Word.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+                Dim app As Microsoft.Office.Interop.Word.Application = WordAddin.AppGlobals.WordApplication
                 ReportOptions.TaskPaneHelper.StoreTaskPaneVisibility("", False)
 
                 Dim doc As Microsoft.Office.Interop.Word.Document = app.ActiveDocument

@@ -12,7 +12,7 @@ Imports Pelrevan.Update
 Imports System.Xml.Serialization
 Imports DevComponents.AdvTree
 Imports Drarelin.Report
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Partial Public Class FFormat_TableFormat
     Inherits DevComponents.DotNetBar.Office2007Form

@@ -4,7 +4,7 @@ Imports DevComponents.DotNetBar
 Imports Microsoft.Office.Interop
 Imports System.IO
 Imports System.Reflection
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Partial Public Class FMakeTemplate_Elrazo
     Inherits Office2007Form

@@ -5,7 +5,7 @@ Public Class FMakeTemplate_ExcelCreateWord
     Private Sub ExcelFileText_ButtonCustomClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelFileText.ButtonCustomClick
         ' The dialog opens in the active Word document's folder. A Nothing result leaves the
         ' current path unchanged.
-        Dim excelfie As String = CToolUtils.OpenFileDialoge("Excel工作簿(*.xlsx)|*.xlsx|excel启用宏的文件(*.xlsm)|*.xlsm|Excel表格文件(*.xls)|*.xls", "", IO.Path.GetDirectoryName(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.FullName))
+        Dim excelfie As String = CToolUtils.OpenFileDialoge("Excel工作簿(*.xlsx)|*.xlsx|excel启用宏的文件(*.xlsm)|*.xlsm|Excel表格文件(*.xls)|*.xls", "", IO.Path.GetDirectoryName(WordAddin.AppGlobals.WordApp.ActiveDocument.FullName))
         If excelfie IsNot Nothing Then
             ExcelFileText.Text = excelfie
         End If

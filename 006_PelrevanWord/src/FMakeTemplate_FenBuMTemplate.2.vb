@@ -40,15 +40,15 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
     End Sub
 
     Private Sub OpenTemplateGuide(sender As Object, e As EventArgs) Handles OpenAreaFolder.Click
-        Process.Start(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "整表处理配置"))
+        Process.Start(Path.Combine(WordAddin.AppGlobals.ProcessedPath, "整表处理配置"))
     End Sub
 
     Private Sub ConfirmAndListDirectoryFiles(sender As Object, e As EventArgs) Handles AreaText.ButtonCustom2Click
         If MessageBox.Show("是否删除配置信息?", "提示", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            Dim list1 As List(Of String) = CToolUtils.GetDirFiles(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "整表处理配置"), "dat")
+            Dim list1 As List(Of String) = CToolUtils.GetDirFiles(Path.Combine(WordAddin.AppGlobals.ProcessedPath, "整表处理配置"), "dat")
             For Each s As String In list1
                 ' Each listed name is joined back onto the 整表处理配置 folder before deleting.
-                File.Delete(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, String.Format("整表处理配置\{0}", s)))
+                File.Delete(Path.Combine(WordAddin.AppGlobals.ProcessedPath, String.Format("整表处理配置\{0}", s)))
             Next
             ' Cleared so the box no longer names a file that was just deleted.
             AreaText.Text = ""
@@ -58,9 +58,9 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
     Private Sub ValidateSelectedPaths(sender As Object, e As EventArgs) Handles AreaText.ButtonCustomClick
         ' With AreaText empty, the path names the folder itself. File.Exists is false for
         ' directories, so nothing opens.
-        Dim flag As Boolean = File.Exists(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, String.Format("整表处理配置\{0}", AreaText.Text)))
+        Dim flag As Boolean = File.Exists(Path.Combine(WordAddin.AppGlobals.ProcessedPath, String.Format("整表处理配置\{0}", AreaText.Text)))
         If flag Then
-            Process.Start(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, String.Format("整表处理配置\{0}", AreaText.Text)))
+            Process.Start(Path.Combine(WordAddin.AppGlobals.ProcessedPath, String.Format("整表处理配置\{0}", AreaText.Text)))
         End If
     End Sub
 

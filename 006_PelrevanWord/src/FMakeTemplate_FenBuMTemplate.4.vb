@@ -2,7 +2,7 @@ Imports Microsoft.Office.Interop
 
 Imports Pelrevan.Common
 Imports Pelrevan.Common.CToolUtils
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Partial Public Class FMakeTemplate_FenBuMTemplate
     Inherits DevComponents.DotNetBar.Office2007Form
     ''' <summary>

@@ -63,7 +63,7 @@ Public Class FMakeTemplate_Other
 
     Private Async Sub CopyWordTaskText(sender As Object, e As EventArgs) Handles UpdateTemplate.Click
         Try
-            Dim doc As Microsoft.Office.Interop.Word.Document = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+            Dim doc As Microsoft.Office.Interop.Word.Document = WordAddin.AppGlobals.WordApp.ActiveDocument
             ' An unsaved new document has no file on disk, so this also rejects it.
             If System.IO.File.Exists(doc.FullName) = False Then
                 CToolUtils.NotisFyShow(Nothing, "没有打开任何文档", ToolTipIcon.Info, 200)
@@ -81,19 +81,19 @@ Public Class FMakeTemplate_Other
 
             ' Backup is the name plus 副本 and a yyyyMMddHHmmss stamp; a same-named file is
             ' overwritten.
-            IO.File.Copy(doc.FullName, System.IO.Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "", String.Format("{0}副本{1}{2}", System.IO.Path.GetFileNameWithoutExtension(doc.FullName), Date.Now.ToString("yyyyMMddHHmmss"), System.IO.Path.GetExtension(doc.FullName))), True)
-            CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            IO.File.Copy(doc.FullName, System.IO.Path.Combine(WordAddin.AppGlobals.ProcessedPath, "", String.Format("{0}副本{1}{2}", System.IO.Path.GetFileNameWithoutExtension(doc.FullName), Date.Now.ToString("yyyyMMddHHmmss"), System.IO.Path.GetExtension(doc.FullName))), True)
+            CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApp)
             ritem = Await WordDocumentTools.WordFieldHelpers.ProcessDocumentAsync(doc)
 
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
             CToolUtils.NotisFyShow(Nothing, String.Format("复制物资{0}行，设备{1}台，人工{2}行", ritem.Item1, ritem.Item2, ritem.Item3), ToolTipIcon.Info, 200)
         Catch ex As Exception
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
             MessageBox.Show(ex.ToString, "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Runs on every exit, including the early Exit Subs, so Word never stays with updating
             ' and alerts off.
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
         End Try
     End Sub
 End Class

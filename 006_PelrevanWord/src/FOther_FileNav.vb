@@ -28,15 +28,15 @@ Public Class FOther_FileNav
     ''' </summary>
     Private Async Sub FOther_FileNav_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            Pq8E0XGGov49QmYO0j.AppGlobals.NavFiles = Await CDocNav.OpenWordList()
-            CDocNav.LoadAllDocToAdvTree(Pq8E0XGGov49QmYO0j.AppGlobals.NavFiles, Me.FileNavTree, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.FullName)
+            WordAddin.AppGlobals.NavFiles = Await CDocNav.OpenWordList()
+            CDocNav.LoadAllDocToAdvTree(WordAddin.AppGlobals.NavFiles, Me.FileNavTree, WordAddin.AppGlobals.WordApp.ActiveDocument.FullName)
         Catch ex As Exception
             MessageBox.Show(ex.ToString(), "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         End Try
     End Sub
 
     Private Sub FOther_Sub1_Closed(sender As Object, e As EventArgs) Handles MyBase.Closed
-        Pq8E0XGGov49QmYO0j.AppGlobals.NavFiles = Nothing
+        WordAddin.AppGlobals.NavFiles = Nothing
         ReportOptions.TaskPaneHelper.StoreTaskPaneVisibility("", False)
 
         Addin.CurrentInstance.CheckBox.Pressed = False
@@ -48,7 +48,7 @@ Public Class FOther_FileNav
             .Save()
         End With
 
-        Pq8E0XGGov49QmYO0j.AppGlobals.CurrentDocument = Nothing
+        WordAddin.AppGlobals.CurrentDocument = Nothing
     End Sub
 
     Private Sub FOther_Sub1_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown

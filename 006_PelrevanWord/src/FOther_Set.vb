@@ -102,7 +102,7 @@ Public Class FOther_Set
 
         Dim i As Integer = 0
         While i < array.Length
-            Dim mycommand As Microsoft.Office.Core.CommandBar = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.CommandBars(array(i)), Microsoft.Office.Core.CommandBar)
+            Dim mycommand As Microsoft.Office.Core.CommandBar = CType(WordAddin.AppGlobals.WordApplication.CommandBars(array(i)), Microsoft.Office.Core.CommandBar)
             Call DeleteCommandBarControls(mycommand, CStr(String.Format("{0}_{1}", array(i).Replace(".docx", ""))))
             i += 1
 
@@ -126,7 +126,7 @@ Public Class FOther_Set
         Dim styleNames As New List(Of String)
         Await Task.Run(Sub()
                            LabelX2.Text = ""
-                           For Each style As Microsoft.Office.Interop.Word.Style In Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument.Styles
+                           For Each style As Microsoft.Office.Interop.Word.Style In WordAddin.AppGlobals.WordApplication.ActiveDocument.Styles
                                styleNames.Add(style.NameLocal)
                            Next
                            LabelX2.Text = "快捷键："

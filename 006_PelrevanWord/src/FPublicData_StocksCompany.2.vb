@@ -52,7 +52,7 @@ Partial Public Class FPublicData_StocksCompany
 
         Dim c As Cell = e.Cell
         If c.Row.Band = CType(4, Band) Then
-            Dim filePath As String = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "", String.Format("", AnnouncementReport.Cells(c.RowIndex, 3).Value, AnnouncementReport.Cells(c.RowIndex, 2).Value))
+            Dim filePath As String = Path.Combine(WordAddin.AppGlobals.ProcessedPath, "", String.Format("", AnnouncementReport.Cells(c.RowIndex, 3).Value, AnnouncementReport.Cells(c.RowIndex, 2).Value))
             If File.Exists(filePath) Then
                 ' Activated sets TopMost back to True, so it must be cleared here or this window
                 ' would stay above the opened file.

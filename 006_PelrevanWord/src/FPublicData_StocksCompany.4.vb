@@ -18,7 +18,7 @@ Partial Public Class FPublicData_StocksCompany
             ' Only detail rows carry announcement data. Header and group rows are ignored.
             If targetReport.CurrentCell IsNot Nothing AndAlso targetReport.CurrentCell.OwningRow.Band = Band.Detail Then
                Dim rowIndex As Integer = targetReport.CurrentCell.RowIndex
-               Dim filePath As String = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "空.txt", String.Format("{0}" & ChrW(&H201C) & "，{1}" & ChrW(&H201D), targetReport(rowIndex, 3).Value, Me.announcementReport(rowIndex, 2).Value))
+               Dim filePath As String = Path.Combine(WordAddin.AppGlobals.ProcessedPath, "空.txt", String.Format("{0}" & ChrW(&H201C) & "，{1}" & ChrW(&H201D), targetReport(rowIndex, 3).Value, Me.announcementReport(rowIndex, 2).Value))
 
                ' An existing file counts as already downloaded. Column 0 is set to 1 and no
                ' download starts.
@@ -32,7 +32,7 @@ Partial Public Class FPublicData_StocksCompany
          Case "自动分析"
             ' This lets the opened folder or file come up in front of this form.
             Me.TopMost = False
-            Process.Start(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, "空.txt"))
+            Process.Start(Path.Combine(WordAddin.AppGlobals.ProcessedPath, "空.txt"))
          Case "自动收起"
             ' True collapses and False expands, matching the menu captions.
             reportInfo.ExpandedGroup(0, True)

@@ -8,7 +8,7 @@ Public Class FShowView_Set
         Pelrevan.Tools.CToolUtils.SaveFrmSet(Me.Name, Me.TableLayoutPanel1, Nothing)
         ' Only the active window's view changes; other open windows keep their own bookmark
         ' display.
-        Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveWindow.View.ShowBookmarks = Me.ShowBookMark.Checked
+        WordAddin.AppGlobals.WordApp.ActiveWindow.View.ShowBookmarks = Me.ShowBookMark.Checked
         Dim s = My.Settings
         s.View_ShowBookMark = Me.ShowBookMark.Checked
         s.View_HideMakeTemplateGroup = Me.HideMakeTemplateGroup.Checked

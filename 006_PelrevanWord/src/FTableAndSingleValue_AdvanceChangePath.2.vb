@@ -49,7 +49,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                 Dim total As Integer
                 If changeTable Then
                     '修改所有表格的路径
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.UndoRecord.StartCustomRecord("正在修改的表格：")
+                    WordAddin.AppGlobals.WordApp.UndoRecord.StartCustomRecord("正在修改的表格：")
                     total = _titleInfos.Item1.Count
                     Dim i As Integer = 0
                     For Each t1 In _titleInfos.Item1
@@ -61,13 +61,13 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                             i = i + 1
                             ' The total counts every item, not just the matched ones. With 3
                             ' matches among 10 tables, the status bar shows 1/10, 2/10, 3/10.
-                            Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = String.Format("{0}/{1}", i, total)
+                            WordAddin.AppGlobals.WordApp.StatusBar = String.Format("{0}/{1}", i, total)
                             CChangePath.ChangOneTablePath(t1.Table, newpath, bookname, sheetname)
                         End If
                     Next
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.UndoRecord.EndCustomRecord()
+                    WordAddin.AppGlobals.WordApp.UndoRecord.EndCustomRecord()
                 Else
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.UndoRecord.StartCustomRecord("正在修改的单值：")
+                    WordAddin.AppGlobals.WordApp.UndoRecord.StartCustomRecord("正在修改的单值：")
                     total = _docVariables.Item1.Count
                     '修改所有单值的路径
                     Dim i As Integer = 0
@@ -76,14 +76,14 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                                 Function(x) x.Dir = value.DirName AndAlso x.BookName = value.WorkBookName AndAlso x.SheetName = value.WorkSheetName) IsNot Nothing
                         If flag Then
                             i = i + 1
-                            Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = String.Format("{0}/{1}", i, total)
+                            WordAddin.AppGlobals.WordApp.StatusBar = String.Format("{0}/{1}", i, total)
                             CChangePath.ChangeOneFieldPath(value.Field, newpath, bookname, sheetname)
                         End If
                     Next
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.UndoRecord.EndCustomRecord()
+                    WordAddin.AppGlobals.WordApp.UndoRecord.EndCustomRecord()
                 End If
                 ' Clear the progress text once all items are done.
-                Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.StatusBar = ""
+                WordAddin.AppGlobals.WordApp.StatusBar = ""
                 CToolUtils.NotisFyShow(Nothing, "全部完成！", ToolTipIcon.Info, 200)
             End If
         Catch ex As Exception

@@ -32,11 +32,11 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                         If applyToAll Then
                             ' Documents with 50 or more tables take the bulk XML route. Fewer
                             ' tables are changed one by one.
-                            If Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables.Count >= 50 Then
+                            If WordAddin.AppGlobals.WordApp.ActiveDocument.Tables.Count >= 50 Then
                                 CChangePath.Xml_ChangeTablePathMain(NewPath.Text, Nothing, Nothing)
                             Else
                                 CChangePath.ChangeTablePathMain(
-                                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables,
+                                    WordAddin.AppGlobals.WordApp.ActiveDocument.Tables,
                                     NewPath.Text, Nothing, Nothing)
                             End If
                             remark = ""
@@ -57,11 +57,11 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                         If applyToAll Then
                             ' Here the bulk route starts above 50, so exactly 50 tables go one by
                             ' one.
-                            If Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables.Count > 50 Then
+                            If WordAddin.AppGlobals.WordApp.ActiveDocument.Tables.Count > 50 Then
                                 CChangePath.Xml_ChangeTablePathMain(Nothing, Nothing, NewPath.Text)
                             Else
                                 CChangePath.ChangeTablePathMain(
-                                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Tables,
+                                    WordAddin.AppGlobals.WordApp.ActiveDocument.Tables,
                                     Nothing, Nothing, NewPath.Text)
                             End If
                             remark = ""

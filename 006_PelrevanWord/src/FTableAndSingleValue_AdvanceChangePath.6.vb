@@ -28,7 +28,7 @@ Partial Class FTableAndSingleValue_AdvanceChangePath
                     Me.Report1.DataBind(tableGroups)
                 Else
                     ' A null or empty list shows the blank template instead of rows.
-                    Me.Report1.OpenGyrFile(System.IO.Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, "表格目录.gyr"))
+                    Me.Report1.OpenGyrFile(System.IO.Path.Combine(WordAddin.AppGlobals.TargetPath, "表格目录.gyr"))
                 End If
                 TitleText = ""
             Else
@@ -46,7 +46,7 @@ Partial Class FTableAndSingleValue_AdvanceChangePath
                                                                     Select ADDINDEX = Key.ADDINDEX, ToolBarName = Key.GroupName, TableName = Key.Name, COUNT = grp.Count).ToList()
                     Me.Report1.DataBind(variableGroups)
                 Else
-                    Me.Report1.OpenGyrFile(System.IO.Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.TargetPath, "表格目录.gyr"))
+                    Me.Report1.OpenGyrFile(System.IO.Path.Combine(WordAddin.AppGlobals.TargetPath, "表格目录.gyr"))
                 End If
                 TitleText = ""
             End If

@@ -28,7 +28,7 @@ Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
         Me.Refresh()
         ' Bookmark names are a localized prefix plus the 1-based position, so match 3 jumps to the
         ' prefix followed by "3".
-        Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.GoTo(What:=Microsoft.Office.Interop.Word.WdGoToItem.wdGoToBookmark, Name:=LanguageHelper.getInfo(114652) & _currentPosition)
+        WordAddin.AppGlobals.WordApp.Selection.GoTo(What:=Microsoft.Office.Interop.Word.WdGoToItem.wdGoToBookmark, Name:=LanguageHelper.getInfo(114652) & _currentPosition)
 
     End Sub
 
@@ -47,7 +47,7 @@ Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
         '更新当前位置
         CurrentIndexLabel.Text = LanguageHelper.getInfo(114634) & _currentPosition
         Me.Refresh()
-        Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.GoTo(What:=Microsoft.Office.Interop.Word.WdGoToItem.wdGoToBookmark, Name:=LanguageHelper.getInfo(114652) & _currentPosition)
+        WordAddin.AppGlobals.WordApp.Selection.GoTo(What:=Microsoft.Office.Interop.Word.WdGoToItem.wdGoToBookmark, Name:=LanguageHelper.getInfo(114652) & _currentPosition)
 
     End Sub
 

@@ -19,7 +19,7 @@ Partial Class FTableAndSingleValue_DanzhiShowVariableList
                 Dim rowIndex As Integer = report.CurrentCell.RowIndex
                 Dim variableName As String = CStr(report(rowIndex, 0).Value)
                 Dim variableValue As String = CStr(report(rowIndex, 10).Value)
-                Dim doc As Document = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+                Dim doc As Document = WordAddin.AppGlobals.WordApp.ActiveDocument
                 doc.ActiveWindow.View.ShowBookmarks = False
                 For Each field In doc.Fields
                     code = field.Code.Text
@@ -36,7 +36,7 @@ Partial Class FTableAndSingleValue_DanzhiShowVariableList
                 doc = Nothing
                 If _matchCount > 0 Then
                     ' The jump runs only after at least one bookmark was added in this pass.
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.GoTo(WdGoToItem.wdGoToBookmark, , , ResourceLookup.ResourceStrings.BoxInt(114806))
+                    WordAddin.AppGlobals.WordApp.Selection.GoTo(WdGoToItem.wdGoToBookmark, , , ResourceLookup.ResourceStrings.BoxInt(114806))
                 End If
                 ' A single match leaves nothing to step to, so Next is turned off.
                 If _matchCount = 1 Then

@@ -9,7 +9,7 @@ Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
 
     ''' <summary>Deletes the active document's bookmarks whose name contains the text (the marks of an earlier search).</summary>
     Private Shared Sub DeleteWordBookmark(ByVal nameText As Object)
-        Dim doc As Document = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+        Dim doc As Document = WordAddin.AppGlobals.WordApp.ActiveDocument
         ' Backwards, so deleting does not shift the bookmarks still to visit.
         For i As Integer = doc.Bookmarks.Count To 1 Step -1
             If doc.Bookmarks(i).Name.Contains(CStr(nameText)) Then doc.Bookmarks(i).Delete()
@@ -31,7 +31,7 @@ Partial Public Class FTableAndSingleValue_DanzhiShowVariableList
 
     ''' <summary>Shows (True) or hides the codes of the document's single-value (DocVariable) fields.</summary>
     Private Shared Sub ShowVariableFieldCodes(ByVal show As Boolean)
-        For Each fld As Object In Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Fields
+        For Each fld As Object In WordAddin.AppGlobals.WordApp.ActiveDocument.Fields
             If fld.Type = WdFieldType.wdFieldDocVariable AndAlso CDocVariable.MyTextReg.IsMatch(fld.Code.Text) Then fld.ShowCodes = show
         Next
     End Sub

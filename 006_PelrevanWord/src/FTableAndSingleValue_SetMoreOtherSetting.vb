@@ -26,7 +26,7 @@ Public Class FTableAndSingleValue_SetMoreOtherSetting
         isUpdateHeader = SetUpdateTitle.Checked
         '3.空白列处理
         isBlankCols = SetBlank.Checked
-        Dim aryTabObjs = CBackOpenWordObjects.BackTables(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Selection)
+        Dim aryTabObjs = CBackOpenWordObjects.BackTables(WordAddin.AppGlobals.WordApplication.ActiveDocument, WordAddin.AppGlobals.WordApplication.Selection)
 
         Dim backTables As Microsoft.Office.Interop.Word.Tables = aryTabObjs.Item2
 

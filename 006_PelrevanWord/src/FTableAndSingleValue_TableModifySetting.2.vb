@@ -44,7 +44,7 @@ Partial Class FTableAndSingleValue_TableModifySetting
                             Me.Report1.DataSources.Add(New Reporting.CellDataSource("ExcelData", Me.ReadExcelSheetToTable(sBookPath, sSheetName, Me.AfterJdsBox.Text), Nothing, "Data", "Data"))
                             ' CByte throws OverflowException above 255 columns. That exception is
                             ' reported by the catch block.
-                            Dim targetColumnCount As Byte = CByte(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1).Columns.Count)
+                            Dim targetColumnCount As Byte = CByte(WordAddin.AppGlobals.WordApp.Selection.Tables(1).Columns.Count)
                             Dim sourceColumnCount As Byte = CByte(ADXWordTaskPane_TableArgumentSet.GetVisibleColumnCount(oRange))
                             ' The prompt appears only when the counts differ. Only a Yes answer
                             ' checks ToCustomStyleCheck; No leaves it as it was.
@@ -95,8 +95,8 @@ Partial Class FTableAndSingleValue_TableModifySetting
 
     Private Sub LoadTableTitleInfo(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim tbl As Microsoft.Office.Interop.Word.Table = Nothing
-        If Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables.Count > 0 Then
-            tbl = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1)
+        If WordAddin.AppGlobals.WordApp.Selection.Tables.Count > 0 Then
+            tbl = WordAddin.AppGlobals.WordApp.Selection.Tables(1)
         End If
 
         If tbl Is Nothing Then

@@ -7,7 +7,7 @@ Partial Public Class FTableAndSingleValue_TableModifySetting
     Private Sub HandleTableAction(sender As Object, e As EventArgs) Handles MyBase.Load
         Report1.DetailRows(0).Cells(1).EditType = GetType(ComboBox)
         CToolUtils.ListHaveOpenFiles(ListBox1, "", ADXWordTaskPane_TableArgumentSet.CToolProperties.Read(""))
-        LoadTableTitleInfo(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.Tables(1))
+        LoadTableTitleInfo(WordAddin.AppGlobals.WordApp.Selection.Tables(1))
     End Sub
 
     Private Sub ExportWorkbookToSheet(sender As Object, e As EventArgs) Handles ListBox1.DoubleClick

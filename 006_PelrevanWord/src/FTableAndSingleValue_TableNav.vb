@@ -1,4 +1,4 @@
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports System.Windows.Forms
 Imports System.Drawing
 Imports System.Runtime.InteropServices

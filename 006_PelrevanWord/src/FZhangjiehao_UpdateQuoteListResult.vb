@@ -1,6 +1,6 @@
 Imports Pelrevan.Tools
 Imports DevComponents.DotNetBar
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports WordFieldProcessing
 
 ''' <summary>

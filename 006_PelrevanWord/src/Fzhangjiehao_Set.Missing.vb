@@ -15,7 +15,7 @@ Partial Public Class Fzhangjiehao_Set
     ''' enclosing headings) reads with the chosen settings; empty when no heading is above it.
     ''' </summary>
     Private Sub ApplyReferenceSettings(showStyle As Byte, joinChar As String, titleAddyinhao As Boolean, addInEach As Boolean)
-        Dim app As MSWord.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+        Dim app As MSWord.Application = WordAddin.AppGlobals.WordApplication
         Dim headings As New List(Of MSWord.Paragraph)
         For Each par As MSWord.Paragraph In app.ActiveDocument.Paragraphs
             If par.Range.Start > app.Selection.Start Then Exit For

@@ -42,7 +42,7 @@ Public Class AddinTests
         app.Documents.Open(If(docx, MakeDocx()))
         Dim addin As New Pelrevan.Word.Addin()
         ' AppGlobals takes Word from the first add-in of the process: point it at this one's, as it would be.
-        WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("WordApp").SetValue(Nothing, app)
+        WordAsm.GetType("WordAddin.AppGlobals").GetField("WordApp").SetValue(Nothing, app)
         addin.Start(app)
         Return addin
     End Function
@@ -105,7 +105,7 @@ Public Class AddinTests
         doc.Fields.Add(doc.Range(0, 0), Microsoft.Office.Interop.Word.WdFieldType.wdFieldDocVariable, "Cash")
         Dim nav = Ctl(Of ADXRibbonButton)(addin, "TableNav")
         nav.PerformClick()
-        Dim form = DirectCast(WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("PendingState").GetValue(Nothing), Form)
+        Dim form = DirectCast(WordAsm.GetType("WordAddin.AppGlobals").GetField("PendingState").GetValue(Nothing), Form)
         Dim tags = Function() DirectCast(Member(form, "TreeView1"), TreeView).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Tag).ToList()
         Assert.True(WaitFor(Function() tags().Count = 1), "no table listed")
         Assert.Equal("nobook.xlsx", DirectCast(tags()(0), CWordTableTitleInfo).BookName)

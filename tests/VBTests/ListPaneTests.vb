@@ -112,7 +112,7 @@ Public Class ListPaneTests
     <UiFact>
     Public Sub AddNotesSchemeIsListedAndDeleted()
         StartWord(MakeDocx("x"))
-        Dim db As Object = WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("SqlClient").GetValue(Nothing).GetConnection("SystemConfig")
+        Dim db As Object = WordAsm.GetType("WordAddin.AppGlobals").GetField("SqlClient").GetValue(Nothing).GetConnection("SystemConfig")
         db.Ado.ExecuteCommand("INSERT INTO AddNoteSpecialItemRelation (FangAn, ReportItem, NotesItem) VALUES ('T14', 'Cash', 'Cash note')")
         ' Not shown: its Load opens layout files whose names are emptied in the code, and stops there.
         Dim pane As New Pelrevan.Word.ADXWordTaskPane_AddNotesZhuShihao()

@@ -37,7 +37,7 @@ Public Class PublicDataTests
         Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
         Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
         StartWord(Nothing)
-        WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("ActiveSession").SetValue(Nothing, New CSqlconfig.NetWorkSugarDb().DB)
+        WordAsm.GetType("WordAddin.AppGlobals").GetField("ActiveSession").SetValue(Nothing, New CSqlconfig.NetWorkSugarDb().DB)
         ' The pane's statement load: the companies by stock code, then one table per statement.
         Dim load = WordAsm.GetType("CompanyFinance.ReportLoader").GetMethods().Single(Function(m) m.Name = "LoadReportsAsync" AndAlso m.GetParameters()(0).ParameterType Is GetType(List(Of String)))
         Dim tables = DirectCast(load.Invoke(Nothing, {New List(Of String) From {"000999"}, New List(Of Date) From {New Date(2023, 12, 31)}, CByte(1)}), Task(Of Dictionary(Of Byte, DataTable)))
@@ -52,7 +52,7 @@ Public Class PublicDataTests
         Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
         Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
         StartWord(Nothing)
-        Dim session = WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("ActiveSession")
+        Dim session = WordAsm.GetType("WordAddin.AppGlobals").GetField("ActiveSession")
         session.SetValue(Nothing, Nothing)
         Settings()("TaskPane_PelrevanPublicDataShown") = True
         Settings()("PublicData_DateList") = "2000-12-31"
@@ -80,7 +80,7 @@ Public Class PublicDataTests
         Dim pane As New Pelrevan.Word.ADXWordTaskPane_PelrevanPublicData()
         Try
             pane.Show() ' its load checks the saved custom dates in their list and opens the data server's session
-            Assert.True(WaitFor(Function() WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("ActiveSession").GetValue(Nothing) IsNot Nothing))
+            Assert.True(WaitFor(Function() WordAsm.GetType("WordAddin.AppGlobals").GetField("ActiveSession").GetValue(Nothing) IsNot Nothing))
             DirectCast(Member(pane, "SearchAccountRadio"), Norneto.Windows.Forms.RadioButton).Checked = True
             Dim seen = Boxes.Count
             DirectCast(Member(pane, "SearchInfo"), DevComponents.DotNetBar.ButtonX).PerformClick()

@@ -134,7 +134,7 @@ Public Class TableDialogTests
         StartWord(Nothing)
         Dim a = MakePdf("a.pdf", "A1", "A2"), b = MakePdf("b.pdf", "B1")
         ' The add-in's folder name keeps an unstripped "file:" (an emptied literal): its work folders are made where that path leads.
-        Dim processed = CStr(WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("ProcessedPath").GetValue(Nothing))
+        Dim processed = CStr(WordAsm.GetType("WordAddin.AppGlobals").GetField("ProcessedPath").GetValue(Nothing))
         Dim outDir = Path.Combine(processed, "PdfFile001")
         Directory.CreateDirectory(Path.Combine(processed, "PdfConvert"))
         Directory.CreateDirectory(outDir)

@@ -47,7 +47,7 @@ Public Module TestSupport
             moduleType.GetField("<CurrentInstance>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, addin)
         End If
         moduleType.GetField("<HostApplication>k__BackingField", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(addin, word)
-        Dim globals = WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals")
+        Dim globals = WordAsm.GetType("WordAddin.AppGlobals")
         globals.GetField("WordApp").SetValue(Nothing, word)
         globals.GetField("SqlClient").SetValue(Nothing, New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB)
         Return word

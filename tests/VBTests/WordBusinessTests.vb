@@ -118,7 +118,7 @@ Public Class WordBusinessTests
     Public Sub FormulaValidationFailsAnEqualityWhoseAmountsDiffer()
         StartWord(MakeDocx(("", {New String() {"x"}})))
         Dim plan = "p" & Guid.NewGuid().ToString("N"), saved = "s" & plan
-        Dim db = DirectCast(WordAsm.GetType("Pq8E0XGGov49QmYO0j.AppGlobals").GetField("SqlClient").GetValue(Nothing), SqlSugar.SqlSugarClient).GetConnection("Jiaoyan")
+        Dim db = DirectCast(WordAsm.GetType("WordAddin.AppGlobals").GetField("SqlClient").GetValue(Nothing), SqlSugar.SqlSugarClient).GetConnection("Jiaoyan")
         db.Ado.ExecuteCommand("insert into JiaoyanExcelItems(FangAnName,ArgumentId,Amout,Account) values(@s,'[1]','1200',@p)", New SqlSugar.SugarParameter("@s", saved), New SqlSugar.SugarParameter("@p", plan))
         db.Ado.ExecuteCommand("insert into JiaoyanWordItems(FangAnName,ArgumentId,Amout,Account) values(@s,'[2]','1300',@p),(@s,'[3]','1200',@p)", New SqlSugar.SugarParameter("@s", saved), New SqlSugar.SugarParameter("@p", plan))
         db.Ado.ExecuteCommand("insert into JiaoyanFormula(FangAnName,Formula,SelectItem) values(@p,'[1]==[2]',1),(@p,'[1]==[3]',1)", New SqlSugar.SugarParameter("@p", plan))

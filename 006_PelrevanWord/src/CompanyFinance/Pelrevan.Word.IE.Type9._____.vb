@@ -36,7 +36,7 @@ Partial Friend Module ReportLoader
             Await Task.Run(AddressOf builder.BuildFinancialIndexTable)
 
             ' Reached only after all four builds have completed.
-            Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession.Close()
+            WordAddin.AppGlobals.ActiveSession.Close()
             Return builder.Tables
         Catch ex As Exception
             MessageBox.Show(ex.ToString(), "", MessageBoxButtons.OK, MessageBoxIcon.Hand)

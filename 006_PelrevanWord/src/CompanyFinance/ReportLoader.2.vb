@@ -6,7 +6,7 @@ Imports System.Threading.Tasks
 Imports System.Runtime.CompilerServices
 Imports System.Linq.Expressions
 Imports Pelrevan.Common.CHangyeData
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Namespace Global.CompanyFinance
     Partial Module ReportLoader

@@ -41,7 +41,7 @@ Namespace Global.CompanyFinance
                 Dim sqlWhere As ISugarQueryable(Of CCompany) = Nothing
                 Dim dic As New Dictionary(Of Byte, DataTable)
 
-                Dim CurrentSqlSugarClient As SqlSugarClient = CType(Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession, SqlSugarClient)
+                Dim CurrentSqlSugarClient As SqlSugarClient = CType(WordAddin.AppGlobals.ActiveSession, SqlSugarClient)
 
                 ' The industry pattern is tested first, so text matching both patterns filters by
                 ' industry category.

@@ -8,7 +8,7 @@ Partial Module ReportLoader
     ''' <summary>The company whose serial number is serialNo, or Nothing.</summary>
     Private Function FindCompany(serialNo As String) As CCompany
         If serialNo Is Nothing Then Return Nothing
-        Dim db As SqlSugarClient = CType(Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession, SqlSugarClient)
+        Dim db As SqlSugarClient = CType(WordAddin.AppGlobals.ActiveSession, SqlSugarClient)
         Return db.Queryable(Of CCompany)().Where(Function(c) c.serialNo = serialNo).First()
     End Function
 
@@ -40,7 +40,7 @@ Partial Module ReportLoader
 
     ''' <summary>Puts text at the Word selection (the report text the user picked).</summary>
     Public Function JYj0NxfXYZ(text As String) As Task
-        If Not String.IsNullOrEmpty(text) Then Pq8E0XGGov49QmYO0j.AppGlobals.App.Selection.TypeText(text)
+        If Not String.IsNullOrEmpty(text) Then WordAddin.AppGlobals.App.Selection.TypeText(text)
         Return Task.CompletedTask
     End Function
 
@@ -72,7 +72,7 @@ Partial Module ReportLoader
         End Sub
 
         Private Sub Build(Of T As CReport)(key As Byte)
-            Dim db As SqlSugarClient = CType(Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession, SqlSugarClient)
+            Dim db As SqlSugarClient = CType(WordAddin.AppGlobals.ActiveSession, SqlSugarClient)
             Dim records As List(Of T) = db.Queryable(Of T)().Where(WhereClause).OrderBy(OrderByClause).ToList()
             Tables(key) = DataPivot.ToPivotTable(records,
                                                 Function(r) CompanyName(r.companyId) & " " & r.day.ToString("yyyy-MM-dd"),

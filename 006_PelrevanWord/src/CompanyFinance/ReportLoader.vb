@@ -59,7 +59,7 @@ Partial Module ReportLoader
     ''' </summary>
     Public Function FindCompaniesBySerialNos(ByVal serialNolist As List(Of String)) As List(Of Pelrevan.Common.CHangyeData.CCompany)
         ' The query runs only at ToList, against the current ActiveSession.
-        Dim result = Pq8E0XGGov49QmYO0j.AppGlobals.ActiveSession.Queryable(Of CHangyeData.CCompany)() _
+        Dim result = WordAddin.AppGlobals.ActiveSession.Queryable(Of CHangyeData.CCompany)() _
        .Select(Function(e) e).Where(Function(e) serialNolist.Contains(e.serialNo)).Distinct
         Return result.ToList
 

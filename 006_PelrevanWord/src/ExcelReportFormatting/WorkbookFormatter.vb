@@ -9,8 +9,8 @@ Namespace Global.ExcelReportFormatting
             If Not isOpen Then
                 Exit Sub
             End If
-            Pq8E0XGGov49QmYO0j.AppGlobals.SelectedItem.Caption = "已取消操作......"
-            Pq8E0XGGov49QmYO0j.AppGlobals.SelectedItem.Caption = "用户取消操作......"
+            WordAddin.AppGlobals.SelectedItem.Caption = "已取消操作......"
+            WordAddin.AppGlobals.SelectedItem.Caption = "用户取消操作......"
             Dim tuple = CExcelOpenUtils.GetExcelWorkBook(excelFilePath, False, False)
             Dim app As Excel.Workbook = tuple.Item1
             Dim isSumClose As Boolean = Not tuple.Item2
@@ -31,7 +31,7 @@ Namespace Global.ExcelReportFormatting
                     '遍历所有工作表
                     For Each sheet In .Worksheets
                         index = index + 1
-                        Pq8E0XGGov49QmYO0j.AppGlobals.SelectedItem.Caption = $"提示:正在对表{sheet.Name}进行处理，当前第{index}/{sheetCount}表"
+                        WordAddin.AppGlobals.SelectedItem.Caption = $"提示:正在对表{sheet.Name}进行处理，当前第{index}/{sheetCount}表"
                         ' Lets the progress caption repaint during the long loop.
                         System.Windows.Forms.Application.DoEvents()
 

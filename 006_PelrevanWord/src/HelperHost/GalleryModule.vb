@@ -4,14 +4,14 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports AddinExpress.MSO
 Imports Pelrevan.Tools
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 
 Namespace Global.HelperHost
     Module GalleryModule
         ''' <summary>
         ''' The folder is resolved once, when the module is first used.
         ''' </summary>
-        Private ImageFolder As Object = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(81946)))
+        Private ImageFolder As Object = Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(81946)))
 
         Public Function ListMatchingFiles(ByVal extension As Object) As List(Of String)
             Dim str As String = CStr(extension)
@@ -66,12 +66,12 @@ Namespace Global.HelperHost
                                 With rbb
                                     ' The icon is looked up in order: the file named in the table,
                                     ' then the caption plus the suffix, then one default file.
-                                    If dict.ContainsKey(caption) AndAlso File.Exists(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(102638)), dict(caption))) Then
-                                        iconURL = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(102638)), dict(caption))
-                                    ElseIf File.Exists(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(102638)), caption & CStr(ResourceLookup.ResourceStrings.BoxInt(83196)))) Then
-                                        iconURL = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(102638)), caption & CStr(ResourceLookup.ResourceStrings.BoxInt(83196)))
+                                    If dict.ContainsKey(caption) AndAlso File.Exists(Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(102638)), dict(caption))) Then
+                                        iconURL = Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(102638)), dict(caption))
+                                    ElseIf File.Exists(Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(102638)), caption & CStr(ResourceLookup.ResourceStrings.BoxInt(83196)))) Then
+                                        iconURL = Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(102638)), caption & CStr(ResourceLookup.ResourceStrings.BoxInt(83196)))
                                     Else
-                                        iconURL = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(142638)))
+                                        iconURL = Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(142638)))
                                     End If
                                     .Size = ADXRibbonXControlSize.Large
                                     ' Image.FromFile keeps the source file locked until the image
@@ -99,7 +99,7 @@ Namespace Global.HelperHost
                     With CType(gallery, ADXRibbonGallery)
                         .Items.Clear()
                         For Each dataRow As DataRow In src
-                            iconPath = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(63452)), dataRow.Field(Of String)(CStr(ResourceLookup.ResourceStrings.BoxInt(142900))).ToString())
+                            iconPath = Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(63452)), dataRow.Field(Of String)(CStr(ResourceLookup.ResourceStrings.BoxInt(142900))).ToString())
                             If File.Exists(iconPath) Then
                                 Dim itemControl As New ADXRibbonButton()
                                 With itemControl
@@ -110,7 +110,7 @@ Namespace Global.HelperHost
                                     ' suffix names the glyph.
                                     .Caption = Path.GetFileNameWithoutExtension(iconPath).Split(New Char() {"-"c})(1)
                                     .ScreenTip = iconPath
-                                    .Glyph = Image.FromFile(Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(103882)), Path.GetFileNameWithoutExtension(iconPath).Split(New Char() {"-"c})(0) & CStr(ResourceLookup.ResourceStrings.BoxInt(83196))))
+                                    .Glyph = Image.FromFile(Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(103882)), Path.GetFileNameWithoutExtension(iconPath).Split(New Char() {"-"c})(0) & CStr(ResourceLookup.ResourceStrings.BoxInt(83196))))
                                 End With
                                 .Items.Add(itemControl)
                             End If

@@ -155,8 +155,8 @@ Namespace Global.NumberConversion
                     CToolUtils.NotisFyShow(Nothing, ResourceStrings.BoxInt(120416), ToolTipIcon.Error, 200)
                     Return
                 End If
-                Dim app As Word.Application = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp, Word.Application)
-                CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+                Dim app As Word.Application = CType(WordAddin.AppGlobals.WordApp, Word.Application)
+                CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApp)
                 ' Every edit up to EndCustomRecord becomes a single undo step.
                 app.UndoRecord.StartCustomRecord(ResourceStrings.BoxInt(34044))
 
@@ -186,11 +186,11 @@ Namespace Global.NumberConversion
                     CToolUtils.NotisFyShow(Nothing, ResourceStrings.BoxInt(120442), ToolTipIcon.Error, 200)
                 End If
                 app.UndoRecord.EndCustomRecord()
-                CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+                CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
                 app = Nothing
 
             Catch ex As Exception
-                CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApp)
+                CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)
                 MessageBox.Show(ex.ToString, ResourceStrings.BoxInt(12134), MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End Sub
@@ -221,7 +221,7 @@ Namespace Global.NumberConversion
                     .Replacement.Text = ""
                     .Forward = True
                     .Execute()
-                    Dim curSel As Word.Selection = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp, Word.Application).Selection
+                    Dim curSel As Word.Selection = CType(WordAddin.AppGlobals.WordApp, Word.Application).Selection
                     selEnd = curSel.End
                     newText = num.Split("|"c)(1)
                     ' Accumulated over all replacements; it is negative when the converted texts
@@ -236,7 +236,7 @@ Namespace Global.NumberConversion
                 wordSel.SetRange(CInt(selEnd + Len(newText) - Len(oldText)), CInt(rngEnd + offset))
             Next
             ' Collapses the selection so the last replaced text is not left selected.
-            CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp, Word.Application).Selection.Move()
+            CType(WordAddin.AppGlobals.WordApp, Word.Application).Selection.Move()
         End Sub
     End Module
 End Namespace

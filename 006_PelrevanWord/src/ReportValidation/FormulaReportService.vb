@@ -7,10 +7,10 @@ Imports Pelrevan.Word.CSystem_Table
 Imports DocumentFormat.OpenXml.Wordprocessing
 Imports DynamicExpresso
 Imports OfficeOpenXml
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports SqlSugar
 Imports CJiaoyanFormula = Pelrevan.Word.CSystem_Table.CJiaoyanFormula
-Imports CInstance = Pq8E0XGGov49QmYO0j.AppGlobals
+Imports CInstance = WordAddin.AppGlobals
 
 Namespace Global.ReportValidation
     Module FormulaReportService

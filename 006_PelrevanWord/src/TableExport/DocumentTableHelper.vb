@@ -76,7 +76,7 @@ Module DocumentTableHelper
                                _cellsInfo = _tablesInfo.SelectMany(Function(N) CType(N, CExcelTable).CellsValue, Function(N, C) New With {.N = N, .C = C, .Text = Replace(Replace(C.CellText, "月", ""), "年", "")}).Select(Function(N) New CTableCellsInfo With {.CellText = If(Len(N.Text) > 0, Pelrevan.Common.CToolUtils.ShitongZero.Replace(N.Text, CStr(0)), 0), .ColIndex = N.C.ColIndex, .GridspanCount = N.C.GridspanCount, .RowIndex = N.C.RowIndex, .SortCellText = N.C.SortCellText, .TableIndex = $"{CType(N.N, CExcelTable).TableIndex}", .TitleCount = N.N.TitleCount, .VMergeCell = N.C.VMergeCell, .VMergeCount = N.C.VMergeCount, .VMergeStart = N.C.VMergeStart, .WordCoIndex = N.C.WordCoIndex, .XmlShowCell = N.C.XmlShowCell, .TablePreText = _dicAllTableBeforeTitle(CType(N.N, CExcelTable).TableIndex), .FangAnName = fangAnName, .ProjectName = projectName}).ToList()
                            End Sub)
             If _cellsInfo IsNot Nothing Then
-                Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("")
+                Dim db As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("")
                 ' Rows for this project and plan are removed before the insert, so running this
                 ' again replaces them instead of duplicating them.
                 db.Deleteable(Of CTableCellsInfo)().Where(Function(x) x.ProjectName.Equals(projectName) AndAlso x.FangAnName.Equals(fangAnName)).ExecuteCommand()
@@ -104,7 +104,7 @@ Module DocumentTableHelper
                                Dim safeFangAnName = Replace(fangAnName, "'", "''")
                                Dim _cellsInfo As List(Of CDetailAndTotalDif) = Nothing
                                Dim sql As String = String.Format(ResourceLookup.ResourceStrings.BoxInt(144408), safeProjectName, safeFangAnName, safeProjectName, safeFangAnName, safeProjectName, safeFangAnName, safeProjectName, safeFangAnName, safeProjectName, safeFangAnName)
-                               Dim db As SqlSugarProvider = Pq8E0XGGov49QmYO0j.AppGlobals.SqlClient.GetConnection("")
+                               Dim db As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("")
                                _cellsInfo = db.SqlQueryable(Of CDetailAndTotalDif)(sql).ToList()
                                ' The first query is read before this project's and plan's
                                ' comparison rows are deleted. The later queries then add to the

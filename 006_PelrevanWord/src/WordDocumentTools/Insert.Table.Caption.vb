@@ -18,7 +18,7 @@ Partial Module WordFieldHelpers
         Await System.Threading.Tasks.Task.Run(Sub()
                            ' Opened here and closed after the field loops, so every edit below
                            ' undoes as a single step.
-                           Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.UndoRecord.StartCustomRecord(GetResourceString(93638))
+                           WordAddin.AppGlobals.WordApp.UndoRecord.StartCustomRecord(GetResourceString(93638))
                            ' Tables are the denominator for both the title and the link progress
                            ' messages.
                            Dim total As Integer = doc.Tables.Count
@@ -34,8 +34,8 @@ Partial Module WordFieldHelpers
                                    NormalizeTableTitle(docTable)
                                End If
                                ' 选中表格，检查其中的链接域
-                               Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.Selection.SetRange(currentTable.Range.Start + 1, currentTable.Range.End + 1)
-                               Dim app As Microsoft.Office.Interop.Word.Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp
+                               WordAddin.AppGlobals.WordApp.Selection.SetRange(currentTable.Range.Start + 1, currentTable.Range.End + 1)
+                               Dim app As Microsoft.Office.Interop.Word.Application = WordAddin.AppGlobals.WordApp
                                ' The selection starts one character inside the table; only its
                                ' first field is checked, and only if it is a LINK field matching
                                ' the pattern.
@@ -71,7 +71,7 @@ Partial Module WordFieldHelpers
                                    fieldCount += 1
                                End If
                            Next
-                           Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.UndoRecord.EndCustomRecord()
+                           WordAddin.AppGlobals.WordApp.UndoRecord.EndCustomRecord()
                            ' An empty string clears the status bar text.
                            doc.Application.StatusBar = ""
         End Sub)

@@ -24,7 +24,7 @@ Partial Module WordFieldHelpers
 
     Private Function ReadReferences(style As Byte, addYinhao As Boolean) As List(Of BookmarkUpdate)
         Dim lst As New List(Of BookmarkUpdate)
-        Dim doc As Word.Document = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+        Dim doc As Word.Document = WordAddin.AppGlobals.WordApp.ActiveDocument
         For Each myfield As Word.Field In doc.Fields
             Dim code As String = myfield.Code.Text
             If Not DirectCast(FieldPattern, Regex).IsMatch(code) Then Continue For

@@ -12,7 +12,7 @@ Partial Module WordFieldHelpers
 
     Private Function ReferenceFields() As List(Of Word.Field)
         Dim result As New List(Of Word.Field)
-        For Each myfield As Word.Field In Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Fields
+        For Each myfield As Word.Field In WordAddin.AppGlobals.WordApp.ActiveDocument.Fields
             If DirectCast(FieldPattern, Regex).IsMatch(myfield.Code.Text) Then result.Add(myfield)
         Next
         Return result
@@ -46,7 +46,7 @@ Partial Module WordFieldHelpers
     ''' the text before and after, Fail when the bookmark is gone.
     ''' </summary>
     Public Function ZhangJieHaoUpdate(showStyle As Byte, joinChar As String, titleAddyinhao As Boolean, addInEach As Boolean) As List(Of BookmarkUpdate)
-        Dim doc As Word.Document = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+        Dim doc As Word.Document = WordAddin.AppGlobals.WordApp.ActiveDocument
         Dim headings As New List(Of (Level As Integer, Number As String, Title As String, Start As Integer))
         For Each par As Word.Paragraph In doc.Paragraphs
             Dim level As Integer = CInt(par.OutlineLevel)

@@ -22,7 +22,7 @@ Module WordFieldHelpers
 
     Private Function getAllBookmarks() As List(Of String)
         Dim str As New List(Of String)
-        Dim bms As Word.Bookmarks = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Bookmarks
+        Dim bms As Word.Bookmarks = WordAddin.AppGlobals.WordApp.ActiveDocument.Bookmarks
 
         For Each bm As Word.Bookmark In bms
             If bm.Name.Contains(My.Resources.msg130960) Then str.Add(bm.Name)
@@ -40,7 +40,7 @@ Module WordFieldHelpers
             With outList
                 ' Scans every field in the active document. Only the matched part of the field
                 ' code is kept, not the whole code.
-                For Each myfield As Word.Field In Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument.Fields
+                For Each myfield As Word.Field In WordAddin.AppGlobals.WordApp.ActiveDocument.Fields
                     Dim text As String = myfield.Code.Text
                     If DirectCast(FieldPattern, Regex).IsMatch(text) Then
                         text = DirectCast(FieldPattern, Regex).Match(text).Value
@@ -172,7 +172,7 @@ Module WordFieldHelpers
     ''' although the pattern itself ignores case. No match returns Nothing.
     ''' </summary>
     Public Function GetDefinPos(ByVal Str As Object) As List(Of String)
-        Dim document As Word.Document = Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument
+        Dim document As Word.Document = WordAddin.AppGlobals.WordApp.ActiveDocument
         Dim lst As New List(Of String)
         With document
             For Each myfield As Word.Field In .Fields
@@ -191,7 +191,7 @@ Module WordFieldHelpers
 
     Public Sub GoToBookmark(Str As Object)
         Dim exists As Boolean
-        With CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApp.ActiveDocument, Word.Document)
+        With CType(WordAddin.AppGlobals.WordApp.ActiveDocument, Word.Document)
             ' The GoTo runs only when the bookmark exists, so a missing name does nothing.
             exists = .Bookmarks.Exists(Str)
             If exists Then

@@ -39,11 +39,11 @@ Partial Module WordDocumentFormatter
                 tableAdd00 = .TableAdd00
                 tableRound2 = .TableRound2
             End With
-            With CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, Word.Application)
+            With CType(WordAddin.AppGlobals.WordApplication, Word.Application)
                 ' Groups every edit of this run into one undo step, ended after the selection or
                 ' cells are processed.
                 .UndoRecord.StartCustomRecord(CStr(GetResourceString(33504)))
-                CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+                CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApplication)
                 ' A plain text selection is handled as text. Any other selection inside a table is
                 ' handled cell by cell.
                 If .Selection.Type = Word.WdSelectionType.wdSelectionNormal Then
@@ -53,15 +53,15 @@ Partial Module WordDocumentFormatter
                 Else
                     CToolUtils.NotisFyShow(Nothing, CStr(GetResourceString(120442)), ToolTipIcon.Error, 200)
                 End If
-                CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+                CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
                 .UndoRecord.EndCustomRecord()
             End With
         Catch ex As Exception
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication) '确保一定完成
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication) '确保一定完成
             MessageBox.Show(ex.ToString, CStr(GetResourceString(12134)), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Restores screen updating and alerts on both the success and the failure path.
-            CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+            CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
         End Try
     End Sub
 
@@ -69,7 +69,7 @@ Partial Module WordDocumentFormatter
     Private Sub FormatTable(Cells As Word.Cells, isExportOnlyNum As Boolean, tableAdd00 As Boolean, tableRound2 As Boolean)
         Dim rng As Word.Range
         Dim text As String
-        With CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, Word.Application)
+        With CType(WordAddin.AppGlobals.WordApplication, Word.Application)
             For Each cell As Word.Cell In Cells
                 ' Word.Cells can be enumerated directly, so each selected cell is visited once.
                 rng = .ActiveDocument.Range(cell.Range.Start, cell.Range.End - 1)    '去除末尾单元格自带的回车符
@@ -107,7 +107,7 @@ Partial Module WordDocumentFormatter
                 .Forward = True
                 .Execute()
                 ' Executing Find on the selection moves the selection onto the found text.
-                sel = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Selection
+                sel = WordAddin.AppGlobals.WordApplication.Selection
                 findEnd = sel.End
                 If Not onlyFloatNums.Contains(CStr(numstr.Last)) Then
                     partCol = PartNumReg.Matches(numstr)
@@ -131,7 +131,7 @@ Partial Module WordDocumentFormatter
             rng.SetRange(CInt(findEnd + Len(newText) - Len(numstr)), CInt(selEnd + offset))
         Next
         ' Collapses the selection so the last found number is not left selected.
-        Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Selection.Move()
+        WordAddin.AppGlobals.WordApplication.Selection.Move()
         CBackOpenWordObjects.DeletePelrevanOldSelectBM()
     End Sub
 

@@ -12,7 +12,7 @@ Module WordTableHelper
     <MethodImpl(MethodImplOptions.NoInlining)>
     Public Function CheckTableTitles(ByVal isJustCheck As Boolean, Optional Heading_listWarning As List(Of String) = Nothing) As (Is_Need_Showlist As Boolean, Heading_ErrList As List(Of String))
         Try
-            Dim App_Word As Application = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication
+            Dim App_Word As Application = WordAddin.AppGlobals.WordApplication
             Dim WD_Tables As Tables
             Dim WD_Table As Table
             With App_Word

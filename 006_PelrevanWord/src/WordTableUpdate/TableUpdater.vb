@@ -6,7 +6,7 @@ Imports Pelrevan.Common
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Word
 Imports NPOI.SS.UserModel
-Imports Pq8E0XGGov49QmYO0j
+Imports WordAddin
 Imports ResourceLookup
 Imports Application = Microsoft.Office.Interop.Word.Application
 Imports Bookmark = Microsoft.Office.Interop.Word.Bookmark
@@ -53,7 +53,7 @@ Namespace Global.WordTableUpdate
         ''' 清除所有表格的标题，返回处理的表格个数
         ''' </summary>
         Public Function ProcessDocumentTables(ByVal sender As Object) As Integer
-            Dim aWordApp As Application = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, Application)
+            Dim aWordApp As Application = CType(WordAddin.AppGlobals.WordApplication, Application)
             Dim NumWordTableCount As Integer = CType(sender, Tables).Count
             Dim UpdateCount As Integer
             For Each wWordTable As Table In CType(sender, Tables)
@@ -420,7 +420,7 @@ Namespace Global.WordTableUpdate
             Dim aMessage As String
 
             If Not aRange.Item2 Then
-                If CBackOpenWordObjects.BackTables(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.Selection).Item2.Count > 1 Then
+                If CBackOpenWordObjects.BackTables(WordAddin.AppGlobals.WordApplication.ActiveDocument, WordAddin.AppGlobals.WordApplication.Selection).Item2.Count > 1 Then
                     aMessage = String.Format(ResourceStrings.BoxInt(150970), ResourceStrings.BoxInt(57678), ResourceStrings.BoxInt(57678), ResourceStrings.BoxInt(57678))
                 Else
                     aMessage = String.Format(ResourceStrings.BoxInt(151084), ResourceStrings.BoxInt(57678), ResourceStrings.BoxInt(57678), ResourceStrings.BoxInt(57678))
@@ -435,20 +435,20 @@ Namespace Global.WordTableUpdate
                 If aResult = DialogResult.Cancel Then Return
                 If aResult = DialogResult.Yes Then
                     '备份文档
-                    Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument.Save()
-                    Dim DocPath As String = Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.ActiveDocument.FullName
+                    WordAddin.AppGlobals.WordApplication.ActiveDocument.Save()
+                    Dim DocPath As String = WordAddin.AppGlobals.WordApplication.ActiveDocument.FullName
                     ' The backup file name carries the current time, and File.Copy overwrites a
                     ' file of the same name.
-                    Dim BackupPath As String = Path.Combine(Pq8E0XGGov49QmYO0j.AppGlobals.ProcessedPath, ResourceStrings.BoxInt(79464), String.Format(ResourceStrings.BoxInt(79480), Path.GetFileNameWithoutExtension(DocPath), Date.Now.ToString(ResourceStrings.BoxInt(79510)), Path.GetExtension(DocPath)))
+                    Dim BackupPath As String = Path.Combine(WordAddin.AppGlobals.ProcessedPath, ResourceStrings.BoxInt(79464), String.Format(ResourceStrings.BoxInt(79480), Path.GetFileNameWithoutExtension(DocPath), Date.Now.ToString(ResourceStrings.BoxInt(79510)), Path.GetExtension(DocPath)))
                     File.Copy(DocPath, BackupPath, True)
                 End If
             End If
 
             ' Index 0 holds the unlinked field count and index 1 the cleared table count.
             Counts = New Integer(2) {}
-            Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+            Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApplication)
             ' All unlinking falls into one custom undo record, so a single undo reverses it.
-            Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.UndoRecord.StartCustomRecord(ResourceStrings.BoxInt(18268))
+            WordAddin.AppGlobals.WordApplication.UndoRecord.StartCustomRecord(ResourceStrings.BoxInt(18268))
 
             Dim FieldsTask As Task
             Dim TablesTask As Task
@@ -480,8 +480,8 @@ Namespace Global.WordTableUpdate
 
             ' Both tasks are waited for before the undo record is closed and alerts are restored.
             Task.WaitAll(New Task() {FieldsTask, TablesTask})
-            Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication.UndoRecord.EndCustomRecord()
-            Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+            WordAddin.AppGlobals.WordApplication.UndoRecord.EndCustomRecord()
+            Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
 
             ' The notice appears only when the two counts together exceed one.
             If Counts.Sum() > 1 Then
@@ -493,7 +493,7 @@ Namespace Global.WordTableUpdate
         '''     更新文档中的表格（全部或选中的表格）
         ''' </summary>
         Public Async Function UpdateAllTablesAsync(ByVal UpdateVariables As Boolean, Optional ByVal AllTables As Boolean = False) As Task(Of List(Of CUpdateErrorResult))
-            Dim aWordApp As Application = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, Application)
+            Dim aWordApp As Application = CType(WordAddin.AppGlobals.WordApplication, Application)
             Try
                 ' This exit and the declined prompt both return Nothing instead of a list, so
                 ' callers must test for Nothing.
@@ -544,7 +544,7 @@ Namespace Global.WordTableUpdate
 
                 aWordApp.StatusBar = ""
                 aWordApp.Selection.MoveDown(WdUnits.wdParagraph, 1, Missing.Value)
-                Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+                Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
 
                 If NumWordTableCount > 1 Then
                     Pelrevan.Word.CToolUtils.NotisFyShow(Nothing, String.Format(ResourceStrings.BoxInt(151508), NumWordTableCount, List_ErrorResult.Count, aStopwatch.Elapsed.Minutes, aStopwatch.Elapsed.Seconds), ToolTipIcon.Info, 200)
@@ -555,13 +555,13 @@ Namespace Global.WordTableUpdate
                 Return List_ErrorResult
 
             Catch ex As Exception
-                Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+                Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
                 MessageBox.Show(ex.ToString, "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return Nothing
             Finally
                 ' Alerts are turned back on in Finally as well, so they are restored whichever
                 ' path leaves the method.
-                Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+                Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
             End Try
         End Function
 
@@ -573,8 +573,8 @@ Namespace Global.WordTableUpdate
             Dim NumWordTable As Tables = aTables
             Dim NumWordTableCount = NumWordTable.Count
 
-            Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(False, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
-            Dim aWordApp As Application = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, Application)
+            Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApplication)
+            Dim aWordApp As Application = CType(WordAddin.AppGlobals.WordApplication, Application)
 
             ' Document variables are refreshed here only when more than one table is being
             ' updated. They get their own undo record, ahead of the one for the tables.
@@ -676,7 +676,7 @@ Namespace Global.WordTableUpdate
             aWordApp.StatusBar = ""
             aWordApp.UndoRecord.EndCustomRecord()
             aWordApp = Nothing
-            Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(True, Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication)
+            Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
             Return List_ErrorResult
         End Function
 
@@ -685,7 +685,7 @@ Namespace Global.WordTableUpdate
         ''' </summary>
         Private Async Function UpdateDocumentXmlAsync(ByVal UpdateVariables As Boolean) As Task(Of List(Of CUpdateErrorResult))
             Dim List_ErrorResult As New List(Of CUpdateErrorResult)
-            Dim aWordApp As Application = CType(Pq8E0XGGov49QmYO0j.AppGlobals.WordApplication, Application)
+            Dim aWordApp As Application = CType(WordAddin.AppGlobals.WordApplication, Application)
             Dim aWordDoc As Document = aWordApp.ActiveDocument
             Dim DocFullName As String = aWordDoc.FullName
             ' The work is done on a copy, which is written over the original path at the end; the

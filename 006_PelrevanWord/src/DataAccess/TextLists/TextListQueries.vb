@@ -1,7 +1,7 @@
 Imports Pelrevan.Word
 Imports Pelrevan.Word.CSystem_Table
 Imports SqlSugar
-Imports Pq8E0XGGov49QmYO0j.AppGlobals
+Imports WordAddin.AppGlobals
 
 Namespace Global.DataAccess.TextLists
     Module TextListQueries

@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
-Namespace Global.Pq8E0XGGov49QmYO0j
+Namespace Global.WordAddin
     Friend Module AppGlobals
         ''' <summary>
         ''' Module fields initialise on first access, so the add-in instance and its Word
