@@ -268,7 +268,7 @@ Partial Public Class Addin
         AllTablesInfos.ToggleButton = True
         TableCalculate.ToggleButton = True
         PageBackground.ToggleButton = True
-        ' OnBreakPageButtonClick (Addin.16.vb) tells these buttons apart by their captions.
+        ' OnBreakPageButtonClick (Addin.BreakPageButtonClick.vb) tells these buttons apart by their captions.
         SearchBreakTable.Caption = "开"
         PrevBreakTable.Caption = "分解全文"
         NextBreakTable.Caption = "合并全文"

@@ -1,6 +1,6 @@
 Imports Microsoft.Office.Interop.Word
 
-' The members of CWordTableUtils the add-in module calls (Addin.4.vb CreateAndDelShortKey, Addin.22.vb TableTitleWorker).
+' The members of CWordTableUtils the add-in module calls (Addin.TableToolHandlers.vb CreateAndDelShortKey, Addin.TableTitleWorker.vb TableTitleWorker).
 Partial Public Class CWordTableUtils
 
     ''' <summary>
