@@ -1,7 +1,7 @@
 Imports Pelrevan.Common
 
 ' The Object-typed helpers the EWdiff pane's code calls and no file declares, in the shape of
-' those in ADXWordTaskPane_EWdiff.4.vb.
+' those in ADXWordTaskPane_EWdiff.TableComparison.vb.
 Partial Public Class ADXWordTaskPane_EWdiff
 
     Friend Shared Sub SetColsCount(a As Object, b As Byte)
@@ -186,7 +186,7 @@ Partial Public Class ADXWordTaskPane_EWdiff
         Return (both, excelOnly, wordOnly)
     End Function
 
-    ' The pane's show and hide, through the helpers of ADXWordTaskPane_EWdiff.4.vb: it shows only while its setting says so.
+    ' The pane's show and hide, through the helpers of ADXWordTaskPane_EWdiff.TableComparison.vb: it shows only while its setting says so.
     Private Sub OnBeforeTaskPaneShow(sender As Object, e As AddinExpress.WD.ADXBeforeTaskPaneShowEventArgs) Handles Me.ADXBeforeTaskPaneShow
         SetFormVisible(Me, IsTaskPaneShown(GetSettings()))
     End Sub

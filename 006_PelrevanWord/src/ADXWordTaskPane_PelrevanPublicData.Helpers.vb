@@ -3,7 +3,7 @@ Imports Pelrevan.Common
 Imports Reporting
 
 ' Helpers and small types the PelrevanPublicData pane calls, in the style of
-' ADXWordTaskPane_EWdiff.4.vb and of the closure classes in ADXWordTaskPane_PelrevanPublicData.8.vb.
+' ADXWordTaskPane_EWdiff.TableComparison.vb and of the closure classes in ADXWordTaskPane_PelrevanPublicData.IndustryNodeClick.vb.
 Partial Public Class ADXWordTaskPane_PelrevanPublicData
 
     ' Created by InitializeControls; the only entry of ContextMenuStrip1.

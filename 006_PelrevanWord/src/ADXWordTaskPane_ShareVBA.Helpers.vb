@@ -1,6 +1,6 @@
 Imports Reporting
 
-' Helpers the ShareVBA pane calls unqualified, in the style of ADXWordTaskPane_EWdiff.4.vb: each
+' Helpers the ShareVBA pane calls unqualified, in the style of ADXWordTaskPane_EWdiff.TableComparison.vb: each
 ' takes its argument as Object and casts it, so another type throws InvalidCastException.
 Partial Public Class ADXWordTaskPane_ShareVBA
 

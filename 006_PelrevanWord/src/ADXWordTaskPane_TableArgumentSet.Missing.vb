@@ -3,7 +3,7 @@ Imports Microsoft.Office.Interop
 Imports Microsoft.VisualBasic.CompilerServices
 
 ' The members of the TableArgumentSet pane its code calls and no file declares: the Object-typed
-' helpers in the shape of those in ADXWordTaskPane_TableArgumentSet.2.vb, and what
+' helpers in the shape of those in ADXWordTaskPane_TableArgumentSet.HandlersAndAccessors.vb, and what
 ' AddinExpress.ADXAddin.vb (LoadTablesAsync) reaches.
 Partial Public Class ADXWordTaskPane_TableArgumentSet
 

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Microsoft.Office.Interop.Word
 
-' Helpers the ZhangjieYinyong pane calls unqualified, in the style of ADXWordTaskPane_EWdiff.4.vb.
+' Helpers the ZhangjieYinyong pane calls unqualified, in the style of ADXWordTaskPane_EWdiff.TableComparison.vb.
 ' Those that name a control reach the one InitializeComponent creates.
 Partial Public Class ADXWordTaskPane_ZhangjieYinyong
 

@@ -30,7 +30,7 @@ CREATE TABLE JiaoyanFormula (
   FileName TEXT
 );
 
--- CJiaoyanbasicSet, CShidianduiying, CJiaoyanRowItem; JiaoYanID is read by ADXWordTaskPane_JiaoyanResult.4.vb
+-- CJiaoyanbasicSet, CShidianduiying, CJiaoyanRowItem; JiaoYanID is read by ADXWordTaskPane_JiaoyanResult.MenuAndPanels.vb
 CREATE TABLE JiaoyanbasicSet (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
   JiaoYanID TEXT,
@@ -122,7 +122,7 @@ CREATE TABLE JiaoyanWordItems_Data (
   SaveName TEXT
 );
 
--- saved Word items of earlier checks (ADXWordTaskPane_JiaoyanResult.5.vb)
+-- saved Word items of earlier checks (ADXWordTaskPane_JiaoyanResult.SearchAndExport.vb)
 CREATE TABLE CJiaoyanWordItemHistory (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
   FangAnName TEXT,
@@ -171,7 +171,7 @@ CREATE TABLE SpecialItems (
   Notes TEXT
 );
 
--- menu values the notes pane resets (ADXWordTaskPane_AddNotesZhuShihao.3.vb, BatchExeSqlListToDB(…, 2))
+-- menu values the notes pane resets (ADXWordTaskPane_AddNotesZhuShihao.NotesAndCombos.vb, BatchExeSqlListToDB(…, 2))
 CREATE TABLE Menubase (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
   菜单名 TEXT,

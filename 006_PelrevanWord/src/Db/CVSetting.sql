@@ -96,7 +96,7 @@ CREATE TABLE AddNoteSpecialItemRelation (
   NotesItem TEXT,
   Notes TEXT
 );
--- the name the SQL of ADXWordTaskPane_AddNotesZhuShihao.2.vb reads
+-- the name the SQL of ADXWordTaskPane_AddNotesZhuShihao.SettingsAndOutline.vb reads
 CREATE VIEW AddNotesSpecialItemRelations AS SELECT * FROM AddNoteSpecialItemRelation;
 
 -- 006 ExceptTable (Word/Excel differences); Source 1 = Word, 2 = Excel
@@ -162,7 +162,7 @@ CREATE TABLE DetailAndTotalDif (
   ProjectName TEXT
 );
 
--- CTableCellsInfo_Specialitem, plus the column ADXWordTaskPane_TableDetailEqualsTotal.5.vb selects
+-- CTableCellsInfo_Specialitem, plus the column ADXWordTaskPane_TableDetailEqualsTotal.ExportAndProjects.vb selects
 CREATE TABLE TableCellsInfo_Specialitem (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
   Orderindex TEXT,
@@ -208,7 +208,7 @@ CREATE TABLE ParStyles (
   CreateTitle INTEGER NOT NULL DEFAULT 0
 );
 
--- 002 CWebCollectionCommon (+ UseSearch, selected by ADXWordTaskPane_Favorites.2.vb), CWebCollectionAll
+-- 002 CWebCollectionCommon (+ UseSearch, selected by ADXWordTaskPane_Favorites.LinkVisits.vb), CWebCollectionAll
 CREATE TABLE WebCollection (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
   WebText TEXT,

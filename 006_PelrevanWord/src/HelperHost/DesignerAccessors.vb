@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports System.Windows.Forms
 
 ' The accessor helpers the rebuilt designers of EWdiff, TableDetailEqualsTotal and FFormat_PageSet
-' call unqualified, in the shape of those in ADXWordTaskPane_TableArgumentSet.2.vb: each takes the
+' call unqualified, in the shape of those in ADXWordTaskPane_TableArgumentSet.HandlersAndAccessors.vb: each takes the
 ' pane or control as Object and sets a property, gets a child or adds to a collection. Helpers that
 ' name a control of the pane reach its field; the rest bind late to the control they are given.
 

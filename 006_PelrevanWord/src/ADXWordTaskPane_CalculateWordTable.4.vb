@@ -1,3 +1,0 @@
-Partial Public Class ADXWordTaskPane_CalculateWordTable
-    Inherits AddinExpress.WD.ADXWordTaskPane
-End Class

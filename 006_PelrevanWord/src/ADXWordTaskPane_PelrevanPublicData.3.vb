@@ -1,4 +1,0 @@
-Partial Public Class ADXWordTaskPane_PelrevanPublicData
-    Inherits AddinExpress.WD.ADXWordTaskPane
-
-End Class
