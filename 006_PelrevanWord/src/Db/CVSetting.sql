@@ -73,7 +73,7 @@ CREATE TABLE VBACode (
   ShowRibbon INTEGER NOT NULL DEFAULT 0
 );
 
--- CListTemplate, plus the columns of the SQL in FFormat_ParFormatCustomSet.6.vb
+-- CListTemplate, plus the columns of the SQL in FFormat_ParFormatCustomSet.ListNumberStyles.vb
 CREATE TABLE ListTemplate (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
   ListPlanName TEXT,
