@@ -1,5 +1,0 @@
-Imports Reporting
-Partial Class ADXWordTaskPane_JiaoyanResult
-    Inherits AddinExpress.WD.ADXWordTaskPane
-
-End Class

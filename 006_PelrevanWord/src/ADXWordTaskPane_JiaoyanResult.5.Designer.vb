@@ -1,4 +1,0 @@
-Partial Class ADXWordTaskPane_JiaoyanResult
-    Inherits AddinExpress.WD.ADXWordTaskPane
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class ADXWordTaskPane_TableDetailEqualsTotal
-    Inherits AddinExpress.WD.ADXWordTaskPane
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class FTableAndSingleValue_TableModifySetting
-    Inherits DevComponents.DotNetBar.Office2007Form
-
-End Class

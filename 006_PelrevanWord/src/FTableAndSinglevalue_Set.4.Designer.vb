@@ -1,4 +1,0 @@
-Partial Class FTableAndSinglevalue_Set
-    Inherits DevComponents.DotNetBar.Office2007Form
-
-End Class
