@@ -76,7 +76,7 @@ Public Class CCninfo
         End Class
     End Class
     Public Class Cannouncements
-        ' A record of another public-data source, listed with the announcements (006 PelrevanPublicData.14).
+        ' A record of another public-data source, listed with the announcements (006 PelrevanPublicData.AnnouncementsAndMenu).
         Property 数据 As String
         Property 说明 As String
         Property 内容 As String

@@ -1,7 +1,7 @@
 Imports Pelrevan.Common.CTitleOutLinelevel
 
 ' Helpers and small types the AddNotesZhuShihao pane calls, in the style of the nested classes
-' of ADXWordTaskPane_AddNotesZhuShihao.CrossReferences.vb and .8.vb.
+' of ADXWordTaskPane_AddNotesZhuShihao.CrossReferences.vb and .AddNotesWorker.vb.
 Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
 
     ''' <summary>The menu image of the resource table; Nothing until the images are supplied.</summary>

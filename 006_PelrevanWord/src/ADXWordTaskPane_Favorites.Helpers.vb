@@ -1,7 +1,7 @@
 Imports Pelrevan.Common
 
 ' Helpers and small types the Favorites pane calls, in the style of ADXWordTaskPane_EWdiff.TableComparison.vb
-' and of the nested classes of ADXWordTaskPane_Favorites.WebScraping.vb and .5.vb.
+' and of the nested classes of ADXWordTaskPane_Favorites.WebScraping.vb and .RefreshFavorites.vb.
 Partial Public Class ADXWordTaskPane_Favorites
 
     ''' <summary>The pane's flags, stored as user settings (the pane's own Globals).</summary>
