@@ -51,7 +51,7 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
 
             Const bookmark As String = "zhangjieyinyong"
             If GetSelectedIndex(GetCurrentZhangjieList(Me)) > -1 Then
-                Dim app As Microsoft.Office.Interop.Word.Application = CType(WordAddin.AppGlobals.WordApplication, Microsoft.Office.Interop.Word.Application)
+                Dim app As Microsoft.Office.Interop.Word.Application = WordAddin.AppGlobals.WordApplication
                 ' Every edit up to EndCustomRecord is grouped into one undo step.
                 app.UndoRecord.StartCustomRecord("")
                 Dim name As String

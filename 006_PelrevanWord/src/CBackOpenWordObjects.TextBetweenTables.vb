@@ -22,7 +22,7 @@ Partial Public Class CBackOpenWordObjects
         Dim R7 As Range
 
         Try
-            Word = CType(WordAddin.AppGlobals.WordApplication, Microsoft.Office.Interop.Word.Application)
+            Word = WordAddin.AppGlobals.WordApplication
 
             ' Tables(1) and Tables(RowMaxCount) below need at least one table.
             If CToolUtils.WordDocIsProtect() Or Word.ActiveDocument.Tables.Count = 0 Then Exit Sub

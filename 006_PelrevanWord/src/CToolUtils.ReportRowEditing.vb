@@ -244,7 +244,7 @@ Partial Public Class CToolUtils
             ' Documents with a single paragraph are left untouched.
             If WordAddin.AppGlobals.RegainThisApp.ActiveDocument.Paragraphs.Count > 1 Then
                 AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.RegainThisApp)
-                Dim Mywdapp = CType(WordAddin.AppGlobals.RegainThisApp, Microsoft.Office.Interop.Word.Application)
+                Dim Mywdapp = WordAddin.AppGlobals.RegainThisApp
                 ' All replacements are grouped into one undo step.
                 Mywdapp.UndoRecord.StartCustomRecord("")
                 Dim OneSelectedSelection As Microsoft.Office.Interop.Word.Range = CBackOpenWordObjects.BackSelectionRng().Item1

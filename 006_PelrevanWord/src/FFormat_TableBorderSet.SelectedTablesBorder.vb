@@ -35,7 +35,7 @@ Partial Public Class FFormat_TableBorderSet
             Next
 
 
-            Dim FApplication As Microsoft.Office.Interop.Word.Application = CType(WordApplication, Microsoft.Office.Interop.Word.Application)
+            Dim FApplication As Microsoft.Office.Interop.Word.Application = WordApplication
 
             If isok AndAlso FApplication.ActiveDocument.Tables.Count > 0 Then
                 Tables = CBackOpenWordObjects.BackTables(FApplication.ActiveDocument, FApplication.Selection).Item2

@@ -39,7 +39,7 @@ Partial Module WordDocumentFormatter
                 tableAdd00 = .TableAdd00
                 tableRound2 = .TableRound2
             End With
-            With CType(WordAddin.AppGlobals.WordApplication, Word.Application)
+            With WordAddin.AppGlobals.WordApplication
                 ' Groups every edit of this run into one undo step, ended after the selection or
                 ' cells are processed.
                 .UndoRecord.StartCustomRecord(CStr(GetResourceString(33504)))
@@ -69,7 +69,7 @@ Partial Module WordDocumentFormatter
     Private Sub FormatTable(Cells As Word.Cells, isExportOnlyNum As Boolean, tableAdd00 As Boolean, tableRound2 As Boolean)
         Dim rng As Word.Range
         Dim text As String
-        With CType(WordAddin.AppGlobals.WordApplication, Word.Application)
+        With WordAddin.AppGlobals.WordApplication
             For Each cell As Word.Cell In Cells
                 ' Word.Cells can be enumerated directly, so each selected cell is visited once.
                 rng = .ActiveDocument.Range(cell.Range.Start, cell.Range.End - 1)    '去除末尾单元格自带的回车符

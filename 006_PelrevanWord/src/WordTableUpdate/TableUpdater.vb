@@ -53,7 +53,7 @@ Namespace Global.WordTableUpdate
         ''' 清除所有表格的标题，返回处理的表格个数
         ''' </summary>
         Public Function ProcessDocumentTables(ByVal sender As Object) As Integer
-            Dim aWordApp As Application = CType(WordAddin.AppGlobals.WordApplication, Application)
+            Dim aWordApp As Application = WordAddin.AppGlobals.WordApplication
             Dim NumWordTableCount As Integer = CType(sender, Tables).Count
             Dim UpdateCount As Integer
             For Each wWordTable As Table In CType(sender, Tables)
@@ -493,7 +493,7 @@ Namespace Global.WordTableUpdate
         '''     更新文档中的表格（全部或选中的表格）
         ''' </summary>
         Public Async Function UpdateAllTablesAsync(ByVal UpdateVariables As Boolean, Optional ByVal AllTables As Boolean = False) As Task(Of List(Of CUpdateErrorResult))
-            Dim aWordApp As Application = CType(WordAddin.AppGlobals.WordApplication, Application)
+            Dim aWordApp As Application = WordAddin.AppGlobals.WordApplication
             Try
                 ' This exit and the declined prompt both return Nothing instead of a list, so
                 ' callers must test for Nothing.
@@ -574,7 +574,7 @@ Namespace Global.WordTableUpdate
             Dim NumWordTableCount = NumWordTable.Count
 
             Pelrevan.Word.CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApplication)
-            Dim aWordApp As Application = CType(WordAddin.AppGlobals.WordApplication, Application)
+            Dim aWordApp As Application = WordAddin.AppGlobals.WordApplication
 
             ' Document variables are refreshed here only when more than one table is being
             ' updated. They get their own undo record, ahead of the one for the tables.
@@ -685,7 +685,7 @@ Namespace Global.WordTableUpdate
         ''' </summary>
         Private Async Function UpdateDocumentXmlAsync(ByVal UpdateVariables As Boolean) As Task(Of List(Of CUpdateErrorResult))
             Dim List_ErrorResult As New List(Of CUpdateErrorResult)
-            Dim aWordApp As Application = CType(WordAddin.AppGlobals.WordApplication, Application)
+            Dim aWordApp As Application = WordAddin.AppGlobals.WordApplication
             Dim aWordDoc As Document = aWordApp.ActiveDocument
             Dim DocFullName As String = aWordDoc.FullName
             ' The work is done on a copy, which is written over the original path at the end; the
