@@ -30,12 +30,17 @@ public class NornetoControlTests : IDisposable
         Application.DoEvents();
     }
 
-    private static void Click(Control control, Point p)
+    private static void Send(Control control, int msg, IntPtr wParam, IntPtr lParam)
     {
         MethodInfo wndProc = typeof(Control).GetMethod("WndProc", BindingFlags.NonPublic | BindingFlags.Instance);
+        wndProc.Invoke(control, new object[] { Message.Create(control.Handle, msg, wParam, lParam) });
+    }
+
+    private static void Click(Control control, Point p)
+    {
         IntPtr at = (IntPtr)((p.Y << 16) | p.X);
-        wndProc.Invoke(control, new object[] { Message.Create(control.Handle, 0x201, (IntPtr)1, at) });
-        wndProc.Invoke(control, new object[] { Message.Create(control.Handle, 0x202, IntPtr.Zero, at) });
+        Send(control, 0x201, (IntPtr)1, at);
+        Send(control, 0x202, IntPtr.Zero, at);
         Application.DoEvents();
     }
 
@@ -66,14 +71,10 @@ public class NornetoControlTests : IDisposable
         var button = new N.SwitchButton { Size = new Size(80, 30) };
         form.Controls.Add(button);
         ShowForm();
-        MethodInfo wndProc = typeof(Control).GetMethod("WndProc", BindingFlags.NonPublic | BindingFlags.Instance);
-        Action<int> send = msg =>
-            wndProc.Invoke(button, new object[] { Message.Create(button.Handle, msg, (IntPtr)Keys.Space, IntPtr.Zero) });
-
         Click(button);
         Assert.True(button.SwitchStatus);
-        send(0x100);   // WM_KEYDOWN, WM_KEYUP of Space
-        send(0x101);
+        Send(button, 0x100, (IntPtr)Keys.Space, IntPtr.Zero);   // WM_KEYDOWN, WM_KEYUP of Space
+        Send(button, 0x101, (IntPtr)Keys.Space, IntPtr.Zero);
         Assert.False(button.SwitchStatus);
     }
 
@@ -155,10 +156,9 @@ public class NornetoControlTests : IDisposable
         form.Controls.Add(number);
         ShowForm();
         Control editor = number.Controls[0];
-        MethodInfo wndProc = typeof(Control).GetMethod("WndProc", BindingFlags.NonPublic | BindingFlags.Instance);
         Action<int, char> send = (msg, key) =>
         {
-            wndProc.Invoke(editor, new object[] { Message.Create(editor.Handle, msg, (IntPtr)key, IntPtr.Zero) });
+            Send(editor, msg, (IntPtr)key, IntPtr.Zero);
             Application.DoEvents();
         };
 
