@@ -159,7 +159,7 @@ namespace Drarelin.Library.Drawing
         /// <summary>
         /// 控件禁用背景色(TextBox背景色，禁用Button背景色)
         /// </summary>
-        public static Color ControlBackColorDisabled { get; } = Color.FromArgb(250, 0, 250);
+        public static Color ControlBackColorDisabled { get; } = Color.FromArgb(250, 250, 250);
         /// <summary>
         /// 渐变背景开始(Control中背景渐变效果，ToolStrip背景渐变效果)
         /// </summary>
