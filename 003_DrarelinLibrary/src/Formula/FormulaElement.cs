@@ -643,10 +643,10 @@ namespace Drarelin.Library.Formula
             else if (a.DataType == ElementDataType.DateTime && b.DataType == ElementDataType.DateTime)
             {
                 DateTime A, B;
-                // DateTime values are sent through ToString and then parsed back, so the
-                // comparison depends on the current culture's date format round-tripping.
-                if (DateTime.TryParse(a.Value.ToString(), out A)
-                    && DateTime.TryParse(b.Value.ToString(), out B))
+                // Stored DateTime values are compared directly. Other values are parsed from their
+                // text, so that comparison depends on the current culture's date format.
+                if (TryGetDateTime(a.Value, out A)
+                    && TryGetDateTime(b.Value, out B))
                 {
                     return new FormulaElement(A > B);
                 }
@@ -699,8 +699,8 @@ namespace Drarelin.Library.Formula
             else if (a.DataType == ElementDataType.DateTime && b.DataType == ElementDataType.DateTime)
             {
                 DateTime A, B;
-                if (DateTime.TryParse(a.Value.ToString(), out A)
-                    && DateTime.TryParse(b.Value.ToString(), out B))
+                if (TryGetDateTime(a.Value, out A)
+                    && TryGetDateTime(b.Value, out B))
                 {
                     return new FormulaElement(A >= B);
                 }
@@ -760,8 +760,8 @@ namespace Drarelin.Library.Formula
             else if (a.DataType == ElementDataType.DateTime && b.DataType == ElementDataType.DateTime)
             {
                 DateTime A, B;
-                if (DateTime.TryParse(a.Value.ToString(), out A)
-                    && DateTime.TryParse(b.Value.ToString(), out B))
+                if (TryGetDateTime(a.Value, out A)
+                    && TryGetDateTime(b.Value, out B))
                 {
                     return new FormulaElement(A == B);
                 }
@@ -919,7 +919,7 @@ namespace Drarelin.Library.Formula
             // to a default.
             if (fe.IsNullValue) throw new Exception("未能将一个空值转化为DateTime类型的值！");
             DateTime dtValue;
-            if (DateTime.TryParse(fe.Value.ToString(), out dtValue))
+            if (TryGetDateTime(fe.Value, out dtValue))
             {
                 return dtValue;
             }
@@ -939,6 +939,16 @@ namespace Drarelin.Library.Formula
                 return fe.Value.ToString();
             }
             return string.Empty;
+        }
+
+        private static bool TryGetDateTime(object value, out DateTime result)
+        {
+            if (value is DateTime)
+            {
+                result = (DateTime)value;
+                return true;
+            }
+            return DateTime.TryParse(value.ToString(), out result);
         }
 
         private bool IsValueType(object a)
