@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
+using System.Globalization;
 
 namespace Drarelin.Library.Formula
 {
@@ -342,7 +343,7 @@ namespace Drarelin.Library.Formula
       }
       string tempStr = a.Substring(start, b - start);
       double result;
-      if (Double.TryParse(tempStr, out result))
+      if (Double.TryParse(tempStr, NumberStyles.Float, CultureInfo.InvariantCulture, out result))
       {
         return result;
       }
