@@ -124,10 +124,10 @@ namespace Drarelin.Library
 					foreach (PropertyInfo propertyInfo in array)
 					{
 						Type[] genericArguments = propertyInfo.PropertyType.GetGenericArguments();
-						// A property with one generic argument, such as int?, becomes a column of
-						// that argument type, because DataColumn does not accept Nullable types.
+						// A Nullable property, such as int?, becomes a column of its argument
+						// type, because DataColumn does not accept Nullable types.
 						// Null values are stored as DBNull below.
-						if (genericArguments.Length == 1)
+						if (genericArguments.Length == 1 && propertyInfo.PropertyType.GetGenericTypeDefinition() == typeof(Nullable<>))
 						{
 							dataTable.Columns.Add(new DataColumn(propertyInfo.Name, genericArguments[0]));
 						}
@@ -358,10 +358,10 @@ namespace Drarelin.Library
 				return null;
 			}
 			Image result;
-			using (MemoryStream memoryStream = new MemoryStream(bytes))
+			MemoryStream memoryStream = new MemoryStream(bytes);
 			{
 				// GDI+ expects the source stream of an Image to stay open for the image's
-				// lifetime. Here the stream is disposed before the image is returned.
+				// lifetime. Here the stream is left open for as long as the image needs it.
 				result = Image.FromStream(memoryStream);
 			}
 			return result;
