@@ -94,9 +94,14 @@ namespace Drarelin.Library.Html
 			}
 			else
 			{
-				int startIndex = 0;
-				// Unlike AddColoredText, the text is placed at index 0 when the marker is missing,
-				// before the RTF header.
+				// As in AddColoredText, the insert point is found after the second marker, so the
+				// text stays inside the RTF header.
+				int num3 = text.IndexOf(ResourceHost.LocalizedStrings.GetString(474));
+				int startIndex = text.IndexOf('{', num3);
+				if (startIndex == -1)
+				{
+					startIndex = (text.IndexOf('}', num3) - 1);
+				}
 				text = text.Insert(startIndex, ResourceHost.LocalizedStrings.GetString(486));
 			}
 			for (int i = 0; i < text.Length; i++)
