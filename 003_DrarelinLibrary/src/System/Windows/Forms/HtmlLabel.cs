@@ -51,7 +51,7 @@ namespace System.Windows.Forms
             string content = this.Text;
             // The doubled braces are literal braces for string.Format. Text goes into the body as
             // markup, without escaping.
-            string styles = string.Format("body {{ margin:0; padding:0; font-size:{0}px; font-family:{1}; }}", Font.Size, Font.FontFamily.Name);
+            string styles = string.Format("body {{ margin:0; padding:0; font-size:{0}pt; font-family:{1}; }}", Font.SizeInPoints, Font.FontFamily.Name);
 
             this._htmlContainer = new Drarelin.Library.Html.InitialContainer("<html><head><style>" + styles + "</style></head><body>" + content + "</body></html>");
         }
