@@ -195,6 +195,10 @@ namespace Norneto.Windows.Forms
             {
                 if (shapeStyle != value)
                 {
+                    if (value == ControlShapeStyle.None)
+                    {
+                        this.clientPath = null;
+                    }
                     shapeStyle = value;
                     this.OnPaintInvalidate(null, true);
                 }
@@ -1175,8 +1179,8 @@ namespace Norneto.Windows.Forms
             // Dispose only releases the latest ones.
             borderPath = roundPath;
             // A shape sets clientPath, which takes precedence over the rounded path in
-            // BackDrawPath. Setting ShapeStyle back to None does not clear a clientPath set
-            // earlier.
+            // BackDrawPath. Setting ShapeStyle back to None clears clientPath in the ShapeStyle
+            // setter.
             if (this.ShapeStyle != ControlShapeStyle.None)
             {
                 Rectangle ss = this.ClientRectangle;
@@ -1620,7 +1624,12 @@ namespace Norneto.Windows.Forms
         #region OnKeyUp
         protected override void OnKeyUp(KeyEventArgs kevent)
         {
-            base.OnKeyDown(kevent);
+            // ButtonBase raises Click again when Space is released; the press already clicked on
+            // key-down, so Space is not passed to it.
+            if (kevent.KeyData != Keys.Space)
+            {
+                base.OnKeyUp(kevent);
+            }
             // Releasing Space mirrors the mouse-up rules: a switch toggles, a radio button selects
             // or toggles, and other styles go back to Hover or Normal.
             if (kevent.KeyData == Keys.Space)
