@@ -154,6 +154,7 @@ namespace Norneto.Windows.Forms
         /// <param name="item">index 处的新图标按钮。</param>
         protected override void SetItem(int index, CaptionItem item)
         {
+            item.Owner = Owner;
             base.SetItem(index, item);
             if (Owner != null)
             {
