@@ -709,17 +709,16 @@ namespace Norneto.Windows.Forms
 			base.OnKeyDown(kevent);
 			// Space sets the pressed state before OnClick runs, so the click guard in OnClick lets
 			// this key through.
-			if (kevent.KeyData == global::System.Windows.Forms.Keys.Space)
+			if (kevent.KeyData == global::System.Windows.Forms.Keys.Space && !mouseDown)
 			{
 				mouseDown = true;
 				ShowState = global::Norneto.Windows.Forms.ShowStates.Pressed;
+				OnClick(new global::System.EventArgs());
 			}
-			OnClick(new global::System.EventArgs());
 		}
 		[MethodImpl(MethodImplOptions.NoInlining)]
 		protected override void OnKeyUp(global::System.Windows.Forms.KeyEventArgs kevent)
 		{
-			base.OnKeyDown(kevent);
 			if (kevent.KeyData == global::System.Windows.Forms.Keys.Space)
 			{
 				mouseDown = false;
@@ -736,6 +735,7 @@ namespace Norneto.Windows.Forms
 				}
 				ShowState = showStates;
 			}
+			base.OnKeyUp(kevent);
 		}
 		[MethodImpl(MethodImplOptions.NoInlining)]
 		protected override void OnResize(global::System.EventArgs e)
