@@ -37,10 +37,11 @@ namespace Norneto.Windows.Forms
 			}
 			set
 			{
-				// Only the stored count changes here; the pop-up's height is never recomputed.
+				// The pop-up's height is recomputed from the new row count.
 				if (maxDropDownItems != value)
 				{
 					maxDropDownItems = value;
+					listBox.Height = ItemHeight * maxDropDownItems;
 				}
 			}
 		}
@@ -62,7 +63,7 @@ namespace Norneto.Windows.Forms
 			listBox.BorderLayout = BorderLayout.None;
 			listBox.SelectionMode = ListBoxSelectionMode.One;
 			// Sized once here from the current row height and row count (for example 40 × 8 =
-			// 320). Later changes to ItemHeight or MaxDropDownItems don't resize the pop-up.
+			// 320). Later changes to ItemHeight don't resize the pop-up.
 			listBox.Height = ItemHeight * MaxDropDownItems;
 			listBox.Font = Font;
 			SetDropDownControl(listBox);
