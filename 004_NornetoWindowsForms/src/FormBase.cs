@@ -231,7 +231,7 @@ namespace Norneto.Windows.Forms
         /// <summary>
         /// 获取或设置移动窗口的区域是Caption栏，false时区域是整个窗口。
         /// </summary>
-        [Description("获取或设置移动窗口的区域是Caption栏，false时区域是整个窗口。"), DefaultValue(false), Category("Norneto")]
+        [Description("获取或设置移动窗口的区域是Caption栏，false时区域是整个窗口。"), DefaultValue(true), Category("Norneto")]
         public bool ReleaseCapture
         {
             get
@@ -1849,7 +1849,7 @@ namespace Norneto.Windows.Forms
 
             // The flag is cleared before acting, so one caption double-click toggles the window
             // state only once.
-            if (this.doubleClick)
+            if (this.doubleClick && this.MaximizeBox)
             {
                 this.doubleClick = false;
                 // 最大化
