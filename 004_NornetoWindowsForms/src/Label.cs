@@ -280,6 +280,11 @@ namespace Norneto.Windows.Forms
 			{
 				if (shapeStyle != value)
 				{
+					if (value == ControlShapeStyle.None && clientPath != null)
+					{
+						clientPath.Dispose();
+						clientPath = null;
+					}
 					shapeStyle = value;
 					ExcViewUpdateOnly(nameof(ShapeStyle), true);
 				}
@@ -675,10 +680,11 @@ namespace Norneto.Windows.Forms
 		[MethodImpl(MethodImplOptions.NoInlining)]
 		private void PaintBorder(Graphics g)
 		{
-			// Nothing is drawn with width 0, or when the corners are square and no side is chosen.
+			// Nothing is drawn with width 0, or when the corners are square, there is no custom
+			// shape and no side is chosen.
 			// A radius or custom shape draws the full outline along the path whatever BorderLayout
 			// says.
-			if (BorderWidth == 0 || BorderRadius == 0 && BorderLayout == BorderLayout.None)
+			if (BorderWidth == 0 || BorderRadius == 0 && BorderLayout == BorderLayout.None && clientPath == null)
 			{
 				//无边框宽度 或者 角度半径为0 且无指定边框位置 
 				return;
