@@ -140,6 +140,12 @@ namespace Norneto.Windows.Forms
             {
                 if (this.shapeStyle != value)
                 {
+                    // Returning to None drops the generated shape path so the outer path is used again.
+                    if (value == ControlShapeStyle.None && this.clientPath != null)
+                    {
+                        this.clientPath.Dispose();
+                        this.clientPath = null;
+                    }
                     this.shapeStyle = value;
                     // Changes that alter geometry rebuild the paths before invalidating. Changes
                     // that only alter colour just invalidate.
