@@ -1496,6 +1496,11 @@ namespace Norneto.Windows.Forms
         {
             // The shared pen's dash style is changed only for this path and then restored. Without
             // the restore, every later GetPen user would draw dotted lines.
+            if (!focused)
+            {
+                return;
+            }
+
             var pen = Renderer.GetPen(Color.Black);
             var lineDashStyle = pen.DashStyle;
             pen.DashStyle = DashStyle.Dot;
@@ -1932,7 +1937,8 @@ namespace Norneto.Windows.Forms
             // The surface is cleared to the given color before the message text is built.
             g.Clear(color);
             var desc = "Error: " + ex.Message;
-            Clipboard.SetDataObject(desc);
+            DrawString(g, g.VisibleClipBounds, desc, SystemFonts.DefaultFont,
+                GetBrush(Color.Red), StringFormat.GenericDefault);
         }
 
         #endregion
