@@ -1418,7 +1418,7 @@ namespace Norneto.Windows.Forms
 			{
 				OnTabPageClosed(new EventArgs());
 			}
-			if (TabPages.Count > 0)
+			if (TabPages.Count > 0 && selectedTab == null)
 			{
 				// The tab now at the removed index is selected; if the last tab was removed, the
 				// new last tab is selected. For example, removing index 2 of 3 selects index 1.
@@ -1475,6 +1475,11 @@ namespace Norneto.Windows.Forms
 				TabPages.Remove(item);
 			}
 			list.Clear();
+			if (selectedTab != null && TabPages.IndexOf(selectedTab) < 0)
+			{
+				selectedTab = null;
+				SelectTab(tabPage);
+			}
 			RefreshControl(tXRO532ohCAJ29VbKe.nqm0MxnY43(7930), true);
 
 			if (!isInitializing && !IsDesignMode)
