@@ -244,6 +244,7 @@ namespace Norneto.Windows.Forms
         /// 初始化TextBoxBase类的新实例。
         /// </summary>
         public TextBoxBase(ITextBoxBaseOwner owner)
+            : this()
         {
             Owner = owner;
             // A box hosted by an owner is skipped when tabbing between controls.
@@ -426,6 +427,10 @@ namespace Norneto.Windows.Forms
         protected override void OnKeyPress(KeyPressEventArgs e)
         {
             base.OnKeyPress(e);
+            if (!AllowEdit)
+            {
+                e.Handled = true;
+            }
         }
 
         /// <summary>
