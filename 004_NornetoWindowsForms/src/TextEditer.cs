@@ -1950,6 +1950,13 @@ namespace Norneto.Windows.Forms {
             bool i = Editer.Focused;
             bool x = Focused;
         }
+
+        protected override void OnLeave(EventArgs e) {
+
+            base.OnLeave(e);
+
+            ShowState = ShowStates.Normal;
+        }
         #endregion
 
         #region OnResize
