@@ -510,6 +510,9 @@ namespace Norneto.Windows.Forms
             // The setter clamps Value, moves Top to match, and rebuilds the path.
             if (Value > Maximum) Value = Maximum;
 
+            // TopMax may have changed, so the thumb position is mapped again from Value.
+            if (Maximum > 0) top = (int)((float)this.value / (float)Maximum * TopMax);
+
             // The path is rebuilt here because the thumb size or Width may have changed even when
             // Value did not.
             Redim();
