@@ -27,6 +27,8 @@ Public Class CAutoCheckUpdate
                                                           doc.Load(GetResourceString(502))
                                                       ElseIf str = GetResourceString(488) Then
                                                           doc.Load(GetResourceString(5440))
+                                                      Else
+                                                          Return
                                                       End If
                                                       sel = doc.SelectSingleNode(GetResourceString(584)).ChildNodes
                                                       For Each node As XmlNode In sel
@@ -45,7 +47,7 @@ Public Class CAutoCheckUpdate
                                            ' Any difference in the strings counts as an update,
                                            ' including a remote version older than the local one.
                                            ' The comparison is exact and ordinal.
-                                           hasUpdate = Not LocalVersion.Equals(RemoteVersion)
+                                           hasUpdate = RemoteVersion IsNot Nothing AndAlso Not LocalVersion.Equals(RemoteVersion)
                                            If hasUpdate Then
                                                choice = MsgBox(String.Format(GetResourceString(5564), LocalVersion, RemoteVersion) & GetResourceString(5626),
                                                                MsgBoxStyle.Question + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.OkCancel, GetResourceString(5688))
