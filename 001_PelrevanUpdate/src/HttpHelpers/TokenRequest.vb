@@ -35,11 +35,14 @@ Module TokenRequest
         Try
             response = CType(CType(request, HttpWebRequest).GetResponse(), HttpWebResponse)
         Catch ex As WebException
+            If ex.Response Is Nothing Then Throw
             response = CType(ex.Response, HttpWebResponse)
         End Try
         Dim dictionlr As New Dictionary(Of String, String)
         Dim stream = CType(response, HttpWebResponse).GetResponseStream()
         Dim reader As New StreamReader(stream, Encoding.GetEncoding("UTF-8"))
+        reader.Close()
+        CType(response, HttpWebResponse).Close()
 
         Return dictionlr
     End Function
