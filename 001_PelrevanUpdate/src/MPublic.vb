@@ -47,7 +47,7 @@ Public Module MPublic
     '  返回：True 返回正确，Flase 返回错误
     '-------------------------------------------------------
     Public Function CheckEmail(ByVal Email As String) As Boolean
-        Dim strEmail As Text.RegularExpressions.Regex = New Text.RegularExpressions.Regex("[_a-za-z0-9]+@[_a-za-z0-9]+(\.[_a-za-z0-9]+)*(\.[a-za-z]{2,3})")
+        Dim strEmail As Text.RegularExpressions.Regex = New Text.RegularExpressions.Regex("[_a-zA-Z0-9]+@[_a-zA-Z0-9]+(\.[_a-zA-Z0-9]+)*(\.[a-zA-Z]{2,3})")
         Return strEmail.IsMatch(Email)
     End Function
 
