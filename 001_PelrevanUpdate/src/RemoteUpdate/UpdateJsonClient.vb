@@ -21,10 +21,14 @@ Module UpdateJsonClient
         End Using
       End If
       response = CType(request.GetResponse(), System.Net.HttpWebResponse)
-      Dim responseStream As System.IO.Stream = response.GetResponseStream()
-      Dim reda As New System.IO.StreamReader(responseStream, System.Text.Encoding.GetEncoding(65001))
-      Dim ds As Pelrevan.Update.JsonToEntity.CBackjson = Pelrevan.Update.JsonToEntity.ExtractJsonToUser(reda.ReadToEnd())
-      Return ds
+      Using resp As System.Net.HttpWebResponse = CType(response, System.Net.HttpWebResponse)
+        Using responseStream As System.IO.Stream = resp.GetResponseStream()
+          Using reda As New System.IO.StreamReader(responseStream, System.Text.Encoding.GetEncoding(65001))
+            Dim ds As Pelrevan.Update.JsonToEntity.CBackjson = Pelrevan.Update.JsonToEntity.ExtractJsonToUser(reda.ReadToEnd())
+            Return ds
+          End Using
+        End Using
+      End Using
     Catch ex As Exception
       System.Windows.Forms.MessageBox.Show(ex.ToString(), "错误", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
       Return Nothing
