@@ -30,7 +30,7 @@ Partial Public Class UpdateMainForm
             Await Task.Run(
             Sub()
                 If _isAutoCheck Then
-                    CheckLastVersion_Click(Nothing, Nothing)
+                    Me.Invoke(New MethodInvoker(Sub() CheckLastVersion_Click(Nothing, Nothing)))
                 End If
             End Sub)
         Catch ex As Exception
@@ -58,25 +58,37 @@ Partial Public Class UpdateMainForm
             Sub()
                 Dim request As System.Net.HttpWebRequest = CType(System.Net.WebRequest.Create(_sourceUrl), System.Net.HttpWebRequest)
                 Dim response As System.Net.HttpWebResponse = CType(request.GetResponse(), System.Net.HttpWebResponse)
-                Dim totalBytes As Long = response.ContentLength
-                _progressBar.Maximum = CInt(totalBytes)
-                Dim responseStream As System.IO.Stream = response.GetResponseStream()
-                Dim fileStream As System.IO.Stream = New System.IO.FileStream(_targetPath, System.IO.FileMode.Create)
-                Dim downloadedBytes As Long = 0
-                Dim buffer(1024) As Byte
-                Dim readSize As Integer = responseStream.Read(buffer, 0, buffer.Length)
-                While readSize > 0
-                    downloadedBytes = downloadedBytes + readSize
-                    Application.DoEvents()
-                    fileStream.Write(buffer, 0, readSize)
-                    _progressBar.Value = CInt(downloadedBytes)
-                    Barupdate.SetProgressValue(CInt(downloadedBytes), CInt(totalBytes), Me.Handle)
-                    readSize = responseStream.Read(buffer, 0, buffer.Length)
-                    Application.DoEvents()
-                End While
-                fileStream.Close()
-                responseStream.Close()
-                DownLastVersion.Enabled = False
+                Dim responseStream As System.IO.Stream = Nothing
+                Dim fileStream As System.IO.Stream = Nothing
+                Try
+                    Dim totalBytes As Long = response.ContentLength
+                    If totalBytes > 0 Then
+                        Me.Invoke(New MethodInvoker(Sub() _progressBar.Maximum = CInt(totalBytes)))
+                    End If
+                    responseStream = response.GetResponseStream()
+                    fileStream = New System.IO.FileStream(_targetPath, System.IO.FileMode.Create)
+                    Dim downloadedBytes As Long = 0
+                    Dim buffer(1024) As Byte
+                    Dim readSize As Integer = responseStream.Read(buffer, 0, buffer.Length)
+                    While readSize > 0
+                        downloadedBytes = downloadedBytes + readSize
+                        fileStream.Write(buffer, 0, readSize)
+                        If totalBytes > 0 Then
+                            Me.Invoke(New MethodInvoker(Sub()
+                                                            _progressBar.Value = CInt(downloadedBytes)
+                                                            Barupdate.SetProgressValue(CInt(downloadedBytes), CInt(totalBytes), Me.Handle)
+                                                        End Sub))
+                        End If
+                        readSize = responseStream.Read(buffer, 0, buffer.Length)
+                    End While
+                    fileStream.Close()
+                    responseStream.Close()
+                Finally
+                    If fileStream IsNot Nothing Then fileStream.Close()
+                    If responseStream IsNot Nothing Then responseStream.Close()
+                    response.Close()
+                End Try
+                Me.Invoke(New MethodInvoker(Sub() DownLastVersion.Enabled = False))
             End Sub)
             If MessageBox.Show("更新已下载，是否立即安装？", "更新", MessageBoxButtons.YesNo) = DialogResult.Yes Then
                 System.Diagnostics.Process.Start(UpdateFileName)
