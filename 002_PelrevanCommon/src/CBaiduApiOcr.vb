@@ -60,7 +60,7 @@ Public Class CBaiduApiOcr
     'https://cloud.baidu.com/doc/OCR/s/ak3h7xxx1
     Public Shared Function getFileBase64(fileName As String) As String
         Dim fs As FileStream
-        fs = New FileStream(fileName, FileMode.Open)
+        fs = New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         Dim bt As Byte()
         ' VB array bounds are inclusive, so a 10-byte file gives bt(9), which holds exactly 10
         ' bytes.
