@@ -61,7 +61,11 @@ Public Class CCell
         Return tmp
     End Function
 
-    Public Shadows Function GetHashCode(obj As CCell) As Integer
+    Public Overloads Overrides Function GetHashCode() As Integer
+        Return GetHashCode(Me)
+    End Function
+
+    Public Overloads Function GetHashCode(obj As CCell) As Integer
         If obj Is Nothing Then
             Return 0
         End If
