@@ -7,10 +7,10 @@ Public Class CCellValueComPare
     ' 自定义的相等比较函数
     Public Overloads Function Equals(x As CCell, y As CCell) As Boolean Implements IEqualityComparer(Of CCell).Equals
         ' 定义相等的条件，根据需要进行设置
-        Dim Condition3 As Boolean = Not x.CellText.Equals(y.CellText) Or (x.ColIndex = y.ColIndex AndAlso x.GridspanCount = y.GridspanCount _
+        Dim Condition3 As Boolean = x.CellText.Equals(y.CellText) AndAlso (x.ColIndex = y.ColIndex AndAlso x.GridspanCount = y.GridspanCount _
                 AndAlso x.RowIndex = y.RowIndex AndAlso x.VMergeCell = y.VMergeCell AndAlso x.VMergeCount = y.VMergeCount _
                 AndAlso x.VMergeStart = y.VMergeStart)
-        ' Condition3 is true when the two texts differ, or when column, span, row and all
+        ' Condition3 is true when the two texts match and column, span, row and all
         ' three vertical-merge fields match; otherwise the cells count as different.
         If Not Condition3 Then
             Return False
