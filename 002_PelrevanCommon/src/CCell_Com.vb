@@ -34,9 +34,9 @@ Public Class CCell_Com
             Else
                 Dim Condition10 As Boolean
 
-                ' Otherwise the wider cell gets 1. Equal distances 5 with widths 10 and 12
-                ' give -1.
-                Condition10 = (Width <= other.Width)
+                ' Otherwise the farther cell, or at equal distance the wider cell, gets 1.
+                ' Equal distances 5 with widths 10 and 12 give -1.
+                Condition10 = (LeijiDistance = other.LeijiDistance) AndAlso (Width <= other.Width)
                 If Not Condition10 Then
                     result = 1
                 Else
