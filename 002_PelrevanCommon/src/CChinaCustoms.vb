@@ -450,7 +450,7 @@ Public Class CChinaCustoms
 
     ' 将本地文件转为base64编码的字符串
     Public Shared Function ReadImage2Base64(filename As String) As String
-        Dim file As New FileStream(filename, FileMode.Open)
+        Dim file As New FileStream(filename, FileMode.Open, FileAccess.Read, FileShare.Read)
         If Err.Number > 0 Then
             file.Close()
         End If
@@ -491,8 +491,11 @@ Public Class CChinaCustoms
 
                 postData.Append(name)
                 postData.Append("=")
-                ' Only "gb2312" and "utf-8" are URL-encoded. Any other value is appended raw.
-                If encode = "gb2312" Then
+                ' Byte arrays are always URL-encoded. Otherwise only "gb2312" and "utf-8" are
+                ' URL-encoded, and any other value is appended raw.
+                If TypeOf value Is Byte() Then
+                    postData.Append(HttpUtility.UrlEncode(DirectCast(value, Byte())))
+                ElseIf encode = "gb2312" Then
                     postData.Append(HttpUtility.UrlEncode(CStr(value), Encoding.GetEncoding("gb2312")))
                 ElseIf encode = "utf-8" Then
                     postData.Append(HttpUtility.UrlEncode(CStr(value), Encoding.UTF8))
