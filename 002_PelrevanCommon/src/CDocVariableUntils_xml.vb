@@ -42,7 +42,7 @@ Public Class CDocVariableUntils_xml
                 Dim pr1 As Run = pr0.NextSibling(Of Run)
                 Dim fieldCode0 As FieldCode = pr1.Elements(Of FieldCode)().FirstOrDefault
                 Dim myFieldCode0 As FieldCode
-                Dim myFieldCharValuesRun0 As Run
+                Dim myFieldCharValuesRun0 As Run = Nothing
                 If fieldCode0.Text.Contains("DOCVARIABLE") Then
                     While True
                         If fieldCode0 IsNot Nothing Then
@@ -73,10 +73,13 @@ Public Class CDocVariableUntils_xml
                     index += 1
                     ' The keyword is stripped before the regex test, and the same stripped text is
                     ' stored as FieldCodeText.
-                    If CDocVariable.MyTextReg.IsMatch(sb0.ToString.Replace("DOCVARIABLE", "")) Then
+                    If CDocVariable.MyTextReg.IsMatch(sb0.ToString.Replace("DOCVARIABLE", "")) AndAlso myFieldCharValuesRun0 IsNot Nothing Then
                         ' The result text spread over several runs is merged into the first result
                         ' run. Those runs are then queued for removal. The walk stops at the first
                         ' run without Text, such as the end-field run.
+                        If myFieldCharValuesRun0.Elements(Of Text)().FirstOrDefault Is Nothing Then
+                            myFieldCharValuesRun0 = myFieldCharValuesRun0.InsertBeforeSelf(New Run(New Text("")))
+                        End If
                         Dim myNextru0 As Run = myFieldCharValuesRun0.NextSibling(Of Run)
                         sb1.Append(myFieldCharValuesRun0.Elements(Of Text)().FirstOrDefault.Text)
                         While myNextru0 IsNot Nothing
@@ -111,7 +114,7 @@ Public Class CDocVariableUntils_xml
         Catch ex As Exception
             MessageBox.Show(ex.ToString, "提醒", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        Return Nothing
+        Return New List(Of CDocVariable_xml)
 
 
     End Function
@@ -125,7 +128,7 @@ Public Class CDocVariableUntils_xml
         For Each simpleField In p_documents
             Dim myCDocVariable_xml As New CDocVariable_xml() With {.FieldCodeText = simpleField.Instruction.Value.Replace("DOCVARIABLE", ""),
              .xml_simpleField = simpleField}
-            myCDocVariable_xml.xml_FieldCharValuesRun = simpleField.Descendants(Of Run).First()
+            myCDocVariable_xml.xml_FieldCharValuesRun = If(simpleField.Descendants(Of Run).FirstOrDefault(), simpleField.AppendChild(New Run(New Text(""))))
             myList.Add(myCDocVariable_xml)
 
         Next
@@ -179,8 +182,9 @@ Public Class CDocVariableUntils_xml
             ' B3.
             Dim p_address As String = p_IName.RefersToFormula.Split("!"c)(1)
             Dim myCellReference As New NPOI.SS.Util.CellReference(p_address)
-            Dim rr As NPOI.SS.UserModel.ICell = p_ISheet.GetRow(myCellReference.Row).GetCell(myCellReference.Col)
+            Dim rr As NPOI.SS.UserModel.ICell = p_ISheet.GetRow(myCellReference.Row)?.GetCell(myCellReference.Col)
             myCValue = CExcelAreaToList_NPOI.FormatCellValue(rr).Replace(":空白", "")
+            If Err.Number <> 0 Then myCValue = Nothing : GoTo err
             ' Only this file-based path turns an empty cell into "0". A COM read passes the empty
             ' text on.
             If Len(myCValue) = 0 Then
