@@ -105,7 +105,7 @@ Public Class CEpplusUtils
         Dim r = From n In Sheet.Names Where n.Name.Contains(LikeStr) Select New CExcelRangeName() With {
                    .AreaName = n.Name,
                    .Address = n.Address,
-                   .SheetName = .SheetName
+                   .SheetName = Sheet.Name
                     }
         Return r
     End Function
