@@ -288,7 +288,7 @@ Public Class CExcelAreaToList_COM
                 Dim ExcelColumnIndex As Integer
                 '排除隐藏行
                 If ActiveCell.EntireRow.Hidden = False AndAlso NeedRemoveRowsIndex.Contains(ForX + SX_Offset) = False Then
-                    Dim mergeCell As Microsoft.Office.Interop.Excel.Range = ActiveCell.Offset(0, ExcelColumnToWordGrid_Dic(1))
+                    Dim mergeCell As Microsoft.Office.Interop.Excel.Range = ActiveCell.Offset(0, ExcelColumnToWordGrid_Dic(1) - 1)
                     Dim CurrentRowCellText As String
                     If mergeCell.MergeCells = False Then
                         CurrentRowCellText = mergeCell.Text
@@ -297,7 +297,7 @@ Public Class CExcelAreaToList_COM
                     End If
                     For Each kv As KeyValuePair(Of Integer, Integer) In LieRelationshipDic
                         ExcelColumnIndex = kv.Value
-                        Dim mergecell2 As Microsoft.Office.Interop.Excel.Range = ActiveCell.Offset(0, ExcelColumnToWordGrid_Dic(ExcelColumnIndex))
+                        Dim mergecell2 As Microsoft.Office.Interop.Excel.Range = ActiveCell.Offset(0, ExcelColumnToWordGrid_Dic(ExcelColumnIndex) - 1)
                         Dim cCell As New CCell With {
                         .ColIndex = kv.Key,
                         .RowIndex = ForX - ExcelAreaStartCol
@@ -360,7 +360,11 @@ Public Class CExcelAreaToList_COM
             If SortCol > 0 Then
                 DestXMLTable_CellsValue = CExcelAreaToList_NPOI.SortListCol(DestXMLTable_CellsValue, XuyaoPaixuLieCol_Cell, SortStyle, WordTitleCount)
             End If
-            System.IO.File.WriteAllText("D:\Json.txt", Newtonsoft.Json.JsonConvert.SerializeObject(DestXMLTable_CellsValue))
+            Try
+                System.IO.File.WriteAllText("D:\Json.txt", Newtonsoft.Json.JsonConvert.SerializeObject(DestXMLTable_CellsValue))
+            Catch ioEx As System.IO.IOException
+            Catch accessEx As UnauthorizedAccessException
+            End Try
             Dim ReturnCExcelTable As CExcelTable = New CExcelTable() With {
                      .RowsCount = MyToTalTableRows - ExcelAreaStartCol,
                      .ColsCount = WordTableCols,
