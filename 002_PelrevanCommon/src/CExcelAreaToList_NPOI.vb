@@ -79,7 +79,7 @@ Partial Public Class CExcelAreaToList_NPOI
                         ' the visible column count throws and ends in the Catch.
                         WordTableColsPositionAndOffset.Add(Item.Key, ColsPositionAndOffset(Item.Value))
                     Next
-                    ColStartIndex = ColsPositionAndOffset(Zidingyi_LieRelationshipDic.Keys.Min())
+                    ColStartIndex = WordTableColsPositionAndOffset(Zidingyi_LieRelationshipDic.Keys.Min())
                     ' When the optional column count is left out it is 0.
                     ColW = Zidingyi_WordTableCols
                 End If
@@ -95,6 +95,7 @@ Partial Public Class CExcelAreaToList_NPOI
 
                 For j = rowStart To rowEnd
                     MyRow = ISheet.GetRow(j)
+                    If MyRow Is Nothing Then MyRow = ISheet.CreateRow(j)
                     WordCoIndex = 0
                     If Not MyRow.Hidden AndAlso Not MyPredicateRowsIndex.Contains(j) Then
                         RowsCount += 1
@@ -102,9 +103,9 @@ Partial Public Class CExcelAreaToList_NPOI
                         '利用NPOI获取此单元格的点信息
                         MyCell = MyRow.GetCell(ColStartIndex)
                         '这个是用来截取合并单元格的第一列的单元格，对应的值赋值给后一行的合并单元格
-                        If Not MyCell.IsMergedCell Then
+                        If MyCell Is Nothing OrElse Not MyCell.IsMergedCell Then
                             ' Used only to decide whether the row takes part in sorting.
-                            Cell_ColIndex = MyCell.ToString()
+                            Cell_ColIndex = If(MyCell IsNot Nothing, MyCell.ToString(), "")
                         Else
                             ' CExcelMergeCell points hold the row in X and the column in Y, as
                             ' GetAllMergeCelllist builds them. This finds the region covering row
@@ -259,7 +260,7 @@ Partial Public Class CExcelAreaToList_NPOI
         ' Rows after TitleCount are renumbered consecutively in order of first appearance, and
         ' title rows keep their index. Example: TitleCount 2 with rows 3, 5, 9 gives 3, 4, 5.
         Dim MaxRowindex As Integer = TitleCount
-        Dim DistinctRowsList As IEnumerable(Of Integer) = CellValues.Where(Function(c) c.RowIndex > TitleCount).Select(Function(c) c.RowIndex).Distinct
+        Dim DistinctRowsList As IEnumerable(Of Integer) = CellValues.Where(Function(c) c.RowIndex > TitleCount).Select(Function(c) c.RowIndex).Distinct.ToList
 
 
         For Each nowrow In DistinctRowsList
@@ -376,6 +377,7 @@ Partial Public Class CExcelAreaToList_NPOI
                                         ' Column 0 is a placeholder. The column loop below
                                         ' replaces it.
                                         .StartPoint = New Point(i, 0)
+                                        .EndPoint = New Point(i, 0)
                                         rowstartbool = True
                                     Else
                                         .EndPoint = New Point(i, 0)
@@ -389,6 +391,7 @@ Partial Public Class CExcelAreaToList_NPOI
                                 If Not ISheet.IsColumnHidden(J) Then
                                     If Not rowstartbool Then
                                         .StartPoint = New Point(.StartPoint.X, J)
+                                        .EndPoint = New Point(.EndPoint.X, J)
                                         rowstartbool = True
                                     Else
                                         .EndPoint = New Point(.EndPoint.X, J)
@@ -414,7 +417,7 @@ Partial Public Class CExcelAreaToList_NPOI
     Private Shared Function CleanCellText(value As Object) As String
         Dim result As String = Trim(CStr(value))
         If rgSheetColIndex.IsMatch(CStr(value)) Then
-            result = rgSheetColIndex.Replace(CStr(value), "").Replace("[a-zA-Z]+", "").Replace("[^#.0-9]+", "")
+            result = Regex.Replace(Regex.Replace(rgSheetColIndex.Replace(CStr(value), ""), "[a-zA-Z]+", ""), "[^#.0-9]+", "")
         End If
         Return result
     End Function
@@ -552,6 +555,7 @@ Partial Public Class CExcelAreaToList_NPOI
 
                 For j = rowStart To rowEnd
                     MyRow = ISheet.GetRow(j)
+                    If MyRow Is Nothing Then MyRow = ISheet.CreateRow(j)
                     If Not MyRow.Hidden AndAlso Not MyPredicateRowsIndex.Contains(j) Then
                         RowsCount += 1
 
@@ -584,9 +588,11 @@ Partial Public Class CExcelAreaToList_NPOI
                                     .CellText = By_CellText
                                     .GridspanCount = 1
                                     .SortCellText = By_CellText
+                                    MyCells.Add(cc)
 
                                 Else
                                     .VMergeCell = True
+                                    curmergeCell = CType(GetMergeCellOfCell(MyCell, MyPredicateRowsIndex, MergeCelllist), CExcelMergeCell)
                                     If curmergeCell IsNot Nothing Then
                                         .CellText = curmergeCell.CellText
                                         .VMergeStart = True
@@ -628,6 +634,7 @@ Partial Public Class CExcelAreaToList_NPOI
                     End If
                 Next
 
+                Return New CExcelTable With {.RowsCount = RowsCount, .ColsCount = WordTableCols, .CellsValue = MyCells}
             End With
 
         Catch ex As Exception
@@ -650,6 +657,7 @@ Partial Public Class CExcelAreaToList_NPOI
             Dim cell As ICell
             For RowIndex As Integer = startRowIndex To EndRowIndex
                 Dim MyRow As IRow = ISheet.GetRow(RowIndex)
+                If MyRow Is Nothing Then MyRow = ISheet.CreateRow(RowIndex)
                 If Not MyRow.Hidden Then
                     Dim clearbool As Byte = 0
                     For Each item In BlankCols
@@ -751,7 +759,7 @@ Partial Public Class CExcelAreaToList_NPOI
             ' and hyphens, are appended after the sorted rows in their original order.
             Dim responselist As List(Of CCell) = MySourceList.Where(Function(c) (Not Mysortlist.Contains(c.RowIndex)) AndAlso c.RowIndex > TitleRowindex).ToList
 
-            Dim data = If(SortStyle.Equals("升序", StringComparison.OrdinalIgnoreCase),
+            Dim data = If(SortStyle.Equals("Desc", StringComparison.OrdinalIgnoreCase),
             SortCells.OrderByDescending(Function(c) GetSortNumber(c.SortCellText)).ToList,
             SortCells.OrderBy(Function(c) GetSortNumber(c.SortCellText)).ToList)
 
