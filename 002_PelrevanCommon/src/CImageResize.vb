@@ -173,6 +173,8 @@ Public Class CImageResize
 
                            g.DrawImage(bmp, 0, 0, ww, hh)
                            g.Dispose()
+                           bmp.Dispose()
+                           Img.Dispose()
 
                            Dim newImg As Image = ob
                            newImg.Save(SavePath, tFormat)
@@ -205,13 +207,14 @@ Public Class CImageResize
                                If fileinfoPass.Length > 1024 * Size Then
                                    quality -= 10
                                    If quality > 0 Then
-                                       OnlyCompressImage(sFile, dFile, quality, Size)
+                                       OnlyCompressImage(sFile, dFile, quality, Size).Wait()
                                    End If
                                End If
                            Catch ex As Exception
-                               ' The error is shown and swallowed, so the returned Task still
-                               ' completes normally.
+                               ' The error is shown and then rethrown, so the returned Task
+                               ' faults.
                                MsgBox(ex.ToString(), MsgBoxStyle.Information, "提示")
+                               Throw
                            Finally
                                If bmp IsNot Nothing Then
                                    bmp.Dispose()
@@ -264,8 +267,10 @@ Public Class CImageResize
                 For Each item In propItems
                     If item.Id = &HA002 Then
                         item.Value = BitConverter.GetBytes(iSource.Width)
+                        iSource.SetPropertyItem(item)
                     ElseIf item.Id = &HA003 Then
                         item.Value = BitConverter.GetBytes(iSource.Height)
+                        iSource.SetPropertyItem(item)
                     End If
                 Next
             End If
@@ -274,6 +279,7 @@ Public Class CImageResize
             iSource.Save(dfile, tFormat)
         Catch ex As Exception
             MsgBox(ex.ToString(), MsgBoxStyle.Information, "提示")
+            Throw
         Finally
             If iSource IsNot Nothing Then
                 iSource.Dispose()
@@ -299,6 +305,7 @@ Public Class CImageResize
             ' gives a 50x100 canvas, and 100x100 at 45 degrees gives about 141x141. Uncovered
             ' corners keep the white fill.
             Dim journalRect1 As RectangleF = path.GetBounds(matrix)
+            matrix.Dispose()
             Dim dstImg As Bitmap = New Bitmap(CInt(journalRect1.Width), CInt(journalRect1.Height))
             Dim g As Graphics = Graphics.FromImage(dstImg)
             g.Clear(Color.White)
@@ -323,8 +330,10 @@ Public Class CImageResize
             path.Dispose()
 
             dstImg.Save(dfile, tFormat)
+            dstImg.Dispose()
         Catch ex As Exception
             MsgBox(ex.ToString(), MsgBoxStyle.Information, "提示")
+            Throw
         Finally
             If srcImg IsNot Nothing Then
                 srcImg.Dispose()
