@@ -87,6 +87,8 @@ Public Class CMakeTemplate_ExcelToNewWord
       ' This stays Nothing when anything fails, which tells the caller no document was made.
       Dim NewWordFile As String = Nothing
       Await Task.Run(Sub()
+                        Dim EpplusBook As (OfficeOpenXml.ExcelPackage, OfficeOpenXml.ExcelWorkbook)
+                        Dim FUpdate As FUpdateProgross = Nothing
                         Try
                            Dim FileName As String = Path.GetFileName(FilePath)
                            Dim FileDir As String = Path.GetDirectoryName(FilePath)
@@ -98,7 +100,6 @@ Public Class CMakeTemplate_ExcelToNewWord
                            Dim BodyWord As DocumentFormat.OpenXml.Wordprocessing.Body = WordXml.MymainDocumentPart.Document.Body
                            Dim MergeCells As List(Of CExcelMergeCell) = Nothing
                            Dim TableTitle As CWordTableTitleInfo
-                           Dim EpplusBook As (OfficeOpenXml.ExcelPackage, OfficeOpenXml.ExcelWorkbook)
                            Dim ComBook As (Excel.Application, Excel.Workbook)
                            ' Closed files are read with EPPlus/NPOI. A workbook already open is
                            ' read through the running Excel instance instead.
@@ -113,7 +114,7 @@ Public Class CMakeTemplate_ExcelToNewWord
                            Dim AreaResult As (CExcelTable, CUpdateErrorResult)
                            Dim TitleCount As Integer
                            Dim OutLevel As Integer
-                           Dim FUpdate As New FUpdateProgross
+                           FUpdate = New FUpdateProgross
                            FUpdate.Text = ""
                            FUpdate.Show()
                            Dim Index As Integer
@@ -205,6 +206,9 @@ Public Class CMakeTemplate_ExcelToNewWord
                            ' disk and Nothing is returned.
                            MessageBox.Show(ex.ToString, "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                            NewWordFile = Nothing
+                        Finally
+                           FUpdate?.Dispose()
+                           EpplusBook.Item1?.Dispose()
                         End Try
                      End Sub)
       Return NewWordFile
@@ -331,6 +335,7 @@ Public Class CMakeTemplate_ExcelToNewWord
       Dim CommentCount As Integer
       Dim MarkCount As Integer
       Dim JdsList As New List(Of CJdsRngInfo)
+      Dim AskLinks As Boolean = Book.Application.AskToUpdateLinks
       With Book.Application
          ' Link prompts, alerts and redraws are switched off during the scan so Excel does not
          ' stop to ask.
@@ -427,6 +432,7 @@ Public Class CMakeTemplate_ExcelToNewWord
          .Save()
          .Application.DisplayAlerts = True
          .Application.ScreenUpdating = True
+         .Application.AskToUpdateLinks = AskLinks
       End With
       If JdsList Is Nothing Then
          MessageBox.Show(String.Format("", CommentCount, CommentCount - MarkCount, MarkCount), "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
