@@ -176,7 +176,7 @@ Partial Public Class CPdfMergeAndSplit
             imgpath.ScaleAbsolute(newWidth, newHeight)
         Else
             If imgpath.Width > PageSize.A4.Width Then
-                imgpath.ScaleAbsolute(rectpagesize.Width, imgpath.Width * imgpath.Height / rectpagesize.Height)
+                imgpath.ScaleAbsolute(rectpagesize.Width, rectpagesize.Width * imgpath.Height / imgpath.Width)
             End If
         End If
 
@@ -242,10 +242,10 @@ Partial Public Class CPdfMergeAndSplit
     ''' <remarks></remarks>
     Public Shared Async Function Covertopdf(ByVal FilePath As String, Optional OutFilePath As String = Nothing) As Task(Of Boolean)
         ' The conversion runs on a pool thread. True is returned whenever no exception
-        ' escapes, and ImageToPdf catches and shows its own errors.
+        ' escapes; ImageToPdf shows its own errors and then rethrows them.
         Await Task.Run(Sub()
                            If OutFilePath Is Nothing Then
-                               OutFilePath = Path.Combine(BasePdfPath, Path.GetFileNameWithoutExtension(FilePath) & ".pdf")
+                               OutFilePath = Path.Combine(Path.GetDirectoryName(BasePdfPath), Path.GetFileNameWithoutExtension(FilePath) & ".pdf")
                            End If
                            ' The extension is lowercased so ".DOCX" and ".docx" match. Any
                            ' extension not listed, including unknown ones, is handed to
@@ -297,6 +297,7 @@ Partial Public Class CPdfMergeAndSplit
             doc.Add(img)
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Information, "Err")
+            Throw
         Finally
             doc.Close()
         End Try
@@ -357,11 +358,13 @@ Partial Public Class CPdfMergeAndSplit
                 doc.NewPage()
                 page = writer.GetImportedPage(reader, i)
                 Rotation = reader.GetPageRotation(i)
-                If Rotation = 90 OrElse Rotation = 270 Then
+                If Rotation = 90 Then
                     ' The matrix maps a source point (x, y) to (y, H - x), a quarter turn,
                     ' where H is the height after rotation. A 595 x 842 page with rotation 90
                     ' becomes 842 x 595, and its x range 0..595 lands on y 595..0.
                     dc.AddTemplate(page, 0, -1, 1, 0, 0, reader.GetPageSizeWithRotation(i).Height)
+                ElseIf Rotation = 270 Then
+                    dc.AddTemplate(page, 0, 1, -1, 0, reader.GetPageSizeWithRotation(i).Width, 0)
                 Else
                     dc.AddTemplate(page, 1, 0, 0, 1, 0, 0)
                 End If
@@ -369,6 +372,7 @@ Partial Public Class CPdfMergeAndSplit
             End While
             doc.Close()
         Next
+        reader.Close()
         reader = Nothing
     End Sub
 
@@ -380,8 +384,9 @@ Partial Public Class CPdfMergeAndSplit
     ''' <param name="CustomSplitlist">拆分列表</param>
     ''' <remarks></remarks>
     Public Shared Sub CustomPagepdfsplit(ByVal InFile As String, SaveTempdir As String, CustomSplitlist As List(Of String), TipObject As Object)
-        Dim reader As PdfReader
+        Dim reader As PdfReader = Nothing
         Dim PdfFileName As String
+        Dim fs As FileStream = Nothing
         Dim j, k As Integer
         Dim i As Integer = 0
         Try
@@ -400,7 +405,8 @@ Partial Public Class CPdfMergeAndSplit
                 PdfFileName = Path.Combine(SaveTempdir, $"{Path.GetFileNameWithoutExtension(InFile)}f-{j}-{k}.pdf")
                 If File.Exists(PdfFileName) Then File.Delete(PdfFileName)
                 Dim doc = New Document(reader.GetPageSizeWithRotation(j))
-                Dim writer = PdfWriter.GetInstance(doc, New FileStream(PdfFileName, FileMode.Create))
+                fs = New FileStream(PdfFileName, FileMode.Create)
+                Dim writer = PdfWriter.GetInstance(doc, fs)
 
                 doc.Open()
                 Dim Rotation As Integer
@@ -430,9 +436,13 @@ Partial Public Class CPdfMergeAndSplit
             Next
 
             reader.Close()
+            reader = Nothing
         Catch ex As Exception
             ' The caller gets no exception; this message box is the only report.
             MsgBox(ex.Message.ToString)
+        Finally
+            If fs IsNot Nothing Then fs.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Sub
 
@@ -480,6 +490,7 @@ Partial Public Class CPdfMergeAndSplit
         Dim sb As New System.Text.StringBuilder
         Dim originalCount As Integer = reader.NumberOfPages
         Dim index As Integer
+        Try
         For Each page As String In PageList
             ' Both ends are clamped to the page count, but the start is not raised to 1. On a
             ' 100-page file "95-120" reads pages 95 to 100, and "120-130" reads page 100 once.
@@ -498,7 +509,9 @@ Partial Public Class CPdfMergeAndSplit
             Next
         Next
 
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
         ' The file is written only after every page is read, replacing any existing file. A
         ' failure before this point writes nothing.
         File.WriteAllText(SaveFilename, sb.ToString())
@@ -513,8 +526,9 @@ Partial Public Class CPdfMergeAndSplit
     ''' <param name="EndPage">结束页码</param>
     ''' <remarks></remarks>
     Public Shared Function PDFToImage(pdfPath As String, outdir As String, StartPage As Integer, EndPage As Integer) As List(Of String)
+        Dim PdfDoc As PdfiumViewer.PdfDocument = Nothing
         Try
-            Dim PdfDoc = PdfiumViewer.PdfDocument.Load(pdfPath)
+            PdfDoc = PdfiumViewer.PdfDocument.Load(pdfPath)
             Dim PageCount = PdfDoc.PageCount
             Dim PageSizes = PdfDoc.PageSizes
             ' Only the end is clamped to the page count. StartPage must be at least 1, because
@@ -530,7 +544,7 @@ Partial Public Class CPdfMergeAndSplit
                 ' of 595.28 x 841.89 pt gives a 595 x 842 image.
                 ImgSize.Height = CInt(PageSizes(i - 1).Height)
                 ImgSize.Width = CInt(PageSizes(i - 1).Width)
-                ImgPdfPath = Path.Combine(outdir, "Page_" & i & ".jpg")
+                ImgPdfPath = Path.Combine(outdir, "Page_" & i & ".png")
                 While File.Exists(ImgPdfPath)
                     File.Delete(ImgPdfPath)
                 End While
@@ -543,7 +557,7 @@ Partial Public Class CPdfMergeAndSplit
             ' After an error the message box is shown and the function returns Nothing.
             MsgBox(ex.ToString, MsgBoxStyle.Information, "Err")
         Finally
-
+            If PdfDoc IsNot Nothing Then PdfDoc.Dispose()
         End Try
     End Function
 
@@ -578,12 +592,14 @@ Partial Public Class CPdfMergeAndSplit
     ''' <param name="PageStyle">添加页码的样式</param>   
     Public Shared Async Function MergePDFFiles(ByVal pdfFileLst As List(Of String), ByVal outMergeFile As String, AddPage As Boolean, FirstPage As Integer, Optional PageStyle As Byte = 0) As Task
         Await Task.Run(Sub()
-                           Dim reader As PdfReader
+                           Dim reader As PdfReader = Nothing
                            ' This size applies only until the first SetPageSize; each merged
                            ' page takes the size of its source page.
                            Dim pageRect As New iTextSharp.text.Rectangle(1660, 1000)
                            Dim doc As New Document(pageRect)
-                           Dim writer As PdfWriter = PdfWriter.GetInstance(doc, New FileStream(outMergeFile, FileMode.Create))
+                           Dim fs As New FileStream(outMergeFile, FileMode.Create)
+                           Try
+                           Dim writer As PdfWriter = PdfWriter.GetInstance(doc, fs)
                            doc.Open()
                            Dim dc As PdfContentByte = writer.DirectContent
                            ' This starts one below FirstPage, so adding every file's page
@@ -609,6 +625,8 @@ Partial Public Class CPdfMergeAndSplit
                                For i As Integer = 0 To pdfFileLst.Count - 1
                                    reader = New PdfReader(pdfFileLst(i))
                                    TotalPage += reader.NumberOfPages
+                                   reader.Close()
+                                   reader = Nothing
                                Next
                            End If
                            For i As Integer = 0 To pdfFileLst.Count - 1
@@ -653,8 +671,15 @@ Partial Public Class CPdfMergeAndSplit
                                        ColumnText.ShowTextAligned(writer.DirectContent, Element.ALIGN_CENTER, pagePhrase, doc.PageSize.Width / 2, doc.Bottom, 0)
                                    End If
                                Next
+                               writer.FreeReader(reader)
+                               reader.Close()
+                               reader = Nothing
                            Next
                            doc.Close()
+                           Finally
+                               fs.Close()
+                               If reader IsNot Nothing Then reader.Close()
+                           End Try
                        End Sub)
 
     End Function
