@@ -28,19 +28,28 @@ Public Class CSaveAndRecoveryTableSet
         IsRecovery = MessageBox.Show(String.Format("是否需要恢复原表格！未匹配到<{0}>个表集序列，检测到<{1}>个表格，是否强制匹配？", Dic.Count, TableCount), System.Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes
         If Not IsRecovery Then Exit Sub
         WordApp = Doc.Application
-        For Each tbTemp In Doc.Tables
+        For Each tbTemp In AllTables(Doc.Tables)
             index += 1
             ' Lets the form and Word's status bar repaint between tables while the loop runs
             ' on the UI thread.
             System.Windows.Forms.Application.DoEvents()
             WordApp.StatusBar = String.Format("数据迁移[内部]中,已进行<{0}>个数据导向(共<{1}>个)", index, TableCount)
-            ' Keys are 1-based table positions; a position missing from the JSON throws
-            ' KeyNotFoundException, leaving the titles set so far in place. Empty entries
-            ' clear the title.
-            tbTemp.Title = Dic(index)
+            ' Keys are 1-based table positions; a position missing from the JSON keeps
+            ' the table's current title. Empty entries clear the title.
+            Dim Title As String = Nothing
+            If Dic.TryGetValue(index, Title) Then tbTemp.Title = Title
         Next
         MessageBox.Show("数据迁移[内部]完成", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
+
+    Private Shared Function AllTables(ByVal Tables As Microsoft.Office.Interop.Word.Tables) As List(Of Microsoft.Office.Interop.Word.Table)
+        Dim Result As New List(Of Microsoft.Office.Interop.Word.Table)()
+        For Each tb As Microsoft.Office.Interop.Word.Table In Tables
+            Result.Add(tb)
+            Result.AddRange(AllTables(tb.Tables))
+        Next
+        Return Result
+    End Function
 
     ''' <summary>
     ''' 生成表集json
@@ -74,6 +83,7 @@ Public Class CSaveAndRecoveryTableSet
                                    End If
                                Next
                                word.docApp.Save()
+                               word.Dispose()
                                word = Nothing
                                ' When no caption matches, no JSON file is written.
                                If MatchCount > 0 Then
@@ -81,7 +91,7 @@ Public Class CSaveAndRecoveryTableSet
                                    Dim Json As String = JsonConvert.SerializeObject(TableDic)
                                    '保存json
                                    File.WriteAllText(Path.Combine(Application.StartupPath, "Temp", String.Format("{0}{1}.json", Path.GetFileNameWithoutExtension(WordPath), DateTime.Now.ToString("yyMMddHHmmss"))), Json)
-                                   If Tip Then MessageBox.Show(String.Format("检索到[{0}]个多级标题,内部匹配完毕！", index, MatchCount), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                   If Tip Then MessageBox.Show(String.Format("检索到[{0}]个多级标题,内部匹配完毕！", MatchCount), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                                End If
                                ' Returns only the number of matched captions, not the table
                                ' count, and 0 after any exception.
