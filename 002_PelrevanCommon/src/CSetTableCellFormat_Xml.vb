@@ -5,8 +5,8 @@ Imports DocumentFormat.OpenXml.Wordprocessing
 
 ''' <summary>
 ''' Applies alignment and underlines to body tables, skipping any table whose description check
-''' returns True in Item2. Descendants also reaches nested tables, so their rows and cells are
-''' counted as well.
+''' returns True in Item2. Descendants also reaches nested tables, and each of them is
+''' processed as its own table: a table's rows and cells are its direct ones.
 ''' </summary>
 Public Class CSetTableCellFormat_Xml
 
@@ -49,7 +49,7 @@ Public Class CSetTableCellFormat_Xml
         ' A failing statement is skipped and the next one runs, so a missing setting key or
         ' property leaves that cell as it was.
         On Error Resume Next
-        Dim AllRows As IEnumerable(Of TableRow) = Table.Descendants(Of TableRow)()
+        Dim AllRows As IEnumerable(Of TableRow) = Table.Elements(Of TableRow)()
         Dim TableTitleCount As Integer = CXmlTable.GetTableTitleCount(Table)
         '只有表头一行
         If AllRows.Count = TableTitleCount Then Exit Sub
@@ -65,14 +65,14 @@ Public Class CSetTableCellFormat_Xml
         Dim col As Byte
         For k As Integer = 0 To AllRows.Count - 1
             col = 0
-            AllCells = AllRows(k).Descendants(Of TableCell)()
+            AllCells = AllRows(k).Elements(Of TableCell)()
             '添加　一行单元格横向　处理
             For Each TCell As TableCell In AllCells
                 col += 1
                 With TCell
                     '检测是否有垂直合并
-                    If .TableCellProperties.First.Elements(Of VerticalMerge)() Is Nothing OrElse _
-                       (Not .Descendants(Of VerticalMerge).First Is Nothing AndAlso .Descendants(Of VerticalMerge).First.Val.Value = MergedCellValues.Continue) Then
+                    If Not .TableCellProperties.First.Elements(Of VerticalMerge)().Any() OrElse _
+                       (Not .Descendants(Of VerticalMerge).First Is Nothing AndAlso .Descendants(Of VerticalMerge).First.Val.Value = MergedCellValues.Restart) Then
 
                         ' Ensures each paragraph has properties and a Justification, so the .First
                         ' lookups below have something to set.
@@ -163,7 +163,7 @@ Public Class CSetTableCellFormat_Xml
     ''' <remarks></remarks>
     Public Shared Sub SetOneTableTotalRowCellUnderlineDouble_XML(ByVal Table As Table)
         Try
-            Dim AllRows As IEnumerable(Of TableRow) = Table.Descendants(Of TableRow)()
+            Dim AllRows As IEnumerable(Of TableRow) = Table.Elements(Of TableRow)()
             Dim AllCells As IEnumerable(Of TableCell)
             Dim CellX As TableCell
             Dim TableTitleCount As Integer = CXmlTable.GetTableTitleCount(Table)
@@ -180,7 +180,7 @@ Public Class CSetTableCellFormat_Xml
                     RowFirstCellText = CStr(CXmlParagraph.GetParagraphsText_Xml(CellX))
                     '添加合计行上下边框
                     If CToolUtils.HejiRowLineDoubleReg.IsMatch(RowFirstCellText) Then
-                        AllCells = RowX.Descendants(Of TableCell)
+                        AllCells = RowX.Elements(Of TableCell)
                         For Each Cell As TableCell In AllCells
                             ' Only the first paragraph of each cell is underlined.
                             CXmlParagraph.SetParagraphUnderline(Cell.Elements(Of Paragraph).First, UnderlineValues.Double)
@@ -189,7 +189,7 @@ Public Class CSetTableCellFormat_Xml
                     ' Both patterns are tested, so if both match, the single underline is applied
                     ' after the double one.
                     If CToolUtils.XiaojiRowLineSingleReg.IsMatch(RowFirstCellText) Then
-                        AllCells = RowX.Descendants(Of TableCell)
+                        AllCells = RowX.Elements(Of TableCell)
                         For Each Cell As TableCell In AllCells
                             CXmlParagraph.SetParagraphUnderline(Cell.Elements(Of Paragraph).First, UnderlineValues.Single)
                         Next
@@ -234,7 +234,7 @@ Public Class CSetTableCellFormat_Xml
     Public Shared Sub SetOneTableCellFormatAliByLocation(ByVal Table As Table, ByVal SettingDic As Dictionary(Of String, JustificationValues))
         On Error Resume Next
 
-        Dim AllRows As IEnumerable(Of TableRow) = Table.Descendants(Of TableRow)()
+        Dim AllRows As IEnumerable(Of TableRow) = Table.Elements(Of TableRow)()
         Dim TableTitleCount As Integer = CXmlTable.GetTableTitleCount(Table)
         '只有表头一行
         If AllRows.Count = TableTitleCount Then Exit Sub
@@ -248,7 +248,7 @@ Public Class CSetTableCellFormat_Xml
         ' Header rows are left untouched here, unlike SetOneTableCellAli_xml, which centers them.
         For k As Integer = TableTitleCount To AllRows.Count - 1
             col = 0
-            AllCells = AllRows(k).Descendants(Of TableCell)()
+            AllCells = AllRows(k).Elements(Of TableCell)()
             '添加　一行单元格横向　处理
             CellCountCurrent = AllCells.Count()
             For Each TCell As TableCell In AllCells
@@ -257,8 +257,8 @@ Public Class CSetTableCellFormat_Xml
                 CellTextBuilder.Clear()
                 With TCell
                     '检测是否有垂直合并
-                    If .TableCellProperties.First.Elements(Of VerticalMerge)() Is Nothing OrElse _
-                       (Not .Descendants(Of VerticalMerge).First Is Nothing AndAlso .Descendants(Of VerticalMerge).First.Val.Value = MergedCellValues.Continue) Then
+                    If Not .TableCellProperties.First.Elements(Of VerticalMerge)().Any() OrElse _
+                       (Not .Descendants(Of VerticalMerge).First Is Nothing AndAlso .Descendants(Of VerticalMerge).First.Val.Value = MergedCellValues.Restart) Then
                         For Each Title_P As Paragraph In .Elements(Of Paragraph)
                             Title_Pro = CXmlWRAMElement.AddParagraphProperties(Title_P)
                             CXmlWRAMElement.AddJustification(Title_Pro)
