@@ -7,7 +7,7 @@ Public Class CStringUtils
     Public Shared Function ReplaceHideChar(ByVal Value As Object) As String
         ' Nothing becomes an empty string. The regex strips every non-word character, spaces
         ' included.
-        Return ReplaceReg.Replace(CStr(Value), "").Replace("&nbsp;", "")
+        Return ReplaceReg.Replace(CStr(Value).Replace("&nbsp;", ""), "")
     End Function
 
     ''' <summary>
