@@ -113,7 +113,7 @@ Public Class CTariffandV
 
     Public ReadOnly Property commoditylists As Dictionary(Of String, Taxcommodity)
         Get
-            On Error Resume Next
+            On Error GoTo 0
             Dim td As New Dictionary(Of String, Taxcommodity)
             ' The commodity lines are parallel arrays in entries 23 to 29. The count of entry 23
             ' decides how many lines are read.
