@@ -20,13 +20,14 @@ Public Class CTitleOutLinelevel
                 ln += 1
                 If TypeOf ocxe Is Paragraph Then
                     Dim OutlineLevel As Byte = GetParagraphOutlineLevel(Styles, ocxe)
-                    ' Levels 0 to 10 count as headings; 11 means the paragraph has no outline
-                    ' level.
-                    If OutlineLevel < 11 Then
+                    ' Levels 0 to 8 count as headings; 9 is body text and 11 means the paragraph
+                    ' has no outline level.
+                    If OutlineLevel < 9 Then
                         text = CXmlParagraph.GetParagraphsText_Xml(ocxe)
-                        ' The parent is the nearest earlier entry with a lower outline level whose
-                        ' NodeID has no "-", because the list is searched from the end.
-                        ppre = doc.LastOrDefault(Function(x) x.OutlineLevel < OutlineLevel AndAlso Not x.NodeID.Contains("-"))
+                        ' The parent is the nearest earlier heading entry (not a table entry) with a
+                        ' lower outline level whose NodeID has no "-", because the list is searched
+                        ' from the end.
+                        ppre = doc.LastOrDefault(Function(x) x.OutlineLevel < OutlineLevel AndAlso x.TableIndex = 0 AndAlso Not x.NodeID.Contains("-"))
                         pPreParentNodeID = If(ppre IsNot Nothing, ppre.NodeID, "")
                         ' A NodeID is the element's 1-based position among all body children, so
                         ' IDs are unique and increasing but have gaps; a heading that is the third
