@@ -117,11 +117,11 @@ Public Class CToolUtils
             ' that into False.
             If Sheet.Range(AreaName) Is Nothing Then
                 Return False
-            ElseIf Sheet.Names.Item(AreaName).RefersToLocal.ToString().Contains("#REF") Then
+            ElseIf GetExcelName(Sheet, AreaName).RefersToLocal.ToString().Contains("#REF") Then
                 ' After deleting the broken name nothing is returned, so the function still yields
                 ' its default False.
                 If DelRef Then
-                    Sheet.Names.Item(AreaName).Delete()
+                    GetExcelName(Sheet, AreaName).Delete()
                 Else
                     Return False
                 End If
@@ -132,6 +132,14 @@ Public Class CToolUtils
             Return False
         Finally
 
+        End Try
+    End Function
+
+    Private Shared Function GetExcelName(ByVal Sheet As Worksheet, ByVal AreaName As String) As Excel.Name
+        Try
+            Return Sheet.Names.Item(AreaName)
+        Catch ex As Exception
+            Return CType(Sheet.Parent, Workbook).Names.Item(AreaName)
         End Try
     End Function
 
@@ -150,8 +158,11 @@ Public Class CToolUtils
                 Localobject = Localobject.Elements(Of TableRow).First.Elements(Of TableCell).First.Elements(Of Paragraph).First
             Else
                 ' For a deleted table the bookmark goes on the first run of the paragraph before
-                ' it.
-                Localobject = Localobject.PreviousSibling(Of Paragraph).Descendants(Of Run).FirstOrDefault
+                ' it, or on that paragraph when it has no run. An empty paragraph is added before
+                ' the table when none precedes it.
+                Dim PrevParagraph As Paragraph = Localobject.PreviousSibling(Of Paragraph)
+                If PrevParagraph Is Nothing Then PrevParagraph = Localobject.InsertBeforeSelf(New Paragraph())
+                Localobject = If(CType(PrevParagraph.Descendants(Of Run).FirstOrDefault, OpenXmlElement), PrevParagraph)
             End If
         Else
             Localobject = CType(Localobject, Run)
@@ -286,7 +297,7 @@ Public Class CToolUtils
                                 .Address = jd.RefersToLocal.ToString.Split("!"c)(1),
                                 .ExcelPath = ExcelPath,
                                 .AreaName = Split(jd.Name, "bookmark_")(1),
-                                .SheetName = jd.Parent.Name
+                                .SheetName = jd.RefersToLocal.ToString.Split("!"c)(0).TrimStart("="c).Trim("'"c).Replace("''", "'")
                                 })
                 End If
             End With
