@@ -187,12 +187,12 @@ Public Class CVatInvoice
     ''' <returns></returns>
     Public Property InvoiceNumConfirm As String
         Get
+            If _InvoiceNumConfirm IsNot Nothing Then Return _InvoiceNumConfirm
             ' "InvoiceNum-Confirm" is a separate key from "InvoiceNum", and each property reads
             ' only its own key.
             Dim Contain_flag = JsonData(("InvoiceNum-Confirm")) IsNot Nothing
             If Contain_flag Then
-                _InvoiceNumConfirm = JsonData(("InvoiceNum-Confirm")).ToString
-                Return _InvoiceNumConfirm
+                Return JsonData(("InvoiceNum-Confirm")).ToString
             End If
             Return String.Empty
         End Get
@@ -267,12 +267,12 @@ Public Class CVatInvoice
     ''' <returns></returns>
     Public Property TotalAmount As Double
         Get
-            ' A JSON null is a token, not Nothing, so it passes this check and converts from an
-            ' empty string. Text that is not a number makes the Double conversion throw
-            ' InvalidCastException, as in TotalTax and AmountInFiguers.
+            ' A JSON null is a token, not Nothing, so it passes this check. Empty text or text
+            ' that is not a number gives 0, as in TotalTax and AmountInFiguers.
             Dim Contain_flag = JsonData(("TotalAmount")) IsNot Nothing
-            If Contain_flag Then
-                _TotalAmount = CType(JsonData(("TotalAmount")).ToString, Double)
+            Dim ParsedAmount As Double
+            If Contain_flag AndAlso Double.TryParse(JsonData(("TotalAmount")).ToString, ParsedAmount) Then
+                _TotalAmount = ParsedAmount
                 Return _TotalAmount
             End If
             Return 0.0
@@ -540,8 +540,9 @@ Public Class CVatInvoice
     Public Property TotalTax As Double
         Get
             Dim Contain_flag = JsonData(("TotalTax")) IsNot Nothing
-            If Contain_flag Then
-                _TotalTax = CType(JsonData(("TotalTax")).ToString, Double)
+            Dim ParsedTax As Double
+            If Contain_flag AndAlso Double.TryParse(JsonData(("TotalTax")).ToString, ParsedTax) Then
+                _TotalTax = ParsedTax
                 Return _TotalTax
             End If
             Return 0.0
@@ -561,8 +562,9 @@ Public Class CVatInvoice
             ' JObject lookup is case-sensitive and exact, so this key string must match the
             ' recognition output character for character.
             Dim Contain_flag = JsonData(("AmountInFiguers")) IsNot Nothing
-            If Contain_flag Then
-                _AmountInFiguers = CType(JsonData(("AmountInFiguers")).ToString, Double)
+            Dim ParsedAmount As Double
+            If Contain_flag AndAlso Double.TryParse(JsonData(("AmountInFiguers")).ToString, ParsedAmount) Then
+                _AmountInFiguers = ParsedAmount
                 Return _AmountInFiguers
             End If
             Return 0.0
