@@ -180,7 +180,7 @@ Partial Public Class CWordTableBorder_Xml
             MyTableRows As IEnumerable(Of TableRow),
             MyRow As TableRow
 
-        MyTableRows = CType(c, OpenXmlElement).Descendants(Of TableRow)()
+        MyTableRows = CType(c, OpenXmlElement).Elements(Of TableRow)()
 
         For Each MyRow In MyTableRows
             ' Each row must have a TableCell as a direct child. Only the first left border
@@ -199,11 +199,11 @@ Partial Public Class CWordTableBorder_Xml
             MyTableRows As IEnumerable(Of TableRow),
             MyTableRow As TableRow
 
-        MyTableRows = CType(c, OpenXmlElement).Descendants(Of TableRow)()
+        MyTableRows = CType(c, OpenXmlElement).Elements(Of TableRow)()
 
         For Each MyTableRow In MyTableRows
             ' Each row must contain at least one cell, or Last throws.
-            MyRightBorder = CType(CType(MyTableRow, OpenXmlElement).Descendants(Of TableCell)().Last(), OpenXmlElement).Descendants(Of RightBorder)().FirstOrDefault()
+            MyRightBorder = CType(CType(MyTableRow, OpenXmlElement).Elements(Of TableCell)().Last(), OpenXmlElement).Descendants(Of RightBorder)().FirstOrDefault()
             If MyRightBorder IsNot Nothing Then
                 MyRightBorder.Remove()
             End If
@@ -234,7 +234,7 @@ Partial Public Class CWordTableBorder_Xml
         Dim MyBottomBorders As IEnumerable(Of BottomBorder)
         Dim MyBottomBorder As BottomBorder
 
-        MyRow = CType(c, OpenXmlElement).Descendants(Of TableRow)().Last()
+        MyRow = CType(c, OpenXmlElement).Elements(Of TableRow)().Last()
         ' Copied to a list for the same reason as the top borders.
         MyBottomBorders = CType(MyRow, OpenXmlElement).Descendants(Of BottomBorder)().ToList()
 
@@ -272,7 +272,7 @@ Partial Public Class CWordTableBorder_Xml
                 i -= 1
                 MyFirstTableCell = CType(MyTableRows.ElementAt(i), OpenXmlElement).Elements(Of TableCell)().First()
                 MyVerticalMerge = CType(MyFirstTableCell, OpenXmlElement).Descendants(Of VerticalMerge)().First().Val
-                If MyVerticalMerge IsNot Nothing AndAlso MyVerticalMerge.Value = MergedCellValues.Continue Then
+                If MyVerticalMerge Is Nothing OrElse MyVerticalMerge.Value = MergedCellValues.Continue Then
                     RowIndex = i
                     Exit Do
                 End If
@@ -289,12 +289,12 @@ Partial Public Class CWordTableBorder_Xml
             MyTableBorders As TableBorders,
             Exist As Boolean
 
-        ' TableProperties comes before the rows, so a tblBorders in this table's own
-        ' properties is found before any in nested tables.
-        Exist = CType(c, OpenXmlElement).Descendants(Of TableBorders)().Count() > 0
+        ' Only this table's own properties are searched, so a tblBorders in a nested table
+        ' is not used.
+        Exist = CType(c, OpenXmlElement).Elements(Of TableProperties)().SelectMany(Function(p) p.Elements(Of TableBorders)()).Count() > 0
 
         If Exist Then
-            MyTableBorders = CType(c, OpenXmlElement).Descendants(Of TableBorders)().FirstOrDefault()
+            MyTableBorders = CType(c, OpenXmlElement).Elements(Of TableProperties)().SelectMany(Function(p) p.Elements(Of TableBorders)()).FirstOrDefault()
         Else
             MyTableProperties = CType(c, OpenXmlElement).Elements(Of TableProperties)().FirstOrDefault()
             If MyTableProperties Is Nothing Then
@@ -423,9 +423,9 @@ Partial Public Class CWordTableBorder_Xml
         Select Case r
             Case 1
                 '右边框
-                MyTableRows = CType(c, OpenXmlElement).Descendants(Of TableRow)()
+                MyTableRows = CType(c, OpenXmlElement).Elements(Of TableRow)()
                 For Each MyRow In MyTableRows
-                    MyCell = CType(MyRow, OpenXmlElement).Descendants(Of TableCell)().LastOrDefault()
+                    MyCell = CType(MyRow, OpenXmlElement).Elements(Of TableCell)().LastOrDefault()
                     If CType(MyCell, OpenXmlElement).Descendants(Of RightBorder)().Count() > 0 Then
                         MyRightBorder = CType(MyCell, OpenXmlElement).Descendants(Of RightBorder)().FirstOrDefault()
                     Else
@@ -448,9 +448,9 @@ Partial Public Class CWordTableBorder_Xml
 
             Case 0
                 '左边框
-                MyTableRows = CType(c, OpenXmlElement).Descendants(Of TableRow)()
+                MyTableRows = CType(c, OpenXmlElement).Elements(Of TableRow)()
                 For Each MyRow In MyTableRows
-                    MyCell = CType(MyRow, OpenXmlElement).Descendants(Of TableCell)().FirstOrDefault()
+                    MyCell = CType(MyRow, OpenXmlElement).Elements(Of TableCell)().FirstOrDefault()
                     If CType(MyCell, OpenXmlElement).Descendants(Of LeftBorder)().Count() > 0 Then
                         MyLeftBorder = CType(MyCell, OpenXmlElement).Descendants(Of LeftBorder)().FirstOrDefault()
                     Else
@@ -473,7 +473,7 @@ Partial Public Class CWordTableBorder_Xml
 
             Case 2, 3
                 '第n行各单元格的下边框
-                MyRow = CType(c, OpenXmlElement).Descendants(Of TableRow)().ElementAtOrDefault(n - 1)
+                MyRow = CType(c, OpenXmlElement).Elements(Of TableRow)().ElementAtOrDefault(n - 1)
                 MyCells = CType(MyRow, OpenXmlElement).Descendants(Of TableCell)()
 
                 ' For r = 3, a row must follow row n - 1. The text tested is from that next
