@@ -79,7 +79,7 @@ Public Class CWordTableInfo_ExplainTable
 
                 RowIndex += 1
 
-                lstCell = Row.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableCell)()
+                lstCell = Row.Elements(Of DocumentFormat.OpenXml.Wordprocessing.TableCell)()
                 For Each Cell As DocumentFormat.OpenXml.Wordprocessing.TableCell In lstCell
 
                     Dim sText As String = CXmlParagraph.GetParagraphsText_Xml(Cell)
