@@ -30,7 +30,7 @@ Partial Public Class CWriteExcelToWord_xml
             Case Is > 0
                 'Get the grid and its columns.
                 Dim Grid As TableGrid = NewTable.Descendants(Of TableGrid).FirstOrDefault
-                Dim LastTableRows As IEnumerable(Of TableRow) = NewTable.Descendants(Of TableRow)
+                Dim LastTableRows As IEnumerable(Of TableRow) = NewTable.Elements(Of TableRow)
                 ' AddCols above 255 cannot be converted to Byte and throws before any column
                 ' is added.
                 For Cols1 As Byte = 1 To CByte(AddCols)
@@ -45,7 +45,7 @@ Partial Public Class CWriteExcelToWord_xml
                     Next
                 Next
             Case Is < 0
-                Dim LastTableRows As IEnumerable(Of TableRow) = NewTable.Descendants(Of TableRow)
+                Dim LastTableRows As IEnumerable(Of TableRow) = NewTable.Elements(Of TableRow)
                 'Get the grid and its columns.
                 Dim Grid As TableGrid = NewTable.Descendants(Of TableGrid).FirstOrDefault
                 Dim GridColCount As Integer = Grid.Descendants(Of GridColumn).Count
@@ -74,7 +74,7 @@ Partial Public Class CWriteExcelToWord_xml
 
             Dim blankColList As List(Of Integer) = CWordTableTitleInfo.ExplainBlankCols(DirectCast(blankColExplain, String))
 
-            Dim Rows As Integer = CType(Table, OpenXmlElement).Descendants(Of TableRow)().Count
+            Dim Rows As Integer = CType(Table, OpenXmlElement).Elements(Of TableRow)().Count
             Dim LastTableCellList As IEnumerable(Of TableCell)
 
             Dim strBuilder As New StringBuilder
@@ -85,7 +85,7 @@ Partial Public Class CWriteExcelToWord_xml
             For EorRowIndx As Integer = Rows - 1 To TitleCount Step -1
                 '每循环一次，清理一次，否则会一直累加，当空列时判断不出空行
                 strBuilder.Clear()
-                LastTableCellList = CType(Table, OpenXmlElement).Elements(Of TableRow)(EorRowIndx).Descendants(Of TableCell)()
+                LastTableCellList = CType(Table, OpenXmlElement).Elements(Of TableRow)(EorRowIndx).Elements(Of TableCell)()
 
                 '获取空列(blankColExplain="1,2,4")
                 For Each eorBlankCol As Integer In blankColList
@@ -135,7 +135,7 @@ Partial Public Class CWriteExcelToWord_xml
             newTableHeader = New TableHeader
             EorRow = NewTable.Elements(Of TableRow)(irow)
             Dim myTableRowPropertiesList As IEnumerable(Of TableRowProperties)
-            myTableRowPropertiesList = EorRow.Descendants(Of TableRowProperties)
+            myTableRowPropertiesList = EorRow.Elements(Of TableRowProperties)
             Dim haveTableRowProperties As Boolean = myTableRowPropertiesList.Count > 0
             If haveTableRowProperties = True Then
                 NewtrPr = myTableRowPropertiesList.ElementAt(0)
@@ -144,7 +144,7 @@ Partial Public Class CWriteExcelToWord_xml
                 NewtrPr.RemoveAllChildren(Of TableHeader)()
             Else
                 NewtrPr = New TableRowProperties
-                EorRow.Append(New OpenXmlElement() {NewtrPr})
+                EorRow.InsertAfter(NewtrPr, EorRow.GetFirstChild(Of TablePropertyExceptions)())
             End If
 
             ' A TableHeader without a Val attribute counts as on, so the row repeats at the
@@ -162,11 +162,13 @@ Partial Public Class CWriteExcelToWord_xml
         ImagePath = Language.GetLanguage(7478) & Path.GetFileName(SetWordbookmark1.fs.Name)
         headerpath = Language.GetLanguage(7478) & Path.GetFileName(SetWordbookmark1.MainDocumentPart.Uri.ToString)
 
-        Call ModifyHeaderXml()
+        Try
+            Call ModifyHeaderXml()
 
-        FullParaText()
-
-        WordFileStream.Close()
+            FullParaText()
+        Finally
+            WordFileStream.Close()
+        End Try
     End Sub
 
     ''' <summary>
