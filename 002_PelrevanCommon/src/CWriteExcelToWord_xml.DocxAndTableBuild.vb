@@ -27,9 +27,11 @@ Partial Public Class CWriteExcelToWord_xml
     Public Shared Sub writeToWordDocx(ByVal sourceFilePath As String, ByVal docxml As String, ByVal settingxml As String, ByVal outFilePath As String, ByVal myHeaderList As List(Of CSaveXmlHeader))
         '将word副本替换内容生成zipOutputStream
         Dim zipOutputStream As ICSharpCode.SharpZipLib.Zip.ZipOutputStream = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(outFilePath))
+        Dim zipFile As ICSharpCode.SharpZipLib.Zip.ZipFile = Nothing
+        Try
 
         '将fs文件放到zipfile中
-        Dim zipFile As ICSharpCode.SharpZipLib.Zip.ZipFile = New ICSharpCode.SharpZipLib.Zip.ZipFile(g_WordRead.fs)
+        zipFile = New ICSharpCode.SharpZipLib.Zip.ZipFile(g_WordRead.fs)
         ' Relationships are read once before the loop, so header lookups work whatever order the
         ' entries come in.
         Dim myRelationshipList = GetRelationshipList(zipFile)
@@ -76,25 +78,33 @@ Partial Public Class CWriteExcelToWord_xml
             Else
 
                 '流写入 ---未改文件
-                Dim inputStream As Stream = zipFile.GetInputStream(zipEntry.ZipFileIndex)
+                Using inputStream As Stream = zipFile.GetInputStream(zipEntry.ZipFileIndex)
                 Dim byts As Byte()
                 ' The buffer is sized to the uncompressed entry size; a zero-size entry gives an
                 ' empty array and an empty output entry.
                 ReDim byts(zipEntry.Size - 1L)
                 zipOutputStream.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry(zipEntry.Name))
-                inputStream.Read(byts, 0, byts.Length)
+                Dim readTotal As Integer = 0
+                Do While readTotal < byts.Length
+                    Dim readCount As Integer = inputStream.Read(byts, readTotal, byts.Length - readTotal)
+                    If readCount <= 0 Then Exit Do
+                    readTotal += readCount
+                Loop
                 For i = 0 To byts.Length - 1
                     zipOutputStream.WriteByte(byts(i))
                 Next
                 zipOutputStream.CloseEntry()
+                End Using
 
             End If
 
         Loop
+        Finally
         ' Closing the output stream completes the zip package; the source zip is closed
         ' afterwards.
         zipOutputStream.Close()
-        zipFile.Close()
+        If zipFile IsNot Nothing Then zipFile.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -286,7 +296,7 @@ Partial Public Class CWriteExcelToWord_xml
             If addCols <> 0 Then
                 CXmlTable.SetTableWidth(CType(tableObj, Table), 1, 5000)
                 CXmlTable.SetTableLayout(tableObj, 1)
-                AddTableColumns_Xml(CType(tableObj, Table), addCols, "COLUMN_WIDTH")
+                AddTableColumns_Xml(CType(tableObj, Table), addCols)
                 rebuild = True
             End If
             If rebuild Then
