@@ -12,10 +12,10 @@ Partial Public Class CWriteExcelToWord_xml
         Dim anchorRow As TableRow
         If rowDelta > 0 Then
             '新行使用表格中第一个行高
-            rowHeightValue = targetTable.Descendants(Of TableRowHeight)().FirstOrDefault().Val
+            rowHeightValue = targetTable.Descendants(Of TableRowHeight)().FirstOrDefault()?.Val
             If totalRows > rowIndex Then
                 '在指定行之后插入
-                anchorRow = targetTable.Descendants(Of TableRow)().ElementAtOrDefault(rowIndex)
+                anchorRow = targetTable.Elements(Of TableRow)().ElementAtOrDefault(rowIndex)
                 For i As Integer = 1 To rowDelta
                     rowProps = New TableRowProperties()
                     rowProps.AppendChild(New TableRowHeight() With {.Val = rowHeightValue})
@@ -68,7 +68,10 @@ Partial Public Class CWriteExcelToWord_xml
             tableProps = New TableProperties() With {.TableWidth = CreateTableWidth(width, unit)}
             targetTable.AddChild(tableProps, False)
         Else
-            ' First() throws if the existing properties have no table width.
+            ' A table width is created first if the existing properties have none.
+            If tableProps.TableWidth Is Nothing Then
+                tableProps.TableWidth = New TableWidth()
+            End If
             With tableProps.Descendants(Of TableWidth)().First()
                 .Width = CStr(width)
                 .Type = unit
@@ -93,7 +96,10 @@ Partial Public Class CWriteExcelToWord_xml
                 .Val = CUInt(height),
                 .HeightType = HeightRuleValues.AtLeast
             }
-            row.AppendChild(rowHeight)
+            If row.TableRowProperties Is Nothing Then
+                row.TableRowProperties = New TableRowProperties()
+            End If
+            row.TableRowProperties.AppendChild(rowHeight)
         Else
             With rowHeight
                 .Val = CUInt(height)
