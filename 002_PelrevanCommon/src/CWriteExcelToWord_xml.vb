@@ -144,7 +144,7 @@ Partial Public Class CWriteExcelToWord_xml
 
 
             ''excel数据和word数据相等直接跳过  或者 不更新标题并且excel独有数据里的所有相关单元格都是标题行
-            If ExcelCells.Count + CompareResult.Item2.Count = 0 Or (UpdateTitle = False AndAlso ExcelCells.Where(Function(n As CCell) n.RowIndex <= TitleCount).Count = ExcelCells.Count) Then
+            If ExcelCells.Count + CompareResult.Item2.Count = 0 Or (UpdateTitle = False AndAlso ExcelCells.Count > 0 AndAlso ExcelCells.Where(Function(n As CCell) n.RowIndex <= TitleCount).Count = ExcelCells.Count) Then
                 Return (ReturnType, False)
             End If
 
@@ -268,7 +268,7 @@ Partial Public Class CWriteExcelToWord_xml
             Next
             WordTable = Nothing
         Catch ex As Exception
-            MessageBox.Show(ex.ToString(), "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
 
         End Try
@@ -284,10 +284,10 @@ Partial Public Class CWriteExcelToWord_xml
         Dim WordTable As DocumentFormat.OpenXml.Wordprocessing.Table = Table
 
 
-        ' Descendants is lazy and is evaluated again on each index. After a removal,
-        ' WordTr(TitleCount) therefore yields the row that moved into that position. It also
-        ' includes rows of nested tables.
-        Dim WordTr As IEnumerable(Of DocumentFormat.OpenXml.Wordprocessing.TableRow) = WordTable.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow)()
+        ' Elements is lazy and is evaluated again on each index. After a removal,
+        ' WordTr(TitleCount) therefore yields the row that moved into that position. It only
+        ' includes direct rows, so rows of nested tables are skipped.
+        Dim WordTr As IEnumerable(Of DocumentFormat.OpenXml.Wordprocessing.TableRow) = WordTable.Elements(Of DocumentFormat.OpenXml.Wordprocessing.TableRow)()
         Dim LastTableRow As DocumentFormat.OpenXml.Wordprocessing.TableRow
 
         Dim lastcc As DocumentFormat.OpenXml.Wordprocessing.TableRow
@@ -300,12 +300,16 @@ Partial Public Class CWriteExcelToWord_xml
             ' Index TitleCount is 0-based, so this is the first row after the title rows. For
             ' example, TitleCount = 2 gives the third row.
             LastTableRow = WordTr(TitleCount)
+            If LastTableRow Is Nothing Then
+                LastTableRow = WordTr.LastOrDefault()
+            End If
 
             For y As Integer = 1 To dif
                 ' Each clone is inserted directly after the template row, so dif copies of the
                 ' template's content and formatting follow it. Their text is overwritten later by
                 ' WriteDataToOneBookMark_xml.
                 lastcc = LastTableRow.CloneNode(True)
+                If lastcc.TableRowProperties IsNot Nothing Then lastcc.TableRowProperties.RemoveAllChildren(Of DocumentFormat.OpenXml.Wordprocessing.TableHeader)()
                 WordTable.InsertAfter(lastcc, CType(LastTableRow, DocumentFormat.OpenXml.OpenXmlElement))
             Next
 
