@@ -183,14 +183,17 @@ Public Class CXmlParagraph
             RemoveElements(Paragraph.Descendants(Of Run))
             Dim Run As Run = Paragraph.GetFirstChild(Of Run)
             If Run Is Nothing Then
-                ' A new run copies its formatting from the paragraph mark, so the paragraph needs
-                ' a ParagraphProperties with ParagraphMarkRunProperties here. Otherwise the error
-                ' is caught and shown below.
+                ' A new run copies its formatting from the paragraph mark when the paragraph has
+                ' ParagraphMarkRunProperties; otherwise it gets empty run properties.
                 Run = NewRunElement(Paragraph, Text)
                 Paragraph.Append(Run)
             Else
                 RemoveElements(Run.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.Text))
                 Dim TextElement = Run.GetFirstChild(Of DocumentFormat.OpenXml.Wordprocessing.Text)
+                If TextElement Is Nothing Then
+                    TextElement = NewTextElement(Text)
+                    Run.Append(TextElement)
+                End If
                 TextElement.Text = Text
             End If
         Catch ex As Exception
@@ -232,7 +235,14 @@ Public Class CXmlParagraph
         Dim RunPropertiesClone As RunProperties
 
         RunPropertiesClone = New RunProperties
-        ParagraphMarkRunProperties = CType(clone, Paragraph).GetFirstChild(Of ParagraphProperties).GetFirstChild(Of ParagraphMarkRunProperties)
+        Dim MarkParent As ParagraphProperties = CType(clone, Paragraph).GetFirstChild(Of ParagraphProperties)
+        If MarkParent Is Nothing Then
+            Return RunPropertiesClone
+        End If
+        ParagraphMarkRunProperties = MarkParent.GetFirstChild(Of ParagraphMarkRunProperties)
+        If ParagraphMarkRunProperties Is Nothing Then
+            Return RunPropertiesClone
+        End If
         With ParagraphMarkRunProperties
             RunFonts = .GetFirstChild(Of RunFonts)
             Bold = .GetFirstChild(Of Bold)
