@@ -12,7 +12,7 @@ Public Class CXmlStyle
         ' Only paragraph styles match, so a character style sharing the id is skipped; first match
         ' wins.
         For Each xStyle As DocumentFormat.OpenXml.Wordprocessing.Style In Styles.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.Style)()
-            If xStyle.Type.Value = DocumentFormat.OpenXml.Wordprocessing.StyleValues.Paragraph Then
+            If xStyle.Type Is Nothing OrElse xStyle.Type.Value = DocumentFormat.OpenXml.Wordprocessing.StyleValues.Paragraph Then
                 If xStyle.StyleId = StyleId Then
                     Return xStyle
                 End If
