@@ -217,9 +217,9 @@ Public Class CXmlTable
         Dim VerMergList = Tcel.Descendants(Of VerticalMerge)
 
 
-        ' True when there is no VerticalMerge, or when the first one's Val is Continue. A
-        ' VerticalMerge with no Val, or with Restart, returns False.
-        Dim sigall As Boolean = (VerMergList.Count > 0 AndAlso VerMergList.First.Val IsNot Nothing AndAlso VerMergList.First.Val.Value = MergedCellValues.Continue) OrElse VerMergList.Count = 0
+        ' True when there is no VerticalMerge, or when the first one's Val is Continue or
+        ' absent (which means continue). A VerticalMerge with Restart returns False.
+        Dim sigall As Boolean = (VerMergList.Count > 0 AndAlso (VerMergList.First.Val Is Nothing OrElse VerMergList.First.Val.Value = MergedCellValues.Continue)) OrElse VerMergList.Count = 0
 
         If (Not sigall) Then
             Return False
@@ -240,7 +240,7 @@ Public Class CXmlTable
     Public Shared Sub SetTableWidth(Table As DocumentFormat.OpenXml.Wordprocessing.Table, Optional Type As Byte = 1, Optional Width As Integer = 5000)
         Dim oldTableW As TableWidth
         Dim T As TableWidth
-        oldTableW = Table.Descendants(Of TableWidth)().FirstOrDefault()
+        oldTableW = Table.GetFirstChild(Of TableProperties)()?.GetFirstChild(Of TableWidth)()
         Dim IsnewTable As Boolean
         IsnewTable = oldTableW Is Nothing
         Dim TablePro As TableProperties
@@ -259,7 +259,7 @@ Public Class CXmlTable
 
         If (IsnewTable) Then
 
-            TablePro.AppendChild(T)
+            TablePro.TableWidth = T
         End If
     End Sub
     Public Shared Sub SetTableJustification(Table As DocumentFormat.OpenXml.Wordprocessing.Table, Val As Byte)
@@ -276,7 +276,7 @@ Public Class CXmlTable
 
 
         TableJ.Val = CType(Val, TableRowAlignmentValues)
-        If (IsnewTable) Then s.AppendChild(TableJ)
+        If (IsnewTable) Then s.TableJustification = TableJ
     End Sub
 
 
