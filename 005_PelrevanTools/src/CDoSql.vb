@@ -13,8 +13,9 @@ Public Class CDoSql
     End Function
     Public Shared Sub UpdateValueToSettingDB(ByVal SetValues As List(Of CSettings))
         Try
+            AppPaths.PathConfig.ReservedPath = New CSqlconfig.localSqlitSugarDb().DB
             For Each item As CSettings In SetValues
-                ' This method uses whatever database ReservedPath last held and does not reset it.
+                ' This method sets ReservedPath to the local SQLite database before updating.
                 ' Rows are matched on both SetName and Style, and only Value changes. A pair with
                 ' no row updates nothing, and an error stops the loop with earlier items kept.
                 AppPaths.PathConfig.ReservedPath.GetConnection(CSqlconfig.localcon).Updateable(Of CSettings)().SetColumns("Value", item.Value).Where("SetName=@SetName and Style=@Style", New With {.SetName = item.SetName, .Style = item.Style}).ExecuteCommand()
@@ -117,7 +118,7 @@ Public Class CDoSql
                     For Each sql As String In Sqllist
                         ' Statements go out one per call on connection ConfigId. A Nothing list
                         ' ends in the catch below.
-                        .ExecuteCommandAsync(sql)
+                        .ExecuteCommand(sql)
                     Next
                 End With
             End With
