@@ -39,9 +39,10 @@ Public Class CopenFilesList
             CreateBindCtx(0, ctx)
             If ctx Is Nothing Then
             Else
-                Dim runningObjectName As String
+                Dim runningObjectName As String = Nothing
                 monikers(0).GetDisplayName(ctx, Nothing, runningObjectName)
-                If Not runningObjectName.ToString.Contains("!") _
+                If runningObjectName IsNot Nothing _
+                   AndAlso Not runningObjectName.ToString.Contains("!") _
                    AndAlso Path.GetExtension(runningObjectName.ToUpper).Contains(ContainsStr) _
                    AndAlso Not IsNumeric(runningObjectName.Last) Then
                     list.Add(runningObjectName)
