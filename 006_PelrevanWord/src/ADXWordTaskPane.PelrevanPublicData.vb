@@ -13,7 +13,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
     Private Async Sub PublishPages(names As List(Of String), codes As List(Of DateTime))
         ' StartNew returns the outer task, which finishes once LoadReportAsync first yields, not
         ' when the markers are done.
-        Dim t As Task = Task.Factory.StartNew(Async Function()
+        Dim t As Task(Of Task) = Task.Factory.StartNew(Async Function()
                                                   Await LoadReportAsync(names, codes)
                                               End Function)
         ' Blocks the calling thread only until the job has started.
@@ -21,6 +21,11 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         If t.IsCompleted Then
             CToolUtils.NotisFyShow(Nothing, "正在生成文本标识……", ToolTipIcon.Info, 200)
         End If
+        Try
+            Await t.Result
+        Catch ex As Exception
+            CToolUtils.NotisFyShow(Nothing, ex.Message, ToolTipIcon.Error, 200)
+        End Try
     End Sub
 
 
