@@ -80,6 +80,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
                                            l.Add(New NoteEntry(hm, d))
                                            ' Only d is cleared per row.
                                            d = String.Empty
+                                           s = wk.Cells(r, 1).text
                                        Loop
 
                                        For cel = 1 To wk.UsedRange.Cells.Count
@@ -89,7 +90,7 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
                                                ED("请先在试算表中正确维护[" + t + "]的内容！")
                                                Exit Sub
                                            End If
-                                           l.Add(New NoteEntry(xh, wk.Cells(cel).value))
+                                           l.Add(New NoteEntry(xh, wk.UsedRange.Cells(cel).value))
                                        Next
                                    End If
                                Next
