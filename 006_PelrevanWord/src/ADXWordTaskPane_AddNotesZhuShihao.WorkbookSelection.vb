@@ -36,10 +36,9 @@ Partial Public Class ADXWordTaskPane_AddNotesZhuShihao
                     currentReport(rowIndex, 4).Value = ""
 
                     ' String.Format turns a Nothing cell value into an empty string. An empty
-                    ' search text is contained in every body, so such a row gets the first note
-                    ' that has text.
+                    ' search text would be contained in every body, so such a row matches no note.
                     searchText = String.Format("{0}", currentReport(rowIndex, 0).Value)
-                    Dim matches As IEnumerable(Of NoteEntry) = notes.Where(Function(item) Not String.IsNullOrEmpty(item.Body) AndAlso item.Body.Contains(searchText)).Select(Function(item) item)
+                    Dim matches As IEnumerable(Of NoteEntry) = notes.Where(Function(item) searchText.Length > 0 AndAlso Not String.IsNullOrEmpty(item.Body) AndAlso item.Body.Contains(searchText)).Select(Function(item) item)
                     If matches.FirstOrDefault() IsNot Nothing Then
                         currentReport(rowIndex, 1).Value = matches.FirstOrDefault().Body
                     End If
