@@ -33,7 +33,6 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
             ' means only the result cell was selected and nothing is written.
             Select Case MySelectuUsedRange.CellCount
                 Case 0
-                    MyCurrentSelectWorkbookView.ActiveWorkbookSet.ReleaseLock()
                     Exit Sub
                 Case 1
                     '如果选定的地址是单个单元格，则直接引用该单元格
@@ -82,6 +81,7 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
             '保存本次选择的方式
             _lastAddress = calculation
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         Finally
             '释放工作簿
             MyCurrentSelectWorkbookView.ActiveWorkbookSet.ReleaseLock()
@@ -171,7 +171,11 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
     Private Sub OnCalculateButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles CellStyle.TextChanged
         ' An empty decimal-places box falls back to 2. The value is converted with CByte, so it
         ' must be a whole number from 0 to 255.
-        CalculateTableAsync(Me.WorkbookView.RangeSelection, Me.CellStyle.Text, CByte(If(Len(Me.NumberWeishu.Text) = 0, CObj(2), Me.NumberWeishu.Text)))
+        Try
+            CalculateTableAsync(Me.WorkbookView.RangeSelection, Me.CellStyle.Text, CByte(If(Len(Me.NumberWeishu.Text) = 0, CObj(2), Me.NumberWeishu.Text)))
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+        End Try
     End Sub
 
     Private Sub OnApplySettingsClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumberWeishu.SelectedIndexChanged
