@@ -45,6 +45,7 @@ Public Class ADXWordTaskPane_DanZhiList
                 ' their members, not only those inside the selection.
                 found = arr.FindAll(Function(x As Common.CDocVariable) found.Exists(Function(y As Common.CDocVariable) y.TheSameJdsTextDefine = x.TheSameJdsTextDefine))
             End If
+            If found Is Nothing Then found = New List(Of Common.CDocVariable)
             Dim index As Integer = 0
             For Each in11 As Common.CDocVariable In found
                 ' Count stores the row's position in docVariableList. It is bound to the hidden
@@ -104,7 +105,7 @@ Public Class ADXWordTaskPane_DanZhiList
         Me.Text = "固定项列表"
     End Sub
     Private Async Sub FindInExcelItem_Click(sender As Object, e As EventArgs) Handles FindInExcelItem.Click
-        Await Task.Run(Sub()
+        Await Task.Factory.StartNew(Sub()
                            Dim report As Reporting.Report = Me.Report1
                            If report.CurrentCell IsNot Nothing Then
                                If report.CurrentCell.OwningRow.Band = Reporting.Band.Detail Then
@@ -117,14 +118,14 @@ Public Class ADXWordTaskPane_DanZhiList
                                        Call CToolUtils.FindTableInExcelPostion(kbm, jsd, jsdtitle)
                                    End If
                                ElseIf report.CurrentCell.OwningRow.Band = Reporting.Band.GroupHeader Then
-                                   Dim parts As String() = Split(CStr(report.CurrentCell.Value), "|", -1, CompareMethod.Binary)
+                                   Dim parts As String() = Split(CStr(report.Item(report.CurrentCell.RowIndex, 3).Value), "|", -1, CompareMethod.Binary)
                                    Call CToolUtils.FindTableInExcelPostion(parts(0), parts(1), parts(2))
                                End If
                            Else
                                CToolUtils.NotisFyShow(Nothing, "请先选择一行", System.Windows.Forms.ToolTipIcon.Info, 200)
                            End If
                            report = Nothing
-                       End Sub)
+                       End Sub, Threading.CancellationToken.None, TaskCreationOptions.None, TaskScheduler.FromCurrentSynchronizationContext())
     End Sub
 
     Private Sub 折叠ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 折叠ToolStripMenuItem.Click
