@@ -153,6 +153,7 @@ Partial Public Class ADXWordTaskPane_EWdiff
             SetFormText(PaneState.Pane, GetResourceString(133730))
 
             Dim reader As CWordReadHelper = New CWordReadHelper(copyPath)
+            Try
             explained.Tables = CWordTableInfo_ExplainTable.XML_WordTablesInfo(DirectCast(GetBody(reader), DocumentFormat.OpenXml.Wordprocessing.Body), True)
             WordTablePaths = PaneState.Pane.BuildTablePaths(DirectCast(GetMainDocumentPart(reader), DocumentFormat.OpenXml.Packaging.MainDocumentPart))
 
@@ -248,9 +249,11 @@ Partial Public Class ADXWordTaskPane_EWdiff
                 builder.TableIndex += 1
             Loop
 
-            ' The temporary copy is removed only after both the Word and the Excel sides have
-            ' been read.
+            Finally
+            ' The temporary copy is removed after both the Word and the Excel sides have been
+            ' read, or when processing stops early.
             DeleteTempXmlFile(reader, copyPath)
+            End Try
             StopTimer(watch)
             ' Minutes and Seconds are TimeSpan components, not totals. A run of 1 h 2 min 5 s
             ' stores 2 and 5.
