@@ -48,9 +48,9 @@ Partial Public Class ADXWordTaskPane_EWdiff : Inherits ADXWordTaskPane
             Return Me.CreateCompareData(tableJdsPaths, excelRangeNames)
 
         Catch ex As Exception
-            ' After the message, the function returns a tuple whose three tables are all Nothing,
-            ' so callers must check for that.
-            MessageBox.Show(ex.ToString(), "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            ' The exception is passed on to the caller, which shows it, so the refresh is not
+            ' treated as successful.
+            Throw
         End Try
 
     End Function
