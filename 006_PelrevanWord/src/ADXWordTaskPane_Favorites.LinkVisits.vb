@@ -9,9 +9,9 @@ Partial Public Class ADXWordTaskPane_Favorites
 
   '收藏夹
   Private Sub WebCollectionAdvTree_NodeMouseDoubleClick(sender As Object, e As DevComponents.AdvTree.TreeNodeMouseEventArgs) Handles WebCollectionAdvTree.NodeMouseDoubleClick
-    ' Only leaf nodes are links. A node with children is a folder, so double-clicking it opens
-    ' nothing and records nothing.
-    If Not e.Node.HasChildNodes Then
+    ' Only leaf nodes with a Tag are links. A node with children or without a Tag is a folder, so
+    ' double-clicking it opens nothing and records nothing.
+    If Not e.Node.HasChildNodes AndAlso e.Node.Tag IsNot Nothing Then
       Process.Start(e.Node.Tag)
       Dim nodeText As String = e.Node.Text
       Dim db As SqlSugarProvider = WordAddin.AppGlobals.SqlClient.GetConnection("Collection")
