@@ -56,7 +56,10 @@ Partial Public Class ADXWordTaskPane_Favorites
                                                                                     With Me.WebCollectionAdvTree
                                                                                         .Nodes.Clear()
                                                                                         If SearchText Is Nothing Then
-                                                                                            For Each item In Favorites
+                                                                                            Dim Pending As New List(Of CWebCollectionAll)(Favorites)
+                                                                                            Do
+                                                                                            Dim Deferred As New List(Of CWebCollectionAll)
+                                                                                            For Each item In Pending
                                                                                                 ' An entry with a null or empty ParentID is a root.
                                                                                                 ' Roots get no Tag, so only child entries carry a
                                                                                                 ' link.
@@ -68,9 +71,13 @@ Partial Public Class ADXWordTaskPane_Favorites
                                                                                                     WebCollectionAdvTree.Nodes.Add(_main)
                                                                                                 Else
                                                                                                     ' The parent is looked up by name among the nodes
-                                                                                                    ' added so far. Each parent must therefore come
-                                                                                                    ' before its children in the query's row order.
+                                                                                                    ' added so far. A child whose parent is not added
+                                                                                                    ' yet is deferred to a later pass.
                                                                                                     Dim _mainnode = WebCollectionAdvTree.FindNodeByName(CType(item, CWebCollectionAll).ParentID)
+                                                                                                    If _mainnode Is Nothing Then
+                                                                                                        Deferred.Add(item)
+                                                                                                        Continue For
+                                                                                                    End If
                                                                                                     Dim _main As New DevComponents.AdvTree.Node
                                                                                                     _main.Name = CType(item, CWebCollectionAll).nodeid
                                                                                                     _main.Text = CType(item, CWebCollectionAll).innText
@@ -80,6 +87,9 @@ Partial Public Class ADXWordTaskPane_Favorites
                                                                                                 End If
 
                                                                                             Next
+                                                                                            If Deferred.Count = Pending.Count Then Exit Do
+                                                                                            Pending = Deferred
+                                                                                            Loop Until Pending.Count = 0
                                                                                         Else
                                                                                             For Each item In Favorites
                                                                                                 Dim _main As New DevComponents.AdvTree.Node
