@@ -24,8 +24,10 @@ Partial Public Class ADXWordTaskPane_Favorites
                 Dim connn As SqlSugarProvider = SqlClient.GetConnection("CONFIG_ID")
                 ' Every stored row is deleted before the fetched list is stored, so the table then
                 ' holds only the fetched entries.
-                connn.Deleteable(Of CWebCollectionAll)().ExecuteCommand()
-                connn.Storageable(Of CWebCollectionAll)(list).ExecuteCommand()
+                If list IsNot Nothing Then
+                    connn.Deleteable(Of CWebCollectionAll)().ExecuteCommand()
+                    connn.Storageable(Of CWebCollectionAll)(list).ExecuteCommand()
+                End If
                 connn = Nothing
                 Await CheckFavoriteAsync(Nothing)
             End If
