@@ -18,10 +18,14 @@ Partial Public Class ADXWordTaskPane_Favorites
 
     End Sub
 
-    Private Sub OnTaskPaneLoad(sender As Object, e As EventArgs) Handles Me.Load
+    Private Async Sub OnTaskPaneLoad(sender As Object, e As EventArgs) Handles Me.Load
         ' Empty filter strings load every saved item before anything is typed.
         Commonreport.LoadReport(DealFavorites.GetConnection(), "", "")
-        CheckFavoriteAsync(Nothing)
+        Try
+            Await CheckFavoriteAsync(Nothing)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
     End Sub
 
     Private Function PageExists(text As String) As Boolean
