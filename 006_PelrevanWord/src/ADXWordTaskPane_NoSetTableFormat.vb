@@ -177,7 +177,7 @@ Public Class ADXWordTaskPane_NoSetTableFormat
                                    TableIndex += 1
                                    ' The pane title serves as a progress display and is restored
                                    ' once the loop finishes.
-                                   Me.Text = String.Format("", TableIndex, TableCount)
+                                   Me.Invoke(New Action(Sub() Me.Text = String.Format("", TableIndex, TableCount)))
                                    Dim ParaId As String = CStr(l_Table.Cell(1, 1).Range.Paragraphs(1).ParaID)
                                    Dim Descr As String
                                    ' A table starting at offset 0 has no preceding paragraph, so
@@ -194,7 +194,7 @@ Public Class ADXWordTaskPane_NoSetTableFormat
                                        DescrList.Add(TableDescr)
                                    End If
                                Next
-                               Me.Text = "无格式表格编辑"
+                               Me.Invoke(New Action(Sub() Me.Text = "无格式表格编辑"))
                            Catch ex As Exception
                                MessageBox.Show(ex.ToString(), "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                            Finally
