@@ -21,7 +21,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         Select Case _Querytype
             Case 0, 1
                 StocksCompanyList = CompanyFinance.ReportLoader.GetDistinctMatches(name)
-                If StocksCompanyList Is Nothing Or StocksCompanyList.Count = 0 Then
+                If StocksCompanyList Is Nothing OrElse StocksCompanyList.Count = 0 Then
                     Return
                 End If
                 ' More than 30 matches only reports the count and stops, so no window opens
