@@ -12,7 +12,7 @@ Inherits AddinExpress.WD.ADXWordTaskPane
             ' The search runs from the earliest selected date to one year after the latest, e.g.
             ' selected dates 2020-03-01 and 2021-05-10 give 2020-03-01 to 2022-05-10; both dates
             ' go as current-culture strings.
-            Dim t = Task.Factory.StartNew(Async Function()
+            Dim t = Task.Run(Async Function()
                                               '添加搜索公告的日期范围
                                               _datalist = Await GetAnnouncementsAsync(stock, CStr(_dates.Min), CStr(_dates.Max.AddYears(1)))
                                               Dim report As Reporting.Report = CType(FPublicDataFrm.announcementReport, Reporting.Report)
@@ -27,7 +27,7 @@ Inherits AddinExpress.WD.ADXWordTaskPane
                                               report.ExpandedGroup(0, False)
                                               report = Nothing
                                           End Function)
-            t.Wait()
+            Await t
 
             If t.IsCompleted = True Then
                 Call CToolUtils.NotisFyShow(Nothing, bulidString(14, 133372), ToolTipIcon.Info, 200)
