@@ -101,6 +101,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
     End Sub
 
     Private Sub WriteReportSection(groupCount As Integer, table As DataTable, headerIndex As Byte, report As Report, reportType As Byte, Optional updateIndex As Boolean = True)
+        Dim updating As Boolean = False
         Try
             ' Column 0 gets no grid column; only columns 1 to lastIndex are laid out. For
             ' example, 5 table columns give lastIndex 4, and a table with fewer than two
@@ -132,6 +133,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
                 End If
                 .ReadOnly = False
                 .BeginUpdate()
+                updating = True
                 .AddColumns(lastIndex)
                 Dim headerFont As New Font("", 8.0F)
                 Dim dataFont As New Font("", 8.0F)
@@ -174,12 +176,14 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
                 .DataSource = table
                 .DataBind()
                 .EndUpdate()
+                updating = False
                 ' The type is recorded under groupCount. A groupCount above 255 overflows
                 ' CByte and is reported by the Catch.
                 If updateIndex Then report.LevelTypes(CByte(groupCount)) = reportType
             End With
         Catch ex As Exception
             ' Any failure during layout is shown to the user instead of being passed on.
+            If updating Then report.EndUpdate()
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
