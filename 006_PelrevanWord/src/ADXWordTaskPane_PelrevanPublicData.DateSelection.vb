@@ -66,6 +66,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
         ' replaces them.
         EndYear.Value = Today.Year - 1
         StartYear.Value = Today.Year - 6
+        If String.IsNullOrEmpty(My.Settings.PublicData_DateList) Then Exit Sub
         Dim datelist As List(Of Date) = My.Settings.PublicData_DateList.Split("|"c).Select(Function(s) CDate(s)).ToList()
         Dim ss As New DateRange(datelist)
         If datelist Is Nothing Then Exit Sub
