@@ -38,7 +38,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
     Private Sub HandleTaskPaneClosing(sender As Object, e As System.ComponentModel.CancelEventArgs)
         ' Closing is cancelled whenever the selected category text does not match _codeRegex, so
         ' the pane stays open until a matching category is selected.
-        e.Cancel = Not _codeRegex.IsMatch(SECFenLeiTree.SelectedNode.Text)
+        e.Cancel = SECFenLeiTree.SelectedNode Is Nothing OrElse Not _codeRegex.IsMatch(SECFenLeiTree.SelectedNode.Text)
     End Sub
 
     Private Sub ResetTreeNodes()
