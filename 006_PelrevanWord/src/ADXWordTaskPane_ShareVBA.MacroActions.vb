@@ -101,7 +101,9 @@ Partial Public Class ADXWordTaskPane_ShareVBA
             Dim fileName As String = ListBoxAdv1.SelectedItem.ToString()
             If MessageBox.Show(String.Format(CStr(GetResourceObject(63910)), fileName), CStr(GetResourceObject(12134)), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 Dim code As String = RichTextBox1.Text
-                Dim result As String = MDoMacro.WriteStrToBasandImport(code, fileName)(CStr(GetResourceObject(13294)))
+                Dim moduleResult As Dictionary(Of String, String) = MDoMacro.WriteStrToBasandImport(code, fileName)
+                Dim result As String = Nothing
+                If moduleResult IsNot Nothing Then result = moduleResult(CStr(GetResourceObject(13294)))
                 If result IsNot Nothing Then
                     MessageBox.Show(String.Format(CStr(GetResourceObject(63946)), fileName, result), CStr(GetResourceObject(12134)), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 Else
