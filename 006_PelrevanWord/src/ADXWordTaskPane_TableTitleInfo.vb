@@ -67,6 +67,7 @@ Partial Public Class ADXWordTaskPane_TableTitleInfo
             ' A Nothing or empty result leaves all three groups empty.
             If infos IsNot Nothing AndAlso infos.Count > 0 Then
                 AdvTree1.BeginUpdate()
+                Try
                 For i = 0 To infos.Count - 1
                     node = New DevComponents.AdvTree.Node
                     With node
@@ -90,7 +91,9 @@ Partial Public Class ADXWordTaskPane_TableTitleInfo
                         End If
                     End With
                 Next
+                Finally
                 AdvTree1.EndUpdate()
+                End Try
             End If
         Catch ex As Exception
             ' Any failure is shown with its full exception text instead of leaving the Async
@@ -107,9 +110,11 @@ Partial Public Class ADXWordTaskPane_TableTitleInfo
     Private Async Sub ADXWordTaskPane_TableTitleInfo_ADXAfterTaskPaneHide(sender As Object, e As AddinExpress.WD.ADXAfterTaskPaneHideEventArgs) Handles MyBase.ADXAfterTaskPaneHide
         ReportOptions.TaskPaneHelper.StoreTaskPaneVisibility("", False)
         Await Task.Run(Sub()
-                           For Each ais As DevComponents.AdvTree.Node In AdvTree1.Nodes
-                               ais.Nodes.Clear()
-                           Next
+                           Me.Invoke(New MethodInvoker(Sub()
+                                                           For Each ais As DevComponents.AdvTree.Node In AdvTree1.Nodes
+                                                               ais.Nodes.Clear()
+                                                           Next
+                                                       End Sub))
                        End Sub)
     End Sub
 
