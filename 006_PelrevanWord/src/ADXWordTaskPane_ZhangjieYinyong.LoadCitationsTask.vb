@@ -3,8 +3,8 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
     Inherits AddinExpress.WD.ADXWordTaskPane
     Private Async Function StartPaneTaskAsync() As Task(Of Boolean)
 
-        ' Runs off the UI thread; exceptions rethrow here, skipping True.
-        Await Task.Run(AddressOf LoadCitations)
+        ' Runs on the calling UI thread; exceptions rethrow here, skipping True.
+        LoadCitations()
         Return True
     End Function
 
