@@ -49,7 +49,7 @@ Partial Public Class Addin
         ''' </summary>
         Friend Sub CheckVersion()
             Dim _isStopUpdate As Boolean = CBool(Pelrevan.Update.MWriteOrReadReg.ReadRegistry("Istopupdate"))
-            If Not _isStopUpdate Then
+            If _isStopUpdate Then
                 Return
             End If
             ' Runs when CheckCount is 0, 100, 200 and so on. CheckCount is not advanced here, so
