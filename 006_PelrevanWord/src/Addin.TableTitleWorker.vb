@@ -25,9 +25,9 @@ Partial Public Class Addin
 
         Friend Sub ApplyTableTitles()
             Context.WordData.Application.StatusBar = "正在创建表标题..."
-            If CWordTableUtils.IsTableTitieExist(Context.WordData.Application.ActiveDocument.Tables(1)) = True Then
+            If Context.WordData.Application.ActiveDocument.Tables.Count > 0 AndAlso CWordTableUtils.IsTableTitieExist(Context.WordData.Application.ActiveDocument.Tables(1)) = True Then
                 ' Tables(1) is the first table, as Word collections start at 1. A document with no
-                ' tables raises an error here, before either notice is shown.
+                ' tables skips the lookup and shows the error notice.
                 If Context.WordData.Application.ActiveDocument.Tables.Count <= 200 Then
                     ' Up to 200 tables, inclusive, edit directly through COM; 201 or more go
                     ' through the template XML path. Result blocks until the task finishes.
