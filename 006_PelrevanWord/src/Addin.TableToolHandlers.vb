@@ -35,6 +35,7 @@ Partial Public Class Addin
             SetAppUpdateAndDisplayAlerts(True, WordApp)
             app = Nothing
         Catch ex As Exception
+            If WordApp.UndoRecord.IsRecordingCustomRecord Then WordApp.UndoRecord.EndCustomRecord()
             SetAppUpdateAndDisplayAlerts(True, WordApp)
             MessageBox.Show(ex.Message, "出错", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         Finally
@@ -277,6 +278,7 @@ Partial Public Class Addin
             End If
             app = Nothing
         Catch ex As Exception
+            If WordApp.UndoRecord.IsRecordingCustomRecord Then WordApp.UndoRecord.EndCustomRecord()
             SetAppUpdateAndDisplayAlerts(True, WordApp)
             MessageBox.Show(ex.Message, "出错", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         Finally
