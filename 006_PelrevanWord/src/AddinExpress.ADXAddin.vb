@@ -65,7 +65,9 @@ Partial Public Class ADXWordTaskPane_TableArgumentSet
                                End If
 
                            Catch ex As Exception
-                               gc.CloseLoad()
+                               MyAddin.Dispatcher.Invoke(Sub()
+                                                             System.Windows.Forms.MessageBox.Show(ex.Message)
+                                                         End Sub)
                            Finally
 
                            End Try
