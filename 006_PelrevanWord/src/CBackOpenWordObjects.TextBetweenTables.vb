@@ -64,10 +64,14 @@ Partial Public Class CBackOpenWordObjects
             R7.Editors.Add(WdEditorType.wdEditorEveryone)
             '文档中表格没有换行符不能创建区域，因此需要手动创建，最后的一个
             ActiveDoc = Nothing
-            CBackOpenWordObjects.ToggleEditableRangesAsync()
+            Await CBackOpenWordObjects.ToggleEditableRangesAsync()
             CToolUtils.NotisFyShow(Nothing, CRes.GetString(137248), ToolTipIcon.Info, 200)
             Word = Nothing
         Catch ex As Exception
+            If Word IsNot Nothing Then
+                Word.ScreenUpdating = True
+                Word.DisplayAlerts = WdAlertLevel.wdAlertsAll
+            End If
             MessageBox.Show(New CGetWinHandle(CToolUtils.GetActiveWindow()), ex.ToString() _
                   , CRes.GetString(12134), MessageBoxButtons.OK, MessageBoxIcon.Error)
 
