@@ -48,6 +48,7 @@ Partial Public Class CBackOpenWordObjects
                            '首先查找所有表格
                            Dim lstTables As Microsoft.Office.Interop.Word.Tables = BackTables(wdapp.ActiveDocument, wdapp.Selection).Item2
 
+                           If lstTables IsNot Nothing Then
                            For Each item As Microsoft.Office.Interop.Word.Table In lstTables
                                With item
                                    ' The page count only screens out single-page tables; the
@@ -64,6 +65,7 @@ Partial Public Class CBackOpenWordObjects
                                    End If
                                End With
                            Next
+                           End If
                            wdapp.StatusBar = ""
                        End Sub)
         ' With no multi-page table this returns False and an empty list, never Nothing.
