@@ -150,19 +150,21 @@ Partial Public Class CBackOpenWordObjects
         Catch ex As Exception
             MessageBox.Show(New CGetWinHandle(CToolUtils.GetActiveWindow), ex.ToString, "系统异常", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            myApp.ScreenUpdating = True
+            myApp.DisplayAlerts = WdAlertLevel.wdAlertsAll
             myApp.ActiveWindow.ActivePane.View.Type = WdViewType.wdPrintView
             myApp.ActiveDocument.ActiveWindow.ToggleRibbon()
             ActivateRibbonTab(GetAddinFeature(GetAddinInstance()))
             ToggleEditableRangesAsync()
             If Err.Number = 0 Then
-                CToolUtils.NotisFyShow(Nothing, $"共找到{OutlineLevel}项大纲级别项目，任务完成！", System.Windows.Forms.ToolTipIcon.Info, 200)
+                CToolUtils.NotisFyShow(Nothing, $"共找到{cNum}项大纲级别项目，任务完成！", System.Windows.Forms.ToolTipIcon.Info, 200)
             End If
             myApp = Nothing
         End Try
     End Sub
 
     '选择段落并将所有正文文字部分添加为可编辑区域
-    Public Shared Sub SelectPar_OutTableZhengWen()
+    Public Shared Async Sub SelectPar_OutTableZhengWen()
 
         Dim startRng As Range
         Dim MyDocument As Document
@@ -209,7 +211,7 @@ Partial Public Class CBackOpenWordObjects
                 End If
             End With
             MyDocument = Nothing
-            ToggleEditableRangesAsync()
+            Await ToggleEditableRangesAsync()
             CToolUtils.NotisFyShow(Nothing, "共找到0项大纲级别项目，⚠任务完成！", System.Windows.Forms.ToolTipIcon.Info, 200)
             myApp = Nothing
         Catch ex As Exception
