@@ -85,17 +85,20 @@ Public Class CChangePath
         mywd.UndoRecord.StartCustomRecord("修改Excel路径")
         TableCount = Tables.Count
 
+        Try
         For Each item As Microsoft.Office.Interop.Word.Table In Tables
             TableNO = TableNO + 1
             System.Windows.Forms.Application.DoEvents()
             mywd.StatusBar = String.Format("正在处理第{0}个，共{1}个", TableNO, TableCount)
             ChangOneTablePath(item, NewFolder, NewBook, newSheet)
         Next
+        Finally
 
         mywd.StatusBar = ""
 
         mywd.UndoRecord.EndCustomRecord()
         CToolUtils.AppUpdateAndDisplayAlerts(True, WordMain.msg)
+        End Try
         ' Returns the total table count, including tables whose title did not match and was left
         ' as is.
         Return TableCount
