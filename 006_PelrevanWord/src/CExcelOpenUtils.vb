@@ -64,7 +64,7 @@ RESET:
         RngEnd = Rng.Cells(Rng.Count).Column
 
         If RngVisibleStart = RngEnd Then
-            RngCount = 1
+            If Rng(1, 1).Columns.Hidden = False Then RngCount = 1
         Else
             ' One pass per column from first to last, e.g. a range B:D gives 4 + 1 - 2 = 3 passes;
             ' Rng(1, n) counts from the range's top-left cell.
