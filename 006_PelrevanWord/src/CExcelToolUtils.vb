@@ -46,16 +46,15 @@ Public Class CExcelToolUtils
                 Dim Dt As New DataTable
                 ' The first row of the area supplies the column names. Blank header cells get no
                 ' column.
-                Dim header = Sheet.Cells($"{StartRowNumber}:{StartRowNumber}")
-                Dim Columns = header.Where(Function(N) Not String.IsNullOrWhiteSpace(N.Text)).Select(Function(N)
-                                                                                                         Return New DataColumn() With {.ColumnName = N.Text}
-                                                                                                     End Function)
+                Dim header = Enumerable.Range(StartColumnNumber, EndColumnNumber - StartColumnNumber + 1).Where(Function(C) Not String.IsNullOrWhiteSpace(Sheet.Cells(StartRowNumber, C).Text)).ToArray
+                Dim Columns = header.Select(Function(C)
+                                                Return New DataColumn() With {.ColumnName = Sheet.Cells(StartRowNumber, C).Text}
+                                            End Function)
                 Dt.Columns.AddRange(Columns.ToArray)
                 With Sheet
                     For i = StartRowNumber + 1 To EndRowNumber
-                        ' Each data row is passed as an item array. If a row has more values than
-                        ' there are columns, Rows.Add throws.
-                        Dt.Rows.Add(.Cells($"{i}:{i}").Select(Function(N) N.Value).ToArray)
+                        ' Each data row is passed as an item array, one value per header column.
+                        Dt.Rows.Add(header.Select(Function(C) .Cells(i, C).Value).ToArray)
                     Next
                 End With
                 Return (Dt, SheetName)
@@ -86,7 +85,7 @@ Public Class CExcelToolUtils
                                                                                                                                 ' For "=Sheet1!$A$1:$B$2" this keeps "$A$1:$B$2". A
                                                                                                                                 ' reference without "!" throws.
                                                                                                                                 .Address = Split(n.RefersToLocal, "!")(1)
-                                                                                                                                .SheetName = .SheetName
+                                                                                                                                .SheetName = Sheet.Name
                                                                                                                             End With
                                                                                                                             Return _ExcelRangeName
                                                                                                                         End Function)
@@ -97,6 +96,7 @@ Public Class CExcelToolUtils
     End Function
     Public Shared Async Function BackSheetsName(ExcelPath As String) As Task(Of List(Of String))
         Dim ShettsName As List(Of String)
+        Dim ReadError As Exception = Nothing
         ShettsName = New List(Of String)
         Await Task.Run(Sub()
                            Try
@@ -123,11 +123,15 @@ Public Class CExcelToolUtils
                                    End With
                                End If
                            Catch ex As Exception
-                               ' This runs on a thread-pool thread.
-                               MessageBox.Show(ex.ToString, "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                               ' This runs on a thread-pool thread; the message is shown after the await.
+                               ReadError = ex
+                               ShettsName.Clear()
                            End Try
                        End Sub)
-        ' After an error, the names gathered so far are returned.
+        ' After an error, the message is shown and an empty list is returned.
+        If ReadError IsNot Nothing Then
+            MessageBox.Show(ReadError.ToString, "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         Return ShettsName
     End Function
 End Class
