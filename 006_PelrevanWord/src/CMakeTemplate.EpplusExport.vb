@@ -20,8 +20,10 @@ Partial Public Class CMakeTemplate
         ' Declared outside Try so the Catch can report which table failed; it is still Nothing if
         ' the error comes before the first table.
         Dim CurrentTable As CWordTableInfo_ExplainTable
+        Dim Package As IDisposable = Nothing
         Try
             Dim PackageAndSheet = CEpplusReader.GetESheetAndApp(ExcelPath, SheetName)
+            Package = PackageAndSheet.Item1
             Dim Worksheet = PackageAndSheet.Item2
             If Worksheet Is Nothing Then Return Nothing
             With PackageAndSheet.Item1
@@ -47,7 +49,7 @@ Partial Public Class CMakeTemplate
                     AllTitles = CTitleOutLinelevel.Xml_GetAllTitle(Body, True)
                     FilteredTitles = AllTitles.Where(Function(x) x.NodeStyle.StartsWith("Heading")).ToList
                     ' This is a lazy query, so each ElementAtOrDefault call re-filters AllTitles.
-                    TableLocations = AllTitles.Where(Function(x) x.NodeStyle.StartsWith("Heading"))
+                    TableLocations = AllTitles.Where(Function(x) x.TableIndex > 0)
                 Else
                     AllTitles = Nothing
                     FilteredTitles = Nothing
@@ -92,11 +94,14 @@ Partial Public Class CMakeTemplate
                 Next
                 .SaveAs(New IO.FileInfo(SaveExcelFilePath))
                 .Dispose()
+                Package = Nothing
                 WordAddin.AppGlobals.WordApp.StatusBar = ""
                 Return Results
             End With
         Catch Exception As Exception
             System.Windows.Forms.MessageBox.Show(String.Format("", CurrentTable?.TableIndex) & "" & Exception.ToString, "", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Hand)
+        Finally
+            If Package IsNot Nothing Then Package.Dispose()
         End Try
         Return Nothing
     End Function
