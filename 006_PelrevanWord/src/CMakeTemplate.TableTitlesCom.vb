@@ -25,6 +25,7 @@ Partial Public Class CMakeTemplate
                     With Tables
                         Dim TableCount As Integer = .Count
                         CToolUtils.AppUpdateAndDisplayAlerts(False, .Application)
+                        Try
                         For Each Table As WordInterop.Table In Tables
                             ' Shows labelled tables so far over all tables, including single-cell
                             ' ones.
@@ -46,8 +47,10 @@ Partial Public Class CMakeTemplate
                                 End If
                             End With
                         Next
+                        Finally
                         mdlWordTables.oWordApp.StatusBar = ""
                         CToolUtils.AppUpdateAndDisplayAlerts(True, .Application)
+                        End Try
                     End With
                 End Sub)
             Return True
