@@ -214,7 +214,7 @@ Partial Public Class CMakeTemplate
             Dim iRow = xx.Cells(StartPoint.X + row, StartPoint.Y + 1)
             ' Outline levels of 11 or more are written as raw text. Lower levels are formatted
             ' with the level shown one higher.
-            iRow.Value = If(Title.OutlineLevel >= 11, CObj(New String() {Title.RngText}), String.Format(Global.ResourceLookup.ResourceStrings.BoxInt(128416), Title.OutlineLevel + 1, Title.RngText))
+            iRow.Value = If(Title.OutlineLevel >= 11, CObj(Title.RngText), String.Format(Global.ResourceLookup.ResourceStrings.BoxInt(128416), Title.OutlineLevel + 1, Title.RngText))
             row += 1
         Next
         ' Moves StartPoint.X so table row index 1 lands just below the last title. With X = 1 and
@@ -240,7 +240,7 @@ Partial Public Class CMakeTemplate
                     ' lose digits. A 20-digit string parses, but its round-trip string comes out
                     ' in exponent form and is far longer than 16, so the original text is written.
                     If Not numText.Length > 16 Then
-                        c.Value = Double.Parse(numText, Globalization.NumberStyles.Number)
+                        c.Value = Double.Parse(numText, Globalization.NumberStyles.Number Or Globalization.NumberStyles.AllowExponent)
                     Else
                         c.Value = CellText
                     End If
