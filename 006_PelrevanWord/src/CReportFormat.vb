@@ -54,10 +54,11 @@ Public Class CReportFormat
 
         Public Shared Sub SetPageSetup(MyPageSetup As CPageSetup)
             Try
-                ' Orientation is read per section, but every pass writes this one document-level
-                ' PageSetup, so the last section's comparison decides the final margins.
+                ' Orientation is read per section, and every pass writes that section's own
+                ' PageSetup, so each section's margins follow its own comparison.
                 Dim PageSetup As MSWord.PageSetup = CReportFormat.Document.PageSetup
                 For Each seeCtn As MSWord.Section In CReportFormat.Document.Sections
+                    PageSetup = seeCtn.PageSetup
                     With PageSetup
                         ' When a section's orientation differs from the requested one, the margins
                         ' are rotated a quarter turn. Example: Left 3, Right 2.5, Top 2, Bottom
@@ -103,7 +104,9 @@ Public Class CReportFormat
             MyFont.NameAscii = CReportFormat._ParStyle.EnglishFont
             MyFont.NameOther = ""
             MyFont.Size = CSng(CReportFormat._ParStyle.FontSize)
-            MyFont.Bold = CReportFormat._ParStyle.FontBold
+            Dim FontStyleCode As Integer = CInt(CReportFormat._ParStyle.FontBold)
+            MyFont.Bold = If(FontStyleCode <> 0 AndAlso FontStyleCode <> 2, 1, 0)
+            MyFont.Italic = If(FontStyleCode = 2 OrElse FontStyleCode = 3, 1, 0)
             MyFont = Nothing
         End Sub
     End Class
