@@ -41,8 +41,14 @@ Public Class CSectionPageInfo
             End If
         End Get
         Set(value As String)
-            ' Expects numeric text; CByte throws on the getter's own 纵向 or 横向.
-            Me.Orientation = CByte(value)
+            ' Accepts the getter's own 纵向 or 横向, or numeric text.
+            If value = "纵向" Then
+                Me.Orientation = 0
+            ElseIf value = "横向" Then
+                If Me.Orientation = 0 Then Me.Orientation = 1
+            Else
+                Me.Orientation = CByte(value)
+            End If
         End Set
     End Property
 End Class
