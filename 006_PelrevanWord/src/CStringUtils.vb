@@ -12,6 +12,6 @@ Public Class CStringUtils
     ''' string.
     ''' </summary>
     Public Shared Function ReplaceHideChar(Value As Object) As String
-        Return ReplaceReg.Replace(CStr(Value), "").Replace(vbVerticalTab, "")
+        Return ReplaceReg.Replace(If(CStr(Value), ""), "").Replace(vbVerticalTab, "")
     End Function
 End Class
