@@ -183,6 +183,8 @@ Public Class CTableCalculate_SpreadSheet
                         Case 0
 
                             Dim DT As Pelrevan.Tools.CDataTable = CToolUtils.WordSelCellsToDataTable(CType(CallByName(Hostobj, CStr(LookupString(78602)), CallType.Get), Microsoft.Office.Interop.Word.Cells), Nothing)
+                            ' Nothing after a read error, which WordSelCellsToDataTable has shown.
+                            If DT Is Nothing Then Exit Select
 
                             ' Two decimals with digit grouping, so a sum of 1234.5 is copied
                             ' as "1,234.50" under a comma-grouping culture.
@@ -395,15 +397,20 @@ Public Class CTableCalculate_SpreadSheet
                                                   Dim TotalRow, SumRow, DiffRow, FirstCol As Integer
 
                                                   For z = mypoint.X To myPoint1.X
+
+                                                      BiggestWeishu = 0
+
                                                       For z1 = mypoint.Y To myPoint1.Y
 
                                                           DecimalCalculate = CStr(ws.Cells(z, z1).Value)
 
                                                           If IsNumeric(DecimalCalculate) AndAlso Not DecimalCalculate.Contains(CStr(LookupString(66028))) Then
 
-                                                              BiggestWeishu = CToolUtils.Calculatedecimalnumber(DecimalCalculate, 2)
+                                                              Dim CellWeishu As Byte = CByte(CToolUtils.Calculatedecimalnumber(DecimalCalculate, 2))
 
-                                                              ws.Cells(z, z1).NumberFormat = String.Format(CStr(LookupString(79070)), New String("0"c, CInt(BiggestWeishu)), New String("0"c, CInt(BiggestWeishu)), If(My.Settings.TableCalculate_Set_Zerostyle = CStr(LookupString(79126)), "", My.Settings.TableCalculate_Set_Zerostyle))
+                                                              BiggestWeishu = Math.Max(BiggestWeishu, CellWeishu)
+
+                                                              ws.Cells(z, z1).NumberFormat = String.Format(CStr(LookupString(79070)), New String("0"c, CInt(CellWeishu)), New String("0"c, CInt(CellWeishu)), If(My.Settings.TableCalculate_Set_Zerostyle = CStr(LookupString(79126)), "", My.Settings.TableCalculate_Set_Zerostyle))
 
                                                           End If
 
