@@ -40,8 +40,11 @@ Partial Public Class CToolUtils
                     _isWorkbookOpen = False
                     Return
                 End If
-                oDoc.Save()
-                oApp.DisplayAlerts = MsWord.WdAlertLevel.wdAlertsAll
+                Try
+                    oDoc.Save()
+                Finally
+                    oApp.DisplayAlerts = MsWord.WdAlertLevel.wdAlertsAll
+                End Try
                 oApp = Nothing
             ElseIf sType = "" Then
                 If Global.Pelrevan.Common.CToolUtils.isOpened(_filePath) Then
