@@ -210,7 +210,8 @@ Partial Public Class CToolUtils
 
         ContainsStr = ContainsStr.ToUpper
 
-        For Each MyBookMark In MyWordApplication.ActiveDocument.Bookmarks
+        For i As Integer = MyWordApplication.ActiveDocument.Bookmarks.Count To 1 Step -1
+            MyBookMark = MyWordApplication.ActiveDocument.Bookmarks.Item(i)
             If MyBookMark.Name.ToUpper.Contains(ContainsStr) Then
                 MyBookMark.Delete()
             End If
