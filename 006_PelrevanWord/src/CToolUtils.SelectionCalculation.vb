@@ -65,11 +65,10 @@ Partial Public Class CToolUtils
                             If Not .Columns.Contains(String.Format("C{0}", SelCell.ColumnIndex - ColCount)) Then
                                 .Columns.Add(String.Format("C{0}", SelCell.ColumnIndex - ColCount), GetType(String))
                             End If
-                            If .Rows.Count < SelCell.RowIndex - CurrentRowIndex + 1 Then
-                                Mydr = .Rows.Add()
-                            Else
-                                Mydr = .Rows(SelCell.RowIndex - CurrentRowIndex)
-                            End If
+                            Do While .Rows.Count < SelCell.RowIndex - CurrentRowIndex + 1
+                                .Rows.Add()
+                            Loop
+                            Mydr = .Rows(SelCell.RowIndex - CurrentRowIndex)
                             Mydr.Item(String.Format("C{0}", SelCell.ColumnIndex - ColCount)) = Trim(MyCell)
                             ' The dots are removed only after the cell is stored, so the table
                             ' keeps the shown text while the sum gets the bare number.
@@ -108,6 +107,7 @@ Partial Public Class CToolUtils
         HasRef = Selection.Information(WdInformation.wdWithInTable)
         If HasRef Then
             MyReport = WordSelCellsToDataTable(Selection.Cells)
+            If MyReport Is Nothing Then Return Nothing
             JcNum = MyReport.Total
             OhterLine = Not LastRowIsTotal
             If OhterLine Then
@@ -117,8 +117,12 @@ Partial Public Class CToolUtils
                 ' numeric cells are added up. The selection sum already includes that row, so
                 ' RefNum is the sum of the rows above it. For rows of 10, 20 and a last row of 25,
                 ' JcNum is 55, YmcNum is 25 and RefNum is 30.
-                Mydr = MyReport.Rows(MyReport.Rows.Count - 1)
-                F = Mydr.ItemArray
+                If MyReport.Rows.Count > 0 Then
+                    Mydr = MyReport.Rows(MyReport.Rows.Count - 1)
+                    F = Mydr.ItemArray
+                Else
+                    F = New Object() {}
+                End If
                 For Each MyValue In F
                     If Not IsDBNull(MyValue) AndAlso Double.TryParse(CStr(MyValue), MyNum) Then
                         YmcNum += MyNum
