@@ -89,7 +89,8 @@ Partial Public Class CToolUtils
                 .RemoveRow(currow)
                 ' After the removal, the row below moves up into currow, so the cursor keeps the
                 ' same row and column index.
-                .CurCell = .Cells(currow, colcell)
+                If currow >= .RowCount Then currow = .RowCount - 1
+                If currow >= 0 Then .CurCell = .Cells(currow, colcell)
                 .Watch = Watch
             End If
         End With
@@ -247,11 +248,14 @@ Partial Public Class CToolUtils
                 Dim Mywdapp = WordAddin.AppGlobals.RegainThisApp
                 ' All replacements are grouped into one undo step.
                 Mywdapp.UndoRecord.StartCustomRecord("")
+                Try
                 Dim OneSelectedSelection As Microsoft.Office.Interop.Word.Range = CBackOpenWordObjects.BackSelectionRng().Item1
                 Dim find As Microsoft.Office.Interop.Word.Find = OneSelectedSelection.Find
                 find.Execute(FindText:="$({[CtrlGrout](.{1,40}?)\} +|[IfGrout](.{1,40}?)\} +)", MatchWildcards:=2, ReplaceWith:="", _
                     Replace:=2)
+                Finally
                 Mywdapp.UndoRecord.EndCustomRecord()
+                End Try
                 NotisFyShow(Nothing, msg4084, ToolTipIcon.Info, 200)
                 Mywdapp = Nothing
                 AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.RegainThisApp)
