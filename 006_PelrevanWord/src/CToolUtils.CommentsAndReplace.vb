@@ -31,14 +31,15 @@ Partial Public Class CToolUtils
 
         If CommentsStatus Then
             ' Existing comments are removed first so the range ends up with just the new one.
-            For Each CommentObj In EvalRng.Comments
+            For i As Integer = EvalRng.Comments.Count To 1 Step -1
+                CommentObj = EvalRng.Comments(i)
                 CommentObj.Delete()
             Next
         End If
 
         ' A table cell's range ends with a two-character end-of-cell mark, so a length of 2 means
         ' the cell is otherwise empty and gets placeholder text before the comment is added.
-        EStrStatus = Len(EvalRng.Text) = 2
+        EStrStatus = RStatus AndAlso Len(EvalRng.Text) = 2
 
         If EStrStatus Then
             EvalRng.Text = GetResourceString(49888)
@@ -62,7 +63,8 @@ Partial Public Class CToolUtils
             If Not tab Is Nothing Then
                 NewCell = tab.Cell(ca.Item2.X, ca.Item2.Y)
                 With NewCell
-                    For Each ex As Microsoft.Office.Interop.Word.Comment In .Range.Comments
+                    For i As Integer = .Range.Comments.Count To 1 Step -1
+                        Dim ex As Microsoft.Office.Interop.Word.Comment = .Range.Comments(i)
                         ex.Delete()
                     Next
                     If Len(.Range.Text) = 2 Then
@@ -92,6 +94,7 @@ Partial Public Class CToolUtils
 
         ' Everything up to EndCustomRecord undoes as one step.
         WordApp.UndoRecord.StartCustomRecord(GetResourceString(81064))
+        Try
 
         myFind = ARange.Find
         myFind.ClearFormatting()
@@ -112,7 +115,9 @@ Partial Public Class CToolUtils
         myFind.MatchWildcards = False
         myFind = Nothing
 
+        Finally
         WordApp.UndoRecord.EndCustomRecord()
+        End Try
         WordApp = Nothing
 
         AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApplication)
@@ -132,6 +137,7 @@ Partial Public Class CToolUtils
         WordApp = WordAddin.AppGlobals.WordApplication
 
         WordApp.UndoRecord.StartCustomRecord(GetResourceString(40732))
+        Try
 
         myFind = ARange.Find
 
@@ -154,7 +160,9 @@ Partial Public Class CToolUtils
         myFind.Replacement.Text = ""
         myFind = Nothing
 
+        Finally
         WordApp.UndoRecord.EndCustomRecord()
+        End Try
         WordApp = Nothing
 
         NotisFyShow(Nothing, GetResourceString(81178), ToolTipIcon.Info, 200)
