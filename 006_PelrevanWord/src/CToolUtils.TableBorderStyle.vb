@@ -121,6 +121,9 @@ Partial Public Class CToolUtils
                 If (SetBottomBorderDif AndAlso GetStringLength(strLastRowFirstCol) > 0 AndAlso RegexIsMatch(LastRowFirstColTextReg, strLastRowFirstCol)) Or Not SetBottomBorderDif Then
                     SetBorderLineStyle(GetBorderByType(GetSelectionBorders(lastRowSelection), MsWord.WdBorderType.wdBorderTop), CType(GetBorderLineStyle(GetFooterTopBorder(MyBorderSet)), MsWord.WdLineStyle))
                     SetBorderLineWidth(GetBorderByType(GetSelectionBorders(lastRowSelection), MsWord.WdBorderType.wdBorderTop), CType(GetBorderLineWidth(GetFooterTopBorder(MyBorderSet)), MsWord.WdLineWidth))
+                    If CInt(GetBorderLineColor(GetFooterTopBorder(MyBorderSet))) <> -9999999 Then
+                        SetBorderColor(GetBorderByType(GetSelectionBorders(lastRowSelection), MsWord.WdBorderType.wdBorderTop), GetBorderLineColor(GetFooterTopBorder(MyBorderSet)))
+                    End If
                 ElseIf GetMidHorizontalBorder(MyBorderSet) IsNot Nothing Then
                     SetBorderLineStyle(GetBorderByType(GetSelectionBorders(lastRowSelection), MsWord.WdBorderType.wdBorderTop), CType(GetBorderLineStyle(GetMidHorizontalBorder(MyBorderSet)), MsWord.WdLineStyle))
                     SetBorderLineWidth(GetBorderByType(GetSelectionBorders(lastRowSelection), MsWord.WdBorderType.wdBorderTop), CType(GetBorderLineWidth(GetMidHorizontalBorder(MyBorderSet)), MsWord.WdLineWidth))
