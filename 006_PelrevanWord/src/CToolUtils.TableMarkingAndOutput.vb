@@ -116,7 +116,10 @@ Partial Public Class CToolUtils
 
         ' A table with no preceding paragraph yields an empty path.
         If PreRng IsNot Nothing Then
+            Dim SavedRng As Microsoft.Office.Interop.Word.Range = app.Selection.Range
+            Table.Range.Select()
             TableFullPath = WordFieldHelpers.GetOutlineTitles(app.Selection, 1, 1, "_", False, True, True)(0)
+            SavedRng.Select()
             ' The preceding paragraph is appended only if it is body text with something left
             ' after removing paragraph marks and "标题".
             If PreRng.ParagraphFormat.OutlineLevel = Microsoft.Office.Interop.Word.WdOutlineLevel.wdOutlineLevelBodyText AndAlso
