@@ -90,12 +90,12 @@ Partial Public Class CToolUtils
             ' on the file, so the backup copy and the delete below can proceed.
             ActiveDoc.Close(SaveChanges:=True)
             Dim str As String = Path.Combine(WordAddin.AppGlobals.ProcessedPath, "[folder]",
-                                    String.Format("[file name format]", Path.GetFileNameWithoutExtension(dpath), Now.ToString("yyyy/MM/dd HH:mm:ss"), Path.GetExtension(dpath)))
+                                    String.Format("[file name format]", Path.GetFileNameWithoutExtension(dpath), Now.ToString("yyyyMMddHHmmss"), Path.GetExtension(dpath)))
             ' The current dpath is kept under ProcessedPath before it is deleted and replaced
             ' with the copy of spath.
             File.Copy(dpath, str, True)
             File.Delete(dpath)
-            Dim MyDoc As New Microsoft.Office.Interop.Word.Document
+            Dim MyDoc As Microsoft.Office.Interop.Word.Document
             ' Repeats the copy until dpath exists. A failing copy throws and ends in the Catch
             ' instead of looping.
             While Not File.Exists(dpath)
@@ -121,9 +121,9 @@ Partial Public Class CToolUtils
 #Region "身份证验证"
     Public Shared Function IdCardCheck(ByVal IDcard As String) As Boolean
         Dim Expidcard As String
-        ' Only the end is anchored, so any text that ends in 15 to 17 digits plus one digit, x
+        ' Both ends are anchored, so only text made of 15 to 17 digits plus one digit, x
         ' or X passes.
-        Expidcard = "(\d{15,17}[\d|x|X]{1}$)"  '身份证正则表达式
+        Expidcard = "(^\d{15,17}[\d|x|X]{1}$)"  '身份证正则表达式
         Dim RegIdCard As New Regex(Expidcard) '初始化表达式
         ' A Nothing argument makes IsMatch throw ArgumentNullException.
         IdCardCheck = RegIdCard.IsMatch(IDcard)
