@@ -48,7 +48,7 @@ Namespace Global.CompanyFinance
                            .Select("<company columns>")
                     End Select
 
-                    tradeTypes = ActiveSession.Queryable(Of CTradeType)().Select("DISTINCT daleiName")
+                    tradeTypes = ActiveSession.Queryable(Of CTradeType)().Select("DISTINCT daleiName, zhongleiName")
 
                     ' Left join keeps companies with no matching category. A match needs tradeType
                     ' to equal the major and middle category names joined by the separator.
