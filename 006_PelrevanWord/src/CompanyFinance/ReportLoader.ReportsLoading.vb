@@ -62,7 +62,7 @@ Namespace Global.CompanyFinance
 
                 ' The first ten digits of updateTime are read as Unix seconds and compared by day.
                 ' An empty ReportDate yields in (''), which matches no row.
-                Dim s As String = String.Format(" 1=1  and FROM_UNIXTIME(LEFT(updateTime,10),'%Y/%m/%d') in ('{0}') ", String.Join("','", ReportDate))
+                Dim s As String = String.Format(" 1=1  and FROM_UNIXTIME(LEFT(updateTime,10),'%Y/%m/%d') in ('{0}') ", String.Join("','", ReportDate.Select(Function(d) d.ToString("yyyy/MM/dd", Global.System.Globalization.CultureInfo.InvariantCulture))))
                 Dim reportTag As String = CStr(IIf(My.Settings.PublicData_TimeFirst = 1, "", ""))
                 Dim useNewFormat As Boolean = My.Settings.publicDataSet_SearchAccountResultNums
 
