@@ -29,22 +29,22 @@ Partial Module ReportLoader
     Public Function ReplaceMatches(arg_val As Object, arg_type As Object) As String
         ' arg_type is read as regex syntax, and an invalid pattern throws. A new Regex is built on
         ' every call and kept in the shared _dynamicPattern field.
-        _dynamicPattern = New Regex(String.Format("${0}$", arg_type))
+        _dynamicPattern = New Regex(String.Format("^{0}$", arg_type))
         Return _dynamicPattern.Replace(arg_val, "")
     End Function
 
     Public Function ReplaceMatchesByPattern(arg_val As Object, arg_type As Object) As String
-        _dynamicPattern = New Regex(String.Format("${0}$", arg_type))
+        _dynamicPattern = New Regex(String.Format("^{0}$", arg_type))
         Return _dynamicPattern.Replace(arg_val, "")
     End Function
 
     Public Function ContainsMatch(arg_val As Object, arg_type As Object) As Boolean
-        _dynamicPattern = New Regex(String.Format("${0}$", arg_type))
+        _dynamicPattern = New Regex(String.Format("^{0}$", arg_type))
         Return _dynamicPattern.IsMatch(arg_val)
     End Function
 
     Public Function HasMatchByPattern(arg_val As Object, arg_type As Object) As Boolean
-        _dynamicPattern = New Regex(String.Format("${0}$", arg_type))
+        _dynamicPattern = New Regex(String.Format("^{0}$", arg_type))
         Return _dynamicPattern.IsMatch(arg_val)
     End Function
 
@@ -98,10 +98,10 @@ Partial Module ReportLoader
                 keyBoardlist.AddRange(catemp.announcements)
                 Dim tpages As Integer = catemp.totalpages
 
-                ' Fetching continues while page <= totalpages and the response has announcements.
-                ' With totalpages 3 and a start of 1, pages 1, 2, 3 and 4 are requested, one
+                ' Fetching continues while page < totalpages and the response has announcements.
+                ' With totalpages 3 and a start of 1, pages 1, 2 and 3 are requested, one
                 ' nested call each.
-                If page <= tpages Then
+                If page < tpages Then
                     page = page + 1
                     CollectAnnouncements(key, serverCode, page, componentLayerNo, keyBoardlist)
                 End If
