@@ -9,7 +9,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 
     Private Async Sub OnMergeButtonClick2(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImageCompress.Click
 
-        Dim exts() As String = {"*.jpg", "*.jpeg", "*.png", "*.bmp"}
+        Dim exts() As String = {".jpg", ".jpeg", ".png", ".bmp"}
         Dim fileList As List(Of String) = CollectFilePaths(exts)
         Dim overwrite = Me.OverOldFile.Checked
         ' With no files picked, no completion message is shown.
