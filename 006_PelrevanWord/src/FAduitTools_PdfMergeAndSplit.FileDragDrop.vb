@@ -51,6 +51,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
 
     Private Sub HandleDragDrop(sender As Object, e As DragEventArgs) Handles Report1.DragDrop
         Dim files As List(Of String) = GetDroppedFiles(e)
+        If files Is Nothing Then Return
         PopulateReport(files.ToArray)
     End Sub
 End Class
