@@ -142,12 +142,12 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
     Private Sub OnMergeButtonClick(sender As Object, e As EventArgs) Handles SplitPDF.Click
         Dim existname As Boolean
         Try
-            ' Needs more than one grid row; only the file in row 1, column 2 is split, and only if
+            ' Needs more than one grid row; only the file in row 1, column 3 is split, and only if
             ' its extension contains the expected text.
-            If CountRows(GetReportRows(GetReport1(Me))) > 1 AndAlso TextContains(LowercaseText(GetFileExtension(ConvertToText(GetCellValue(GetReportCell(GetReport1(Me), 1, 2))))), GetResourceString(86432)) Then
+            If CountRows(GetReportRows(GetReport1(Me))) > 1 AndAlso TextContains(LowercaseText(GetFileExtension(ConvertToText(GetCellValue(GetReportCell(GetReport1(Me), 1, 3))))), GetResourceString(86432)) Then
                 If ShowMessageDialog(Me, GetResourceString(86442), GetResourceString(56568), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     SetLabelXText(GetTip(Me), GetResourceString(86460))
-                    Dim pathfrom As String = CStr(ConvertToText(GetCellValue(GetReportCell(GetReport1(Me), 1, 2))))
+                    Dim pathfrom As String = CStr(ConvertToText(GetCellValue(GetReportCell(GetReport1(Me), 1, 3))))
                     Dim pathto As String = CStr(CombinePath(WordAddin.AppGlobals.ProcessedPath, GetResourceString(86476)))
 
                     If IsRadioChecked(GetEachPageSplit(Me)) Then
