@@ -30,7 +30,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
                         Dim TempOutputPath As String = Path.Combine(AppGlobals.ProcessedPath, "PdfFile001", Guid.NewGuid().ToString & ".pdf")
                         Dim ImageExtensions() As String = {".jpg", ".jpeg", ".png", ".bmp"}
                         Me.Tip.Text = "生成PDF水印"
-                        If File.Exists(WatermarkFile) AndAlso ImageExtensions.Contains(Path.GetExtension(WatermarkFile)) Then
+                        If File.Exists(WatermarkFile) AndAlso ImageExtensions.Contains(Path.GetExtension(WatermarkFile).ToLowerInvariant()) Then
                             Await CPdfMergeAndSplit.AddPicWaterMark(OutputPath, TempOutputPath, WatermarkFile)
                         Else
                             Await CPdfMergeAndSplit.AddTextWaterMark(OutputPath, TempOutputPath, WatermarkFile)
