@@ -45,6 +45,8 @@ Public Class FFormat_AutoListConvert
     Private Sub NumberAutoChange(Word As Microsoft.Office.Interop.Word.Application, ByVal AutoListStartNum As Integer)
         Dim AutoSp = CReportFormat.CListNumber.CreateOneNumber(Nothing, AutoListStartNum)
 
+        Word.UndoRecord.StartCustomRecord("增加段落编号列表")
+        Try
         With Word.ActiveDocument.Bookmarks
             For Each Stylex In AutoSp
                 System.Windows.Forms.Application.DoEvents()
@@ -63,7 +65,7 @@ Public Class FFormat_AutoListConvert
                     .Forward = True
                     .MatchWildcards = True
                 End With
-                RG.End = 0
+                RG.End = RG.Start
                 ' Throws if the range contains no table.
                 RG = RG.Tables(1).Range
                 Dim PStar = RG.ParagraphFormat
@@ -85,9 +87,10 @@ Public Class FFormat_AutoListConvert
             Next
         End With
 
+        Finally
         With Word.UndoRecord
-            .StartCustomRecord("增加段落编号列表")
             .EndCustomRecord()
         End With
+        End Try
     End Sub
 End Class
