@@ -84,15 +84,15 @@ Partial Public Class FFormat_PageSet
                     .Cells(1, 1).Value = HeaderFooter.Range.Text
                 End With
                 If e.Cell.ColumnIndex = 6 Then
-                    ' Left edge is the grid's X minus 3 plus the widths of columns 0 to 5. For
-                    ' example, with X = 10 and six columns of 50, the left edge is 307.
-                    tmpLeft = Me.Report1.Location.X - 3
+                    ' Left edge, relative to the grid, is minus 3 plus the widths of columns 0 to 5. For
+                    ' example, with six columns of 50, the left edge is 297.
+                    tmpLeft = -3
                     For nColumnIndex = 0 To 5
                         tmpLeft += Me.Report1.Columns(nColumnIndex).Width
                     Next
                     ' Top assumes every row has the same height as the clicked row. The -3 here
                     ' and the +3 in height let the box cover the cell border.
-                    .Location = New Point(tmpLeft, Me.Report1.Location.Y + nRowIndex * _activeCell.OwningRow.Height - 3)
+                    .Location = New Point(tmpLeft, nRowIndex * _activeCell.OwningRow.Height - 3)
                     .Size = New Size(_activeCell.OwningColumn.Width, _activeCell.OwningRow.Height + 3)
                     .Text = CStr(e.Cell.Value)
                     Me.Report1.Controls.Add(Me.ComboBox1)
