@@ -47,7 +47,9 @@ Partial Public Class FFormat_PageSet
                         .AddSpace = AddSpace.Checked
                     End With
                     Dim isSet As Boolean = Await CPageNumberSet.SetPageNumber(numberSet)
-                    CToolUtils.NotisFyShow(Nothing, "已完成", ToolTipIcon.Info, 200)
+                    If isSet Then
+                        CToolUtils.NotisFyShow(Nothing, "已完成", ToolTipIcon.Info, 200)
+                    End If
 
                 Case 1   '自定义节范围
                     '遍历所选报表取得每个节的页码设置信息
@@ -104,11 +106,12 @@ Partial Public Class FFormat_PageSet
                     CToolUtils.NotisFyShow(Nothing, "已完成", ToolTipIcon.Info, 200)
             End Select
 
-            ' Closes the undo record opened before the Select.
-            app.UndoRecord.EndCustomRecord()
         Catch ex As Exception
             ' ex.ToString() shows the stack trace as well as the message.
             MessageBox.Show(ex.ToString(), "提示", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+        Finally
+            ' Closes the undo record opened before the Select.
+            app.UndoRecord.EndCustomRecord()
         End Try
     End Sub
 End Class
