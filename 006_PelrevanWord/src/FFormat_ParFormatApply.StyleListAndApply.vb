@@ -16,7 +16,8 @@ Partial Public Class FFormat_ParFormatApply
         Try
             ApplyParagraphFormat(False)
             Dim FFStyle = (From v In CType(SqlClient, SqlSugarClient).GetConnection("").Queryable(Of CSystem_Table.CParApplyTextList)() Where Not v.Style.Equals("")).Select("").ToList
-            ' Items are appended, not replaced.
+            ' Items are replaced, not appended.
+            Me.ComboBox1.Items.Clear()
             Me.ComboBox1.Items.AddRange(FFStyle.Select(Function(v) v.FFormat).ToArray)
             With CType(Me.Report2, Reporting.Report)
                 .LoadFullDoc(GetSqliteSettingConnectionString(), "代码", "ParApplyValue")
@@ -70,9 +71,8 @@ Partial Public Class FFormat_ParFormatApply
         If IsCode Then
             With CType(Me.Report1, Reporting.Report)
                 Dim SqlList As New List(Of String)
-                ' Row 0 is skipped, so only rows 1 and later are written. CByte throws
-                ' OverflowException when RowCount is 0 or above 256.
-                For i As Byte = 1 To CByte(.RowCount - 1)
+                ' Row 0 is skipped, so only rows 1 and later are written.
+                For i As Integer = 1 To .RowCount - 1
                     ' Single quotes are doubled, the SQL escape for a quote inside a quoted
                     ' literal.
                     SqlList.Add(String.Format("",
