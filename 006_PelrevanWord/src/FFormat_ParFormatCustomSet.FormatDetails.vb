@@ -57,7 +57,7 @@ Partial Public Class FFormat_ParFormatCustomSet
             Exit Sub
         End If
 
-        dt = QueryDataTable(FormatTextWithTwoArgs(GetResourceString(102460), str1, str2), 1)
+        dt = QueryDataTable(FormatTextWithTwoArgs(GetResourceString(102460), str1.Replace("'", "''"), str2.Replace("'", "''")), 1)
 
         If GetDataRowCount(GetDataTableRows(dt)) > 0 Then
             drObject = GetDataRowAt(GetDataTableRows(dt), 0)
