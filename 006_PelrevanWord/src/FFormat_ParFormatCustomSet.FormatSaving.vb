@@ -227,7 +227,7 @@ Partial Public Class FFormat_ParFormatCustomSet
             WriteToolStripItemToolTipText(ReadPicPath(Me), tmpSelectedPath)
             SetToolStripItemTag(ReadPicPath(Me), GetFileNameFromPath(tmpSelectedPath))
             SetToolStripItemBackgroundImage(ReadPicPath(Me), LoadImageFromFile(tmpSelectedPath))
-        ElseIf FileExists(tmpOldPath) Then
+        ElseIf Not String.IsNullOrEmpty(tmpOldPath) Then
             SetToolStripItemTag(ReadPicPath(Me), tmpOldPath)
         Else
             SetToolStripItemTag(ReadPicPath(Me), "")
