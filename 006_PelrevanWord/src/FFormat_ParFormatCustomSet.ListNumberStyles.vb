@@ -77,11 +77,18 @@ Partial Public Class FFormat_ParFormatCustomSet
         ' Deleting the plan's old rows first makes a re-import replace that plan instead of
         ' duplicating its levels. Quotes are doubled to keep the name a valid SQL literal.
         listTarget.Add(String.Format("delete from ListTemplate where ListPlanName = '{0}'", Replace(res.Item2, "'", "''")))
+
+        ' Rows without a level index, such as blank or note rows, are dropped. If no row has a
+        ' level, nothing is deleted or imported.
+        Dim levelRows As DataRow() = res.Item1.Select("ListLevelIndex IS NOT NULL")
+        If levelRows.Length = 0 Then
+            CToolUtils.NotisFyShow(Nothing, "模板中没有可导入的序号数据！", ToolTipIcon.Error, 200)
+            Return
+        End If
+
         Pelrevan.Tools.CDoSql.BatchExeSqlListToDB(listTarget, 1)
 
-        ' Rows without a level index, such as blank or note rows, are dropped. CopyToDataTable
-        ' throws InvalidOperationException if no row has a level.
-        SaveDataTableToSqlite("ListTemplate", res.Item1.Select("ListLevelIndex IS NOT NULL").CopyToDataTable())
+        SaveDataTableToSqlite("ListTemplate", levelRows.CopyToDataTable())
 
         '动态加载序号样式列表
         ReloadListNumberStyles(True)
@@ -252,6 +259,8 @@ Partial Public Class FFormat_ParFormatCustomSet
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString(), "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            _isLoaded = True
+            Return True
         Finally
         End Try
     End Function
