@@ -29,7 +29,7 @@ Partial Public Class FFormat_ParFormatCustomSet
 #Region "初始化列表内容"
     Private Sub PopulateStyleList()
         Dim list As List(Of String) = New List(Of String)
-        For Each dr As DataRow In QueryDataTable(String.Format(CStr(GetResourceString(104850)), Me.StyleName.Text), 1).Rows
+        For Each dr As DataRow In QueryDataTable(String.Format(CStr(GetResourceString(104850)), Me.StyleName.Text.Replace("'", "''")), 1).Rows
             list.Add(dr(0).ToString())
         Next
         For ii As Byte = 0 To CByte(TitleLevel.Items.Count - 1)
