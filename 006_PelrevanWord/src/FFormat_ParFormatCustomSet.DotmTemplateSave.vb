@@ -27,9 +27,12 @@ Partial Public Class FFormat_ParFormatCustomSet
                 Return
             End If
             Dim newfmtnm As String = StyleName.Text
-            Dim curfmtnm As String = TitleLevel.SelectedItem.ToString
-            Dim num As Byte = TitleLevel.SelectedIndex
-            SaveParFormat(newfmtnm, curfmtnm, num)
+            ' With no level selected there is no shown level to save first.
+            If TitleLevel.SelectedIndex >= 0 Then
+                Dim curfmtnm As String = TitleLevel.SelectedItem.ToString
+                Dim num As Byte = TitleLevel.SelectedIndex
+                SaveParFormat(newfmtnm, curfmtnm, num)
+            End If
             If listTitle.Count = 0 Then
                 CToolUtils.NotisFyShow(Nothing, "对象中暂无元素！", ToolTipIcon.Error, 200)
                 Return
