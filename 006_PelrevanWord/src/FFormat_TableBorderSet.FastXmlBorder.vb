@@ -28,7 +28,9 @@ Partial Public Class FFormat_TableBorderSet
 			Return
 		End If
 
+		Dim completed As Boolean = False
 		Await Task.Run(Sub()
+						   Dim FUpdateProgress As FUpdateProgross = Nothing
 						   Try
 							   CToolUtils.InitionalxmlBordeReg()
 
@@ -41,7 +43,7 @@ Partial Public Class FFormat_TableBorderSet
 							   ' document, which changes only when the copy is put over it.
 							   Dim wordDoctbToUpTable = aCWriteExcelToWord.MymainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.Table)()
 							   Dim tbicount As Integer = wordDoctbToUpTable.Count()
-							   Dim FUpdateProgress As New FUpdateProgross()
+							   FUpdateProgress = New FUpdateProgross()
 							   FUpdateProgress.Show()
 							   ' i starts at 1, so the bar is full on the last table; with no
 							   ' tables the loop does not run.
@@ -60,15 +62,22 @@ Partial Public Class FFormat_TableBorderSet
 							   Next
 
 							   CWriteExcelToWord_xml.SaveWordDocument()
+							   completed = True
 							   Application.DoEvents()
 							   FUpdateProgress.Close()
 						   Catch ex As Exception
 							   ' The error is shown and swallowed here, so the Await below always
 							   ' completes.
+							   If FUpdateProgress IsNot Nothing Then
+								   FUpdateProgress.Close()
+							   End If
 							   MessageBox.Show(ex.ToString(), "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
 						   End Try
 					   End Sub)
 
+		If Not completed Then
+			Return
+		End If
 		CToolUtils.xml_CopyNewDocOverOldpath(wordDoc, wordappini_File, sourcePath)
 		CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Info, 200)
 		wordApp = Nothing
