@@ -198,6 +198,7 @@ Partial Public Class FMakeTemplate_Elrazo
             ' The error is shown and swallowed, so the caller goes on with the next sheet.
             MessageBox.Show(ex.ToString(), "提示", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         Finally
+            sheet.Application.Calculation = Excel.XlCalculation.xlCalculationAutomatic
         End Try
     End Sub
 
