@@ -54,7 +54,7 @@ Public Class FMakeTemplate_ExcelCreateWord
             If IO.File.Exists(excelSavaPath) AndAlso ls.Count > 0 Then
                 If MessageBox.Show("确定开始生成Word模板?", "项目提示", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     Tip.Visible = True
-                    If IO.Path.GetExtension(excelSavaPath).ToLower.Contains(".doc") Then
+                    If IO.Path.GetExtension(excelSavaPath).ToLower.Contains(".xls") Then
                         If Not Pelrevan.Common.CToolUtils.isOpened(excelSavaPath) Then
                             Dim ApP1 As Excel.Application = New Excel.ApplicationClass()
                             Dim exMyP As Excel.Application = ApP1
