@@ -12,8 +12,8 @@ Partial Public Class FPublicData_StocksCompany
         Public TargetCell As Cell
 
         Friend Sub OnDownloadFileCompleted(sender As Object, e As AsyncCompletedEventArgs)
-            ' Downloads started without a user state leave the cell unmarked.
-            If e.UserState IsNot Nothing Then
+            ' Downloads started without a user state mark the cell only when they succeed.
+            If e.UserState IsNot Nothing OrElse (e.Error Is Nothing AndAlso Not e.Cancelled) Then
                 TargetCell.Value = 1
             End If
         End Sub
