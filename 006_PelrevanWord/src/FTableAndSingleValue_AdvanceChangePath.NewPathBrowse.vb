@@ -19,6 +19,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
             Dim cBoxe As ComboBox = NewPath
             ' A Nothing result leaves the list and text unchanged.
             If Path IsNot Nothing Then
+                cBoxe.DataSource = Nothing
                 cBoxe.Items.Clear()
                 If Not ChangeDir.Checked Then
                     cBoxe.DataSource = Await CExcelToolUtils.BackSheetsName(Path)
