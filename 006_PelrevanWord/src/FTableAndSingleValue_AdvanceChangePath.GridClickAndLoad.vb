@@ -24,6 +24,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                 ' Columns 1, 2 and 3 of the clicked row hold folder, workbook and sheet name.
                 DirText.Text = CStr(.Item(e.Cell.RowIndex, 1).Value)
                 BookText.Text = CStr(.Item(e.Cell.RowIndex, 2).Value)
+                SheetNameText.DataSource = Nothing
                 SheetNameText.Text = CStr(.Item(e.Cell.RowIndex, 3).Value)
                 With SheetNameText
                     .Items.Clear()
