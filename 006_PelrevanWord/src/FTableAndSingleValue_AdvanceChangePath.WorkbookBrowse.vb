@@ -18,6 +18,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
             BookText.Text = Path.GetFileName(selPath)
             '获取excel的sheet名称
             With SheetNameText
+                .DataSource = Nothing
                 .Items.Clear()
                 ' Awaiting keeps the dialog responsive while the workbook is read.
                 .DataSource = Await CExcelToolUtils.BackSheetsName(selPath)
