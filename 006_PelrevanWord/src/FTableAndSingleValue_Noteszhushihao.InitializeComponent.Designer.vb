@@ -162,11 +162,11 @@ Partial Class FTableAndSingleValue_Noteszhushihao
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 14.09478!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 115.0!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 340.0!))
-        Me.TableLayoutPanel1.Controls.Add(Me.ButtonX1, 0, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.ButtonX1, 1, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel3, 3, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.TabControl1, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.LabelX3, 0, 1)
-        Me.TableLayoutPanel1.Controls.Add(Me.ButtonX2, 1, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.ButtonX2, 2, 1)
         Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
         Me.TableLayoutPanel1.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
