@@ -15,11 +15,13 @@ Partial Public Class FTableAndSingleValue_TableModifySetting
     ''' </summary>
     Private Async Sub ModifyTablesAsync(ByVal dtSub As DataTable, Optional ByVal dtParent As DataTable = Nothing)
         Await Task.Run(Sub()
-                           ' The record index comes from the parent table when given, otherwise
-                           ' from dtSub.
-                           Me.Report1.CellDataSource.Add(New CellDataSource("#RecordIndex", If(dtParent IsNot Nothing, dtParent, dtSub), Nothing, "0", "0"))
-                           Me.Report1.DataSource = dtSub
-                           Me.Report1.DataBind()
+                           Me.Invoke(New Action(Sub()
+                                                    ' The record index comes from the parent table when given, otherwise
+                                                    ' from dtSub.
+                                                    Me.Report1.CellDataSource.Add(New CellDataSource("#RecordIndex", If(dtParent IsNot Nothing, dtParent, dtSub), Nothing, "0", "0"))
+                                                    Me.Report1.DataSource = dtSub
+                                                    Me.Report1.DataBind()
+                                                End Sub))
                        End Sub)
     End Sub
 
