@@ -36,17 +36,17 @@ Partial Public Class FTableAndSingleValue_TableNav
             Dim set1 As My.MySettings
             set1 = My.MySettings.Default
             Dim x As Integer
-            ' Only a left edge past the right edge of the working area is reset. For example, with
-            ' X 0 and Width 1920, a saved X of 2500 becomes 100, while a saved X of 1900 is kept.
-            If set1.TableNavFormX > My.Computer.Screen.WorkingArea.X + My.Computer.Screen.WorkingArea.Width Then
+            ' A left edge before the working area, or one that puts the form's right edge past it,
+            ' is reset. For example, with X 0 and Width 1920, a saved X of 2500 becomes 100.
+            If set1.TableNavFormX < My.Computer.Screen.WorkingArea.X OrElse set1.TableNavFormX + Me.Width > My.Computer.Screen.WorkingArea.X + My.Computer.Screen.WorkingArea.Width Then
                 x = My.Computer.Screen.WorkingArea.X + 100
             Else
                 x = set1.TableNavFormX
             End If
             Dim y As Integer
-            ' The same rule applies vertically. A saved Y above or left of the working area is
-            ' used as it is.
-            If set1.TableNavFormY > My.Computer.Screen.WorkingArea.Y + My.Computer.Screen.WorkingArea.Height Then
+            ' The same rule applies vertically. A saved Y above the working area is reset as
+            ' well.
+            If set1.TableNavFormY < My.Computer.Screen.WorkingArea.Y OrElse set1.TableNavFormY + Me.Height > My.Computer.Screen.WorkingArea.Y + My.Computer.Screen.WorkingArea.Height Then
                 y = My.Computer.Screen.WorkingArea.Y + 100
             Else
                 y = set1.TableNavFormY
