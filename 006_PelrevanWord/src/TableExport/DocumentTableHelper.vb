@@ -58,6 +58,8 @@ Module DocumentTableHelper
             Dim copyfile = Pelrevan.Word.CToolUtils.CopyFile(projectPath, "temp.docx").Result
             If copyfile Is Nothing Then Return False
             Dim wordReadHelper = New Pelrevan.Common.CWordReadHelper(copyfile)
+            Dim tempDeleted As Boolean = False
+            Try
             Dim documentBody = wordReadHelper.Body
             Dim projectName = IO.Path.GetFileNameWithoutExtension(projectPath)
             Dim _dicAllTableBeforeTitle = BuildTableTitlePaths(documentBody)
@@ -68,6 +70,7 @@ Module DocumentTableHelper
                                ' The temporary copy is deleted inside the task once the tables are
                                ' read, before the cells are converted.
                                Pelrevan.Word.CToolUtils.DeleteTempxmlWordFile(wordReadHelper, copyfile)
+                               tempDeleted = True
                                ' Month and year characters are removed from each cell first, so
                                ' "12月" is stored as "12". An empty result is stored as 0, and any
                                ' other text goes through ShitongZero with "0" as the replacement.
@@ -85,6 +88,9 @@ Module DocumentTableHelper
                 db.Close()
                 db = Nothing
             End If
+            Finally
+                If Not tempDeleted Then Pelrevan.Word.CToolUtils.DeleteTempxmlWordFile(wordReadHelper, copyfile)
+            End Try
             Return True
         Catch ex As Exception
             MessageBox.Show(ex.ToString, "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
