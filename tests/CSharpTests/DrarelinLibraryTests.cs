@@ -38,6 +38,36 @@ public class FormulaParserTests
         Assert.Throws<NotSupportedException>(() => new Parser().Start("[A] = 1"));
         Assert.Throws<Exception>(() => new Parser().Start("[A + 1"));
     }
+
+    [Fact]
+    public void StartReadsDecimalPointInACommaDecimalCulture()
+    {
+        var culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+        try
+        {
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
+            List<FormulaElement> elements = new Parser().Start("[A] * 1.5");
+
+            Assert.Equal(1.5, Convert.ToDouble(elements[2].Value));
+        }
+        finally
+        {
+            System.Threading.Thread.CurrentThread.CurrentCulture = culture;
+        }
+    }
+
+    [Fact]
+    public void DateTimeElementsDifferingInMillisecondsCompareAndCastExactly()
+    {
+        var earlier = new DateTime(2024, 3, 1, 10, 0, 0, 100);
+        var later = earlier.AddMilliseconds(500);
+        FormulaElement a = new FormulaElement(earlier), b = new FormulaElement(later);
+
+        Assert.Equal(true, (b > a).Value);
+        Assert.Equal(false, (a >= b).Value);
+        Assert.Equal(false, (a == b).Value);
+        Assert.Equal(later, (DateTime)b);
+    }
 }
 
 public class GeneralUtilitiesTests
@@ -66,6 +96,18 @@ public class GeneralUtilitiesTests
         Assert.Equal(2, table.Rows.Count);
         Assert.Equal(DBNull.Value, table.Rows[1]["Count"]);
         Assert.Null(GeneralUtilities.GetDataTableFromDataSource(new List<Item>(), null));
+    }
+
+    private class Tagged { public string Name { get; set; } public List<string> Tags { get; set; } }
+
+    [Fact]
+    public void ListWithACollectionPropertyBecomesDataTable()
+    {
+        var tags = new List<string> { "x", "y" };
+
+        DataTable table = GeneralUtilities.GetDataTableFromDataSource(new List<Tagged> { new Tagged { Name = "a", Tags = tags } }, null);
+
+        Assert.Same(tags, table.Rows[0]["Tags"]);
     }
 
     [Fact]

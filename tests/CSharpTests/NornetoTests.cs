@@ -79,6 +79,39 @@ public class NornetoControlTests : IDisposable
     }
 
     [Fact]
+    public void KeyOnButtonAndCheckBoxRaisesKeyDownAndKeyUpOnce()
+    {
+        var button = new N.Button { Text = "OK", Location = new Point(10, 10) };
+        var box = new N.CheckBox { Text = "Update titles", Location = new Point(10, 60), Size = new Size(150, 24) };
+        form.Controls.AddRange(new Control[] { button, box });
+        ShowForm();
+
+        foreach (Control control in new Control[] { button, box })
+        {
+            int downs = 0, ups = 0;
+            control.KeyDown += (s, e) => downs++;
+            control.KeyUp += (s, e) => ups++;
+            Send(control, 0x100, (IntPtr)Keys.A, IntPtr.Zero);
+            Send(control, 0x101, (IntPtr)Keys.A, IntPtr.Zero);
+            Assert.Equal(1, downs);
+            Assert.Equal(1, ups);
+        }
+    }
+
+    [Fact]
+    public void CheckBoxHeldSpaceTogglesOnce()
+    {
+        var box = new N.CheckBox { Text = "Update titles", Size = new Size(150, 24) };
+        form.Controls.Add(box);
+        ShowForm();
+
+        Send(box, 0x100, (IntPtr)Keys.Space, IntPtr.Zero);   // key-down, auto-repeated, then key-up
+        Send(box, 0x100, (IntPtr)Keys.Space, IntPtr.Zero);
+        Send(box, 0x101, (IntPtr)Keys.Space, IntPtr.Zero);
+        Assert.True(box.Checked);
+    }
+
+    [Fact]
     public void RadioButtonsInGroupBoxKeepOneChecked()
     {
         var group = new N.GroupBox { Text = "Range", Size = new Size(200, 120) };
@@ -115,6 +148,24 @@ public class NornetoControlTests : IDisposable
         Assert.Same(second, tabs.SelectedTab);
         Assert.True(((Control)second).Visible && second.Selected);
         Assert.False(((Control)first).Visible || first.Selected);
+    }
+
+    [Fact]
+    public void RemovingTabsKeepsTheSelectedTabOrSelectsTheKeptOne()
+    {
+        var tabs = new N.TabControl { Size = new Size(380, 260) };
+        var first = new N.TabPage { Title = "Border" };
+        var second = new N.TabPage { Title = "Shading" };
+        var third = new N.TabPage { Title = "Width" };
+        tabs.TabPages.AddRange(new[] { first, second, third });
+        form.Controls.Add(tabs);
+        ShowForm();
+        tabs.SelectTab(third);
+
+        tabs.RemoveTab(first);
+        Assert.Same(third, tabs.SelectedTab);
+        tabs.RemoveOtherTab(second);
+        Assert.Same(second, tabs.SelectedTab);
     }
 
     [Fact]
