@@ -18,6 +18,42 @@ Public Class CommonTests
         Application.DoEvents() ' what an earlier test left on the thread (see TestSupport.StartWord)
     End Sub
 
+    <UiFact>
+    Public Sub UpdateWordTables_ReadsANamedRangeThatEndsInAnEmptyRow()
+        ' Row 3 of the sheet holds nothing, so the workbook has no row object for it.
+        MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$3")
+        Dim docx = MakeDocx("rep.docx", Tbl(Caption("src.xlsx", "Sheet1", "Area1"), {"名称", "金额"}, {"现金", "1"}, {"存款", "2"}))
+        Dim writer As New CWriteExcelToWord_xml(docx, WordFont, New CWordTableBorder_Xml)
+        Assert.Empty(Pumped(CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 0)))
+        Assert.Equal({"名称|金额", "现金|100", "|"}, Cells(docx))
+    End Sub
+
+    <UiFact>
+    Public Sub UpdateWordTables_SortsTheRowsAscendingOrDescendingAsTheCaptionSays()
+        MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"}), ({"存款", "250"}), ({"其他", "30"})}, "Area1=Sheet1!$A$1:$B$4")
+        Dim sorted = Function(style As String) New CWordTableTitleInfo With {.Dir = Dir, .BookName = "src.xlsx", .SheetName = "Sheet1", .AreaName = "Area1", .SortCol = 2, .SortStyle = style}.TitleInfo
+        Dim rows = Function() New String()() {({"名称", "金额"}), ({"a", "1"}), ({"b", "2"}), ({"c", "3"})}
+        Dim docx = MakeDocx("rep.docx", Tbl(sorted("Asc"), rows()), Tbl(sorted("Desc"), rows()))
+        Dim writer As New CWriteExcelToWord_xml(docx, WordFont, New CWordTableBorder_Xml)
+        Assert.Empty(Pumped(CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 0)))
+        Assert.Equal({"名称|金额", "其他|30", "现金|100", "存款|250", "名称|金额", "存款|250", "现金|100", "其他|30"}, Cells(docx))
+    End Sub
+
+    <UiFact>
+    Public Sub UpdateDocVariable_ReadsAFieldWhoseResultIsEmpty()
+        Dim field As New W.Paragraph(New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.Begin}),
+            New W.Run(New W.FieldCode($" DOCVARIABLE ""{Dir}\src.xlsx|Sheet1|Cash"" ")),
+            New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.Separate}),
+            New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.End}))
+        Dim docx = MakeDocx("var.docx", field)
+        Using d = WordprocessingDocument.Open(docx, True)
+            Dim shown = Boxes.Count ' the watcher answers the box that the emptied field-code pattern brings up
+            Dim errors = CUpdateDocVariable_xml.UpdateDocVariableMain_xml(d.MainDocumentPart)
+            ' As in UpdateDocVariable_FindsTheFieldButCannotReadItsSource: found, its source unread.
+            Assert.Equal(CUpdateErrorResult.ErrType.文件不存在, CType(errors.Single().ErrResultIndex, CUpdateErrorResult.ErrType))
+        End Using
+    End Sub
+
 #Region "Files the tests make"
 
     Private Function MakeDocx(name As String, ParamArray body As DocumentFormat.OpenXml.OpenXmlElement()) As String
