@@ -8,6 +8,19 @@ Imports Pelrevan.Tools
 Public Class PelrevanToolsTests
 
     <UiFact>
+    Public Sub UpdateValueToSettingDB_SavesAfterAQueryOfTheDataServer()
+        Dim shown = Boxes.Count ' the watcher answers an error box, should the update show one
+        CDoSql.SearchSetDbToDic("FShowView_Set")
+        CDoSql.UpdateValueToSettingDB(New List(Of CSettings) From {New CSettings With {.Style = "FShowView_Set", .SetName = "HideMakeTemplateGroup", .Value = "False"}})
+        Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
+        Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = "http://127.0.0.1:48080/api/loginuser.json"
+        CDoSql.QueryDbToDT("select count(*) as n from company", 0)
+        CDoSql.UpdateValueToSettingDB(New List(Of CSettings) From {New CSettings With {.Style = "FShowView_Set", .SetName = "HideMakeTemplateGroup", .Value = "True"}})
+        Assert.Equal("True", CDoSql.SearchSetDbToDic("FShowView_Set")("HideMakeTemplateGroup"))
+        CDoSql.UpdateValueToSettingDB(New List(Of CSettings) From {New CSettings With {.Style = "FShowView_Set", .SetName = "HideMakeTemplateGroup", .Value = "False"}})
+    End Sub
+
+    <UiFact>
     Public Sub SearchSetDbToDic_ReadsAGroupOfSettings()
         Dim dic = CDoSql.SearchSetDbToDic("SqlConnString")
         Assert.Equal("Data Source = Db\CVSetting.db;", dic("未定义的配置"))
