@@ -288,4 +288,36 @@ Public Class CommonTests
             Assert.Equal({"发票号", "金额", "No1", "12.5"}, {s.Cells(1, 1).Text, s.Cells(1, 2).Text, s.Cells(2, 1).Text, s.Cells(2, 2).Value.ToString()})
         End Using
     End Sub
+
+    <UiFact>
+    Public Sub UpdateWordTables_FillsATableThatHasOnlyItsTitleRow()
+        MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"}), ({"存款", "250"})}, "Area1=Sheet1!$A$1:$B$3")
+        Dim docx = MakeDocx("rep.docx", Tbl(Caption("src.xlsx", "Sheet1", "Area1"), {"名称", "金额"}))
+        Dim writer As New CWriteExcelToWord_xml(docx, WordFont, New CWordTableBorder_Xml)
+        Assert.Empty(Pumped(CWriteExcelToWord_xml.UpdateWordTables_WordXML(New Dictionary(Of String, Byte), 0)))
+        Assert.Equal({"名称|金额", "现金|100", "存款|250"}, Cells(docx))
+        Using d = WordprocessingDocument.Open(docx, False)
+            Assert.Single(d.MainDocumentPart.Document.Body.Descendants(Of W.TableHeader)) ' the new rows are data rows
+        End Using
+    End Sub
+
+    <UiFact>
+    Public Sub CellAlignment_ReachesTheVisibleCellOfAVerticalMerge()
+        Dim t = Tbl(Nothing, {"名称", "金额"}, {"现金", "100"}, {"", "200"})
+        Dim firstCells = t.Elements(Of W.TableRow).Skip(1).Select(Function(r) r.Elements(Of W.TableCell).First()).ToArray()
+        firstCells(0).TableCellProperties.AppendChild(New W.VerticalMerge With {.Val = W.MergedCellValues.Restart})
+        firstCells(1).TableCellProperties.AppendChild(New W.VerticalMerge())
+        MakeDocx("merge.docx", t)
+        CSetTableCellFormat_Xml.SetOneTableCellAli_xml(t, New Dictionary(Of String, Byte) From {{"[Table]第一列左对齐", 3}, {"[Table]数值单元格水平居中", 3}})
+        Assert.Equal({"Right"}, firstCells(0).Descendants(Of W.Justification).Select(Function(j) j.Val.Value.ToString()))
+    End Sub
+
+    <UiFact>
+    Public Sub TitleOutline_AHeadingUnderATableKeepsItsHeadingAsParent()
+        Dim docx = MakeDocx("toc.docx", Par("第一章", 0), Tbl(Nothing, {"a", "b"}, {"1", "2"}), Par("第一节", 1))
+        Using d = WordprocessingDocument.Open(docx, False)
+            Dim tree = CTitleOutLinelevel.Xml_GetAllTitle(d.MainDocumentPart.Document.Body, True)
+            Assert.Equal("1", tree.Single(Function(n) n.RngText = "第一节").ParentID)
+        End Using
+    End Sub
 End Class
