@@ -5,9 +5,9 @@ Imports Pelrevan.Tools
 Partial Public Class ADXWordTaskPane_ZhangjieYinyong
     Inherits ADXWordTaskPane
 
-    Private Async Sub OnRefreshClicked(sender As Object, e As EventArgs) Handles RefreshListButton.Click
-        ' RefreshPanel runs on a thread-pool thread, not the UI thread.
-        Await Task.Run(AddressOf RefreshPanel)
+    Private Sub OnRefreshClicked(sender As Object, e As EventArgs) Handles RefreshListButton.Click
+        ' RefreshPanel runs on the UI thread, which owns the report control and the Word selection.
+        RefreshPanel()
     End Sub
 
     Private Async Sub currTask_ZhangjieYinyong_ToDocument(sender As Object, e As EventArgs)
