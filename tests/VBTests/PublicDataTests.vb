@@ -70,6 +70,26 @@ Public Class PublicDataTests
     End Sub
 
     <UiFact>
+    Public Sub Pane_OnFirstUse_WithNoSavedDates_StillLoads()
+        Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
+        Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
+        StartWord(Nothing)
+        Dim session = WordAsm.GetType("WordAddin.AppGlobals").GetField("ActiveSession")
+        session.SetValue(Nothing, Nothing)
+        Settings()("TaskPane_PelrevanPublicDataShown") = True
+        ' No search has saved its dates yet.
+        Settings()("PublicData_DateList") = ""
+        Dim pane As New Pelrevan.Word.ADXWordTaskPane_PelrevanPublicData()
+        Try
+            ' The load keeps the default years and goes on to open the data server's session.
+            pane.Show()
+            Assert.True(WaitFor(Function() session.GetValue(Nothing) IsNot Nothing, 10))
+        Finally
+            pane.Dispose()
+        End Try
+    End Sub
+
+    <UiFact>
     Public Sub Pane_AccountSearch_ReadsTheCustomDatesBackFromTheirCheckedEntries()
         Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
         Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
