@@ -121,4 +121,25 @@ Public Class ChapterAndVbaPaneTests
         End Try
     End Sub
 
+    <UiFact>
+    Public Sub FavouritesTreePutsALinkStoredBeforeItsFolderUnderThatFolder()
+        StartWord(MakeDocx({("Notes", 0)}))
+        Dim key = "k" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim db = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB.GetConnection("CONNECTION_CONFIG_ID")
+        ' The link's row comes before its folder's row.
+        db.Insertable(New List(Of Pelrevan.Common.CWebCollectionAll) From {
+            New Pelrevan.Common.CWebCollectionAll With {.nodeid = key & "2", .ParentID = key & "1", .innText = key & " rules", .href = "http://127.0.0.1/rules"},
+            New Pelrevan.Common.CWebCollectionAll With {.nodeid = key & "1", .innText = key & " folder"}}).ExecuteCommand()
+        Dim pane As New Pelrevan.Word.ADXWordTaskPane_Favorites()
+        Try
+            Dim handle = pane.Handle
+            pane.LoadFavorites()
+            Dim tree = DirectCast(Member(pane, "WebCollectionAdvTree"), DevComponents.AdvTree.AdvTree)
+            Assert.True(WaitFor(Function() tree.FindNodeByName(key & "1") IsNot Nothing, 10), String.Join(" | ", Boxes))
+            Assert.Equal({key & " rules"}, tree.FindNodeByName(key & "1").Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(n) n.Text).ToArray())
+        Finally
+            pane.Close()
+        End Try
+    End Sub
+
 End Class
