@@ -126,4 +126,53 @@ Public Class WordBusinessTests
         Assert.Equal({"1200==1300|0", "1200==1200|1"}, results.Select(Function(r) $"{r.FormulaValue}|{r.Result}").ToArray())
     End Sub
 
+    <UiFact>
+    Public Sub ExcelExportWithTitlesGivesEveryTableItsOwnLocation()
+        ' Three tables, one of them right under a heading, and one heading: each table keeps its own place.
+        Dim rows = {New String() {"Item", "Amount"}, New String() {"Cash", "1"}}
+        Dim docx = MakeDocx((10, "Note"), ("c1", rows), ("c2", rows), (1, "Chapter A"), ("c3", rows))
+        Using d = WordprocessingDocument.Open(docx, True)
+            d.MainDocumentPart.AddNewPart(Of StyleDefinitionsPart)().Styles = New W.Styles()
+        End Using
+        StartWord(docx)
+        Dim book = MakeXlsx(Path.Combine(Dir, "book.xlsx"), "Sheet1", {New String() {"x"}})
+        Dim setTitle = Settings()("MakeTP_SetTitle")
+        Settings()("MakeTP_SetTitle") = True
+        Try
+            Dim seen = Boxes.Count
+            Dim names = Pumped(Pelrevan.Word.CMakeTemplate.Epplus_ExportToExcel(docx, book, "Sheet1", False, False, Path.Combine(Dir, "out.xlsx")))
+            Assert.Empty(Boxes.Skip(seen))
+            Assert.Equal({"基本数据及计算_1", "基本数据及计算_2", "基本数据及计算_3"}, names)
+        Finally
+            Settings()("MakeTP_SetTitle") = setTitle
+        End Try
+    End Sub
+
+    <UiFact>
+    Public Sub ExcelExportWritesSmallDecimalsAsNumbersAndCaptionTitlesAsText()
+        Using pkg As New ExcelPackage()
+            Dim ws = pkg.Workbook.Worksheets.Add("Sheet1")
+            Dim titles As New Stack(Of Pelrevan.Common.CTitleOutLinelevel.CXmlDocMapTree)
+            titles.Push(New Pelrevan.Common.CTitleOutLinelevel.CXmlDocMapTree With {.OutlineLevel = 11, .RngText = "Cash flow"})
+            Dim cells = {New Pelrevan.Common.CCell With {.RowIndex = 1, .ColIndex = 1, .CellText = "Rate"},
+                         New Pelrevan.Common.CCell With {.RowIndex = 1, .ColIndex = 2, .CellText = "0.00001"}}
+            Pelrevan.Word.CMakeTemplate.WriteCellValuesToExcel_EPPLUS(ws, titles, New System.Drawing.Point(1, 1), cells, 2, "")
+            Assert.Equal("Cash flow", ws.Cells(1, 2).Value)
+            Assert.Equal(0.00001, ws.Cells(2, 3).Value)
+        End Using
+    End Sub
+
+    <UiFact>
+    Public Sub ExcelSheetToDataTableKeepsEachValueUnderItsOwnHeader()
+        Dim xlsx = Path.Combine(Dir, "styles.xlsx")
+        Using pkg As New ExcelPackage(New FileInfo(xlsx))
+            Dim ws = pkg.Workbook.Worksheets.Add("Sheet1")
+            ws.Cells(1, 1).Value = "Item" : ws.Cells(1, 2).Value = "Amount" : ws.Cells(1, 3).Value = "Note"
+            ws.Cells(2, 1).Value = "Cash" : ws.Cells(2, 3).Value = "kept"
+            pkg.Save()
+        End Using
+        Dim table = Pelrevan.Word.CExcelToolUtils.EpplusExcelToDT(xlsx).DataTable
+        Assert.Equal({"Cash", "", "kept"}, table.Rows(0).ItemArray.Select(Function(v) If(IsDBNull(v), "", CStr(v))).ToArray())
+    End Sub
+
 End Class
