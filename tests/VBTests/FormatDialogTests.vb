@@ -12,6 +12,47 @@ Imports Word = Microsoft.Office.Interop.Word
 Public Class FormatDialogTests
     Inherits TempFolderTests
 
+    <UiFact>
+    Public Sub AutoListConvertFindsTheBookmarkedTableBelowOtherText()
+        Dim app = StartWord(MakeDocx({("Notes to the statements", 0)}, {New String() {"1、Cash", "90"}}))
+        app.ActiveDocument.Bookmarks.Add("ALCBelow", app.ActiveDocument.Tables(1).Range)
+        Dim db = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB.GetConnection("")
+        db.Ado.ExecuteCommand("insert into ParApply_FromTextToStyle (TitleLevel, BeforeNum, Style, FengeFu, StyleName, SetCheck) values ('2', '', 'Heading 2 Number', '、', 'ALCBelow', 1)")
+        Dim f As New Pelrevan.Word.FFormat_AutoListConvert()
+        Try
+            f.Show()
+            Dim seen = Boxes.Count
+            DirectCast(Member(f, "StartExchangeButton"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Assert.Empty(Boxes.Skip(seen))
+            Assert.False(app.ActiveDocument.Bookmarks.Exists("ALCBelow"))
+            Assert.False(app.UndoRecord.IsRecordingCustomRecord)
+        Finally
+            f.Close()
+            db.Ado.ExecuteCommand("delete from ParApply_FromTextToStyle where StyleName = 'ALCBelow'")
+        End Try
+    End Sub
+
+    <UiFact>
+    Public Sub PageSetClosesItsUndoRecordWhenTheFontSizeIsNotInTheList()
+        Dim app = StartWord(MakeDocx({("Body text", 0)}, Nothing))
+        Dim f As New Pelrevan.Word.FFormat_PageSet()
+        Try
+            ShowAndWaitForLoad(f)
+            DirectCast(Member(f, "PageStyle"), ComboBox).SelectedIndex = 2
+            DirectCast(Member(f, "NumStyle"), ComboBox).SelectedIndex = 0
+            DirectCast(Member(f, "PageLocation"), ComboBox).SelectedIndex = 1
+            ' A size typed in that the list does not hold: the apply fails and says so.
+            DirectCast(Member(f, "FontSize"), ComboBox).Text = "11"
+            Dim seen = Boxes.Count
+            DirectCast(Member(f, "ButtonX1"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Assert.True(WaitFor(Function() Boxes.Count > seen, 10))
+            Assert.False(app.UndoRecord.IsRecordingCustomRecord)
+        Finally
+            f.Close()
+            Application.DoEvents()
+        End Try
+    End Sub
+
 #Region "Host, files and form members"
 
 

@@ -17,6 +17,28 @@ Imports Word = Microsoft.Office.Interop.Word
 Public Class WordBusinessTests
     Inherits TempFolderTests
 
+    <UiFact>
+    Public Sub CommentOnTwoSelectedCharactersOfBodyTextKeepsThem()
+        Dim word = StartWord(MakeDocx((1, "Cash at bank")))
+        Dim doc = word.ActiveDocument
+        ' Two characters of plain text outside any table get the comment and stay as written.
+        Pelrevan.Word.CToolUtils.AddWordRngComment(doc.Range(0, 2), "check")
+        Assert.StartsWith("Cash at bank", doc.Content.Text)
+        Assert.Equal(("check", "Ca"), (doc.Content.Comments(1).Text, doc.Content.Comments(1).Scope.Text))
+    End Sub
+
+    <UiFact>
+    Public Sub SelectionTotalKeepsTheLastRowTogetherAfterARowWithoutNumbers()
+        ' The middle row holds dates only, so none of its cells is taken as a number.
+        Dim word = StartWord(MakeDocx(("", {New String() {"10", "20"}, New String() {"2023/6/30", "2022/6/30"}, New String() {"5", "25"}})))
+        Dim t = word.ActiveDocument.Tables(1)
+        word.ActiveDocument.Range(t.Cell(1, 1).Range.Start, t.Cell(3, 2).Range.End).Select()
+        Dim msg = Pelrevan.Word.CToolUtils.CalculateAllNumberFromSel(word.Selection, True)
+        ' The last row is 5 and 25: 30 done, 30 above it.
+        Dim n = Function(v As Double) FormatNumber(v, 2, TriState.UseDefault, TriState.UseDefault, TriState.True)
+        Assert.Equal(String.Format("计算出差额是:{0},累计已完成产量={1},可填报产量是{2}", n(30), n(30), n(0)), msg)
+    End Sub
+
 #Region "Host, files and module calls"
 
 
