@@ -256,4 +256,22 @@ Public Class FormatDialogTests
         End Try
     End Sub
 
+    <UiFact>
+    Public Sub ParagraphPlanStyleListHoldsEachStyleOnceAfterTheAutoLoadBoxIsToggled()
+        StartWord(MakeDocx({("Body text", 0)}, Nothing))
+        Dim db = New Pelrevan.Tools.CSqlconfig.localSqlitSugarDb().DB.GetConnection("")
+        db.Ado.ExecuteCommand("insert into ParApplyTextList (Style, BeforeNum, Fengefu) values ('一', '第', '章')")
+        Dim f As New Pelrevan.Word.FFormat_ParFormatApply()
+        Try
+            f.Show()
+            Dim auto = DirectCast(Member(f, "AutoLoadWordStyle"), CheckBox)
+            auto.Checked = Not auto.Checked
+            auto.Checked = Not auto.Checked
+            Assert.Single(DirectCast(Member(f, "ComboBox1"), ComboBox).Items.Cast(Of Object)().Where(Function(i) CStr(i) = "第一章"))
+        Finally
+            f.Close()
+            db.Ado.ExecuteCommand("delete from ParApplyTextList where Style = '一' and BeforeNum = '第'")
+        End Try
+    End Sub
+
 End Class
