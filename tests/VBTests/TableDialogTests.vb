@@ -90,6 +90,23 @@ Public Class TableDialogTests
     End Sub
 
     <UiFact>
+    Public Sub TableNav_SavedLeftOfTheScreen_OpensOnTheScreen()
+        StartWord(MakeDocx())
+        Dim s = Settings()
+        Dim oldX = s("TableNavFormX"), oldY = s("TableNavFormY")
+        s("TableNavFormX") = -1500 ' where a since removed left-hand monitor had it
+        s("TableNavFormY") = 200
+        Dim f As New Pelrevan.Word.FTableAndSingleValue_TableNav()
+        Try
+            f.Show()
+            Assert.True(f.Left >= Screen.PrimaryScreen.WorkingArea.Left, CStr(f.Left))
+        Finally
+            f.Dispose()
+            s("TableNavFormX") = oldX : s("TableNavFormY") = oldY
+        End Try
+    End Sub
+
+    <UiFact>
     Public Sub TemplateSettings_AreSavedWhenTheDialogCloses()
         StartWord(Nothing)
         Dim f As New Pelrevan.Word.FMakeTemplate_Set()
