@@ -586,10 +586,10 @@ namespace Norneto.Windows.Forms
                     foreach (PropertyInfo propertyInfo in properties)
                     {
                         Type[] genericArguments = propertyInfo.PropertyType.GetGenericArguments();
-                        // A property type with exactly one generic argument becomes a column of
-                        // that argument type, e.g. int? gives an int column, so nullable values
-                        // fit and nulls are stored as DBNull.
-                        if (genericArguments.Length == 1)
+                        // A Nullable property type becomes a column of its argument type, e.g.
+                        // int? gives an int column, so nullable values fit and nulls are stored
+                        // as DBNull.
+                        if (genericArguments.Length == 1 && propertyInfo.PropertyType.GetGenericTypeDefinition() == typeof(Nullable<>))
                         {
                             dataTable.Columns.Add(new DataColumn(propertyInfo.Name, genericArguments[0]));
                         }
