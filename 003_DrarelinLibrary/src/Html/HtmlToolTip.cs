@@ -25,10 +25,10 @@ namespace Drarelin.Library.Html
       //We need to first determine the actual font size used.  We need to 
       //account for a "ToolTip" style and "font-size" attribute possibly being
       //defined
-      string fontFamily = @"font-family: " + e.AssociatedControl.Font.FontFamily.Name + ";font-size:" + e.AssociatedControl.Font.Size.ToString(System.Globalization.NumberFormatInfo.InvariantInfo) + "px;";
+      string fontFamily = @"font-family: " + e.AssociatedControl.Font.FontFamily.Name + ";font-size:" + e.AssociatedControl.Font.SizeInPoints.ToString(System.Globalization.NumberFormatInfo.InvariantInfo) + "pt;";
 
       // The size is written with the invariant culture so the decimal separator is always '.'. For
-      // example, 8.25 becomes "font-size:8.25px;", and the tooltip text is drawn at 0.90em of
+      // example, 8.25 becomes "font-size:8.25pt;", and the tooltip text is drawn at 0.90em of
       // that.
       string tooltipHtml = "<style>div#_out { " + fontFamily + " } "
         + " div#_out p.ToolTip { font-size:0.90em; } </style>" + "<div id='_out'><p class=\"ToolTip\">" +
