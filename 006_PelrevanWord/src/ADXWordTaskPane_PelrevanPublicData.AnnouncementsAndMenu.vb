@@ -55,7 +55,7 @@ Partial Public Class ADXWordTaskPane_PelrevanPublicData
 			Dim itemText As String = e.ClickedItem.Text
 			Select Case itemText
 				Case "查询"
-					Await CompanyFinance.ReportLoader.JYj0NxfXYZ(pageUrl)
+					Await CompanyFinance.ReportLoader.InsertTextAtSelection(pageUrl)
 			End Select
 		End If
 	End Sub

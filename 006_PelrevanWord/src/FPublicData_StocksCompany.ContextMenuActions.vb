@@ -67,7 +67,7 @@ Partial Public Class FPublicData_StocksCompany
                End Select
             End If
             If CellText IsNot Nothing Then
-               Await Global.CompanyFinance.ReportLoader.JYj0NxfXYZ(CellText)
+               Await Global.CompanyFinance.ReportLoader.InsertTextAtSelection(CellText)
             End If
          Case "完善所有工作簿"
             Try

@@ -39,7 +39,7 @@ Partial Module ReportLoader
     End Function
 
     ''' <summary>Puts text at the Word selection (the report text the user picked).</summary>
-    Public Function JYj0NxfXYZ(text As String) As Task
+    Public Function InsertTextAtSelection(text As String) As Task
         If Not String.IsNullOrEmpty(text) Then WordAddin.AppGlobals.App.Selection.TypeText(text)
         Return Task.CompletedTask
     End Function
