@@ -359,11 +359,9 @@ namespace Drarelin.Library
 			}
 			Image result;
 			MemoryStream memoryStream = new MemoryStream(bytes);
-			{
-				// GDI+ expects the source stream of an Image to stay open for the image's
-				// lifetime. Here the stream is left open for as long as the image needs it.
-				result = Image.FromStream(memoryStream);
-			}
+			// GDI+ expects the source stream of an Image to stay open for the image's
+			// lifetime. Here the stream is left open for as long as the image needs it.
+			result = Image.FromStream(memoryStream);
 			return result;
 		}
 		[MethodImpl(MethodImplOptions.NoInlining)]
