@@ -81,8 +81,6 @@ Partial Public Class UpdateMainForm
                         End If
                         readSize = responseStream.Read(buffer, 0, buffer.Length)
                     End While
-                    fileStream.Close()
-                    responseStream.Close()
                 Finally
                     If fileStream IsNot Nothing Then fileStream.Close()
                     If responseStream IsNot Nothing Then responseStream.Close()

@@ -267,8 +267,6 @@ Partial Public Class CWriteExcelToWord_xml
 
             Next
             WordTable = Nothing
-        Catch ex As Exception
-            Throw
         Finally
 
         End Try

@@ -31,9 +31,9 @@ Partial Public Class ADXWordTaskPane_CalculateWordTable
         Select Case PendingText
             Case "-钢联"
                 ' The zero run is written once and followed by the configured style name.
-                FormatText = String.Format("[$-1]{0}{2}", StrDup(RepeatCount, "0"), StrDup(RepeatCount, "0"), StyleName)
+                FormatText = String.Format("[$-1]{0}{1}", StrDup(RepeatCount, "0"), StyleName)
             Case "-太钢"
-                FormatText = String.Format("[$-0]{0}{2}", StrDup(RepeatCount, "0"), StrDup(RepeatCount, "0"), StyleName)
+                FormatText = String.Format("[$-0]{0}{1}", StrDup(RepeatCount, "0"), StyleName)
             Case Else
                 FormatText = ""
         End Select

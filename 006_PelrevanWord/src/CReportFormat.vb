@@ -56,7 +56,7 @@ Public Class CReportFormat
             Try
                 ' Orientation is read per section, and every pass writes that section's own
                 ' PageSetup, so each section's margins follow its own comparison.
-                Dim PageSetup As MSWord.PageSetup = CReportFormat.Document.PageSetup
+                Dim PageSetup As MSWord.PageSetup
                 For Each seeCtn As MSWord.Section In CReportFormat.Document.Sections
                     PageSetup = seeCtn.PageSetup
                     With PageSetup
