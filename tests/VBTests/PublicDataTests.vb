@@ -16,6 +16,18 @@ Public Class PublicDataTests
         Pelrevan.Common.My.MySettings.Default.CninfoUrl = Services
     End Sub
 
+    ''' <summary>Word started for the public-data pane, with the pane shown, the given saved dates and no data-server session yet; returns the session field.</summary>
+    Private Function StartWithNoSession(dateList As String) As Reflection.FieldInfo
+        Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
+        Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
+        StartWord(Nothing)
+        Dim session = WordAsm.GetType("WordAddin.AppGlobals").GetField("ActiveSession")
+        session.SetValue(Nothing, Nothing)
+        Settings()("TaskPane_PelrevanPublicDataShown") = True
+        Settings()("PublicData_DateList") = dateList
+        Return session
+    End Function
+
     <UiFact>
     Public Sub KeywordSearch_FindsTheCompanyOfTheDataFile()
         Dim found = New CCninfo.CdetailOfQuery("示例").keyBoardList
@@ -49,13 +61,7 @@ Public Class PublicDataTests
 
     <UiFact>
     Public Sub Pane_OnLoad_OpensTheDataServerSession()
-        Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
-        Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
-        StartWord(Nothing)
-        Dim session = WordAsm.GetType("WordAddin.AppGlobals").GetField("ActiveSession")
-        session.SetValue(Nothing, Nothing)
-        Settings()("TaskPane_PelrevanPublicDataShown") = True
-        Settings()("PublicData_DateList") = "2000-12-31"
+        Dim session = StartWithNoSession("2000-12-31")
         Dim pane As New Pelrevan.Word.ADXWordTaskPane_PelrevanPublicData()
         Try
             ' The load reads the style list and the account grid from the settings database, then
@@ -71,14 +77,8 @@ Public Class PublicDataTests
 
     <UiFact>
     Public Sub Pane_OnFirstUse_WithNoSavedDates_StillLoads()
-        Pelrevan.Tools.My.MySettings.Default.GrabSqlServer = "127.0.0.1"
-        Pelrevan.Tools.My.MySettings.Default.LoginJsonUrl = Services & "/api/loginuser.json"
-        StartWord(Nothing)
-        Dim session = WordAsm.GetType("WordAddin.AppGlobals").GetField("ActiveSession")
-        session.SetValue(Nothing, Nothing)
-        Settings()("TaskPane_PelrevanPublicDataShown") = True
         ' No search has saved its dates yet.
-        Settings()("PublicData_DateList") = ""
+        Dim session = StartWithNoSession("")
         Dim pane As New Pelrevan.Word.ADXWordTaskPane_PelrevanPublicData()
         Try
             ' The load keeps the default years and goes on to open the data server's session.
