@@ -188,7 +188,7 @@ Partial Public Class CMakeTemplate
         If hasParent = False Then
             Return
         End If
-        parentTitle = AllPartTitleList.FirstOrDefault(Function(t As CTitleOutLinelevel.CXmlDocMapTree) CStr(GetParentId(t)) = ParentIDStr)
+        parentTitle = AllPartTitleList.FirstOrDefault(Function(t As CTitleOutLinelevel.CXmlDocMapTree) t.NodeID = ParentIDStr)
         If parentTitle IsNot Nothing Then
             MyTableTitiles.Push(parentTitle)
             ' When AllTitleOrPart is False, a found title is removed so later searches cannot

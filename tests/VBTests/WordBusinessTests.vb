@@ -171,6 +171,33 @@ Public Class WordBusinessTests
     End Sub
 
     <UiFact>
+    Public Sub ExcelExportWithTitlesWritesEachHeadingAboveItsTable()
+        ' A table under a level-2 heading under a level-1 heading: both headings go above it.
+        Dim docx = MakeDocx((1, "Chapter A"), (2, "Section B"), ("c1", {New String() {"Item", "Amount"}}))
+        Using d = WordprocessingDocument.Open(docx, True)
+            d.MainDocumentPart.AddNewPart(Of StyleDefinitionsPart)().Styles = New W.Styles()
+        End Using
+        ' Its own name: the export's working copy is named by the document and the second.
+        File.Move(docx, Path.Combine(Dir, "titles.docx"))
+        docx = Path.Combine(Dir, "titles.docx")
+        StartWord(docx)
+        Dim book = MakeXlsx(Path.Combine(Dir, "book.xlsx"), "Sheet1", {New String() {"x"}})
+        Dim setTitle = Settings()("MakeTP_SetTitle")
+        Settings()("MakeTP_SetTitle") = True
+        Try
+            Dim seen = Boxes.Count
+            Pumped(Pelrevan.Word.CMakeTemplate.Epplus_ExportToExcel(docx, book, "Sheet1", False, False, Path.Combine(Dir, "out.xlsx")))
+            Assert.Empty(Boxes.Skip(seen))
+            Using pkg As New ExcelPackage(New FileInfo(Path.Combine(Dir, "out.xlsx")))
+                ' Headings are written through a hidden format string, so they show as its token.
+                Assert.Equal({"#128416", "#128416", "Item"}, {3, 4, 5}.Select(Function(r) CStr(pkg.Workbook.Worksheets("Sheet1").Cells(r, 2).Value)))
+            End Using
+        Finally
+            Settings()("MakeTP_SetTitle") = setTitle
+        End Try
+    End Sub
+
+    <UiFact>
     Public Sub ExcelExportWritesSmallDecimalsAsNumbersAndCaptionTitlesAsText()
         Using pkg As New ExcelPackage()
             Dim ws = pkg.Workbook.Worksheets.Add("Sheet1")
