@@ -57,16 +57,19 @@ Namespace Global.ExcelReportFormatting
                             End If
 
                             Dim topRow As Integer = rowIndex
-                            Dim lastRow As Integer
+                            Dim lastRow As Integer = 0
                             ' Scans upward for the first row with a top border but no bottom
                             ' border, taken as the row just below the table. If none matches,
-                            ' lastRow stays 0.
+                            ' lastRow stays 0 and the sheet is skipped.
                             For bottomRow As Integer = result + 1 To topRow + 1 Step -1
                                 If .Range("" & bottomRow).Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle = Excel.XlLineStyle.xlLineStyleNone AndAlso .Range("" & bottomRow).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle <> Excel.XlLineStyle.xlLineStyleNone Then
                                     lastRow = bottomRow - 1
                                     Exit For
                                 End If
                             Next
+                            If lastRow = 0 Then
+                                Continue For
+                            End If
 
                             Dim colIndex As Integer
                             ' The first column whose cell in lastRow has neither a top nor a
