@@ -18,12 +18,12 @@ Partial Public Class FFormat_PageSet
     End Sub
 
     Private Sub SaveSettingsOnClose(ByVal a As Object, ByVal b As EventArgs) Handles Me.FormClosing
-        ' SplitChars is rewritten only when the typed separator is new; the layout below is saved
-        ' on every close.
+        ' PageStartSet_SplitChars, which the form's load reads, is rewritten only when the typed
+        ' separator is new; the layout below is saved on every close.
         If Not Me.SplitChar.Items.Contains(Me.SplitChar.Text) Then
             Me.SplitChar.Items.Add(Me.SplitChar.Text)
             With My.Settings
-                .SplitChars = String.Join(CStr(GetResourceString(93052)), Me.SplitChar.Items.Cast(Of Object)().Select(Function(x) x.ToString()).Select(Function(x) x).ToArray())
+                .PageStartSet_SplitChars = String.Join(CStr(GetResourceString(93052)), Me.SplitChar.Items.Cast(Of Object)().Select(Function(x) x.ToString()).Select(Function(x) x).ToArray())
                 .Save()
             End With
         End If

@@ -53,6 +53,31 @@ Public Class FormatDialogTests
         End Try
     End Sub
 
+    <UiFact>
+    Public Sub PageSetOffersATypedSeparatorAgainWhenReopened()
+        StartWord(MakeDocx({("Body text", 0)}, Nothing))
+        Dim saved = Settings()("PageStartSet_SplitChars")
+        Settings()("PageStartSet_SplitChars") = ""
+        Try
+            For Each typed In {"~", Nothing}
+                Dim f As New Pelrevan.Word.FFormat_PageSet()
+                ShowAndWaitForLoad(f)
+                Dim split = DirectCast(Member(f, "SplitChar"), ComboBox)
+                If typed Is Nothing Then
+                    ' The stored list is joined by a hidden separator, so the typed one comes back inside an item.
+                    Assert.Contains(split.Items.Cast(Of Object)(), Function(x) x.ToString().Contains("~"))
+                Else
+                    split.Text = typed
+                End If
+                f.Close()
+                Application.DoEvents()
+            Next
+        Finally
+            Settings()("PageStartSet_SplitChars") = saved
+            Settings().Save()
+        End Try
+    End Sub
+
 #Region "Host, files and form members"
 
 
