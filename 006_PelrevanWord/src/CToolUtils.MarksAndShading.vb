@@ -178,7 +178,7 @@ Partial Public Class CToolUtils
             Else
                 mywindowname = "OpusApp"
             End If
-            Dim o As Excel.Workbook = Nothing
+            Dim o As Object = Nothing
             If Pelrevan.Common.CToolUtils.isOpened(FilePath) Then
                 o = CType(GetObject(FilePath), Excel.Workbook)
 
@@ -201,7 +201,7 @@ Partial Public Class CToolUtils
                 Else
                     Dim TWordObj As MSWord.Document = CType(CObj(o), MSWord.Document)
                     Dim TWordApp As MSWord.Application = New MSWord.ApplicationClass
-                    TWordApp.Documents.Open(FilePath)
+                    o = TWordApp.Documents.Open(FilePath)
                 End If
 
                 WordApplication.StatusBar = ""
