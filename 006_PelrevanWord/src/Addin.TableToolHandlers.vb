@@ -206,7 +206,7 @@ Partial Public Class Addin
             SetDescrNoTableFormat(descr, value)
         End If
         ' CByte throws OverflowException when the sum exceeds 255.
-        Dim isEmpty As Boolean = CByte(GetDescrNoBorderAndShape(descr) + GetDescrNoBorderAndShape(descr)) = 0
+        Dim isEmpty As Boolean = CByte(GetDescrNoBorderAndShape(descr) + GetDescrNoTableFormat(descr)) = 0
         ' A zero result clears the description rather than writing a record with no flags.
         If isEmpty Then
             SetTableDescr(table, "")

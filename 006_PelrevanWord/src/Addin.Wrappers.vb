@@ -402,6 +402,9 @@ Partial Public Class Addin
     Private Shared Function GetDescrNoBorderAndShape(descr As Object) As Byte
         Return DirectCast(descr, Pelrevan.Common.CWordTableDescr).NoBorderAndShape
     End Function
+    Private Shared Function GetDescrNoTableFormat(descr As Object) As Byte
+        Return DirectCast(descr, Pelrevan.Common.CWordTableDescr).NoTableFormat
+    End Function
     Private Shared Function GetDescrText(descr As Object) As Object
         Return DirectCast(descr, Pelrevan.Common.CWordTableDescr).Desc
     End Function
