@@ -292,11 +292,10 @@ Partial Public Class CWordTableUtils
                 End Select
                 .AllowAutoFit = False
                 .AutoFitBehavior(WdAutoFitBehavior.wdAutoFitWindow) '设置自动拟合根据窗口
-                .Application.ScreenUpdating = True
+                .Application.ScreenUpdating = False
 
                 .Range.Revisions.AcceptAll()
-                ' ScreenUpdating is left False when this returns normally.
-                .Application.ScreenUpdating = False
+                .Application.ScreenUpdating = True
             End With
         Catch ex As Exception
             MessageBox.Show(ex.ToString(), CStr(ResourceLookup.ResourceStrings.BoxInt(12134)), MessageBoxButtons.OK, MessageBoxIcon.Error)
