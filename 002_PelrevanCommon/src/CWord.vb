@@ -87,14 +87,14 @@ Public Class CEpplus_CBorder
         End Select
 
         ' Any type not returned above, including "single" and unknown names, maps by width:
-        ' 0.5 gives Thin, exactly 1 gives Thick, 1.5 gives Medium.
+        ' 0.5 gives Thin, exactly 1 gives Medium, 1.5 gives Thick.
         Select Case c
             Case Is < 1
                 Return ExcelBorderStyle.Thin
             Case 1
-                Return ExcelBorderStyle.Thick
-            Case Else
                 Return ExcelBorderStyle.Medium
+            Case Else
+                Return ExcelBorderStyle.Thick
         End Select
     End Function
 

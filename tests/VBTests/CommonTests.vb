@@ -173,6 +173,11 @@ Public Class CommonTests
     End Sub
 
     <UiFact>
+    Public Sub ExcelBorder_AWiderSingleLineIsNoThinner()
+        Assert.Equal({"Thin", "Medium", "Thick"}, {"0.5pt", "1pt", "1.5pt"}.Select(Function(w) New CEpplus_CBorder("single", w, "").Val.ToString()))
+    End Sub
+
+    <UiFact>
     Public Sub ExcelToNewWord_MakesNoDocumentWithoutItsTemplate()
         ' The template's file name is an emptied literal, so there is nothing to copy from.
         Dim xlsx = MakeXlsx(Path.Combine(Dir, "src.xlsx"), "Sheet1", {({"名称", "金额"}), ({"现金", "100"})}, "Area1=Sheet1!$A$1:$B$2")
