@@ -46,9 +46,9 @@ namespace Norneto.Windows.Forms
                     _Style = value;
                     if (Owner != null)
                     {
-                        // Only a repaint is needed here; the item's height and position are left
-                        // untouched by a style change.
-                        Owner.Invalidate(StringConvert.Data17, ItemBounds, false);
+                        // With Height 0 the style picks the item's height, so the layout is
+                        // recomputed then; otherwise only a repaint is needed.
+                        Owner.Invalidate(StringConvert.Data17, ItemBounds, _Height == 0);
                     }
                 }
             }

@@ -226,6 +226,18 @@ public class NornetoControlTests : IDisposable
     }
 
     [Fact]
+    public void ListBoxItemTurnedIntoATitleTakesTheTitleHeight()
+    {
+        var list = new N.ListBox { Dock = DockStyle.Fill, ItemHeight = 20, TitleHeight = 40 };
+        list.Items.Add(new N.ListBoxItem("a"));
+        list.Items.Add(new N.ListBoxItem("b"));
+        form.Controls.Add(list);
+        ShowForm();
+        list.Items[0].Style = N.ListBoxItemStyle.TitleItem;
+        Assert.Equal(new[] { 0, 40 }, new[] { list.GetItemRectangle(0).Top, list.GetItemRectangle(1).Top });
+    }
+
+    [Fact]
     public void TreeViewClickOnParentRowExpandsIt()
     {
         var tree = new N.TreeView { Size = new Size(300, 200) };
