@@ -148,11 +148,8 @@ Public Class WordBusinessTests
         Assert.Equal({"1200==1300|0", "1200==1200|1"}, results.Select(Function(r) $"{r.FormulaValue}|{r.Result}").ToArray())
     End Sub
 
-    <UiFact>
-    Public Sub ExcelExportWithTitlesGivesEveryTableItsOwnLocation()
-        ' Three tables, one of them right under a heading, and one heading: each table keeps its own place.
-        Dim rows = {New String() {"Item", "Amount"}, New String() {"Cash", "1"}}
-        Dim docx = MakeDocx((10, "Note"), ("c1", rows), ("c2", rows), (1, "Chapter A"), ("c3", rows))
+    ''' <summary>Exports the document's tables to out.xlsx with titles on, as the Excel export runs with no box shown; gives the area names.</summary>
+    Private Function ExportWithTitles(docx As String) As List(Of String)
         Using d = WordprocessingDocument.Open(docx, True)
             d.MainDocumentPart.AddNewPart(Of StyleDefinitionsPart)().Styles = New W.Styles()
         End Using
@@ -164,37 +161,30 @@ Public Class WordBusinessTests
             Dim seen = Boxes.Count
             Dim names = Pumped(Pelrevan.Word.CMakeTemplate.Epplus_ExportToExcel(docx, book, "Sheet1", False, False, Path.Combine(Dir, "out.xlsx")))
             Assert.Empty(Boxes.Skip(seen))
-            Assert.Equal({"基本数据及计算_1", "基本数据及计算_2", "基本数据及计算_3"}, names)
+            Return names
         Finally
             Settings()("MakeTP_SetTitle") = setTitle
         End Try
+    End Function
+
+    <UiFact>
+    Public Sub ExcelExportWithTitlesGivesEveryTableItsOwnLocation()
+        ' Three tables, one of them right under a heading, and one heading: each table keeps its own place.
+        Dim rows = {New String() {"Item", "Amount"}, New String() {"Cash", "1"}}
+        Dim docx = MakeDocx((10, "Note"), ("c1", rows), ("c2", rows), (1, "Chapter A"), ("c3", rows))
+        Assert.Equal({"基本数据及计算_1", "基本数据及计算_2", "基本数据及计算_3"}, ExportWithTitles(docx))
     End Sub
 
     <UiFact>
     Public Sub ExcelExportWithTitlesWritesEachHeadingAboveItsTable()
         ' A table under a level-2 heading under a level-1 heading: both headings go above it.
-        Dim docx = MakeDocx((1, "Chapter A"), (2, "Section B"), ("c1", {New String() {"Item", "Amount"}}))
-        Using d = WordprocessingDocument.Open(docx, True)
-            d.MainDocumentPart.AddNewPart(Of StyleDefinitionsPart)().Styles = New W.Styles()
-        End Using
         ' Its own name: the export's working copy is named by the document and the second.
-        File.Move(docx, Path.Combine(Dir, "titles.docx"))
-        docx = Path.Combine(Dir, "titles.docx")
-        StartWord(docx)
-        Dim book = MakeXlsx(Path.Combine(Dir, "book.xlsx"), "Sheet1", {New String() {"x"}})
-        Dim setTitle = Settings()("MakeTP_SetTitle")
-        Settings()("MakeTP_SetTitle") = True
-        Try
-            Dim seen = Boxes.Count
-            Pumped(Pelrevan.Word.CMakeTemplate.Epplus_ExportToExcel(docx, book, "Sheet1", False, False, Path.Combine(Dir, "out.xlsx")))
-            Assert.Empty(Boxes.Skip(seen))
-            Using pkg As New ExcelPackage(New FileInfo(Path.Combine(Dir, "out.xlsx")))
-                ' Headings are written through a hidden format string, so they show as its token.
-                Assert.Equal({"#128416", "#128416", "Item"}, {3, 4, 5}.Select(Function(r) CStr(pkg.Workbook.Worksheets("Sheet1").Cells(r, 2).Value)))
-            End Using
-        Finally
-            Settings()("MakeTP_SetTitle") = setTitle
-        End Try
+        File.Move(MakeDocx((1, "Chapter A"), (2, "Section B"), ("c1", {New String() {"Item", "Amount"}})), Path.Combine(Dir, "titles.docx"))
+        ExportWithTitles(Path.Combine(Dir, "titles.docx"))
+        Using pkg As New ExcelPackage(New FileInfo(Path.Combine(Dir, "out.xlsx")))
+            ' Headings are written through a hidden format string, so they show as its token.
+            Assert.Equal({"#128416", "#128416", "Item"}, {3, 4, 5}.Select(Function(r) CStr(pkg.Workbook.Worksheets("Sheet1").Cells(r, 2).Value)))
+        End Using
     End Sub
 
     <UiFact>
