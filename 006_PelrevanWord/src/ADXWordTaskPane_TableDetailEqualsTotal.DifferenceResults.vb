@@ -151,8 +151,9 @@ Order by ProjectId1,ColIndex,RowIndex,dif Desc", New Object() {fangAn, project, 
             ElseIf w.CurrentCell.OwningRow.Band = Band.Level Then
                 RowIndex = w.CurrentCell.RowIndex + 1
                 Dim List As New List(Of (Index As Integer, StartPosInfo As Point, Value As String))
-                ' Gathers every detail row under the group until the band stops being Detail.
-                While w.Cells(RowIndex, 0).OwningRow.Band = Band.Detail
+                ' Gathers every detail row under the group until the band stops being Detail or
+                ' the report ends.
+                While RowIndex < w.RowCount AndAlso w.Cells(RowIndex, 0).OwningRow.Band = Band.Detail
                     Value = String.Format("{0}｜{1}｜{2}", w.Cells(RowIndex, 6).Value, w.Cells(RowIndex, 7).Value, w.Cells(RowIndex, 8).Value)
                     Dim TableNodeType As String = CStr(w.Cells(RowIndex, 3).Value)
                     Dim StartX, StartY As Integer

@@ -92,6 +92,28 @@ Public Class DiffAndCheckPaneTests
     End Sub
 
     <UiFact>
+    Public Sub DetailEqualsTotalCommentsTheGroupWhoseDetailsEndTheList()
+        Dim word = StartWord(MakeDocx(("", {New String() {"Item", "Amount"}, New String() {"Total", "40"}})))
+        Settings()("TaskPane_TableDetailEqualsTotalShown") = True
+        Dim pane As New Pelrevan.Word.ADXWordTaskPane_TableDetailEqualsTotal()
+        Try
+            pane.Show()
+            Dim report = DirectCast(Member(pane, "Report1"), Reporting.Report)
+            report.AddColumns(9 - report.ColumnCount)
+            Dim group = report.AddRow(Reporting.Band.GroupHeader)
+            Dim detail = report.AddRow(Reporting.Band.Detail)
+            For Each c In {(0, "1"), (2, "2"), (3, "合价"), (5, "2"), (6, "30"), (7, "40"), (8, "-10")}
+                report(detail, c.Item1).Value = c.Item2
+            Next
+            report.CurrentCell = report(group, 0)
+            DirectCast(Member(pane, "批注ToolStripMenuItem"), ToolStripItem).PerformClick()
+            Assert.Equal("30｜40｜-10", word.ActiveDocument.Tables(1).Cell(2, 2).Range.Comments(1).Text)
+        Finally
+            pane.Close()
+        End Try
+    End Sub
+
+    <UiFact>
     Public Sub ValidationPaneListsTheSchemesOfTheCheckDatabaseAndRunsNoneUnchosen()
         StartWord(MakeDocx(("", {New String() {"x"}})))
         Dim scheme = "s" & Guid.NewGuid().ToString("N").Substring(0, 8)
