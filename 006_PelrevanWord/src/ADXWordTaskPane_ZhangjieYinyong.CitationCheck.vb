@@ -77,6 +77,8 @@ Partial Public Class ADXWordTaskPane_ZhangjieYinyong
                 context = Nothing
             Else
                 SetNavigationEnabled(False)
+                ' No matches are loaded, so stepping has nothing to go through.
+                ItemCount = 0
                 SecondTipLabel.Text = ""
             End If
         Else
