@@ -79,7 +79,10 @@ Partial Module WordDocumentFormatter
                     ' matches, is numeric once the suffix is removed, fails the ID-card check and
                     ' matches NumReg.
                     If Len(text) > 0 AndAlso IsNumeric(text.Replace(CStr(GetResourceString(66028)), "")) AndAlso Not CToolUtils.IdCardCheck(text) AndAlso NumReg.IsMatch(text) Then
-                        rng.Text = GetFieldText(isExportOnlyNum, rng, tableAdd00, tableRound2)
+                        text = GetFieldText(isExportOnlyNum, rng, tableAdd00, tableRound2)
+                        ' Nothing means the field was edited in place or the zero is kept, so the
+                        ' cell text stays.
+                        If text IsNot Nothing Then rng.Text = text
                     End If
                 End If
             Next
