@@ -217,10 +217,11 @@ Namespace Global.NumberConversion
                     oldText = num.Split("|"c)(0)
                     .Text = oldText
                     ' Execute is used only to select the next match. The replacement is written
-                    ' through curSel.Text so that each match gets its own computed value.
+                    ' through curSel.Text so that each match gets its own computed value. A text
+                    ' that is not found is skipped, as the selection has not moved onto it.
                     .Replacement.Text = ""
                     .Forward = True
-                    .Execute()
+                    If Not .Execute() Then Continue For
                     Dim curSel As Word.Selection = CType(WordAddin.AppGlobals.WordApp, Word.Application).Selection
                     selEnd = curSel.End
                     newText = num.Split("|"c)(1)
