@@ -212,7 +212,7 @@ Partial Public Class CPageNumberSet
 							   Dim RightSpace As Single
 							   ArrayNum = 0
 							   ' Screen updating and alerts are turned off for the whole loop
-							   ' and turned back on at the end of the block.
+							   ' and turned back on in the Finally, also after an error.
 							   CToolUtils.AppUpdateAndDisplayAlerts(False, WordAddin.AppGlobals.WordApp)
 							   With MyCPageNumberSet
 
@@ -376,10 +376,10 @@ Partial Public Class CPageNumberSet
 								   .Type = WdViewType.wdNormalView '视图-普通
 								   .Type = WdViewType.wdPrintView '视图-页面
 							   End With
-							   CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)   '重新打开屏幕更新和alert警告
 						   Catch ex As Exception
 							   MessageBox.Show(ex.ToString, Pelrevan.Language.Language.GetMsgByNumber(12134), MessageBoxButtons.OK, MessageBoxIcon.Error)
 						   Finally
+							   CToolUtils.AppUpdateAndDisplayAlerts(True, WordAddin.AppGlobals.WordApp)   '重新打开屏幕更新和alert警告
 						   End Try
 					   End Sub)
 		' Returns True even when the block failed. Errors are only reported through the
