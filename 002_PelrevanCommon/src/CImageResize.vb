@@ -88,9 +88,9 @@ Public Class CImageResize
             Dim resArr = ImageCodecInfo.GetImageEncoders()
             Dim res As ImageCodecInfo = Nothing
             For i As Integer = 0 To resArr.Length - 1
-                ' This matches the encoder by its description text, so when it is found the output
-                ' is PNG data whatever extension dFile has.
-                If resArr(i).FormatDescription.Equals("PNG") Then
+                ' This takes the encoder of the source file's format, so the output keeps that
+                ' format and the quality setting applies where the format has one (JPEG).
+                If resArr(i).FormatID.Equals(tFormat.Guid) Then
                     res = resArr(i)
                     Exit For
                 End If

@@ -282,6 +282,25 @@ Public Class CommonTests
     End Sub
 
     <UiFact>
+    Public Sub CompressImage_LowersTheJpegQualityUntilTheFileFitsTheLimit()
+        Dim src = Path.Combine(Dir, "photo.jpg"), dst = Path.Combine(Dir, "fitted.jpg")
+        Dim rnd As New Random(1)
+        Using bmp As New Bitmap(1600, 1200)
+            Using g = Graphics.FromImage(bmp)
+                For i = 1 To 3000
+                    g.FillEllipse(New SolidBrush(Color.FromArgb(rnd.Next(256), rnd.Next(256), rnd.Next(256))), rnd.Next(1600), rnd.Next(1200), rnd.Next(5, 60), rnd.Next(5, 60))
+                Next
+            End Using
+            bmp.Save(src, Imaging.ImageFormat.Jpeg)
+        End Using
+        Assert.True(CImageResize.CompressImage(src, dst, 90, 100))
+        Using img = Image.FromFile(dst)
+            Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, img.RawFormat.Guid)
+        End Using
+        Assert.True(New FileInfo(dst).Length <= 100 * 1024, CStr(New FileInfo(dst).Length))
+    End Sub
+
+    <UiFact>
     Public Sub DataTableToExcel_WritesHeaderAndRows()
         Dim dt As New DataTable
         dt.Columns.Add("发票号") : dt.Columns.Add("金额", GetType(Double))
