@@ -449,8 +449,8 @@ and b.TableTitle like '%' || @TitleKey || '%'
                     End If
                 Next
 
-                ' expNew keeps the text with amounts filled in, taken before every digit run is
-                ' turned into 0 below, and it is what FormulaValue shows.
+                ' expNew keeps the text with amounts filled in, taken before the tokens left
+                ' without an amount are turned into 0 below, and it is what FormulaValue shows.
                 expNew = di
 
                 If patternItem.IsMatch(di) Then
