@@ -17,7 +17,8 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
     Private Async Sub StartPathChange(applyToAll As Boolean, mode As Byte)
         Dim remark As String
 
-        Await Task.Run(
+        ' The change runs on the UI thread, which owns the form's controls and Word's objects.
+        Await Task.Factory.StartNew(
             Sub()
                 Me.Text = ""
 
@@ -76,7 +77,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                     Case 2
                         ApplyPathChange(applyToAll)
                 End Select
-            End Sub
+            End Sub, Threading.CancellationToken.None, TaskCreationOptions.None, TaskScheduler.FromCurrentSynchronizationContext()
         )
 
         Me.Text = ""

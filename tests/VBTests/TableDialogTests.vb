@@ -46,12 +46,15 @@ Public Class TableDialogTests
             DirectCast(Member(f, "SetTable"), RadioButton).Checked = True
             DirectCast(Member(f, "ChangeDir"), RadioButton).Checked = True
             DirectCast(Member(f, "NewPath"), ComboBox).Text = newDir
+            ' The form's controls are used from their own thread only.
+            Control.CheckForIllegalCrossThreadCalls = True
             DirectCast(Member(f, "StartDo"), DevComponents.DotNetBar.ButtonX).PerformClick()
             Dim title = Function() New CWordTableTitleInfo With {.TitleInfo = word.ActiveDocument.Tables(1).Title}
-            Assert.True(WaitFor(Function() title().Dir = newDir, 20))
+            Assert.True(WaitFor(Function() title().Dir = newDir, 20), String.Join("|", Boxes))
             Assert.Equal("b.xlsx", title().BookName)
             Assert.Equal("S1", title().SheetName)
         Finally
+            Control.CheckForIllegalCrossThreadCalls = False
             f.Close()
         End Try
     End Sub
