@@ -109,7 +109,8 @@ Public Class FZhangjiehao_UpdateQuoteListResult
     End Sub
 
     Private Async Function RefreshBookmarksAsync() As Task(Of Boolean)
-        Await Task.Run(Sub()
+        ' Runs on the UI thread, which owns the report control and Word's objects.
+        Await Task.Factory.StartNew(Sub()
                            Dim wordApp As Microsoft.Office.Interop.Word.Application = AppGlobals.WordApplication
                            Dim bookMarks As List(Of BookmarkUpdate) = WordFieldHelpers.GetZhangJieHaoBookmarks().Item2
                            ' An empty list leaves the previous grid content in place.
@@ -125,7 +126,7 @@ Public Class FZhangjiehao_UpdateQuoteListResult
                                report = Nothing
                            End If
                            wordApp = Nothing
-                       End Sub)
+                       End Sub, Threading.CancellationToken.None, TaskCreationOptions.None, TaskScheduler.FromCurrentSynchronizationContext())
         Return True
     End Function
 
