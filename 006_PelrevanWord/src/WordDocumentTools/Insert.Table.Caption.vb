@@ -13,9 +13,9 @@ Partial Module WordFieldHelpers
         Dim tableCount As Integer
         Dim linkCount As Integer
         Dim fieldCount As Integer
-        ' The whole pass runs on a pool thread; the three counters are captured locals read only
-        ' after the await.
-        Await System.Threading.Tasks.Task.Run(Sub()
+        ' The whole pass runs on the UI thread, which owns Word's objects and whose messages the
+        ' DoEvents calls pump; the three counters are captured locals read only after the await.
+        Await System.Threading.Tasks.Task.Factory.StartNew(Sub()
                            ' Opened here and closed after the field loops, so every edit below
                            ' undoes as a single step.
                            WordAddin.AppGlobals.WordApp.UndoRecord.StartCustomRecord(GetResourceString(93638))
@@ -74,7 +74,7 @@ Partial Module WordFieldHelpers
                            WordAddin.AppGlobals.WordApp.UndoRecord.EndCustomRecord()
                            ' An empty string clears the status bar text.
                            doc.Application.StatusBar = ""
-        End Sub)
+        End Sub, System.Threading.CancellationToken.None, System.Threading.Tasks.TaskCreationOptions.None, System.Threading.Tasks.TaskScheduler.FromCurrentSynchronizationContext())
 
         Return (tableCount, linkCount, fieldCount)
     End Function
