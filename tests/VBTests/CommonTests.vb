@@ -286,9 +286,10 @@ Public Class CommonTests
         Dim src = Path.Combine(Dir, "photo.jpg"), dst = Path.Combine(Dir, "fitted.jpg")
         Dim rnd As New Random(1)
         Using bmp As New Bitmap(1600, 1200)
-            Using g = Graphics.FromImage(bmp)
+            Using g = Graphics.FromImage(bmp), brush As New SolidBrush(Color.Black)
                 For i = 1 To 3000
-                    g.FillEllipse(New SolidBrush(Color.FromArgb(rnd.Next(256), rnd.Next(256), rnd.Next(256))), rnd.Next(1600), rnd.Next(1200), rnd.Next(5, 60), rnd.Next(5, 60))
+                    brush.Color = Color.FromArgb(rnd.Next(256), rnd.Next(256), rnd.Next(256))
+                    g.FillEllipse(brush, rnd.Next(1600), rnd.Next(1200), rnd.Next(5, 60), rnd.Next(5, 60))
                 Next
             End Using
             bmp.Save(src, Imaging.ImageFormat.Jpeg)

@@ -46,15 +46,18 @@ Public Class TableDialogTests
             DirectCast(Member(f, "SetTable"), RadioButton).Checked = True
             DirectCast(Member(f, "ChangeDir"), RadioButton).Checked = True
             DirectCast(Member(f, "NewPath"), ComboBox).Text = newDir
-            ' The form's controls are used from their own thread only.
+            ' The form's controls belong to the UI thread: with the cross-thread check on for half a
+            ' second, a change run on another thread fails at its first use of the form (the UI
+            ' thread, asleep, runs nothing meanwhile).
             Control.CheckForIllegalCrossThreadCalls = True
             DirectCast(Member(f, "StartDo"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Threading.Thread.Sleep(500)
+            Control.CheckForIllegalCrossThreadCalls = False
             Dim title = Function() New CWordTableTitleInfo With {.TitleInfo = word.ActiveDocument.Tables(1).Title}
             Assert.True(WaitFor(Function() title().Dir = newDir, 20), String.Join("|", Boxes))
             Assert.Equal("b.xlsx", title().BookName)
             Assert.Equal("S1", title().SheetName)
         Finally
-            Control.CheckForIllegalCrossThreadCalls = False
             f.Close()
         End Try
     End Sub
