@@ -23,9 +23,11 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
 
         If Result = True Then
             Db = GetSqlSugarConnection(WordAddin.AppGlobals.SqlClient, GetIndexedResource(49894))
-            DeleteExcelItems(Db.Deleteable(Of CSystem_Table.CJiaoyanExcelItems_Data)().Where(CStr(FormatStringPair(GetIndexedResource(71360), FangAn.Replace("'", "''")))))
-            DeleteWordItems(Db.Deleteable(Of CSystem_Table.CJiaoyanWordItems_Data)().Where(CStr(FormatStringPair(GetIndexedResource(71360), FangAn.Replace("'", "''")))))
-            DeleteResult(Db.Deleteable(Of CSystem_Table.CJiaoyanResult)().Where(CStr(FormatStringPair(GetIndexedResource(71360), FangAn.Replace("'", "''")))))
+            ' Single quotes are doubled because the name is spliced into SQL text.
+            Dim SafeName As String = FangAn.Replace("'", "''")
+            DeleteExcelItems(Db.Deleteable(Of CSystem_Table.CJiaoyanExcelItems_Data)().Where(CStr(FormatStringPair(GetIndexedResource(71360), SafeName))))
+            DeleteWordItems(Db.Deleteable(Of CSystem_Table.CJiaoyanWordItems_Data)().Where(CStr(FormatStringPair(GetIndexedResource(71360), SafeName))))
+            DeleteResult(Db.Deleteable(Of CSystem_Table.CJiaoyanResult)().Where(CStr(FormatStringPair(GetIndexedResource(71360), SafeName))))
             Db = Nothing
             Call RemoveComboItem(GetComboBoxItems(GetSaveDataName(Me)), FangAn)
             Call CToolUtils.NotisFyShow(Nothing, FormatStringPair(GetIndexedResource(76592), FangAn), Windows.Forms.ToolTipIcon.Info, 200)
