@@ -18,7 +18,7 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
         Dim remark As String
 
         ' The change runs on the UI thread, which owns the form's controls and Word's objects.
-        Await Task.Factory.StartNew(
+        Dim change As Task = Task.Factory.StartNew(
             Sub()
                 Me.Text = ""
 
@@ -79,6 +79,13 @@ Partial Public Class FTableAndSingleValue_AdvanceChangePath
                 End Select
             End Sub, Threading.CancellationToken.None, TaskCreationOptions.None, TaskScheduler.FromCurrentSynchronizationContext()
         )
+        ' A failed change, such as one with no document open, is shown like a failed browse.
+        Try
+            Await change
+        Catch ex As Exception
+            MessageBox.Show(ex.ToString, "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End Try
 
         Me.Text = ""
 

@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports DocumentFormat.OpenXml.Packaging
 Imports Pelrevan.Common
 Imports W = DocumentFormat.OpenXml.Wordprocessing
@@ -57,6 +57,24 @@ Public Class TableDialogTests
             Assert.True(WaitFor(Function() title().Dir = newDir, 20), String.Join("|", Boxes))
             Assert.Equal("b.xlsx", title().BookName)
             Assert.Equal("S1", title().SheetName)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <UiFact>
+    Public Sub AdvancePathChange_WithNoDocumentOpen_ShowsTheError()
+        StartWord(Nothing)
+        Dim f As New Pelrevan.Word.FTableAndSingleValue_AdvanceChangePath()
+        Try
+            f.Show()
+            DirectCast(Member(f, "SetTable"), RadioButton).Checked = True
+            DirectCast(Member(f, "ChangeDir"), RadioButton).Checked = True
+            DirectCast(Member(f, "NewPath"), ComboBox).Text = Dir
+            WaitFor(Function() False, 1) ' the form's load reports the missing document too, under an empty title
+            While Boxes.TryDequeue(Nothing) : End While
+            DirectCast(Member(f, "StartDo"), DevComponents.DotNetBar.ButtonX).PerformClick()
+            Assert.True(WaitFor(Function() Boxes.Any(Function(b) b.StartsWith("提示: ") AndAlso b.Contains("no document is open")), 10), String.Join("|", Boxes))
         Finally
             f.Close()
         End Try
