@@ -694,21 +694,24 @@ namespace Norneto.Windows.Forms
             // Each list is turned into a count per distinct value, so order is ignored but
             // duplicates matter: [1,1,2] and [1,2,2] have the same length yet differ.
             Hashtable hashtable = new Hashtable();
-            foreach (object obj in a)
+            foreach (object item in a)
             {
+                // A null item is counted as DBNull, which ValueEquals also takes as null, since a
+                // Hashtable key can't be null.
+                object obj = item ?? DBNull.Value;
                 if (hashtable.ContainsKey(obj))
                 {
                     hashtable[obj] = (int)hashtable[obj] + 1;
                 }
                 else
                 {
-                    // A null item makes Hashtable.Add throw.
                     hashtable.Add(obj, 1);
                 }
             }
             Hashtable hashtable2 = new Hashtable();
-            foreach (object obj2 in b)
+            foreach (object item in b)
             {
+                object obj2 = item ?? DBNull.Value;
                 if (hashtable2.ContainsKey(obj2))
                 {
                     hashtable2[obj2] = (int)hashtable2[obj2] + 1;

@@ -226,6 +226,18 @@ public class NornetoControlTests : IDisposable
     }
 
     [Fact]
+    public void MultiSelectComboBoxTakesNewValuesAfterAnEmptyOne()
+    {
+        var combo = new N.ComboBox { SelectionMode = N.ListBoxSelectionMode.MultiSimple };
+        combo.ListBox.Items.Add(new N.ListBoxItem("a"));
+        form.Controls.Add(combo);
+        ShowForm();
+        combo.Values = new System.Collections.Generic.List<object> { DBNull.Value }; // an empty field: kept as null
+        combo.Values = new System.Collections.Generic.List<object> { "a" };
+        Assert.Equal(new object[] { "a" }, combo.Values);
+    }
+
+    [Fact]
     public void ListBoxItemTurnedIntoATitleTakesTheTitleHeight()
     {
         var list = new N.ListBox { Dock = DockStyle.Fill, ItemHeight = 20, TitleHeight = 40 };
