@@ -47,7 +47,8 @@ Partial Public Class CToolUtils
                                    End If
                                End While
                            Catch ex As Exception
-
+                               ' A failed copy is shown, and the caller is given Nothing.
+                               MessageBox.Show(ex.ToString(), "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
                            End Try
                        End Sub).ConfigureAwait(False)
         If Not ISautomatic Then

@@ -148,6 +148,13 @@ Public Class WordBusinessTests
         Assert.Equal({"1200==1300|0", "1200==1200|1"}, results.Select(Function(r) $"{r.FormulaValue}|{r.Result}").ToArray())
     End Sub
 
+    <UiFact>
+    Public Sub CopyOfAMissingFileIsReportedAndGivesNothing()
+        Dim seen = Boxes.Count
+        Assert.Null(Pumped(Pelrevan.Word.CToolUtils.CopyFile(Path.Combine(Dir, "gone.docx"), "")))
+        Assert.True(WaitFor(Function() Boxes.Skip(seen).Any(Function(b) b.Contains("FileNotFound")), 10), String.Join("|", Boxes))
+    End Sub
+
     ''' <summary>Exports the document's tables to out.xlsx with titles on, as the Excel export runs with no box shown; gives the area names.</summary>
     Private Function ExportWithTitles(docx As String) As List(Of String)
         Using d = WordprocessingDocument.Open(docx, True)
