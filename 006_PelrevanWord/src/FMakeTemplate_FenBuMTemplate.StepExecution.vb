@@ -15,7 +15,9 @@ Partial Public Class FMakeTemplate_FenBuMTemplate
             Case ""
                 Me.Text = ""
                 Dim WordApp As Microsoft.Office.Interop.Word.Application = App
-                Dim SelectedWordPath As String = If(String.IsNullOrEmpty(StepOneWordPath.Text), WordApp.ActiveDocument.FullName, StepOneWordPath.Text)
+                ' With no document open, an empty box leaves the path empty, which the check below
+                ' reports as missing.
+                Dim SelectedWordPath As String = If(String.IsNullOrEmpty(StepOneWordPath.Text) AndAlso WordApp.Documents.Count > 0, WordApp.ActiveDocument.FullName, StepOneWordPath.Text)
                 If Not System.IO.File.Exists(SelectedWordPath) Then
                     CToolUtils.NotisFyShow(Nothing, "The word file mounted to Word Document Path does not exist.", ToolTipIcon.Error, 200)
                     Exit Sub
