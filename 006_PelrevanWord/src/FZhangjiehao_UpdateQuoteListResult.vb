@@ -92,6 +92,8 @@ Public Class FZhangjiehao_UpdateQuoteListResult
                 wordApp = Nothing
             Else
                 TipLabel.Text = ""
+                ' No references: Next and Previous then step through nothing.
+                mBookMarkCount = 0
             End If
         Else
             CToolUtils.NotisFyShow(Nothing, "", ToolTipIcon.Error, 200)
