@@ -100,12 +100,13 @@ Namespace Global.HelperHost
                         .Items.Clear()
                         For Each dataRow As DataRow In src
                             iconPath = Path.Combine(WordAddin.AppGlobals.ProcessedPath, CStr(ResourceLookup.ResourceStrings.BoxInt(63452)), dataRow.Field(Of String)(CStr(ResourceLookup.ResourceStrings.BoxInt(142900))).ToString())
-                            If File.Exists(iconPath) Then
+                            ' A name with no hyphen has no caption and is skipped, as a missing
+                            ' file is.
+                            If File.Exists(iconPath) AndAlso Path.GetFileNameWithoutExtension(iconPath).Contains("-") Then
                                 Dim itemControl As New ADXRibbonButton()
                                 With itemControl
                                     .Size = ADXRibbonXControlSize.Regular
-                                    ' The caption is the text after the first hyphen. A name with
-                                    ' no hyphen throws IndexOutOfRangeException. For example,
+                                    ' The caption is the text after the first hyphen. For example,
                                     ' "12-Title" gives the caption "Title", and "12" plus the
                                     ' suffix names the glyph.
                                     .Caption = Path.GetFileNameWithoutExtension(iconPath).Split(New Char() {"-"c})(1)
