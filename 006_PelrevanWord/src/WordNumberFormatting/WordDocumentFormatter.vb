@@ -117,6 +117,8 @@ Partial Module WordDocumentFormatter
                     partNum = partCol(0).Groups(0).Value
                     If Not CToolUtils.IdCardCheck(partNum) Then
                         newText = GetResolvedText(exportOnlyNum, partNum, paraAdd00, paraRound2)
+                        ' A number that failed to format (Nothing) is kept as it was.
+                        If newText Is Nothing Then newText = partNum
                         ' Any trailing text after the numeric part is appended back unchanged.
                         newText = newText & Replace(numstr, partNum, "")
                         offset = offset + Len(newText) - Len(numstr)
