@@ -61,8 +61,8 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         For Each areaAddress As String In Split(fullAddress, "")
             workRange = CType(CallByName(workRange.Parent, "", CallType.Get, areaAddress), Excel.Range)
             addresses.Clear()
-            ' The count comes from the whole range, not from this area, and is applied to every
-            ' area.
+            ' Each area is walked over its own columns.
+            columnCount = CByte(workRange.Columns.Count)
             For idx As Byte = 1 To columnCount
                 column = CType(workRange.Columns(idx), Excel.Range)
                 ' Hidden columns add neither an address nor a title.
