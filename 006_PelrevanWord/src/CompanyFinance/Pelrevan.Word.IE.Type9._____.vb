@@ -97,11 +97,11 @@ Partial Friend Module ReportLoader
             End Select
 
             ' Styles 1–3 match row text in column 1; any higher style highlights Summary band rows
-            ' instead.
+            ' instead. Style 0 has no pattern and highlights nothing.
             If _style < 4 Then
                 ' Row 0 holds the headers, so highlighting starts at row 1.
                 For row As Integer = 1 To report.RowCount - 1
-                    If pattern.IsMatch(report(row, 1).Value.ToString()) Then
+                    If pattern IsNot Nothing AndAlso pattern.IsMatch(report(row, 1).Value.ToString()) Then
                         HighlightRow(Target, row, HighlightColor())
                     End If
                 Next
