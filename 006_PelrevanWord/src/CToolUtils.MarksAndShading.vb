@@ -201,6 +201,8 @@ Partial Public Class CToolUtils
                 Else
                     Dim TWordObj As MSWord.Document = CType(CObj(o), MSWord.Document)
                     Dim TWordApp As MSWord.Application = New MSWord.ApplicationClass
+                    ' Shown as the Excel one is, so the user can close it.
+                    TWordApp.Visible = True
                     o = TWordApp.Documents.Open(FilePath)
                 End If
 
