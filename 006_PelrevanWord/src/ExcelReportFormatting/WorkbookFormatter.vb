@@ -110,13 +110,13 @@ Namespace Global.ExcelReportFormatting
                     CToolUtils.ShowTipDialoge("合并域生成成功,请查看工程。", 2)
                 End If
             Catch ex As Exception
-                ' Only then is the workbook closed and the error shown. Otherwise the exception is
-                ' dropped and Excel stays open.
+                ' Only then is the workbook closed. Otherwise Excel stays open. The error is shown
+                ' either way.
                 If isSumClose Then
                     app.Close(False)
                     app.Application.Quit()
-                    MsgBox(ex.ToString(), MsgBoxStyle.Information, "")
                 End If
+                MsgBox(ex.ToString(), MsgBoxStyle.Information, "")
             End Try
         End Sub
     End Module
