@@ -1,4 +1,4 @@
-﻿Imports System.IO
+Imports System.IO
 Imports DocumentFormat.OpenXml.Packaging
 Imports Pelrevan.Common
 Imports W = DocumentFormat.OpenXml.Wordprocessing
