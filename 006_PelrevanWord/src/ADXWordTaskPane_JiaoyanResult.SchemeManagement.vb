@@ -48,8 +48,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
 
     Private Function ExtractVisibleColumnAddresses(workRange As Excel.Range) As (String, String)
         Dim result As (String, String)
-        ' CByte throws an OverflowException above 255 columns.
-        Dim columnCount As Byte = CByte(workRange.Columns.Count)
+        Dim columnCount As Byte
         Dim column As Excel.Range
         Dim addresses As New List(Of String)
         Dim titles As New List(Of String)
@@ -61,7 +60,7 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
         For Each areaAddress As String In Split(fullAddress, "")
             workRange = CType(CallByName(workRange.Parent, "", CallType.Get, areaAddress), Excel.Range)
             addresses.Clear()
-            ' Each area is walked over its own columns.
+            ' Each area is walked over its own columns. CByte throws an OverflowException above 255.
             columnCount = CByte(workRange.Columns.Count)
             For idx As Byte = 1 To columnCount
                 column = CType(workRange.Columns(idx), Excel.Range)
