@@ -36,16 +36,21 @@ Public Class TableDialogTests
         Return p
     End Function
 
+    ''' <summary>Shows the path-change dialog set to move the document's tables to another folder.</summary>
+    Private Sub ShowFolderChange(f As Pelrevan.Word.FTableAndSingleValue_AdvanceChangePath, newDir As String)
+        f.Show()
+        DirectCast(Member(f, "SetTable"), RadioButton).Checked = True
+        DirectCast(Member(f, "ChangeDir"), RadioButton).Checked = True
+        DirectCast(Member(f, "NewPath"), ComboBox).Text = newDir
+    End Sub
+
     <UiFact>
     Public Sub AdvancePathChange_RepointsTheTablesToTheNewFolder()
         Dim word = StartWord(MakeDocx())
         Dim newDir = Directory.CreateDirectory(Path.Combine(Dir, "new")).FullName
         Dim f As New Pelrevan.Word.FTableAndSingleValue_AdvanceChangePath()
         Try
-            f.Show()
-            DirectCast(Member(f, "SetTable"), RadioButton).Checked = True
-            DirectCast(Member(f, "ChangeDir"), RadioButton).Checked = True
-            DirectCast(Member(f, "NewPath"), ComboBox).Text = newDir
+            ShowFolderChange(f, newDir)
             ' The form's controls belong to the UI thread: with the cross-thread check on for half a
             ' second, a change run on another thread fails at its first use of the form (the UI
             ' thread, asleep, runs nothing meanwhile).
@@ -67,10 +72,7 @@ Public Class TableDialogTests
         StartWord(Nothing)
         Dim f As New Pelrevan.Word.FTableAndSingleValue_AdvanceChangePath()
         Try
-            f.Show()
-            DirectCast(Member(f, "SetTable"), RadioButton).Checked = True
-            DirectCast(Member(f, "ChangeDir"), RadioButton).Checked = True
-            DirectCast(Member(f, "NewPath"), ComboBox).Text = Dir
+            ShowFolderChange(f, Dir)
             WaitFor(Function() False, 1) ' the form's load reports the missing document too, under an empty title
             While Boxes.TryDequeue(Nothing) : End While
             DirectCast(Member(f, "StartDo"), DevComponents.DotNetBar.ButtonX).PerformClick()
