@@ -26,15 +26,15 @@ Partial Public Class ADXWordTaskPane_JiaoyanResult
     Private Sub FormatReportCells()
         Dim ColHideds = New String() {"F", "R"}
         Dim BasicReport As Reporting.Report
-        Dim LastRowIdx As Byte
+        Dim LastRowIdx As Integer
         Dim IsHidden As Boolean
 
         BasicReport = BasicSet
         With BasicReport
-            ' CByte throws an OverflowException when RowCount is 0 or above 256. For RowCount 10,
-            ' rows 1 to 9 are checked and row 0 is skipped.
-            LastRowIdx = CByte(.RowCount - 1)
-            For idx As Byte = 1 To LastRowIdx
+            ' With no rows the loop does not run. For RowCount 10, rows 1 to 9 are checked and row
+            ' 0 is skipped.
+            LastRowIdx = .RowCount - 1
+            For idx As Integer = 1 To LastRowIdx
                 ' A matching row gets column 5 hidden. A non-matching row is left as it is and is
                 ' never set back to shown.
                 IsHidden = ColHideds.Contains(CStr(.Cells(idx, 3).Value))
