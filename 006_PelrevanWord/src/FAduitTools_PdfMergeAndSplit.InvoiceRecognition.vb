@@ -181,7 +181,7 @@ Partial Public Class FAduitTools_PdfMergeAndSplit
             ' sheet or an empty sheet throws, and the Catch shows the message without saving.
             Dim rowcont = excelWorksheet.Dimension.Rows
             Dim excelRange As OfficeOpenXml.ExcelRange = excelWorksheet.Cells(2, 1, rowcont, 1)
-            Dim linkRegex As New Regex("^http?://\w+\.\w+\.\w+\.w+\/\w+\.\w+", RegexOptions.IgnoreCase)
+            Dim linkRegex As New Regex("^https?://\w+\.\w+\.\w+\.\w+\/\w+\.\w+", RegexOptions.IgnoreCase)
             Dim StyleName = "HyperLink"
             Dim hplinksheet As OfficeOpenXml.Style.XmlAccess.ExcelNamedStyleXml = excelWorkbook.Styles.CreateNamedStyle(StyleName)
             hplinksheet.Style.Font.UnderLine = True

@@ -198,4 +198,22 @@ Public Class TableDialogTests
             f.Close()
         End Try
     End Sub
+
+    <UiFact>
+    Public Sub PdfTools_LinksTheWebAddressesOfTheFirstColumn()
+        StartWord(Nothing)
+        ' The recognised list is written with EPPlus, as the dialog's DataTableToExcel writes it.
+        Dim xlsx = Path.Combine(Dir, "links.xlsx")
+        Using p As New OfficeOpenXml.ExcelPackage(New FileInfo(xlsx))
+            p.Workbook.Worksheets.Add("S1").Cells("A1").LoadFromText("Link" & vbCrLf & "https://www.chinatax.gov.cn/index.html" & vbCrLf & "http://www.gsxt.gov.cn/index.html" & vbCrLf & "no link")
+            p.Save()
+        End Using
+        Using f As New Pelrevan.Word.FAduitTools_PdfMergeAndSplit()
+            f.CreateHyperlinks(xlsx, "S1", 1)
+        End Using
+        Using p As New OfficeOpenXml.ExcelPackage(New FileInfo(xlsx))
+            Dim sheet = p.Workbook.Worksheets("S1")
+            Assert.Equal({True, True, False}, {2, 3, 4}.Select(Function(r) sheet.Cells(r, 1).Hyperlink IsNot Nothing))
+        End Using
+    End Sub
 End Class
