@@ -111,7 +111,7 @@ Partial Class FFormat_ParFormatApply
                 ' every row above has the clicked row's height.
                 .Location = New Point(Report2.Location.X + Report2.Columns(0).Width + Report2.Columns(1).Width + Report2.Columns(2).Width - 6, Report2.Location.Y + _currentCell.RowIndex * _currentCell.OwningRow.Height - 6)
                 .Size = New Size(_currentCell.OwningColumn.Width, _currentCell.OwningRow.Height)
-                .Text = e.Cell.Value.ToString()
+                .Text = Convert.ToString(e.Cell.Value)
                 Report2.Controls.Add(ComboBox1)
                 .BringToFront()
             Else
