@@ -10,12 +10,13 @@ Public Class FOther_Set
 #Region "事件"
     Private Async Sub FOther_Set_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Setting the index raises KeyItem_SelectedIndexChanged, so the label shows the style
-        ' already bound to the first key.
-        KeyItem.SelectedIndex = 0
         CompanySearchItem.Text = My.Settings.CompanyInfoSearchWeb
         companyhiss = Await GetStyleNamesAsync()
         ListBoxAdv1.DataSource = companyhiss
+        ' Setting the index raises KeyItem_SelectedIndexChanged, so the label shows the style
+        ' already bound to the first key. It comes after the style list, whose reading resets the
+        ' label.
+        KeyItem.SelectedIndex = 0
 
     End Sub
     Private Sub ButtonX1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX1.Click
@@ -124,13 +125,13 @@ Public Class FOther_Set
     Private Async Function GetStyleNamesAsync() As Task(Of List(Of String))
 
         Dim styleNames As New List(Of String)
-        Await Task.Run(Sub()
+        Await Task.Factory.StartNew(Sub()
                            LabelX2.Text = ""
                            For Each style As Microsoft.Office.Interop.Word.Style In WordAddin.AppGlobals.WordApplication.ActiveDocument.Styles
                                styleNames.Add(style.NameLocal)
                            Next
                            LabelX2.Text = "快捷键："
-                       End Sub)
+                       End Sub, Threading.CancellationToken.None, TaskCreationOptions.None, TaskScheduler.FromCurrentSynchronizationContext())
         Return styleNames
 
     End Function
