@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports DocumentFormat.OpenXml.Packaging
 Imports NPOI.XSSF.UserModel
 Imports W = DocumentFormat.OpenXml.Wordprocessing
@@ -18,17 +17,6 @@ Public Class DiffAndCheckPaneTests
     End Sub
 
 #Region "Host, files and pane members"
-
-
-
-    ''' <summary>Raises the grid's CellDoubleClick on a cell, as a double-click on it does.</summary>
-    Private Shared Sub DoubleClick(report As Reporting.Report, cell As Reporting.Cell)
-        report.CurrentCell = cell
-        Dim handler = DirectCast(GetType(Reporting.Report).GetField("CellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(report), [Delegate])
-        handler.DynamicInvoke(report, New Reporting.CellEventArgs(cell))
-    End Sub
-
-
 
     ''' <summary>A .docx with a heading paragraph and one table per entry (caption, rows).</summary>
     Private Function MakeDocx(ParamArray tables As (Caption As String, Rows As String()())()) As String
@@ -66,7 +54,7 @@ Public Class DiffAndCheckPaneTests
         Assert.Equal({"100|2", "90|1"}, rows.Select(Function(r) $"{r("CellText")}|{r("Source")}").OrderBy(Function(s) s).ToArray())
         Assert.True(rows.All(Function(r) CInt(r("RowIndex")) = 2 AndAlso CInt(r("ColIndex")) = 2 AndAlso CInt(r("TableIndex")) = 1))
         Dim wordRow = report.Rows.Cast(Of Reporting.Row)().Where(Function(r) r.Band = Reporting.Band.Detail).ElementAt(rows.FindIndex(Function(r) CStr(r("Source")) = "1"))
-        DoubleClick(report, wordRow.Cells(1))
+        RaiseCellEvent(report, "CellDoubleClick", wordRow.Cells(1))
         Assert.Equal(word.ActiveDocument.Tables(1).Cell(2, 2).Range.Start, word.Selection.Start)
         pane.Close()
     End Sub

@@ -308,8 +308,7 @@ Public Class FormatDialogTests
             Dim rules = DirectCast(Member(f, "Report2"), Reporting.Report)
             ' A rule row whose cells hold no value yet, clicked in column 3 as the grid raises it.
             Dim cell = rules.Cells(rules.AddRow(Reporting.Band.Detail), 3)
-            Dim click = DirectCast(GetType(Reporting.Report).GetField("CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(rules), [Delegate])
-            click.DynamicInvoke(rules, New Reporting.CellEventArgs(cell))
+            RaiseCellEvent(rules, "CellClick", cell)
             Dim combo = DirectCast(Member(f, "ComboBox1"), ComboBox)
             Assert.True(combo.Visible)
             Assert.Equal("", combo.Text)

@@ -59,9 +59,7 @@ Public Class ListPaneTests
             Assert.Equal("无格式表格编辑", table.Descr)
             word.ActiveDocument.Paragraphs(1).Range.Select()
             Dim row = report.Rows(1)
-            report.CurrentCell = row.Cells(0)
-            Dim handler = DirectCast(GetType(Reporting.Report).GetField("CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(report), [Delegate])
-            handler.DynamicInvoke(report, New Reporting.CellEventArgs(row.Cells(0)))
+            RaiseCellEvent(report, "CellDoubleClick", row.Cells(0))
             Assert.Equal(table.Range.Start, word.Selection.Start)
         Finally
             pane.Dispose()

@@ -119,6 +119,13 @@ Public Module TestSupport
                 End Function, 10)
     End Sub
 
+    ''' <summary>Raises the grid's event (CellClick, CellDoubleClick) on a cell, made current first, as a click on it does.</summary>
+    Public Sub RaiseCellEvent(report As Reporting.Report, eventName As String, cell As Reporting.Cell)
+        report.CurrentCell = cell
+        Dim handler = DirectCast(GetType(Reporting.Report).GetField(eventName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(report), [Delegate])
+        handler.DynamicInvoke(report, New Reporting.CellEventArgs(cell))
+    End Sub
+
     ''' <summary>An .xlsx at the path with rows on the named sheet (numbers as numbers) and names ("Name=Ref") scoped to it.</summary>
     Public Function MakeXlsx(path As String, sheetName As String, rows As String()(), ParamArray names As String()) As String
         Dim book As New XSSFWorkbook()
